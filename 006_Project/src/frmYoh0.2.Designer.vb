@@ -1,0 +1,66 @@
+Partial Class frmYoh0
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtDatf17 As System.Windows.Forms.TextBox
+    Friend WithEvents lblDatf17 As System.Windows.Forms.Label
+    Friend WithEvents cboKa As System.Windows.Forms.ComboBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf0 As System.Windows.Forms.TextBox
+    Friend WithEvents lblDatf0 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cboStyle As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TabPageInp2 As System.Windows.Forms.TabPage
+    Friend WithEvents chkOpt4 As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDatf24 As System.Windows.Forms.Label
+    Friend WithEvents chkOpt3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOpt2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOpt1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOpt0 As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDatf23 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf21 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf20 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf22 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf19 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf26 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf14 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf13 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf24 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf23 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf22 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf21 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf20 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf19 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf26 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf14 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf13 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf12 As System.Windows.Forms.TextBox
+    Friend WithEvents lblDatf12 As System.Windows.Forms.Label
+    Friend WithEvents TabPageInp3 As System.Windows.Forms.TabPage
+    Friend WithEvents cboGamma As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents LinkBarMat As System.Windows.Forms.LinkLabel
+    Friend WithEvents cboFc As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents mnuExpXml As System.Windows.Forms.MenuItem
+    Friend WithEvents OpenFileDialog2 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents mnuImpXml As System.Windows.Forms.MenuItem
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents SaveFileDialog2 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents mnuNameOld As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPdf As System.Windows.Forms.MenuItem
+
+End Class

@@ -1,0 +1,8 @@
+Partial Public Class frmBase0
+    Inherits System.Windows.Forms.Form
+
+#Region " Codice generato da Progettazione Windows Form "
+
+#End Region
+
+End Class

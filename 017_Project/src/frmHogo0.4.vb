@@ -1,0 +1,4 @@
+Partial Public Class frmHogo0
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,53 @@
+Partial Public Class frmPile0
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtDatf2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf4 As System.Windows.Forms.TextBox
+    Friend WithEvents lblDatf2 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf3 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf7 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDummy1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDummy2 As System.Windows.Forms.TextBox
+    Friend WithEvents lblDatf4 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents cboBar1 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblDatf1 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtDati0 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtDati3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents cboBar2 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDati1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtDati2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtDati4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtDati5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents TabPageInp2 As System.Windows.Forms.TabPage
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents LinkBarMat As System.Windows.Forms.LinkLabel
+    Friend WithEvents cboFc As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents txtKaburi As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents mnuExpXml As System.Windows.Forms.MenuItem
+    Friend WithEvents OpenFileDialog2 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents mnuImpXml As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuImpR07 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents OpenFileDialog3 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog2 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents mnuNameOld As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPdf As System.Windows.Forms.MenuItem
+End Class

@@ -1,0 +1,59 @@
+Partial Class frmBase
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelDesign As System.Windows.Forms.Label
+    Friend WithEvents chkPitch As System.Windows.Forms.CheckBox
+    Friend WithEvents chkXY As System.Windows.Forms.CheckBox
+    Friend WithEvents chkWeight2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkWeight3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkWeight1 As System.Windows.Forms.CheckBox
+    Friend WithEvents txtDatf12 As System.Windows.Forms.TextBox
+    Friend WithEvents lblDatf12 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf14 As System.Windows.Forms.Label
+    Friend WithEvents lblDatf13 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf14 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf13 As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cboXY As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkHook As System.Windows.Forms.CheckBox
+    Friend WithEvents chkHenshin As System.Windows.Forms.CheckBox
+    Friend WithEvents cboBar1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBar0 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtDati1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtDati0 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LabelWarning As System.Windows.Forms.Label
+    Friend WithEvents lblResf53 As System.Windows.Forms.Label
+    Friend WithEvents lblResf17 As System.Windows.Forms.Label
+    Friend WithEvents lblResf18 As System.Windows.Forms.Label
+    Friend WithEvents lblResf19 As System.Windows.Forms.Label
+    Friend WithEvents lblResf20 As System.Windows.Forms.Label
+    Friend WithEvents lblResf21 As System.Windows.Forms.Label
+    Friend WithEvents lblResf22 As System.Windows.Forms.Label
+    Friend WithEvents lblResf23 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents mnuExpXml As System.Windows.Forms.MenuItem
+    Friend WithEvents OpenFileDialog2 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents mnuImpXml As System.Windows.Forms.MenuItem
+    Friend WithEvents LabelTauA1 As System.Windows.Forms.Label
+    Friend WithEvents LabelTauA2 As System.Windows.Forms.Label
+    Friend WithEvents SaveFileDialog2 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents mnuNameOld As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPdf As System.Windows.Forms.MenuItem
+
+End Class

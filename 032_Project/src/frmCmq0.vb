@@ -1,0 +1,182 @@
+Partial Public Class frmCmq0
+	Inherits System.Windows.Forms.Form
+	Dim title As String
+	''' <summary>
+	''' Assigning a new instance to a WithEvents field moves every Handles-bound handler to that
+	''' instance, and setting it to Nothing detaches them. Friend makes these fields reachable from
+	''' anywhere in the assembly.
+	''' </summary>
+	Friend WithEvents ImgTool1 As System.Windows.Forms.ImageList
+	Friend WithEvents ImgTool2 As System.Windows.Forms.ImageList
+	Friend WithEvents lblName0 As System.Windows.Forms.Label
+	Friend WithEvents LinkName0 As System.Windows.Forms.LinkLabel
+	Friend WithEvents LinkName1 As System.Windows.Forms.LinkLabel
+	Friend WithEvents lblName2 As System.Windows.Forms.Label
+	Friend WithEvents LinkName2 As System.Windows.Forms.LinkLabel
+	Friend WithEvents lblName1 As System.Windows.Forms.Label
+	Friend WithEvents lblName3 As System.Windows.Forms.Label
+	Friend WithEvents LinkName3 As System.Windows.Forms.LinkLabel
+	Friend WithEvents lblName4 As System.Windows.Forms.Label
+    Friend WithEvents LinkName4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuOpenZip As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSaveZip As System.Windows.Forms.MenuItem
+	
+#Region "Windows フォーム デザイナで生成されたコード "
+	
+	'Windows フォーム デザイナで必要です。
+	Private components As System.ComponentModel.IContainer
+	''' <summary>
+	''' The Windows Forms designer rewrites the fields from here to End Region whenever the form is
+	''' edited in it, so hand edits inside this region can be lost.
+	''' </summary>
+	Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+	Friend WithEvents Label16 As System.Windows.Forms.Label
+	Friend WithEvents Label45 As System.Windows.Forms.Label
+	Friend WithEvents Label46 As System.Windows.Forms.Label
+	Friend WithEvents lblResf1 As System.Windows.Forms.Label
+	Friend WithEvents lblResf0 As System.Windows.Forms.Label
+	Friend WithEvents lblResf3 As System.Windows.Forms.Label
+	Friend WithEvents lblResf2 As System.Windows.Forms.Label
+	Friend WithEvents lblResf4 As System.Windows.Forms.Label
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents mnuFile As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuNew As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuOpen As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuName As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSave As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrnset As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrint As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDataPrint As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPreview As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem13 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuEnd As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuEdit As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCopy1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCopy2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSort As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDelete As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuUpdate As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuRun As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCalc As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuWrite As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuContents As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSearch As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
+    Friend WithEvents PanelTool1 As System.Windows.Forms.Panel
+    Friend WithEvents ToolBar2 As System.Windows.Forms.ToolBar
+    Friend WithEvents PanelTool2 As System.Windows.Forms.Panel
+    Friend WithEvents PanelTool3 As System.Windows.Forms.Panel
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents txtTitle As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblData As System.Windows.Forms.Label
+    Friend WithEvents lblCount As System.Windows.Forms.Label
+    Friend WithEvents btnOpen As System.Windows.Forms.ToolBarButton
+    Friend WithEvents btnSave As System.Windows.Forms.ToolBarButton
+    Friend WithEvents btnPrint As System.Windows.Forms.ToolBarButton
+    Friend WithEvents btnPreview As System.Windows.Forms.ToolBarButton
+    Friend WithEvents btnCopy As System.Windows.Forms.ToolBarButton
+    Friend WithEvents btnWrite As System.Windows.Forms.ToolBarButton
+    Friend WithEvents btnUpdate As System.Windows.Forms.ToolBarButton
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents PanelResult1 As System.Windows.Forms.Panel
+	Friend WithEvents TabResult As System.Windows.Forms.TabControl
+	Friend WithEvents TabInp As System.Windows.Forms.TabControl
+	Friend WithEvents TabPageResult As System.Windows.Forms.TabPage
+	Friend WithEvents TabPageInp1 As System.Windows.Forms.TabPage
+	Friend WithEvents btnCalc As System.Windows.Forms.Button
+	Friend WithEvents lblDatw3 As System.Windows.Forms.Label
+	Friend WithEvents lblDatw2 As System.Windows.Forms.Label
+	Friend WithEvents lblDatw1 As System.Windows.Forms.Label
+	Friend WithEvents lblDatw0 As System.Windows.Forms.Label
+	Friend WithEvents txtDatf10 As System.Windows.Forms.TextBox
+	Friend WithEvents txtDatf11 As System.Windows.Forms.TextBox
+	Friend WithEvents radDati10 As System.Windows.Forms.RadioButton
+	Friend WithEvents radDati11 As System.Windows.Forms.RadioButton
+	Friend WithEvents cboM0 As System.Windows.Forms.ComboBox
+	Friend WithEvents cboQ0 As System.Windows.Forms.ComboBox
+	Friend WithEvents TabCmq As System.Windows.Forms.TabControl
+	Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents PanelCmq0 As System.Windows.Forms.Panel
+    Friend WithEvents picCmq0 As System.Windows.Forms.PictureBox
+    Friend WithEvents cboCmqNum0 As System.Windows.Forms.ComboBox
+    Friend WithEvents chkDati20 As System.Windows.Forms.CheckBox
+    Friend WithEvents txtDatf0_3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf0_2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf0_4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf0_0 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf0_1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblInp10_0 As System.Windows.Forms.Label
+    Friend WithEvents lblInp10_1 As System.Windows.Forms.Label
+    Friend WithEvents lblInp10_2 As System.Windows.Forms.Label
+    Friend WithEvents lblInp10_3 As System.Windows.Forms.Label
+    Friend WithEvents lblInp10_4 As System.Windows.Forms.Label
+    Friend WithEvents lblInp20_0 As System.Windows.Forms.Label
+    Friend WithEvents lblInp20_1 As System.Windows.Forms.Label
+    Friend WithEvents lblInp20_2 As System.Windows.Forms.Label
+    Friend WithEvents lblInp20_3 As System.Windows.Forms.Label
+    Friend WithEvents lblInp20_4 As System.Windows.Forms.Label
+    Friend WithEvents PanelCmq1 As System.Windows.Forms.Panel
+    Friend WithEvents chkDati21 As System.Windows.Forms.CheckBox
+    Friend WithEvents cboCmqNum1 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblInp21_4 As System.Windows.Forms.Label
+    Friend WithEvents lblInp21_3 As System.Windows.Forms.Label
+    Friend WithEvents lblInp21_2 As System.Windows.Forms.Label
+    Friend WithEvents lblInp21_1 As System.Windows.Forms.Label
+    Friend WithEvents lblInp21_0 As System.Windows.Forms.Label
+    Friend WithEvents lblInp11_4 As System.Windows.Forms.Label
+    Friend WithEvents lblInp11_3 As System.Windows.Forms.Label
+    Friend WithEvents lblInp11_2 As System.Windows.Forms.Label
+    Friend WithEvents lblInp11_1 As System.Windows.Forms.Label
+    Friend WithEvents lblInp11_0 As System.Windows.Forms.Label
+    Friend WithEvents picCmq1 As System.Windows.Forms.PictureBox
+    Friend WithEvents txtDatf1_0 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf1_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf1_2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf1_3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf1_4 As System.Windows.Forms.TextBox
+    Friend WithEvents PanelCmq2 As System.Windows.Forms.Panel
+    Friend WithEvents chkDati22 As System.Windows.Forms.CheckBox
+    Friend WithEvents cboCmqNum2 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblInp22_4 As System.Windows.Forms.Label
+    Friend WithEvents lblInp22_3 As System.Windows.Forms.Label
+    Friend WithEvents lblInp22_2 As System.Windows.Forms.Label
+    Friend WithEvents lblInp22_1 As System.Windows.Forms.Label
+    Friend WithEvents lblInp22_0 As System.Windows.Forms.Label
+    Friend WithEvents lblInp12_4 As System.Windows.Forms.Label
+    Friend WithEvents lblInp12_3 As System.Windows.Forms.Label
+    Friend WithEvents lblInp12_2 As System.Windows.Forms.Label
+    Friend WithEvents lblInp12_1 As System.Windows.Forms.Label
+    Friend WithEvents lblInp12_0 As System.Windows.Forms.Label
+    Friend WithEvents picCmq2 As System.Windows.Forms.PictureBox
+    Friend WithEvents txtDatf2_0 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf2_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf2_2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf2_3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf2_4 As System.Windows.Forms.TextBox
+    Friend WithEvents radPic0_0 As System.Windows.Forms.RadioButton
+    Friend WithEvents radPic0_1 As System.Windows.Forms.RadioButton
+    Friend WithEvents radPic1_1 As System.Windows.Forms.RadioButton
+    Friend WithEvents radPic1_0 As System.Windows.Forms.RadioButton
+    Friend WithEvents radPic2_1 As System.Windows.Forms.RadioButton
+    Friend WithEvents radPic2_0 As System.Windows.Forms.RadioButton
+    Friend WithEvents PanelCmq3 As System.Windows.Forms.Panel
+    Friend WithEvents radPic3_1 As System.Windows.Forms.RadioButton
+    Friend WithEvents radPic3_0 As System.Windows.Forms.RadioButton
+    Friend WithEvents chkDati23 As System.Windows.Forms.CheckBox
+    Friend WithEvents cboCmqNum3 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblInp23_4 As System.Windows.Forms.Label
+    Friend WithEvents lblInp23_3 As System.Windows.Forms.Label
+    Friend WithEvents lblInp23_2 As System.Windows.Forms.Label
+    Friend WithEvents lblInp23_1 As System.Windows.Forms.Label
+    Friend WithEvents lblInp23_0 As System.Windows.Forms.Label
+#End Region 
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmBeam_r
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmBeamF
+    Inherits System.Windows.Forms.Form
+
+End Class

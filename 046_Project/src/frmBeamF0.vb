@@ -1,0 +1,11 @@
+Imports System.Drawing.Printing
+
+Partial Public Class frmBeamF0
+    Inherits System.Windows.Forms.Form
+
+#Region " Codice generato da Progettazione Windows Form "
+
+#End Region
+
+
+End Class

@@ -1,0 +1,76 @@
+Partial Class frmPanel_s0
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	Friend WithEvents LabelNE2 As System.Windows.Forms.Label
+	Friend WithEvents LabelKN22 As System.Windows.Forms.Label
+	Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf12 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf13 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkSameBeam As System.Windows.Forms.CheckBox
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf25 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf26 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf27 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf28 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf29 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelRight As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents LabelHR As System.Windows.Forms.Label
+    Friend WithEvents LabelHTf As System.Windows.Forms.Label
+    Friend WithEvents LabelHTw As System.Windows.Forms.Label
+    Friend WithEvents LabelHB As System.Windows.Forms.Label
+    Friend WithEvents LabelHH As System.Windows.Forms.Label
+    Friend WithEvents txtDatf20 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf21 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf22 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf23 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf24 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelLeft As System.Windows.Forms.Label
+    Friend WithEvents chkRight As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLeft As System.Windows.Forms.CheckBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupCol1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkColMy As System.Windows.Forms.CheckBox
+    Friend WithEvents cboShape As System.Windows.Forms.ComboBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents LabelS15 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents LabelS14 As System.Windows.Forms.Label
+    Friend WithEvents LabelS13 As System.Windows.Forms.Label
+    Friend WithEvents LabelS12 As System.Windows.Forms.Label
+    Friend WithEvents LabelS11 As System.Windows.Forms.Label
+    Friend WithEvents LabelNL1 As System.Windows.Forms.Label
+    Friend WithEvents LabelCol1 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf210 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelX13 As System.Windows.Forms.Label
+    Friend WithEvents LabelX12 As System.Windows.Forms.Label
+    Friend WithEvents LabelX11 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf213 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf212 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf211 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatf10 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelKN11 As System.Windows.Forms.Label
+    Friend WithEvents LabelNE1 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf11 As System.Windows.Forms.TextBox
+    Friend WithEvents LabelKN12 As System.Windows.Forms.Label
+    Friend WithEvents txtDatf214 As System.Windows.Forms.TextBox
+    Friend WithEvents TabPageInp2 As System.Windows.Forms.TabPage
+    Friend WithEvents cboSteelMat0 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents cboSteelMat1 As System.Windows.Forms.ComboBox
+
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+	Friend WithEvents SaveFileDialog2 As System.Windows.Forms.SaveFileDialog
+	Friend WithEvents mnuPdf As System.Windows.Forms.MenuItem
+#End Region 
+End Class
