@@ -241,18 +241,22 @@ Module RC6Mod
     ''' fa(0) is Fc/10 capped at 13.5 + 0.04*Fc, or with flag 1 Fc/15 capped at 9 + 0.0267*Fc. fa(1)
     ''' is 1.5 times fa(0). Example: Fc 240 gives min(24, 23.1) = 23.1 and fa(1) = 34.65.
     ''' </summary>
+#If NO_CON_USE Then
+    ' a program whose module keeps no concrete strength of its own
+    Private con_use As Single, con_mat As Integer
+#End If
     Public Sub con_fa(ByRef fa() As Single, Optional ByVal flag As Integer = 0)
         '   flag:0 : 設計基準強度　 1:構造体強度
         If user_mat = 0 Then
             If flag = 0 Then
-                fa(0) = CType(Beam.con_use / 10.0#, Single)
-                If fa(0) > 13.5 + 0.04 * Beam.con_use Then
-                    fa(0) = CType(13.5 + 0.04 * Beam.con_use, Single)
+                fa(0) = CType(con_use / 10.0#, Single)
+                If fa(0) > 13.5 + 0.04 * con_use Then
+                    fa(0) = CType(13.5 + 0.04 * con_use, Single)
                 End If
             Else
-                fa(0) = CType(Beam.con_use / 15.0#, Single)
-                If fa(0) > 9.0 + 0.0267 * Beam.con_use Then
-                    fa(0) = CType(9.0 + 0.0267 * Beam.con_use, Single)
+                fa(0) = CType(con_use / 15.0#, Single)
+                If fa(0) > 9.0 + 0.0267 * con_use Then
+                    fa(0) = CType(9.0 + 0.0267 * con_use, Single)
                 End If
             End If
             fa(1) = 1.5! * fa(0)
@@ -274,11 +278,11 @@ Module RC6Mod
     ''' </summary>
     Public Sub con_fs(ByRef fs() As Single)
         If user_mat = 0 Then
-            fs(0) = CType(Beam.con_use / 30.0#, Single)
-            If fs(0) > 4.9 + Beam.con_use / 100.0# Then
-                fs(0) = CType(4.9 + Beam.con_use / 100.0#, Single)
+            fs(0) = CType(con_use / 30.0#, Single)
+            If fs(0) > 4.9 + con_use / 100.0# Then
+                fs(0) = CType(4.9 + con_use / 100.0#, Single)
             End If
-            If Beam.con_mat = 1 Then
+            If con_mat = 1 Then
                 fs(0) = CType(fs(0) * 0.9, Single)
             End If
             fs(1) = 1.5! * fs(0)

@@ -45,17 +45,9 @@ Module XmlMod
     Public Sub PutDeclare()
 
         Dim strCode As String
-        Select Case XmlCode
-            Case 1
-                strCode = "UFT-8"
-            Case 2
-                strCode = "UFT-16"
-            Case 3
-                strCode = "EUC-JP"
-            Case Else
-                ' Any XmlCode other than 1, 2 or 3, including the initial 0, gives Shift-JIS.
-                strCode = "Shift-JIS"
-        End Select
+        ' FileOpen writes text as UTF-8 under Mono and in the system code page under .NET, whatever
+        ' XmlCode says, so that is what is declared.
+        strCode = If(Type.GetType("Mono.Runtime") Is Nothing, System.Text.Encoding.Default.WebName, "utf-8")
 
         strCode = "'" & strCode & "'"
 

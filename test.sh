@@ -1,0 +1,30 @@
+#!/usr/bin/env bash
+# Builds every part (all.sln) and runs every test project under xvfb-run and mono.
+# Ends with one line "N passed, N failed"; exits non-zero on a failed build or test.
+set -u
+cd "$(dirname "$0")"
+dotnet build all.sln -m -clp:ErrorsOnly -v q -nologo || { echo "0 passed, 1 failed"; exit 1; }
+pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+runner="$pkgs/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+export MONO_IOMAP=all
+out=$(mktemp -d)
+run_one() {   # one test assembly: tests/NNN/bin/Debug/Tests.dll
+  local name; name=$(basename "$(dirname "$(dirname "$(dirname "$1")")")")
+  timeout 1500 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$1" -noshadow -nologo \
+    -xml "$2/$name.xml" > "$2/$name.log" 2>&1
+  echo "$?" > "$2/$name.rc"
+}
+export -f run_one; export runner
+ls tests/*/bin/Debug/Tests.dll | xargs -P "${TEST_JOBS:-4}" -I{} bash -c 'run_one {} '"$out"
+passed=0; failed=0; rc=0
+for log in "$out"/*.log; do
+  name=$(basename "$log" .log)
+  cat "$log"
+  p=$(grep -o 'passed="[0-9]*"' "$out/$name.xml" 2>/dev/null | head -1 | tr -dc 0-9)
+  f=$(grep -o 'failed="[0-9]*"' "$out/$name.xml" 2>/dev/null | head -1 | tr -dc 0-9)
+  e=$(grep -o 'errors="[0-9]*"' "$out/$name.xml" 2>/dev/null | head -1 | tr -dc 0-9)
+  passed=$((passed + ${p:-0})); failed=$((failed + ${f:-0} + ${e:-0}))
+  [ "$(cat "$out/$name.rc")" = 0 ] && [ -n "$p" ] || { rc=1; [ -n "$p" ] || failed=$((failed + 1)); }
+done
+echo "$passed passed, $failed failed"
+exit $rc

@@ -1,0 +1,79 @@
+Imports System.Reflection
+
+''' <summary>
+''' Answers the modal windows that a job opens (message boxes, dialogs, file dialogs), one step each
+''' in the order they come, and keeps what each one said. A window with no step left is closed.
+''' </summary>
+Public Class ModalAnswers
+    Implements IDisposable
+
+    Private ReadOnly steps As Queue(Of Action(Of Form))
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private WithEvents timer As New Timer With {.Interval = 100}
+    Public ReadOnly Texts As New List(Of String)
+
+    Public Sub New(ParamArray answers() As Action(Of Form))
+        steps = New Queue(Of Action(Of Form))(answers)
+        For Each f As Form In Application.OpenForms
+            answered.Add(f)
+        Next
+        timer.Start()
+    End Sub
+
+    Private Sub timer_Tick(sender As Object, e As EventArgs) Handles timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal AndAlso f.Visible AndAlso answered.Add(f) Then
+                Texts.Add(TextOf(f))
+                If steps.Count > 0 Then steps.Dequeue()(f) Else f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The caption and message of a window (Mono's message box draws its text itself).</summary>
+    Public Shared Function TextOf(f As Form) As String
+        Dim msg = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return f.Text & ": " & If(msg IsNot Nothing, CStr(msg.GetValue(f)), "")
+    End Function
+
+    Public Shared ReadOnly Ok As Action(Of Form) = Sub(f) Press(f, DialogResult.OK)
+    Public Shared ReadOnly Yes As Action(Of Form) = Sub(f) Press(f, DialogResult.Yes)
+    Public Shared ReadOnly No As Action(Of Form) = Sub(f) Press(f, DialogResult.No)
+    Public Shared ReadOnly Cancel As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
+
+    ''' <summary>Clicks the window's button that gives the result, else sets the result.</summary>
+    Public Shared Sub Press(f As Form, result As DialogResult)
+        For Each b In AllControls(f).OfType(Of Button)()
+            If b.DialogResult = result Then b.PerformClick() : Return
+        Next
+        If TypeOf f.AcceptButton Is Button AndAlso result = DialogResult.OK Then
+            CType(f.AcceptButton, Button).PerformClick()
+        Else
+            f.DialogResult = result
+        End If
+    End Sub
+
+    ''' <summary>A file dialog's answer: types the path into its name box and accepts it.</summary>
+    Public Shared Function FileName(path As String) As Action(Of Form)
+        Return Sub(f)
+                   AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   CType(f.AcceptButton, Button).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Runs a step on the window, then presses OK.</summary>
+    Public Shared Function Then_Ok(act As Action(Of Form)) As Action(Of Form)
+        Return Sub(f)
+                   act(f)
+                   Press(f, DialogResult.OK)
+               End Sub
+    End Function
+
+    Public Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Stop()
+        timer.Dispose()
+    End Sub
+End Class
