@@ -190,7 +190,7 @@ Public Module Swall
             err_300("B") : Exit Function
         ElseIf datf(6) < 0.001 Then
             err_300("D") : Exit Function
-        ElseIf datf(8) < 0.001 Then
+        ElseIf datf(9) < 0.001 Then
             err_300("Fc") : Exit Function
         ElseIf datf(5) > 1000 * datf(1) Then
             err_400("L", "D") : Exit Function

@@ -5,9 +5,14 @@ Imports System.IO
 Imports Microsoft.Win32
 ''' <summary>
 ''' Shared state for every form. Nearly every file routine here uses file handles 1 and 2, so none
-''' of them may run while another still holds the same handle open.
+''' of them may run while another still holds the same handle open. Steel programs define STEEL
+''' and compile it as S6Mod: steel files (.Snn), SC7USR.TBL and the members at the end.
 ''' </summary>
+#If STEEL Then
+Module S6Mod
+#Else
 Module SRC6Mod
+#End If
     '-------------------------------------------------------------------------------
     '   共通モジュール
     '
@@ -23,12 +28,20 @@ Module SRC6Mod
     Private Const FILE_USR_S As String = "SC7USR.TBL"
     Private Const FILE_PRODUCT As String = "PRODUCT.TBL"
     Private Const FILE_HELP As String = "RCS7.CHM"
+#If STEEL Then
+    Private Const EXT_NAME As String = "*.S"
+#Else
     Private Const EXT_NAME As String = "*.P"
+#End If
     ''' <summary>
     ''' Version word stored as the second Short of a data file. read_data also accepts VERSION_ID_1
     ''' and data_id (3700 + job_id); write_data writes data_id unless its flag is non-zero.
     ''' </summary>
+#If STEEL Then
+    Private Const VERSION_ID As Short = 2610
+#Else
     Private Const VERSION_ID As Short = 3610
+#End If
     Private Const VERSION_ID_1 As Short = 3510
     Private Const NAME_END As String = "\"
     Private Const USR_HEAD_BAR As Integer = 5770
@@ -51,7 +64,11 @@ Module SRC6Mod
     Public Const MAX_RECENT_FILES As Integer = 15
     '----- フォルダ名 -----
     Public Const XSL_SAMPLE As String = "Sample\xsl"
+#If STEEL Then
+    Public Const SAMPLE_XSL_NAME As String = "Sample_S"
+#Else
     Public Const SAMPLE_XSL_NAME As String = "Sample_P"
+#End If
     '----- job_id index 16.02.03 -----
     Public Const JOB_SLAB As Integer = 1
     Public Const JOB_BEAM As Integer = 2
@@ -253,6 +270,7 @@ Module SRC6Mod
     Public strKeyStart As String
 
     '-----------------------------------------------------------------------
+#If Not STEEL Then
     Public Sub con_fa(ByRef fa() As Single, Optional flag As Integer = 0)
         '   コンクリートの指定基準強度を求める
         If user_mat = 0 Then
@@ -260,16 +278,16 @@ Module SRC6Mod
             ' over above fc 225 (0.06 fc > 13.5). Example: con_use 240 gives 24 against 23.1, so
             ' 23.1, and fa(1) is 34.65.
             If flag = 0 Then
-                fa(0) = Panel.con_use / 10
-                If fa(0) > 13.5 + 0.04 * Panel.con_use Then
-                    fa(0) = 13.5 + 0.04 * Panel.con_use
+                fa(0) = con_use / 10
+                If fa(0) > 13.5 + 0.04 * con_use Then
+                    fa(0) = 13.5 + 0.04 * con_use
                 End If
             Else
                 ' flag 1 uses fc/15 capped at 9 + 0.0267 fc, which also starts to take over near
                 ' fc 225, since 0.0667 − 0.0267 = 0.04.
-                fa(0) = Panel.con_use / 15
-                If fa(0) > 9 + 0.0267 * Panel.con_use Then
-                    fa(0) = 9 + 0.0267 * Panel.con_use
+                fa(0) = con_use / 15
+                If fa(0) > 9 + 0.0267 * con_use Then
+                    fa(0) = 9 + 0.0267 * con_use
                 End If
             End If
             ' In the built-in case the short-term value is always 1.5 times the long-term one;
@@ -291,13 +309,13 @@ Module SRC6Mod
         If user_mat = 0 Then
             ' fc/30 capped at 4.9 + fc/100, with the cap applying above fc 210. Example: 240 gives
             ' 8.0 against 7.3, so 7.3.
-            fs(0) = Panel.con_use / 30
-            If fs(0) > 4.9 + Panel.con_use / 100 Then
-                fs(0) = 4.9 + Panel.con_use / 100
+            fs(0) = con_use / 30
+            If fs(0) > 4.9 + con_use / 100 Then
+                fs(0) = 4.9 + con_use / 100
             End If
             ' The 0.9 reduction for con_mat 1 is applied after the cap, so 7.3 becomes 6.57; fs(1)
             ' is then 1.5 times the reduced value.
-            If Panel.con_mat = 1 Then
+            If con_mat = 1 Then
                 fs(0) = fs(0) * 0.9
             End If
             fs(1) = 1.5 * fs(0)
@@ -309,6 +327,7 @@ Module SRC6Mod
             fs(1) = 10 * user_con(1)
         End If
     End Sub
+#End If
     '-----------------------------------------------------------------------
     Public Function con_name(ByVal fc As Single, ByVal gamma As Single) As String
         '   コンクリートの設計基準強度を文字列で求める
@@ -509,7 +528,11 @@ Module SRC6Mod
         '----- Ver5.05.09 新規追加 -----
         Const cmd_t As String = "-mt"
         '-----
+#If STEEL Then
+        RC_S = 1
+#Else
         RC_S = 2
+#End If
         '----- コマンドライン解析 -----
         pcd = VB.Command
         pcd = VB.Left(Trim(pcd), 3)
@@ -680,6 +703,11 @@ Module SRC6Mod
         End If
         sc_tbl = path_product & FILE_TBL_S
         sc_usr = path_user & "\" & FILE_USR_S
+#If STEEL Then
+        If Not File.Exists(sc_usr) And File.Exists(sc_tbl) Then
+            FileCopy(sc_tbl, sc_usr)
+        End If
+#End If
         h_pat = 0
         w_pat = 0
         c_pat = 0
@@ -702,6 +730,9 @@ Module SRC6Mod
             l_pat = ver
             FileClose(1)
         End If
+#If STEEL Then
+        set_other_shape()
+#End If
         '----- スクリプトサンプルのパス -----
         xsl_path = path_inst + XSL_SAMPLE
         '----- Ver5.01.16 標準単位系に設定 -----
@@ -808,7 +839,11 @@ Module SRC6Mod
         If VB.Right(a, 1) <> NAME_END Then
             a = a & NAME_END
         End If
+#If STEEL Then
+        a = a & "S" & VB.Format(job_id, "00")
+#Else
         a = a & "P" & VB.Format(job_id, "00")
+#End If
         '-----
         tm = VB.Now
         ' Seconds since midnight, 0..86399. Example: 13:05:07 gives 47107 and ...\P0247107.WRK for
@@ -818,9 +853,19 @@ Module SRC6Mod
         '-----
         FilWrk = a & time & ".WRK"          '全体データ
         FilTmp = a & time & ".TMP"          '変換用
+#If STEEL Then
+        FilPrn = a & time & ".S" & VB.Format(job_id, "00")
+#Else
         FilPrn = a & time & ".P" & VB.Format(job_id, "00")
+#End If
         ' The version word for this job; read_data accepts it alongside the two fixed version ids.
+#If STEEL Then
+        data_id = CShort(2700 + job_id)
+        data_id_r2 = CShort(2800 + job_id)
+        data_id_r3 = CShort(2900 + job_id)
+#Else
         data_id = CShort(3700 + job_id)
+#End If
     End Sub
     '-----------------------------------------------------------------------
     Public Function get_ext_name() As String
@@ -983,7 +1028,7 @@ Module SRC6Mod
         End If
     End Sub
     '-----------------------------------------------------------------------
-    Public Sub name_fil(ByRef str_name As String, ByVal io As Integer)
+    Public Sub name_fil(ByRef str_name As String, ByVal io As Integer, Optional ByVal nLen As Integer = NAME_LEN)
         '   5byte string
         Dim wrk As String
         Dim p As Integer
@@ -995,15 +1040,15 @@ Module SRC6Mod
         If io = 0 Then
             wrk = Trim(str_name) & NAME_END
             FilePut(1, wrk, head, False)
-            FilePut(1, NAME_END, head + NAME_LEN - 1, False)
+            FilePut(1, NAME_END, head + nLen - 1, False)
         Else
-            wrk = New String(CChar(" "), 4)
+            wrk = New String(CChar(" "), nLen - 1)
             FileGet(1, wrk, head, False)
             p = InStr(wrk, NAME_END)
             If p > 0 Then
                 wrk = VB.Left(wrk, p - 1)
             End If
-            FileGet(1, pos, head + NAME_LEN - 1, False)
+            FileGet(1, pos, head + nLen - 1, False)
             str_name = wrk
         End If
     End Sub
@@ -1520,6 +1565,122 @@ Module SRC6Mod
         End If
     End Sub
     '-----------------------------------------------------------------------
+#If STEEL Then
+    Public Function read_data(ByVal data_name As String, Optional ByVal new_id As Integer = 0) As Integer
+        '   データ読込み
+        ' A steel file: Short record count, Short id, one flag byte new_jis + 10·unit_si (+ 100 when
+        ' the case list carries its shape list: the first POS_DECK_SIZE − 1 bytes of the user table
+        ' it was saved with, which then stands in for SC7USR.TBL until read_user_shape), then the
+        ' records, copied to FilWrk. Returns 1 for VERSION_ID and data_id, 2 for data_id_r2, 3 for
+        ' data_id_r3 (the callers' DEF_READ_MODE1, 2 and the current layout), else 0.
+        Dim n1, ver_id As Short
+        Dim wrk As Byte
+        Dim i, ver As Integer
+        FileOpen(1, data_name, OpenMode.Binary, OpenAccess.Read)
+        FileGet(1, n1)
+        FileGet(1, ver_id)
+        If ver_id = data_id_r2 Then
+            ver = 2
+        ElseIf ver_id = data_id_r3 Then
+            ver = 3
+        ElseIf ver_id = VERSION_ID Or ver_id = data_id Then
+            ver = 1
+        Else
+            err_100(38)
+            FileClose(1)
+            Return 0
+        End If
+        FileGet(1, wrk)
+        new_jis = wrk Mod 10
+        unit_si = (wrk Mod 100) \ 10
+        Dim own_list As Boolean = wrk >= 100
+        If own_list Then
+            If usr_tbl Is Nothing Then usr_tbl = sc_usr
+            sc_usr = Path.ChangeExtension(FilWrk, ".TBL")
+            FileOpen(2, sc_usr, OpenMode.Binary, OpenAccess.Write)
+            For i = 1 To POS_DECK_SIZE - 1
+                FileGet(1, wrk)
+                FilePut(2, wrk)
+            Next
+            FileClose(2)
+        End If
+        counter = n1
+        t_count = 0
+        current = 0
+        pr_page_num = 1
+        FileOpen(2, FilWrk, OpenMode.Binary, OpenAccess.Write)
+        Do Until EOF(1)
+            FileGet(1, wrk)
+            FilePut(2, wrk)
+        Loop
+        FileClose(1)
+        FileClose(2)
+        If own_list Then
+            get_shape_count()
+        Else
+            read_user_shape()
+        End If
+        Return ver
+    End Function
+    '-----------------------------------------------------------------------
+    Public Sub write_data(ByVal data_name As String, Optional ByVal flag As Integer = 0, _
+            Optional ByVal new_id As Integer = 0, Optional ByVal user_list As Integer = 0)
+        '   データ書き込み
+        ' flag 0 heads the file with data_id (new_id 1: data_id_r2, 2: data_id_r3), any other flag
+        ' with VERSION_ID, the previous version's id; flag 2 also cuts each record to datsize_old
+        ' bytes. user_list > 0 (the count of user shapes the case list uses) adds the shape list.
+        Dim i, j As Integer
+        Dim wrk As Byte
+        Dim version As Short
+        If bTrial Then
+            err_100(99, 1)
+            t_count = 0
+            Exit Sub
+        End If
+        If File.Exists(data_name) Then
+            File.Delete(data_name)
+        End If
+        If flag <> 0 Then
+            version = VERSION_ID
+        ElseIf new_id = 1 Then
+            version = data_id_r2
+        ElseIf new_id = 2 Then
+            version = data_id_r3
+        Else
+            version = data_id
+        End If
+        If sc_usr = "" Then user_list = 0
+        FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Read)
+        FileOpen(2, data_name, OpenMode.Binary, OpenAccess.Write)
+        FilePut(2, CShort(counter))
+        FilePut(2, version)
+        FilePut(2, CByte(new_jis + 10 * unit_si + If(user_list > 0, 100, 0)))
+        If user_list > 0 Then
+            FileOpen(3, sc_usr, OpenMode.Binary, OpenAccess.Read)
+            For i = 1 To POS_DECK_SIZE - 1
+                FileGet(3, wrk)
+                FilePut(2, wrk)
+            Next
+            FileClose(3)
+        End If
+        If flag <> 2 Then
+            Do Until EOF(1)
+                FileGet(1, wrk)
+                FilePut(2, wrk)
+            Loop
+        Else
+            For i = 1 To counter
+                For j = 1 To datsize
+                    FileGet(1, wrk)
+                    If j <= datsize_old Then FilePut(2, wrk)
+                Next j
+            Next i
+        End If
+        FileClose(1)
+        FileClose(2)
+        t_count = 0
+    End Sub
+#Else
     Public Function read_data(ByVal data_name As String) As Integer
         '   データ読込み
         Dim ans As Short
@@ -1658,6 +1819,7 @@ Module SRC6Mod
         FileClose(2)
         t_count = 0
     End Sub
+#End If
     '-----------------------------------------------------------------------
     Public Sub bar_name_fil(ByVal io As Integer, ByVal head As Integer)
         '   8byte string
@@ -1888,10 +2050,10 @@ Module SRC6Mod
         If unit_si = 0 Or unit_conv = 0 Then   '----- Ver5.05.02 -----
             ' blt_n 1 uses the first value regardless of htb_mat. An htb_mat outside 0..2 leaves
             ' dat at 0, so qa becomes 0.
-            If Panel.blt_n = 1 Then
+            If blt_n = 1 Then
                 dat = 0.9   'F7T
             Else
-                Select Case Panel.htb_mat
+                Select Case htb_mat
                     Case 0  'F8T
                         dat = 1.2
                     Case 1  'F10T
@@ -1901,10 +2063,10 @@ Module SRC6Mod
                 End Select
             End If
         Else
-            If Panel.blt_n = 1 Then
+            If blt_n = 1 Then
                 dat = bolt_si(0)    'SS400
             Else
-                Select Case Panel.htb_mat
+                Select Case htb_mat
                     Case 0  'F8T
                         dat = bolt_si(1)
                     Case 1  'F10T
@@ -1916,12 +2078,12 @@ Module SRC6Mod
             dat = CSng(0.01 * dat)
         End If
         '-----
-        dia = Panel.blt_r(Panel.blt_d)
+        dia = blt_r(blt_d)
         ' Stress times bolt area. Example: M20 (2.0 cm) with F10T 1.5 gives 1.5 · π · 4 / 4 =
         ' 4.71.
         dat = CSng(dat * PI * dia * dia / 4)
         ' blt_p > 0 doubles the value, giving 9.42 in the example.
-        If Panel.blt_p > 0 Then
+        If blt_p > 0 Then
             dat = CSng(2 * dat)
         End If
         qa = dat
@@ -3459,86 +3621,86 @@ Module SRC6Mod
     '-----------------------------------------------------------------------
     Public Sub stl_def()
         '   材料の「基準強度F値」,「材料」を設定する
-        '   Panel.stl_f(),Panel.stl_c()
+        '   stl_f(),stl_c()
         If unit_si = 0 Or unit_conv = 0 Then    'Ver.3.5.30021
             '                          kgf/mm2[cm2]             N/mm2
-            Panel.stl_f(0) = 2.4    '            2.4            23.52
-            Panel.stl_f(1) = 2.4    '            2.4            23.52
-            Panel.stl_f(2) = 3.3    '            3.3            32.34
-            Panel.stl_f(3) = 3.3    '            3.3            32.34
-            Panel.stl_f(4) = 3.6    '            3.6            35.28
-            Panel.stl_f(5) = 4.5    '            4.5            44.1
+            stl_f(0) = 2.4    '            2.4            23.52
+            stl_f(1) = 2.4    '            2.4            23.52
+            stl_f(2) = 3.3    '            3.3            32.34
+            stl_f(3) = 3.3    '            3.3            32.34
+            stl_f(4) = 3.6    '            3.6            35.28
+            stl_f(5) = 4.5    '            4.5            44.1
 
-            Panel.stl_40(0) = 2.2   '            2.2            21.56
-            Panel.stl_40(1) = 2.2   '            2.2            21.56
-            Panel.stl_40(2) = 3.0   '            3.0            29.4
-            Panel.stl_40(3) = 3.0   '            3.0            29.4
-            Panel.stl_40(4) = 3.4   '            3.4            33.32
-            Panel.stl_40(5) = 4.5   '            4.5            44.1
+            stl_40(0) = 2.2   '            2.2            21.56
+            stl_40(1) = 2.2   '            2.2            21.56
+            stl_40(2) = 3.0   '            3.0            29.4
+            stl_40(3) = 3.0   '            3.0            29.4
+            stl_40(4) = 3.4   '            3.4            33.32
+            stl_40(5) = 4.5   '            4.5            44.1
 
         Else
             ' SI values are steel_si and steel40_si × 0.01 (235 → 2.35). Indices 0,1 and 2,3 share
             ' a value, and the names set below follow the same indices.
-            Panel.stl_f(0) = 0.01 * steel_si(0)
-            Panel.stl_f(1) = 0.01 * steel_si(0)
-            Panel.stl_f(2) = 0.01 * steel_si(1)
-            Panel.stl_f(3) = 0.01 * steel_si(1)
-            Panel.stl_f(4) = 0.01 * steel_si(2)
-            Panel.stl_f(5) = 0.01 * steel_si(3)
-            Panel.stl_40(0) = 0.01 * steel40_si(0)
-            Panel.stl_40(1) = 0.01 * steel40_si(0)
-            Panel.stl_40(2) = 0.01 * steel40_si(1)
-            Panel.stl_40(3) = 0.01 * steel40_si(1)
-            Panel.stl_40(4) = 0.01 * steel40_si(2)
-            Panel.stl_40(5) = 0.01 * steel40_si(3)
+            stl_f(0) = 0.01 * steel_si(0)
+            stl_f(1) = 0.01 * steel_si(0)
+            stl_f(2) = 0.01 * steel_si(1)
+            stl_f(3) = 0.01 * steel_si(1)
+            stl_f(4) = 0.01 * steel_si(2)
+            stl_f(5) = 0.01 * steel_si(3)
+            stl_40(0) = 0.01 * steel40_si(0)
+            stl_40(1) = 0.01 * steel40_si(0)
+            stl_40(2) = 0.01 * steel40_si(1)
+            stl_40(3) = 0.01 * steel40_si(1)
+            stl_40(4) = 0.01 * steel40_si(2)
+            stl_40(5) = 0.01 * steel40_si(3)
 
         End If
-        Panel.stl_c(0) = "SS400"
-        Panel.stl_c(1) = "SN400"
-        Panel.stl_c(2) = "SM490"
-        Panel.stl_c(3) = "SN490"
-        Panel.stl_c(4) = "SM520"
-        Panel.stl_c(5) = "SA440"
+        stl_c(0) = "SS400"
+        stl_c(1) = "SN400"
+        stl_c(2) = "SM490"
+        stl_c(3) = "SN490"
+        stl_c(4) = "SM520"
+        stl_c(5) = "SA440"
         '-----
-        Panel.blt_r(0) = 1.2
-        Panel.blt_r(1) = 1.6
-        Panel.blt_r(2) = 2.0
-        Panel.blt_r(3) = 2.2
-        Panel.blt_r(4) = 2.4
-        Panel.blt_c(0) = "M12"
-        Panel.blt_c(1) = "M16"
-        Panel.blt_c(2) = "M20"
-        Panel.blt_c(3) = "M22"
-        Panel.blt_c(4) = "M24"
-        Panel.htb_c(0) = "F8T "
-        Panel.htb_c(1) = "F10T"
-        Panel.htb_c(2) = "F11T"
+        blt_r(0) = 1.2
+        blt_r(1) = 1.6
+        blt_r(2) = 2.0
+        blt_r(3) = 2.2
+        blt_r(4) = 2.4
+        blt_c(0) = "M12"
+        blt_c(1) = "M16"
+        blt_c(2) = "M20"
+        blt_c(3) = "M22"
+        blt_c(4) = "M24"
+        htb_c(0) = "F8T "
+        htb_c(1) = "F10T"
+        htb_c(2) = "F11T"
     End Sub
     '-----------------------------------------------------------------------
     Public Sub stl_def_add()
         '   材料の「基準強度F値」,「材料」の追加設定
-        Panel.stl_c(6) = "BCP235"
-        Panel.stl_c(7) = "BCP325"
-        Panel.stl_c(8) = "BCR295"
+        stl_c(6) = "BCP235"
+        stl_c(7) = "BCP325"
+        stl_c(8) = "BCR295"
         ' Entries 6..8 extend the arrays filled by stl_def; in SI they are set directly rather
         ' than from steel_si.
         If unit_si = 0 Or unit_conv = 0 Then    'Ver.3.5.30021
             '        kgf/mm2[cm2]  N/mm2
-            Panel.stl_f(6) = 2.4   '23.52
-            Panel.stl_f(7) = 3.3   '32.34
-            Panel.stl_f(8) = 3.0   '29.40
-            Panel.stl_40(6) = 2.4
-            Panel.stl_40(7) = 3.3
-            Panel.stl_40(8) = 3.0
+            stl_f(6) = 2.4   '23.52
+            stl_f(7) = 3.3   '32.34
+            stl_f(8) = 3.0   '29.40
+            stl_40(6) = 2.4
+            stl_40(7) = 3.3
+            stl_40(8) = 3.0
         Else
             '            N/mm2
-            Panel.stl_f(6) = 2.35
-            Panel.stl_f(7) = 3.25
-            Panel.stl_f(8) = 2.95
+            stl_f(6) = 2.35
+            stl_f(7) = 3.25
+            stl_f(8) = 2.95
             '----- Ver5.02.20 -----
-            Panel.stl_40(6) = 2.35
-            Panel.stl_40(7) = 3.25
-            Panel.stl_40(8) = 2.95
+            stl_40(6) = 2.35
+            stl_40(7) = 3.25
+            stl_40(8) = 2.95
             '-----
         End If
     End Sub
@@ -4500,6 +4662,12 @@ Module SRC6Mod
         shp_num(4) = 1
         shp_num(5) = 1
         shp_num(6) = W_LIST_START
+#If SHAPE_2C Then
+        ' The 2C members of 030 and 049: the lipped channels come between the H rows and the user
+        ' H shapes, and a 2C member is stored as shp_num(4) + list index - 1, its C number.
+        shp_num(4) = C_LIST_START
+        shp_num(6) = W_LIST_START + C_LIST_END - C_LIST_START + 1 + c_pat
+#End If
         ' Entry 0 is "(指定なし)", entries 1..73 are the built-in H shapes, then one entry per user H
         ' shape. Example: h_pat 2 gives indices 0..76, with entries 74 and 75 used.
         ReDim shp_list(shp_num(6) + h_pat)
@@ -4510,6 +4678,14 @@ Module SRC6Mod
             shp_list(i) = shp_list(i) & " x " & float_to_str(sp(2)) & " x " & float_to_str(sp(3))
         Next i
         j = MAX_H_LIST
+#If SHAPE_2C Then
+        For i = C_LIST_START To C_LIST_END + c_pat
+            stl_shp(i, sp, xs)
+            j = j + 1
+            shp_list(j) = "C- " & float_to_str(sp(0)) & " x " & float_to_str(sp(1))
+            shp_list(j) = shp_list(j) & " x " & float_to_str(sp(2)) & " x " & float_to_str(sp(3))
+        Next i
+#End If
         ' Row 0 is unused; rows 1..h_pat hold the five Singles of each user H shape.
         ReDim hp_shape(h_pat + 1, 4)
         If h_pat > 0 Then
@@ -4709,7 +4885,7 @@ Module SRC6Mod
                     s = "STK490"
                 End If
             Else
-                s = Panel.stl_c(mat)
+                s = stl_c(mat)
             End If
             abt = abt & "(" & s & ")"
         End If 'Ver5.04.00
@@ -5715,4 +5891,280 @@ Module SRC6Mod
         End If
     End Function
 
+#If STEEL Then
+    '----- 鋼構造 (S) -----
+    ''' <summary>
+    ''' Header ids of the two later record layouts of a steel file (write_data's new_id 1 and 2;
+    ''' read_data returns 2 and 3 for them). Set by get_file_name with data_id.
+    ''' </summary>
+    Public data_id_r2, data_id_r3 As Short
+    ''' <summary>read_data's results for the two older record layouts, which the caller converts.</summary>
+    Public Const DEF_READ_MODE1 As Integer = 1
+    Public Const DEF_READ_MODE2 As Integer = 2
+    ''' <summary>
+    ''' The allowable bending stress formula of stl_fb: 1 the 2005 steel design standard's λb form,
+    ''' 0 the earlier one. frmMatJis sets it; 新規作成 sets it back to 1.
+    ''' </summary>
+    Public new_fb As Integer = 1
+    ''' <summary>The user's own SC7USR.TBL while a case list's shape list stands in for it.</summary>
+    Private usr_tbl As String
+    ''' <summary>mode of the data form (frm_caption: （新規）/（追加）); the update form sets 1.</summary>
+    Public Enum KMODE
+        u_mode = 0
+    End Enum
+    ''' <summary>Height of the printable area (in), as pr_init and pdf_init set it.</summary>
+    Public ReadOnly Property output_height() As Single
+        Get
+            Return origin_height
+        End Get
+    End Property
+    '-----------------------------------------------------------------------
+    Public Function num_out_str(ByVal s As Single) As String
+        '   数値の文字列化(整数部5桁-小数部1桁)
+        Dim w As String = ""
+        num_out_51(s, w)
+        Return w
+    End Function
+    '-----------------------------------------------------------------------
+    Public Function tcm_to_nm(ByVal s As Single) As Single
+        '   t・cm を N・m に変換する: 1 t・cm = t_to_kn(1) kN × 0.01 m
+        Return 10 * t_to_kn(s)
+    End Function
+    '-----------------------------------------------------------------------
+    Public Function get_command_line_new(ByRef strPath As String) As Boolean
+        '   起動パラメータのデータファイル (書庫の中のものは FilTmp に解凍する)
+        Dim ret As Boolean = False
+        Dim ii As Integer
+        strPath = Trim(VB.Command)
+        ii = strPath.Length
+        If ii > 3 Then
+            strPath = strPath.Substring(4, ii - 3 - 1)
+            If Not QueryZip(Path.GetDirectoryName(strPath)) Then
+                If File.Exists(strPath) Then
+                    cur_path = strPath
+                    cur_name = Path.GetFileNameWithoutExtension(cur_path)
+                    cur_dir = Path.GetDirectoryName(cur_path)
+                    ret = True
+                End If
+            Else
+                Dim frmFile As New frmReadZip
+                If frmFile.ExtractZipFile(strPath) Then
+                    cur_path = frmFile.strZip
+                    cur_name = Path.GetFileNameWithoutExtension(frmFile.strFile)
+                    cur_dir = Path.GetDirectoryName(cur_path)
+                    strPath = FilTmp
+                    ret = True
+                End If
+                frmFile.Dispose()
+            End If
+        End If
+        Return ret
+    End Function
+    '-----------------------------------------------------------------------
+    Public Function get_command_line_xml(ByRef strPath As String) As Boolean
+        '   起動パラメータが XML ファイルのとき True (読込みは呼び出し側)
+        Dim ii As Integer
+        strPath = Trim(VB.Command)
+        ii = strPath.Length
+        If ii > 3 Then
+            strPath = strPath.Substring(4, ii - 3 - 1)
+            If File.Exists(strPath) Then
+                Return Path.GetExtension(strPath).ToUpper = ".XML"
+            End If
+        End If
+        Return False
+    End Function
+    '-----------------------------------------------------------------------
+    Public Function get_short_str(ByVal strBuf As String, ByVal MaxByte As Integer) As String
+        '   半角1バイト・全角2バイトで数えて MaxByte を越える場合は ".." を付加して返す
+        Dim sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
+        Dim strShort As String = ""
+        Dim nCount As Integer = 0
+        Dim i As Integer
+        If sjis.GetByteCount(strBuf) <= MaxByte Then Return strBuf
+        For i = 0 To strBuf.Length - 1
+            nCount = nCount + sjis.GetByteCount(strBuf.Substring(i, 1))
+            If nCount >= MaxByte - 2 Then Exit For
+            strShort = strShort & strBuf.Substring(i, 1)
+        Next
+        Return strShort & ".."
+    End Function
+    '-----------------------------------------------------------------------
+    Public Sub read_user_shape()
+        '   ユーザー登録形鋼 (SC7USR.TBL) の件数と溝形・リップ溝形・山形鋼を読み込む
+        ' Also ends the use of a case list's own shape list (read_data).
+        If usr_tbl IsNot Nothing Then
+            sc_usr = usr_tbl
+            usr_tbl = Nothing
+        End If
+        get_shape_count()
+    End Sub
+    '-----------------------------------------------------------------------
+    Private Sub get_shape_count()
+        ' The table's header is four Shorts: the counts of user H, channel, lipped channel and
+        ' angle shapes. Without a table all four are 0.
+        Dim n As Short
+        h_pat = 0 : w_pat = 0 : c_pat = 0 : l_pat = 0
+        If sc_usr <> "" Then
+            FileOpen(1, sc_usr, OpenMode.Binary, OpenAccess.Read)
+            FileGet(1, n, 1) : h_pat = n
+            FileGet(1, n) : w_pat = n
+            FileGet(1, n) : c_pat = n
+            FileGet(1, n) : l_pat = n
+            FileClose(1)
+        End If
+        set_other_shape()
+    End Sub
+    '-----------------------------------------------------------------------
+    Public Sub set_other_shape()
+        '   ユーザー登録の溝形・リップ溝形・山形鋼を other_shape() に格納する
+        ' Row k holds the ten packed values of a shp_get row (023 writes them as Shorts, ten to a
+        ' shape, from POS_W_PAT, POS_C_PAT and POS_L_PAT) and in column 10 its shape number:
+        ' W_LIST_END + i, C_LIST_END + i or L_LIST_END + i for the i-th shape of its kind.
+        Dim pos() As Integer = {POS_W_PAT, POS_C_PAT, POS_L_PAT}
+        Dim last() As Integer = {W_LIST_END, C_LIST_END, L_LIST_END}
+        Dim cnt() As Integer = {w_pat, c_pat, l_pat}
+        Dim i, j, k, m As Integer
+        Dim v As Short
+        ReDim other_shape(w_pat + c_pat + l_pat, 10)
+        If w_pat + c_pat + l_pat = 0 Then Exit Sub
+        FileOpen(1, sc_usr, OpenMode.Binary, OpenAccess.Read)
+        m = 0
+        For k = 0 To 2
+            For i = 1 To cnt(k)
+                m = m + 1
+                For j = 0 To 9
+                    FileGet(1, v, pos(k) + 20 * (i - 1) + 2 * j)
+                    other_shape(m, j) = v
+                Next j
+                other_shape(m, 10) = last(k) + i
+            Next i
+        Next k
+        FileClose(1)
+    End Sub
+    '-----------------------------------------------------------------------
+    '   鋼構造設計規準 (日本建築学会) による許容応力度
+    '   Stresses are in stl_f's units: t/cm2, where t is 10 kN in the SI units (unit_si 1 and
+    '   unit_conv 1: F 235 N/mm2 is 2.35) and a ton-force otherwise (stl_def's first branch: 2.4).
+    '-----------------------------------------------------------------------
+    Public Sub set_young(ByRef e As Single)
+        '   ヤング係数 E: 2.05×10^5 N/mm2 (= 1000 × steel_mat), 2100 t/cm2 in the older units
+        If unit_si = 0 Or unit_conv = 0 Then
+            e = 2100
+        Else
+            e = 1000 * steel_mat
+        End If
+    End Sub
+    '-----------------------------------------------------------------------
+    Private Function stl_fy(ByVal t As Single) As Single
+        '   基準強度 F of the program's stl_mat; a plate over 40 mm takes stl_40
+        If t > 40 Then Return stl_40(stl_mat)
+        Return stl_f(stl_mat)
+    End Function
+    '-----------------------------------------------------------------------
+    Private Function stl_fc(ByVal lam As Single, ByVal f As Single) As Single
+        '   許容圧縮応力度 (長期): Λ = √(π²E / 0.6F), ν = 3/2 + 2/3·(λ/Λ)²
+        '   λ ≤ Λ: fc = {1 − 0.4(λ/Λ)²}F/ν,  λ > Λ: fc = 0.277F / (λ/Λ)²
+        Dim e, r As Single
+        set_young(e)
+        r = CSng(lam / Math.Sqrt(PI * PI * e / (0.6 * f)))
+        If r <= 1 Then
+            Return CSng((1 - 0.4 * r * r) * f / (1.5 + 2 / 3 * r * r))
+        End If
+        Return CSng(0.277 * f / (r * r))
+    End Function
+    '-----------------------------------------------------------------------
+    Public Sub stl_fc1(ByVal ns As Integer, ByVal ai() As Single, ByVal t As Single, _
+            ByVal lkx As Single, ByVal lky As Single, ByRef fc As Single, ByRef lam() As Single)
+        '   単一圧縮材の許容圧縮応力度
+        ' ai: A, Ix, Iy (cm); t: plate thickness (mm); lkx, lky: buckling lengths (cm) about x and
+        ' y. lam returns λx = lkx/ix and λy = lky/iy; the larger gives fc.
+        lam(0) = CSng(lkx / Math.Sqrt(ai(1) / ai(0)))
+        lam(1) = CSng(lky / Math.Sqrt(ai(2) / ai(0)))
+        fc = stl_fc(Math.Max(lam(0), lam(1)), stl_fy(t))
+    End Sub
+    '-----------------------------------------------------------------------
+    Public Sub stl_fc2(ByVal ns As Integer, ByVal ai() As Single, ByVal lkx As Single, ByVal lky As Single, _
+            ByVal t1 As Single, ByVal t2 As Single, ByRef fc As Single, ByRef lam() As Single)
+        '   組立圧縮材の許容圧縮応力度
+        ' Two members (ai of one: A, Ix, Iy and in ai(5) the centroid's distance from its back, cm)
+        ' back to back t2 cm apart, joined every t1 cm. x crosses the material: λx = lkx/ix. About y
+        ' the effective slenderness is λye = √(λy² + m/2·λ1²) with m = 2 and λ1 = t1 / iy of one
+        ' member, or λy when λ1 ≤ 20. lam returns λx, λye and λ1.
+        Dim d As Single = ai(5) + t2 / 2
+        lam(0) = CSng(lkx / Math.Sqrt(ai(1) / ai(0)))
+        lam(1) = CSng(lky / Math.Sqrt((ai(2) + ai(0) * d * d) / ai(0)))
+        lam(2) = CSng(t1 / Math.Sqrt(ai(2) / ai(0)))
+        If lam(2) > 20 Then
+            lam(1) = CSng(Math.Sqrt(lam(1) * lam(1) + lam(2) * lam(2)))
+        End If
+        fc = stl_fc(Math.Max(lam(0), lam(1)), stl_f(stl_mat))
+    End Sub
+    '-----------------------------------------------------------------------
+    Public Sub stl_fb(ByVal ns As Integer, ByVal sp() As Single, ByVal ai() As Single, ByVal lb As Single, _
+            ByVal x As Single, ByRef c As Single, ByRef fb As Single, ByRef ratio As Single)
+        '   許容曲げ応力度 (長期, 強軸まわり)
+        ' ns: shape number as prn_stl; sp: H, B, tw, tf (mm; an angle's thickness is sp(2)); ai: A,
+        ' Ix, Iy, Zx, Zy and, for H, i of the compression flange with a sixth of the web (cm); lb:
+        ' length between lateral supports (cm); x: gap of a double member (cm); c: the factor
+        ' 1.75 − 1.05r + 0.3r² (1 to 2.3) of r = ratio, the smaller over the larger end moment of
+        ' the length, positive in single curvature. Box, pipe and plate, and lb 0, give ft.
+        Dim f, ft, e, h, tf, af, i, fb1, fb2, ei, eiw, gj As Single
+        Dim l, lbd, plb, elb, nu As Double
+        f = stl_fy(If(ns = 6 Or ns = 10, sp(2), sp(3)))
+        ft = f / 1.5
+        fb = ft
+        If ns >= 12 And ns <= 14 Or lb < EP Then Exit Sub
+        set_young(e)
+        If new_fb = 1 And (ns <= 3 Or ns = 15) Then
+            ' 2005: λb = √(My/Me), My = F·Zx, Me = C√(π⁴·EIy·EIw/lb⁴ + π²·EIy·GJ/lb²) (stl_nejiri,
+            ' N and mm; F in N/mm2 is F·205000/E). pλb = 0.6 + 0.3·M2/M1 with M2/M1 positive in
+            ' double curvature, that is −ratio; eλb = 1/√0.6; ν = 3/2 + 2/3·(λb/eλb)².
+            stl_nejiri(0, sp, ai, ei, eiw, gj)
+            l = 10 * lb
+            lbd = Math.Sqrt(f * 205000 / e * 1000 * ai(3) / (c * Math.Sqrt(PI ^ 4 * ei * eiw / l ^ 4 + PI ^ 2 * ei * gj / l ^ 2)))
+            plb = 0.6 - 0.3 * ratio
+            elb = 1 / Math.Sqrt(0.6)
+            nu = 1.5 + 2 / 3 * (lbd / elb) ^ 2
+            If lbd <= plb Then
+                fb = CSng(f / nu)
+            ElseIf lbd <= elb Then
+                fb = CSng((1 - 0.4 * (lbd - plb) / (elb - plb)) * f / nu)
+            Else
+                fb = CSng(f / (2.17 * lbd * lbd))
+            End If
+            Exit Sub
+        End If
+        ' Earlier form: the larger of fb1 = {1 − 0.4(lb/i)² / (CΛ²)}ft and fb2 = 89000/(lb·h/Af)
+        ' N/mm2 (900 t/cm2 in the older units), at most ft. Channels, angles and tees have only
+        ' fb2; a double channel (x apart, webs inside) takes i of its two flanges and web sixths.
+        h = 0.1 * sp(0)
+        tf = 0.1 * If(ns = 6 Or ns = 10, sp(2), sp(3))
+        af = 0.1 * sp(1) * tf
+        fb1 = 0
+        i = 0
+        If ns <= 3 Or ns = 15 Then
+            i = ai(5)
+        ElseIf ns = 8 Or ns = 9 Then
+            Dim b As Single = 0.1 * sp(1), tw As Single = 0.1 * sp(2), a As Single = h / 6 - tf, g As Single = x / 2
+            i = CSng(Math.Sqrt((tf * ((g + b) ^ 3 - g ^ 3) + a * ((g + tw) ^ 3 - g ^ 3)) / 3 / (b * tf + a * tw)))
+            af = 2 * af
+        End If
+        If i > 0 Then
+            fb1 = CSng((1 - 0.4 * (lb / i) ^ 2 / (c * PI * PI * e / (0.6 * f))) * ft)
+        End If
+        fb2 = If(unit_si = 0 Or unit_conv = 0, 900.0F, 890.0F) * af / (lb * h)
+        fb = Math.Min(Math.Max(fb1, fb2), ft)
+    End Sub
+    '-----------------------------------------------------------------------
+    Public Sub stl_nejiri(ByVal n As Integer, ByVal sp() As Single, ByVal ai() As Single, _
+            ByRef ei As Single, ByRef eiw As Single, ByRef gj As Single)
+        '   H形断面の曲げ・そり・ねじり剛性 (N, mm): E = 205000, G = 79000 N/mm2
+        ' ei = E·Iy (Iy = ai(2) cm4), eiw = E·Iw with Iw = Iy·(H − tf)²/4, gj = G·J with
+        ' J = {2B·tf³ + (H − 2tf)·tw³}/3. sp: H, B, tw, tf (mm).
+        ei = CSng(205000.0# * 10000.0# * ai(2))
+        eiw = CSng(ei * (sp(0) - sp(3)) ^ 2 / 4)
+        gj = CSng(79000.0# * (2 * sp(1) * sp(3) ^ 3 + (sp(0) - 2 * sp(3)) * sp(2) ^ 3) / 3)
+    End Sub
+#End If
 End Module

@@ -638,7 +638,7 @@ Partial Public Class frmPanel
         End If
         SaveFileDialog1.InitialDirectory = cur_dir
         If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            rc = write_data(SaveFileDialog1.FileName, fmt)
+            write_data(SaveFileDialog1.FileName, fmt)
             cur_path = SaveFileDialog1.FileName
             cur_name = System.IO.Path.GetFileNameWithoutExtension(cur_path)
             cur_dir = Path.GetDirectoryName(cur_path)
@@ -722,7 +722,7 @@ Partial Public Class frmPanel
         Dim rc As Integer
 
         'FilTmpに保存
-        rc = write_data(FilTmp, 0)
+        write_data(FilTmp, 0)
 
         labelX = New frmWriteZip
         'モーダルで呼出し、終了後破棄

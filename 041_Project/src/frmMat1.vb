@@ -1,5 +1,5 @@
 ''' <summary>
-''' 径ごとに鉄筋材料を指定する: one row per bar size bar_d_c(0..10), each a grade of bar_m_c.
+''' 径ごとに鉄筋材料を指定する: one row per bar size bar_d_c(0..10), each a grade of bar_m_c (three or four).
 ''' The caller copies kei_mat into svi1 and reads svi1 back when this returns OK; OK also keeps
 ''' the choice as the default of new cases (put_kei_mat). svi1, bar_d_c and bar_m_c are the
 ''' linking program's own.
@@ -17,12 +17,13 @@ Public Class frmMat1
         For i = 0 To 10
             Controls.Add(New Label With {.Text = bar_d_c(i), .Location = New Point(16, 14 + 26 * i), .Size = New Size(60, 20)})
             cboMat(i) = New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(80, 12 + 26 * i), .Size = New Size(100, 20)}
-            cboMat(i).Items.AddRange(New Object() {bar_m_c(0), bar_m_c(1), bar_m_c(2), bar_m_c(3)})
+            cboMat(i).Items.AddRange(bar_m_c.Where(Function(m) m <> "").ToArray())
             Controls.Add(cboMat(i))
         Next i
         btnOk = New Button With {.Text = "OK", .Location = New Point(16, 306), .Size = New Size(68, 24)}
         btnCancel = New Button With {.Text = "中止", .DialogResult = DialogResult.Cancel, .Location = New Point(112, 306), .Size = New Size(68, 24)}
         Controls.AddRange(New Control() {btnOk, btnCancel})
+        AcceptButton = btnOk
         CancelButton = btnCancel
         ClientSize = New Size(200, 340)
         FormBorderStyle = FormBorderStyle.FixedDialog

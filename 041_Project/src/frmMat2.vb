@@ -63,15 +63,15 @@ Public Class frmMat2
             If user_con(i) < 0.01 Then err_200("コンクリートの許容応力度の値が誤っています", 0) : Exit Sub
         Next i
 
-        RC6Mod.user_mat = bool_to_int(chkUse.Checked)
+        Project.user_mat = bool_to_int(chkUse.Checked)
         ' Set even when chkUse is unchecked, so the next Load shows these values instead of
         ' blanks.
-        RC6Mod.user_mat_def = 1
+        Project.user_mat_def = 1
         For i = 0 To 5
-            RC6Mod.user_bar(i) = user_bar(i)
+            Project.user_bar(i) = user_bar(i)
         Next i
         For i = 0 To 3
-            RC6Mod.user_con(i) = user_con(i)
+            Project.user_con(i) = user_con(i)
         Next i
 
         put_user_mat()

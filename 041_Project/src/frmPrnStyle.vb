@@ -28,7 +28,7 @@ Public Class frmPrnStyle
     ''' pr_fsize2 = 2 selects "8" pt, because the two size lists start at different sizes.
     ''' </summary>
     Private Sub frmPrnStyle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call RC6Mod.pr_get_style(pr_fname, pr_fsize1, pr_fsize2, left_margin, right_margin, top_margin, _
+        Call Project.pr_get_style(pr_fname, pr_fsize1, pr_fsize2, left_margin, right_margin, top_margin, _
               bottom_margin, centering, section_style, section_space, page_print, page_pos, line_space, _
               caption_style, line_width)
 
@@ -119,7 +119,7 @@ Public Class frmPrnStyle
         pr_page_pos = page_pos : pr_page_print = page_print : pr_caption = txtCaption.Text
         pr_caption_style = caption_style
 
-        Call RC6Mod.pr_put_style(pr_fname, pr_fsize1, pr_fsize2, left_margin, right_margin, top_margin, _
+        Call Project.pr_put_style(pr_fname, pr_fsize1, pr_fsize2, left_margin, right_margin, top_margin, _
               bottom_margin, centering, section_style, section_space, page_print, page_pos, line_space, _
               caption_style, line_width)
         ' Setting DialogResult closes the form after the save. The Cancel button closes it without

@@ -45,14 +45,14 @@ Public Class frmReadZip
         Try
             m_Zip.Open(FilTmp)
         Catch
-            Call RC6Mod.err_200("無効な ZIP ファイルです", 0)
+            Call Project.err_200("無効な ZIP ファイルです", 0)
             Me.Close()
             Exit Sub
         End Try
         SetExt()
         strBuf = "." & strExt
         If Me.UpdateDisplay(strBuf) = 0 Then
-            Call RC6Mod.err_200("このファイルには該当するデータが含まれていません", 1)
+            Call Project.err_200("このファイルには該当するデータが含まれていません", 1)
             btnOk.Enabled = False
         Else
             btnOk.Enabled = True
@@ -117,7 +117,7 @@ Public Class frmReadZip
                 Zipped = CType(li.Tag, C1ZipEntry)
                 strFile = Zipped.FileName
                 If Not IsEntryInFolder(strFile) Then
-                    Call RC6Mod.err_200("ファイルの抽出に失敗しました", 0)
+                    Call Project.err_200("ファイルの抽出に失敗しました", 0)
                     Exit Sub
                 End If
                 strFileFull = IO.Path.GetDirectoryName(FilTmp) & "\" & strFile
@@ -125,7 +125,7 @@ Public Class frmReadZip
                 Try
                     m_Zip.Entries.Extract(Zipped.FileName)
                 Catch
-                    Call RC6Mod.err_200("ファイルの抽出に失敗しました", 0)
+                    Call Project.err_200("ファイルの抽出に失敗しました", 0)
                     Exit Sub
                 End Try
                 ' The archive copy in FilTmp is removed so the extracted entry can take its name.
@@ -135,7 +135,7 @@ Public Class frmReadZip
                 Me.Close()
             Next
         Else
-            Call RC6Mod.err_200("データファイルを選択してください", 0)
+            Call Project.err_200("データファイルを選択してください", 0)
         End If
     End Sub
 

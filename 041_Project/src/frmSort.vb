@@ -11,8 +11,8 @@ Public Class frmSort
         Dim nRecCurrent As Integer
         Dim strTmp As String
 
-        Me.Left = RC6Mod.cur_left + 30
-        Me.Top = RC6Mod.cur_top + 30
+        Me.Left = Project.cur_left + 30
+        Me.Top = Project.cur_top + 30
         ' Unless RC_S is 0 and job_id is 17, records are datsize-byte blocks in FilWrk. Record n
         ' starts at byte (n - 1) * datsize + 1, so with datsize 512 record 3 starts at 1025.
         If Not (RC_S = 0) Or Not (job_id = 17) Then

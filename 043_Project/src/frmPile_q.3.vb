@@ -369,6 +369,8 @@ Partial Public Class frmPile_q
 			lblRes21.Text = Format(res1(1), "#0.000")
 			lblRes22.Text = Format(10.0 * res2(0, 10), "###0.0")
 		End If
+		' Mono's DataGrid repaints no cell that Item sets.
+		DataGrid1.Invalidate() : DataGrid2.Invalidate()
 	End Sub
 	
 	''' <summary>
@@ -398,6 +400,7 @@ Partial Public Class frmPile_q
 			lblRes21.Text = ""
 			lblRes22.Text = ""
 		End If
+		DataGrid1.Invalidate() : DataGrid2.Invalidate()
 	End Sub
 	
 	''' <summary>

@@ -402,7 +402,7 @@ Partial Public Class frmPile_q
     End Sub
 
     Private Sub tb2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        Dim myPos As DataGridCell = DataGrid1.CurrentCell
+        Dim myPos As DataGridCell = DataGrid2.CurrentCell
         Dim ncol As Integer = myPos.ColumnNumber
         ' Same rule as tb1_KeyPress with each column shifted one to the right.
         If chkOpt1.Checked = False And ncol = 6 Then e.Handled = True : Exit Sub

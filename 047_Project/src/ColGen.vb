@@ -144,7 +144,8 @@ Public Module ColGen
         col_150 = 0
 
         ' Minimums: B and D at least 10, Fc and H above 0.001, at least 2 first-layer bars, 4 main
-        ' bars in all, and dati(3) at least 2, since it divides pw and kst.
+        ' bars in all, at least 2 hoop legs dati(2) (Cu divides by dati(2) - 1) and a nonzero hoop
+        ' spacing dati(3), which divides pw.
         If datf(0) < 10 Or datf(1) < 10 Then
             err_400("B", "D")
             Exit Function
@@ -170,12 +171,12 @@ Public Module ColGen
             Exit Function
         End If
 
-        If dati(3) < 2 Then
+        If dati(2) < 2 Then
             err_300("フープ本数")
             Exit Function
         End If
 
-        If dati(4) = 0 Then
+        If dati(3) = 0 Then
             err_300("フープ間隔")
             Exit Function
         End If
@@ -1105,10 +1106,6 @@ Public Module ColGen
         PutElement("B", "", float_to_int_to_str(datf(0)), 1, 0)
         PutElement("D", "", float_to_int_to_str(datf(1)), 1, 0)
         PutElement("H", "", Format(datf(2), "##0.00"), 1, 0)
-
-        If datf(3) > 0.1 Then
-            PutElement("NL", "", float_to_int_to_str(datf(3)), 1, 0)
-        End If
 
         If datf(3) > 0.1 Then
             PutElement("NL", "", float_to_int_to_str(datf(3)), 1, 0)

@@ -1,16 +1,425 @@
+''' <summary>
+''' 041 梁の設計(RC): each job of frmBeam and frmBeam0 through the program's own forms, behind the
+''' start check. A known beam: B 400, D 700, ML 100, ME 150 kN·m, QL 120, QE 100 kN, top 4-D22,
+''' bottom 2-D22, stirrups 2-D10 @175 (the form's defaults), Fc 21.
+''' </summary>
 Public Class BeamTests
+    Implements IDisposable
+
+    Private frm As frmBeam
+
     Public Sub New()
-        OnUi(AddressOf RcFamily.Start)
+        OnUi(Sub()
+                 RcFamily.Start()
+                 frm = New frmBeam
+                 frm.Show()
+                 Gui.Active(frm)
+             End Sub)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        OnUi(Sub()
+                 t_count = 0
+                 Using New ModalAnswers()
+                     Upd.Dispose()
+                     frm.Dispose()
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>The update window that frmBeam keeps privately (frmBeam.2.vb).</summary>
+    Private ReadOnly Property Upd As frmBeam0
+        Get
+            Return CType(GetType(frmBeam).GetField("frmUpdate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), frmBeam0)
+        End Get
+    End Property
+
+    Private Sub EnterBeam(title As String)
+        frm.txtTitle.Text = title
+        frm.txtDatf0.Text = "400" : frm.txtDatf1.Text = "700"
+        frm.txtDatf6.Text = "100" : frm.txtDatf9.Text = "150"
+        frm.txtDatf12.Text = "120" : frm.txtDatf14.Text = "100"
+    End Sub
+
+    ''' <summary>Enters and confirms (確定) n cases named G1, G2 ...</summary>
+    Private Sub WriteCases(n As Integer)
+        For i = 1 To n
+            EnterBeam("G" & i)
+            frm.txtDatf6.Text = CStr(100 * i)
+            frm.mnuWrite.PerformClick()
+        Next
+    End Sub
+
+    Private Function Path(name As String) As String
+        Return IO.Path.Combine(RcFamily.Work, name)
+    End Function
+
+    <Fact>
+    Public Sub CheckCalculationShowsStressesAndRatios()
+        OnUi(Sub()
+                 EnterBeam("G1")
+                 frm.btnCalc0.PerformClick()
+                 ' MS = ML + ME = 250, QS = QL + 1.5·QE = 270 (n of the default 1.5).
+                 Assert.Equal("250", frm.lblResf0.Text)
+                 Assert.Equal("270", frm.lblResf3.Text)
+                 ' ML / (at·ft·j): 4-D22 (15.48 cm²), ft 215, j = 7/8·d, d ≈ 650 → 100 / 189 ≈ 0.53.
+                 Assert.Equal("0.53", frm.lblResf6.Text.Trim())
+                 Assert.Equal("0.82", frm.lblResf9.Text.Trim())
+             End Sub)
     End Sub
 
     <Fact>
-    Public Sub NewCaseWindowOpens()
+    Public Sub DesignCalculationFindsBarsThatPass()
         OnUi(Sub()
-                 Using frm As New frmBeam
-                     frm.Show()
-                     Application.DoEvents()
-                     Assert.True(frm.Visible)
+                 EnterBeam("G1")
+                 frm.txtDatf9.Text = "400"
+                 frm.btnCalc1.PerformClick()
+                 Assert.True(frm.txtDati0.Value > 4, "more top bars than 4 for MS 500")
+                 Assert.True(CSng(frm.lblResf9.Text) <= 1.0!)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CalculationRefusesAnEmptySection()
+        OnUi(Sub()
+                 EnterBeam("G1")
+                 frm.txtDatf0.Text = ""
+                 Using answers As New ModalAnswers(ModalAnswers.Ok)
+                     frm.btnCalc0.PerformClick()
+                     Assert.Contains("梁の断面寸法を100mm以下にすることはできません", answers.Texts.Single())
                  End Using
+                 Assert.Equal("", frm.lblResf0.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WriteCopyAndTitleCopy()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Assert.Equal(2, counter)
+                 Assert.Equal("", frm.txtTitle.Text)
+                 frm.mnuCopy1.PerformClick()
+                 Assert.Equal("G2", frm.txtTitle.Text)
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f) CType(f, frmTitle).lstTitle.SelectedIndex = 0))
+                     frm.mnuCopy2.PerformClick()
+                 End Using
+                 Assert.Equal("G1", frm.txtTitle.Text)
+                 Assert.Equal("100", frm.txtDatf6.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveNewAndOpenRoundTrip()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim file As String = Path("round.R02")
+                 Using New ModalAnswers(ModalAnswers.FileName(file))
+                     frm.mnuName.PerformClick()
+                 End Using
+                 Using r As New BinaryReader(IO.File.OpenRead(file))
+                     Assert.Equal(2S, r.ReadInt16())
+                     Assert.Equal(1902S, r.ReadInt16())
+                 End Using
+                 frm.mnuNew.PerformClick()
+                 Assert.Equal(0, counter)
+                 Using New ModalAnswers(ModalAnswers.FileName(file))
+                     frm.mnuOpen.PerformClick()
+                 End Using
+                 Assert.Equal(2, counter)
+                 Assert.True(Upd.Visible)
+                 frm.mnuCopy1.PerformClick()
+                 Assert.Equal("G2", frm.txtTitle.Text)
+                 Assert.Equal("200", frm.txtDatf6.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveInTheOldFormat()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Dim old As String = Path("old.R02")
+                 Using New ModalAnswers(ModalAnswers.FileName(old))
+                     frm.mnuNameOld.PerformClick()
+                 End Using
+                 Using r As New BinaryReader(IO.File.OpenRead(old))
+                     Assert.Equal(1S, r.ReadInt16())
+                     Assert.Equal(1610S, r.ReadInt16())
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ZipSaveAndOpen()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim zip As String = Path("cases.zip")
+                 Using New ModalAnswers(ModalAnswers.FileName(zip),
+                                        ModalAnswers.Then_Ok(Sub(f) CType(f, frmWriteZip).TextBox1.Text = "beams"))
+                     frm.mnuSaveZip.PerformClick()
+                 End Using
+                 Using archive = IO.Compression.ZipFile.OpenRead(zip)
+                     Assert.Equal("beams.R02", archive.Entries.Single().Name)
+                 End Using
+                 frm.mnuNew.PerformClick()
+                 Using New ModalAnswers(ModalAnswers.FileName(zip), ModalAnswers.Ok)
+                     frm.mnuOpenZip.PerformClick()
+                 End Using
+                 Assert.Equal(2, counter)
+                 Assert.Equal("beams", cur_name)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub XmlExportWithHtmlAndImport()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim xml As String = Path("beams.xml"), htm As String = Path("beams.htm")
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                 Dim d = CType(f, frmExpXml)
+                                                                 d.txtXmlPath.Text = xml
+                                                                 d.chkHtm.Checked = True
+                                                                 d.chkXsl.Checked = True
+                                                                 d.txtHtmPath.Text = htm
+                                                             End Sub))
+                     frm.mnuExpXml.PerformClick()
+                 End Using
+                 Dim doc As New Xml.XmlDocument()
+                 doc.Load(xml)
+                 Assert.Equal(2, doc.DocumentElement.ChildNodes.Count)
+                 Assert.Contains("<table", IO.File.ReadAllText(htm))
+                 Using New ModalAnswers(ModalAnswers.Yes)
+                     frm.mnuNew.PerformClick()
+                 End Using
+                 Using New ModalAnswers(ModalAnswers.FileName(xml))
+                     frm.mnuImpXml.PerformClick()
+                 End Using
+                 Assert.Equal(2, counter)
+                 frm.mnuCopy1.PerformClick()
+                 Assert.Equal("G2", frm.txtTitle.Text)
+                 Assert.Equal("200", frm.txtDatf6.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StressesFromText()
+        OnUi(Sub()
+                 Dim txt As String = Path("stress.txt")
+                 ' Each member: title; ML left/centre/right, ME left, ME right, QE; then QL ...
+                 IO.File.WriteAllLines(txt, {"B1", "100,50,90,150,140,80", "110,10,100,70,60",
+                                             "B2", "200,60,180,250,240,90", "120,20,110,75,65"})
+                 Using New ModalAnswers(ModalAnswers.FileName(txt))
+                     frm.mnuByText.PerformClick()
+                 End Using
+                 Assert.Equal(2, counter)
+                 frm.mnuCopy1.PerformClick()
+                 Assert.Equal("B2", frm.txtTitle.Text)
+                 Assert.Equal("200", frm.txtDatf6.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StressesFromXml()
+        OnUi(Sub()
+                 Dim xml As String = Path("stress.xml")
+                 IO.File.WriteAllText(xml,
+                     "<?xml version='1.0' encoding='utf-8'?><Model><Member><Name>B1</Name><iNode>1</iNode><jNode>2</jNode><Length>6</Length>" &
+                     "<Result><iMy>-100</iMy><cMy>50</cMy><jMy>-90</jMy><iQz>110</iQz><jQz>-100</jQz></Result>" &
+                     "<Result><iMy>150</iMy><cMy>0</cMy><jMy>-140</jMy><iQz>-80</iQz><jQz>-80</jQz></Result></Member></Model>")
+                 Using New ModalAnswers(ModalAnswers.FileName(xml))
+                     frm.mnuByXml.PerformClick()
+                 End Using
+                 Assert.Equal(1, counter)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PdfIsARealFileOfTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim pdf As String = Path("beams.pdf")
+                 Using New ModalAnswers(ModalAnswers.FileName(pdf))
+                     frm.mnuPdf.PerformClick()
+                 End Using
+                 Dim head As String = Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(pdf).Take(5).ToArray())
+                 Assert.Equal("%PDF-", head)
+                 Assert.True(New FileInfo(pdf).Length > 2000)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewPrintsEveryCase()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim pages As Integer = 0
+                 AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                 Using New ModalAnswers(Sub(f) f.DialogResult = DialogResult.Cancel)
+                     frm.mnuPreview.PerformClick()
+                 End Using
+                 Assert.True(pages >= 1)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TrialStartBlocksPrintAndPdf()
+        OnUi(Sub()
+                 WriteCases(1)
+                 bTrial = True
+                 Using answers As New ModalAnswers(ModalAnswers.Ok, ModalAnswers.Ok)
+                     frm.mnuPrint.PerformClick()
+                     frm.mnuPdf.PerformClick()
+                     Assert.Equal(2, answers.Texts.Count)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SortAndDelete()
+        OnUi(Sub()
+                 WriteCases(3)
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                 Dim d = CType(f, frmSort)
+                                                                 d.lstTitle.SelectedIndex = 2
+                                                                 d.btnUp.PerformClick()
+                                                                 d.btnUp.PerformClick()
+                                                             End Sub))
+                     frm.mnuSort.PerformClick()
+                 End Using
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f) CType(f, frmDelete).lstTitle.SetItemChecked(1, True)), ModalAnswers.Yes)
+                     frm.mnuDelete.PerformClick()
+                 End Using
+                 Assert.Equal(2, counter)
+                 frm.mnuCopy1.PerformClick()
+                 Assert.Equal("G2", frm.txtTitle.Text)
+                 Assert.Equal("G3", get_title(1))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateWindowBrowsesAndChangesCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 frm.mnuUpdate.PerformClick()
+                 Dim upd = Me.Upd
+                 Assert.True(upd.Visible)
+                 Gui.Active(upd)
+                 upd.mnuBefore.PerformClick()
+                 Assert.Equal("G1", upd.cboTitle.Text)
+                 upd.mnuNext.PerformClick()
+                 Assert.Equal("G2", upd.cboTitle.Text)
+                 Using New ModalAnswers(ModalAnswers.Yes)
+                     upd.mnuErase.PerformClick()
+                 End Using
+                 Assert.Equal(1, counter)
+                 Assert.Equal("G1", upd.cboTitle.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UserMaterialIsStoredInTheUserTable()
+        OnUi(Sub()
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                 Dim d = CType(f, frmMat2)
+                                                                 For Each t In {d.txtBar0, d.txtBar1, d.txtBar2, d.txtBar3, d.txtBar4, d.txtBar5}
+                                                                     t.Text = "300"
+                                                                 Next
+                                                                 For Each t In {d.txtCon0, d.txtCon1, d.txtCon2, d.txtCon3}
+                                                                     t.Text = "8"
+                                                                 Next
+                                                                 d.chkUse.Checked = True
+                                                             End Sub))
+                     frm.mnuUserMat.PerformClick()
+                 End Using
+                 Using r As New BinaryReader(IO.File.OpenRead(rc_usr))
+                     r.BaseStream.Position = 5817
+                     Assert.Equal(1, r.ReadInt32())
+                     Assert.Equal(300, r.ReadInt32())
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BarGradesPerSizeComeBackOnOk()
+        OnUi(Sub()
+                 Using New ModalAnswers(Sub(f)
+                                            Dim combo = ModalAnswers.AllControls(f).OfType(Of ComboBox)().Last()
+                                            combo.SelectedIndex = 3
+                                            ModalAnswers.Press(f, DialogResult.OK)
+                                        End Sub)
+                     Gui.Active(frm)
+                     Gui.ClickLink(frm.LinkBarMat)
+                 End Using
+                 Assert.Equal(3, svi1(10))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrintStyleDataPrintAndPrint()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim pages As Integer = 0
+                 AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f) CType(f, frmPrnStyle).txtDati0.Value = 25))
+                     frm.mnuPrnset.PerformClick()
+                 End Using
+                 Assert.Equal(25, Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_PRINTER).GetValue("LeftMargin"))
+                 Using New ModalAnswers(Sub(f) CType(f, frmPrnData).btnPreview.PerformClick(), ModalAnswers.Cancel)
+                     frm.mnuDataPrint.PerformClick()
+                 End Using
+                 Assert.True(pages >= 1)
+                 pages = 0
+                 Using New ModalAnswers(ModalAnswers.Ok)
+                     frm.mnuPrint.PerformClick()
+                 End Using
+                 Assert.True(pages >= 1)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HighStrengthBarIsStoredInTheUserTable()
+        OnUi(Sub()
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                 Dim d = CType(f, frmMat3)
+                                                                 d.txtBarName.Text = "KSS785"
+                                                                 For Each t In {d.txtBar0, d.txtBar1, d.txtBar2, d.txtBar3}
+                                                                     t.Text = "590"
+                                                                 Next
+                                                                 d.txtBar4.Text = "0.002" ' 最小pw, a fraction
+                                                                 d.txtBar5.Text = "1.2"   ' 最大pw, a percent
+                                                                 d.chkHiBar.Checked = True
+                                                             End Sub))
+                     frm.mnuHiBar.PerformClick()
+                 End Using
+                 Using r As New BinaryReader(IO.File.OpenRead(rc_usr))
+                     r.BaseStream.Position = 5861
+                     Assert.Equal(1, r.ReadInt32())
+                 End Using
+                 Assert.Equal("KSS785", hi_bar_name)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RequiredBarsChartAndToolbarWrite()
+        OnUi(Sub()
+                 EnterBeam("G1")
+                 frm.btnCalc0.PerformClick()
+                 Using answers As New ModalAnswers(ModalAnswers.Cancel)
+                     Gui.ClickLink(frm.LinkShowDetail)
+                     Assert.Contains("必要配筋の表示", answers.Texts.Single())
+                 End Using
+                 Gui.PressTool(frm.ToolBar2, 0)
+                 Assert.Equal(1, counter)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EndAsksBeforeUnsavedCasesAreLost()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Using answers As New ModalAnswers(ModalAnswers.Cancel)
+                     frm.mnuEnd.PerformClick()
+                     Assert.Contains("保存を行わずに終了", answers.Texts.Single())
+                 End Using
+                 Assert.True(frm.Visible)
              End Sub)
     End Sub
 End Class

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Answers the modal windows that a job opens (message boxes, dialogs, file dialogs), one step each
 ''' in the order they come, and keeps what each one said. A window with no step left is closed.
@@ -9,8 +7,10 @@ Public Class ModalAnswers
 
     Private ReadOnly steps As Queue(Of Action(Of Form))
     Private ReadOnly answered As New HashSet(Of Form)
-    Private WithEvents timer As New Timer With {.Interval = 100}
+    Private WithEvents timer As New Windows.Forms.Timer With {.Interval = 100}
     Public ReadOnly Texts As New List(Of String)
+    ''' <summary>The first step that failed: Dispose throws it to the test.</summary>
+    Public Failure As Exception
 
     Public Sub New(ParamArray answers() As Action(Of Form))
         steps = New Queue(Of Action(Of Form))(answers)
@@ -23,8 +23,19 @@ Public Class ModalAnswers
     Private Sub timer_Tick(sender As Object, e As EventArgs) Handles timer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.Visible AndAlso answered.Add(f) Then
+                ' a file dialog shows the same window again next time
+                AddHandler f.VisibleChanged, Sub() If Not f.Visible Then answered.Remove(f)
                 Texts.Add(TextOf(f))
-                If steps.Count > 0 Then steps.Dequeue()(f) Else f.Close()
+                ' after this tick returns, so that a window the step opens is answered in turn
+                Dim [step] As Action(Of Form) = If(steps.Count > 0, steps.Dequeue(), Sub(x) x.Close())
+                f.BeginInvoke(New Action(Sub()
+                                             Try
+                                                 [step](f)
+                                             Catch ex As Exception
+                                                 Failure = If(Failure, ex)
+                                                 f.Close()
+                                             End Try
+                                         End Sub))
             End If
         Next
     End Sub
@@ -40,16 +51,15 @@ Public Class ModalAnswers
     Public Shared ReadOnly No As Action(Of Form) = Sub(f) Press(f, DialogResult.No)
     Public Shared ReadOnly Cancel As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
 
-    ''' <summary>Clicks the window's button that gives the result, else sets the result.</summary>
+    ''' <summary>Clicks the window's button for the result (for OK: its accept button, else its
+    ''' OK button by name), else sets the result.</summary>
     Public Shared Sub Press(f As Form, result As DialogResult)
-        For Each b In AllControls(f).OfType(Of Button)()
-            If b.DialogResult = result Then b.PerformClick() : Return
-        Next
-        If TypeOf f.AcceptButton Is Button AndAlso result = DialogResult.OK Then
-            CType(f.AcceptButton, Button).PerformClick()
-        Else
-            f.DialogResult = result
+        Dim buttons = AllControls(f).OfType(Of Button)()
+        Dim b As Button = buttons.FirstOrDefault(Function(x) x.DialogResult = result)
+        If result = DialogResult.OK Then
+            b = If(TryCast(f.AcceptButton, Button), If(b, buttons.FirstOrDefault(Function(x) String.Equals(x.Name, "btnOK", StringComparison.OrdinalIgnoreCase))))
         End If
+        If b IsNot Nothing Then b.PerformClick() Else f.DialogResult = result
     End Sub
 
     ''' <summary>A file dialog's answer: types the path into its name box and accepts it.</summary>
@@ -75,5 +85,6 @@ Public Class ModalAnswers
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Stop()
         timer.Dispose()
+        If Failure IsNot Nothing Then Throw New InvalidOperationException("a window was answered wrongly: " & String.Join(" / ", Texts), Failure)
     End Sub
 End Class

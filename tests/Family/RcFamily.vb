@@ -18,8 +18,11 @@ Public Module RcFamily
         rc_usr = IO.Path.Combine(Work, "RC7USR.TBL")
         IO.File.Copy(rc_tbl, rc_usr, True)
         help_file = ""
-        xsl_path = dir & XSL_SAMPLE
+        xsl_path = IO.Path.Combine(dir, XSL_SAMPLE)
         unit_si = 1
+        user_mat = 0
+        user_mat_def = 0
+        hi_bar_def = 0
         unit_conv = 1
         Dim si() As Integer = {195, 295, 215, 345, 215, 390, 195, 195, 295, 215, 490}
         For i As Integer = 0 To 10
@@ -27,5 +30,8 @@ Public Module RcFamily
         Next
         _c1pdf = New C1.C1Pdf.C1PdfDocument
         cur_dir = Work
+        ' The start key that the check opened, as new (test.sh keeps the registry in a folder of its own).
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(KEY_START, False)
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KEY_START).Close()
     End Sub
 End Module

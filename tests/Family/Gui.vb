@@ -1,0 +1,26 @@
+''' <summary>
+''' What a person's mouse and window manager do, which Xvfb alone does not: give a window the
+''' input focus (the jobs place their dialogs at Form.ActiveForm), press a toolbar button, click a
+''' link.
+''' </summary>
+Public Module Gui
+    <Runtime.InteropServices.DllImport("libX11")>
+    Private Function XSetInputFocus(d As IntPtr, w As IntPtr, revert As Integer, time As IntPtr) As Integer
+    End Function
+
+    Public Sub Active(f As Form)
+        Dim x11 = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11")
+        Dim display = CType(x11.GetField("DisplayHandle", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), IntPtr)
+        XSetInputFocus(display, f.Handle, 2, IntPtr.Zero)
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    Public Sub PressTool(tb As ToolBar, i As Integer)
+        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(i))})
+    End Sub
+
+    Public Sub ClickLink(link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+End Module
