@@ -7,15 +7,19 @@ dotnet build all.sln -m -clp:ErrorsOnly -v q -nologo || { echo "0 passed, 1 fail
 pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$pkgs/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 export MONO_IOMAP=all
+# the programs' own locale: fixed-length strings of result files are Shift_JIS (code page 932)
+export LANG=ja_JP.UTF-8
 # preview and print need a printer: CUPS with its PDF printer
 if ! lpstat -p >/dev/null 2>&1; then (/usr/sbin/cupsd >/dev/null 2>&1 || true); sleep 1; fi
+lpstat -v PDF >/dev/null 2>&1 || { lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd && lpadmin -d PDF; }
 out=$(mktemp -d)
 run_one() {   # one test assembly: tests/NNN/bin/Debug/Tests.dll
   local name; name=$(basename "$(dirname "$(dirname "$(dirname "$1")")")")
   # the tests' registry (~/.mono/registry: the start key that a passed check has opened) stays
   # out of the user's: each test assembly has a home of its own
   export HOME; HOME=$(mktemp -d)
-  timeout 1500 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$1" -noshadow -nologo \
+  # a display of its own for each assembly (xvfb-run -a races when several start at once)
+  timeout 1500 xvfb-run -n $((100 + 10#$name)) -s "-screen 0 1280x1024x24" mono "$runner" "$1" -noshadow -nologo \
     -xml "$2/$name.xml" > "$2/$name.log" 2>&1
   echo "$?" > "$2/$name.rc"
 }

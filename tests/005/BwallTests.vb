@@ -392,9 +392,7 @@ Public Class BwallTests
                  Finally
                      Shut(frm)
                  End Try
-                 Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                 Dim text = p.StandardOutput.ReadToEnd()
-                 p.WaitForExit()
+                 Dim text = PdfText(pdf)
                  Assert.Contains("C2", text)
                  Assert.Contains("壁付き梁の設計", text)
              End Sub)

@@ -433,9 +433,7 @@ Public Class BaseTests
                      End Using
                  End Using
                  Assert.Equal("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
-                 Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                 Dim text = p.StandardOutput.ReadToEnd()
-                 p.WaitForExit()
+                 Dim text = PdfText(pdf)
                  Assert.Contains("F2", text)
                  Assert.Contains("独立基礎の設計", text)
                  Assert.Contains("700", text)                    ' the sketch's cantilever dimension

@@ -617,9 +617,7 @@ Public Class BeamTests
                      End Using
                  End Using
                  Assert.Equal("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
-                 Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                 Dim text = p.StandardOutput.ReadToEnd()
-                 p.WaitForExit()
+                 Dim text = PdfText(pdf)
                  Assert.Contains("B2", text)
                  Assert.Contains("大梁の設計", text)
              End Sub)

@@ -566,9 +566,7 @@ Public Class CmqTests
                      End Using
                  End Using
                  Assert.Equal("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
-                 Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                 Dim text = p.StandardOutput.ReadToEnd()
-                 p.WaitForExit()
+                 Dim text = PdfText(pdf)
                  Assert.Contains("荷重項の計算", text)
                  Assert.Contains("CL = 45.0, CR = 45.0, M0 = 75.0", text)
              End Sub)

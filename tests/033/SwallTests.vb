@@ -420,9 +420,7 @@ Public Class SwallTests
                  Finally
                      Shut(frm)
                  End Try
-                 Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                 Dim text = p.StandardOutput.ReadToEnd()
-                 p.WaitForExit()
+                 Dim text = PdfText(pdf)
                  Assert.Contains("C2", text)
                  Assert.Contains("耐震壁の変形能力", text)
              End Sub)

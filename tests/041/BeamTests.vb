@@ -41,10 +41,10 @@ Public Class BeamTests
         frm.txtDatf12.Text = "120" : frm.txtDatf14.Text = "100"
     End Sub
 
-    ''' <summary>Enters and confirms (確定) n cases named G1, G2 ...</summary>
+    ''' <summary>Enters and confirms (確定) n cases named 大梁1, 大梁2 ...</summary>
     Private Sub WriteCases(n As Integer)
         For i = 1 To n
-            EnterBeam("G" & i)
+            EnterBeam("大梁" & i)
             frm.txtDatf6.Text = CStr(100 * i)
             frm.mnuWrite.PerformClick()
         Next
@@ -57,7 +57,7 @@ Public Class BeamTests
     <Fact>
     Public Sub CheckCalculationShowsStressesAndRatios()
         OnUi(Sub()
-                 EnterBeam("G1")
+                 EnterBeam("大梁1")
                  frm.btnCalc0.PerformClick()
                  ' MS = ML + ME = 250, QS = QL + 1.5·QE = 270 (n of the default 1.5).
                  Assert.Equal("250", frm.lblResf0.Text)
@@ -71,7 +71,7 @@ Public Class BeamTests
     <Fact>
     Public Sub DesignCalculationFindsBarsThatPass()
         OnUi(Sub()
-                 EnterBeam("G1")
+                 EnterBeam("大梁1")
                  frm.txtDatf9.Text = "400"
                  frm.btnCalc1.PerformClick()
                  Assert.True(frm.txtDati0.Value > 4, "more top bars than 4 for MS 500")
@@ -82,7 +82,7 @@ Public Class BeamTests
     <Fact>
     Public Sub CalculationRefusesAnEmptySection()
         OnUi(Sub()
-                 EnterBeam("G1")
+                 EnterBeam("大梁1")
                  frm.txtDatf0.Text = ""
                  Using answers As New ModalAnswers(ModalAnswers.Ok)
                      frm.btnCalc0.PerformClick()
@@ -99,11 +99,11 @@ Public Class BeamTests
                  Assert.Equal(2, counter)
                  Assert.Equal("", frm.txtTitle.Text)
                  frm.mnuCopy1.PerformClick()
-                 Assert.Equal("G2", frm.txtTitle.Text)
+                 Assert.Equal("大梁2", frm.txtTitle.Text)
                  Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f) CType(f, frmTitle).lstTitle.SelectedIndex = 0))
                      frm.mnuCopy2.PerformClick()
                  End Using
-                 Assert.Equal("G1", frm.txtTitle.Text)
+                 Assert.Equal("大梁1", frm.txtTitle.Text)
                  Assert.Equal("100", frm.txtDatf6.Text)
              End Sub)
     End Sub
@@ -128,7 +128,7 @@ Public Class BeamTests
                  Assert.Equal(2, counter)
                  Assert.True(Upd.Visible)
                  frm.mnuCopy1.PerformClick()
-                 Assert.Equal("G2", frm.txtTitle.Text)
+                 Assert.Equal("大梁2", frm.txtTitle.Text)
                  Assert.Equal("200", frm.txtDatf6.Text)
              End Sub)
     End Sub
@@ -195,7 +195,7 @@ Public Class BeamTests
                  End Using
                  Assert.Equal(2, counter)
                  frm.mnuCopy1.PerformClick()
-                 Assert.Equal("G2", frm.txtTitle.Text)
+                 Assert.Equal("大梁2", frm.txtTitle.Text)
                  Assert.Equal("200", frm.txtDatf6.Text)
              End Sub)
     End Sub
@@ -289,8 +289,8 @@ Public Class BeamTests
                  End Using
                  Assert.Equal(2, counter)
                  frm.mnuCopy1.PerformClick()
-                 Assert.Equal("G2", frm.txtTitle.Text)
-                 Assert.Equal("G3", get_title(1))
+                 Assert.Equal("大梁2", frm.txtTitle.Text)
+                 Assert.Equal("大梁3", get_title(1))
              End Sub)
     End Sub
 
@@ -303,14 +303,14 @@ Public Class BeamTests
                  Assert.True(upd.Visible)
                  Gui.Active(upd)
                  upd.mnuBefore.PerformClick()
-                 Assert.Equal("G1", upd.cboTitle.Text)
+                 Assert.Equal("大梁1", upd.cboTitle.Text)
                  upd.mnuNext.PerformClick()
-                 Assert.Equal("G2", upd.cboTitle.Text)
+                 Assert.Equal("大梁2", upd.cboTitle.Text)
                  Using New ModalAnswers(ModalAnswers.Yes)
                      upd.mnuErase.PerformClick()
                  End Using
                  Assert.Equal(1, counter)
-                 Assert.Equal("G1", upd.cboTitle.Text)
+                 Assert.Equal("大梁1", upd.cboTitle.Text)
              End Sub)
     End Sub
 
@@ -400,7 +400,7 @@ Public Class BeamTests
     <Fact>
     Public Sub RequiredBarsChartAndToolbarWrite()
         OnUi(Sub()
-                 EnterBeam("G1")
+                 EnterBeam("大梁1")
                  frm.btnCalc0.PerformClick()
                  Using answers As New ModalAnswers(ModalAnswers.Cancel)
                      Gui.ClickLink(frm.LinkShowDetail)

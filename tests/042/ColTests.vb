@@ -450,9 +450,7 @@ Public Class ColTests
                      End Using
                  End Using
                  Assert.Equal("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
-                 Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                 Dim text = p.StandardOutput.ReadToEnd()
-                 p.WaitForExit()
+                 Dim text = PdfText(pdf)
                  Assert.Contains("C2", text)
                  Assert.Contains("柱の設計", text)
              End Sub)

@@ -399,9 +399,7 @@ Public Class ColGenTests
                  Finally
                      Shut(frm)
                  End Try
-                 Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                 Dim text = p.StandardOutput.ReadToEnd()
-                 p.WaitForExit()
+                 Dim text = PdfText(pdf)
                  Assert.Contains("C2", text)
                  Assert.Contains("柱の変形能力", text)
              End Sub)

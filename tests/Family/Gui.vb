@@ -23,4 +23,12 @@ Public Module Gui
     Public Sub ClickLink(link As LinkLabel)
         GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
     End Sub
+
+    ''' <summary>The text of a PDF as a reader shows it (poppler's pdftotext, in UTF-8).</summary>
+    Public Function PdfText(path As String) As String
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-enc UTF-8 """ & path & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = System.Text.Encoding.UTF8})
+        Dim shown = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return shown
+    End Function
 End Module

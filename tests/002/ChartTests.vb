@@ -1,0 +1,245 @@
+''' <summary>
+''' 002 チャート・プリント4.0: the print list of result files that the RC, steel and SRC programs wrote
+''' (data/), built, kept, printed and written to PDF through Mainform. Each test starts as Sub Main
+''' leaves the program, with the option's default folder at a copy of data/.
+''' </summary>
+Public Class ChartTests
+    Implements IDisposable
+
+    Private frm As Mainform
+    Private ReadOnly dir As String = IO.Path.Combine(RcFamily.Work, "data")
+    Private Const KEY_STARTUP As String = "Software\Structure\ChartPrint\Startup"
+
+    Public Sub New()
+        OnUi(Sub()
+                 RcFamily.Start()
+                 IO.Directory.CreateDirectory(dir)
+                 For Each f In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"))
+                     IO.File.Copy(f, IO.Path.Combine(dir, IO.Path.GetFileName(f)), True)
+                 Next
+                 pr_stat = 0
+                 strCurFilePath = "" : strCurFileName = "無題"
+                 FilTmp = IO.Path.Combine(RcFamily.Work, "ChartPrint.TMP")
+                 Registry.CurrentUser.DeleteSubKeyTree("Software\Structure\ChartPrint", False)
+                 Dim key = Registry.CurrentUser.CreateSubKey(KEY_STARTUP)
+                 key.SetValue("UseDefault", 1) : key.SetValue("DefaultDir", dir)
+                 key.Close()
+                 frm = New Mainform
+                 frm.Show()
+                 Gui.Active(frm)
+             End Sub)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        OnUi(Sub()
+                 Using New ModalAnswers(ModalAnswers.No)
+                     frm.Dispose()
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>Selects the files of the folder list of the kinds given (all when none) and adds them (追加).</summary>
+    Private Sub Add(ParamArray kinds() As String)
+        For Each it As ListViewItem In frm.ListView1.Items
+            it.Selected = it.SubItems.Count > 1 AndAlso (kinds.Length = 0 OrElse kinds.Contains(it.Text.Trim()))
+        Next
+        Gui.ClickLink(frm.LinkAdd)
+    End Sub
+
+    ''' <summary>Goes up (上のフォルダ) and into data again, to list what the test put there.</summary>
+    Private Sub Reenter()
+        Gui.ClickLink(frm.LinkUpper)
+        frm.ListView1.Items.Cast(Of ListViewItem).First(Function(i) i.Text.Trim() = "data").Selected = True
+        DoubleClick(frm.ListView1)
+    End Sub
+
+    Private Sub DoubleClick(c As Control)
+        c.GetType().GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Private Function Listed() As String()
+        Return frm.ListView2.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & ":" & i.Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PdfOfTheListHasEveryFamilysFiles()
+        OnUi(Sub()
+                 Add()
+                 Assert.Equal(13, frm.ListView2.Items.Count)
+                 Dim pdf As String = IO.Path.Combine(RcFamily.Work, "list.pdf")
+                 Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                     frm.btnPdf.PerformClick()
+                 End Using
+                 Dim text As String = Gui.PdfText(pdf)
+                 For Each title In {"梁の設計(RC)", "柱の設計(RC)", "独立基礎の設計", "荷重項の計算", "柱梁接合部の設計(RC)", "大梁の設計(S)", "柱梁接合部の設計(SRC)"}
+                     Assert.Contains(title, text)
+                 Next
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub DetailBlocksHeadTheFile()
+        OnUi(Sub()
+                 Add("梁の設計(RC)")
+                 frm.chkDetail1.Checked = True : frm.chkDetail3.Checked = True
+                 Dim pdf As String = IO.Path.Combine(RcFamily.Work, "detail.pdf")
+                 Using New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                     frm.btnPdf.PerformClick()
+                 End Using
+                 Dim text As String = Gui.PdfText(pdf)
+                 Assert.Contains("■計算の概要", text)
+                 Assert.DoesNotContain("■記号の説明", text)
+                 Assert.Contains("D22 : SD345", text)
+                 Assert.Contains("D10 : SD295", text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewAndPrintDrawEveryFile()
+        OnUi(Sub()
+                 Add("梁の設計(RC)", "大梁の設計(S)", "柱梁接合部の設計(SRC)")
+                 Dim pages As Integer = 0
+                 AddHandler frm.PrintDocument1.PrintPage, Sub(o, e) pages += 1
+                 Using New ModalAnswers(ModalAnswers.Cancel)
+                     frm.mnuPreview.PerformClick()
+                 End Using
+                 Assert.Equal(3, pages)
+                 pages = 0
+                 frm.PrintDocument1.PrintController = New PreviewPrintController
+                 Using New ModalAnswers(ModalAnswers.Ok)
+                     frm.btnPrint.PerformClick()
+                 End Using
+                 Assert.Equal(3, pages)
+                 ' the pages are numbered on through the list
+                 Assert.Equal(3, pr_global_page)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ListIsSavedOpenedAndRecent()
+        OnUi(Sub()
+                 Add("梁の設計(RC)", "柱梁接合部の設計(RC)")
+                 Dim cpr As String = IO.Path.Combine(RcFamily.Work, "list.CPR")
+                 Using New ModalAnswers(ModalAnswers.FileName(cpr))
+                     frm.mnuName.PerformClick()
+                 End Using
+                 Dim doc As New Xml.XmlDocument
+                 doc.Load(cpr)
+                 Assert.Equal("ChartPrint", doc.DocumentElement.Name)
+                 Assert.Equal(2, doc.GetElementsByTagName("Path").Count)
+                 frm.mnuNew.PerformClick()
+                 Assert.Empty(Listed())
+                 Using New ModalAnswers(ModalAnswers.FileName(cpr))
+                     frm.mnuOpen.PerformClick()
+                 End Using
+                 Assert.Equal({"round:梁の設計(RC)", "a:柱梁接合部の設計(RC)"}, Listed())
+                 Assert.Equal("チャート・プリント4.0 - list", frm.Text)
+                 Assert.Equal(cpr, Registry.CurrentUser.OpenSubKey("Software\Structure\ChartPrint\RecentFiles").GetValue("File1"))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ListIsEdited()
+        OnUi(Sub()
+                 Add("梁の設計(RC)", "柱の設計(RC)", "独立基礎の設計")
+                 frm.ListView2.Items(2).Selected = True
+                 Gui.ClickLink(frm.LinkUp)
+                 Assert.Equal({"round:梁の設計(RC)", "round:独立基礎の設計", "round:柱の設計(RC)"}, Listed())
+                 Gui.ClickLink(frm.LinkDown)
+                 Assert.Equal("round:柱の設計(RC)", Listed()(1))
+                 frm.ListView2.Items(2).Selected = False
+                 frm.ListView2.Items(0).Selected = True
+                 Gui.ClickLink(frm.LinkDelete)
+                 Assert.Equal({"round:柱の設計(RC)", "round:独立基礎の設計"}, Listed())
+                 frm.ListView2.Items(0).Selected = True
+                 Gui.ClickLink(frm.LinkEdit)
+                 Assert.True(frm.ListView2.LabelEdit)
+                 Gui.ClickLink(frm.LinkClear)
+                 Assert.Empty(Listed())
+                 Using answers As New ModalAnswers(ModalAnswers.Ok)
+                     Gui.ClickLink(frm.LinkDelete)
+                     Assert.Equal({"警告: データを選択してください"}, answers.Texts)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ZipIsEnteredAndItsFilePrinted()
+        OnUi(Sub()
+                 Dim zip As String = IO.Path.Combine(dir, "beams.ZIP")
+                 Using a = IO.Compression.ZipFile.Open(zip, IO.Compression.ZipArchiveMode.Create)
+                     IO.Compression.ZipFileExtensions.CreateEntryFromFile(a, IO.Path.Combine(dir, "round.R02"), "round.R02")
+                 End Using
+                 Reenter()
+                 frm.ListView1.Items.Cast(Of ListViewItem).First(Function(i) i.Text.Trim() = "書庫ファイル").Selected = True
+                 DoubleClick(frm.ListView1)
+                 Assert.Equal({"round"}, frm.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
+                 frm.ListView1.Items(0).Selected = True
+                 Gui.ClickLink(frm.LinkAdd)
+                 Dim pdf As String = IO.Path.Combine(RcFamily.Work, "zip.pdf")
+                 Using New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                     frm.mnuPdf.PerformClick()
+                 End Using
+                 Assert.Contains("梁の設計(RC)", Gui.PdfText(pdf))
+                 Gui.ClickLink(frm.LinkUpper)
+                 Assert.Equal(14, frm.ListView1.Items.Count)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TitlesOfAFileAreShown()
+        OnUi(Sub()
+                 Add("梁の設計(RC)")
+                 frm.ListView2.Items(0).Selected = True
+                 Dim titles() As String = Nothing
+                 Using New ModalAnswers(Sub(f)
+                                            titles = CType(f, frmShowTitle).lstTitle.Items.Cast(Of String).ToArray()
+                                            f.Close()
+                                        End Sub)
+                     DoubleClick(frm.ListView2)
+                 End Using
+                 Assert.Equal({"G1", "G2"}, titles)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OptionAboutAndEnd()
+        OnUi(Sub()
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                 Dim o = CType(f, frmOption)
+                                                                 Assert.True(o.chkDefault.Checked)
+                                                                 Assert.Equal(dir, o.txtPath.Text)
+                                                                 o.chkDefault.Checked = False
+                                                             End Sub))
+                     frm.mnuOption.PerformClick()
+                 End Using
+                 Assert.Equal(0, Registry.CurrentUser.OpenSubKey(KEY_STARTUP).GetValue("UseDefault"))
+                 Using answers As New ModalAnswers(ModalAnswers.Ok)
+                     frm.mnuAbout.PerformClick()
+                     Assert.Single(answers.Texts)
+                 End Using
+                 Add("梁の設計(RC)")
+                 Using answers As New ModalAnswers(ModalAnswers.Cancel)
+                     frm.mnuEnd.PerformClick()
+                     Assert.Equal({"確認: データが変更されています。保存しますか？"}, answers.Texts)
+                 End Using
+                 Assert.True(frm.Visible)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AFileOfAnotherFamilyIsRefused()
+        OnUi(Sub()
+                 ' an RC file named as a steel one: its header is not a steel one (read_data 0)
+                 IO.File.Copy(IO.Path.Combine(dir, "round.R02"), IO.Path.Combine(dir, "wrong.S05"))
+                 Reenter()
+                 Add("大梁の設計(S)")
+                 Assert.Equal({"round:大梁の設計(S)", "wrong:大梁の設計(S)"}, Listed().OrderBy(Function(x) x))
+                 Dim pdf As String = IO.Path.Combine(RcFamily.Work, "wrong.pdf")
+                 Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.Ok)
+                     frm.btnPdf.PerformClick()
+                     Assert.Equal(3, answers.Texts.Count)
+                 End Using
+                 Assert.False(IO.File.Exists(pdf))
+             End Sub)
+    End Sub
+End Class
