@@ -398,7 +398,7 @@ Public Class BeamTests
     End Sub
 
     <Fact>
-    Public Sub RequiredBarsChartAndToolbarWrite()
+    Public Sub RequiredBarsChartAndToolbars()
         OnUi(Sub()
                  EnterBeam("大梁1")
                  frm.btnCalc0.PerformClick()
@@ -408,6 +408,8 @@ Public Class BeamTests
                  End Using
                  Gui.PressTool(frm.ToolBar2, 0)
                  Assert.Equal(1, counter)
+                 Gui.PressTool(frm.ToolBar1, 4)
+                 Assert.Equal("大梁1", frm.txtTitle.Text)
              End Sub)
     End Sub
 
