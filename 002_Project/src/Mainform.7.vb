@@ -214,7 +214,7 @@ Partial Public Class Mainform
         PutDeclare()
 
         'root start
-        PutTagOpen(XML_ROOT)
+        PutTagOpen(XML_ROOT, "", 0)
 
         '------ files ------
         'tag open
@@ -244,42 +244,42 @@ Partial Public Class Mainform
 
         '---- printer -------
         'open printer
-        PutTagOpen(XML_PRINTER, , 0)
+        PutTagOpen(XML_PRINTER, "", 0)
 
         'font-name
-        PutElement(XML_FONT_NAME, , pr_fname, 1, 0)
+        PutElement(XML_FONT_NAME, "", pr_fname, 1, 0)
         'font-size
-        PutElement(XML_FONT_SIZE1, , pr_fsize1, 1, 0)
-        PutElement(XML_FONT_SIZE2, , pr_fsize2, 1, 0)
+        PutElement(XML_FONT_SIZE1, "", pr_fsize1, 1, 0)
+        PutElement(XML_FONT_SIZE2, "", pr_fsize2, 1, 0)
         'margin
-        PutElement(XML_LEFT_MARGIN, , left_margin, 1, 0)
-        PutElement(XML_RIGHT_MARGIN, , right_margin, 1, 0)
-        PutElement(XML_TOP_MARGIN, , top_margin, 1, 0)
-        PutElement(XML_BOTTOM_MARGIN, , bottom_margin, 1, 0)
+        PutElement(XML_LEFT_MARGIN, "", left_margin, 1, 0)
+        PutElement(XML_RIGHT_MARGIN, "", right_margin, 1, 0)
+        PutElement(XML_TOP_MARGIN, "", top_margin, 1, 0)
+        PutElement(XML_BOTTOM_MARGIN, "", bottom_margin, 1, 0)
         'page print
-        PutElement(XML_PAGE_PRINT, , page_print, 1, 0)
+        PutElement(XML_PAGE_PRINT, "", page_print, 1, 0)
         'page position
-        PutElement(XML_PAGE_POS, , page_pos, 1, 0)
+        PutElement(XML_PAGE_POS, "", page_pos, 1, 0)
         'line-space
-        PutElement(XML_LINE_SPACE, , line_space, 1, 0)
+        PutElement(XML_LINE_SPACE, "", line_space, 1, 0)
         'line width
-        PutElement(XML_LINE_WIDTH, , line_width, 1, 0)
+        PutElement(XML_LINE_WIDTH, "", line_width, 1, 0)
         'page num
-        PutElement(XML_PAGE_NUM, , pr_page_num, 1, 0)
+        PutElement(XML_PAGE_NUM, "", pr_page_num, 1, 0)
         'detail
-        PutElement(XML_DETAIL1, , pr_detail1, 1, 0)
-        PutElement(XML_DETAIL2, , pr_detail2, 1, 0)
-        PutElement(XML_DETAIL3, , pr_detail3, 1, 0)
+        PutElement(XML_DETAIL1, "", pr_detail1, 1, 0)
+        PutElement(XML_DETAIL2, "", pr_detail2, 1, 0)
+        PutElement(XML_DETAIL3, "", pr_detail3, 1, 0)
         'header
-        If strHeader <> "" Then PutElement(XML_HEADER, , strHeader, 1, 0)
+        If strHeader <> "" Then PutElement(XML_HEADER, "", strHeader, 1, 0)
         'footer
-        If strFooter <> "" Then PutElement(XML_FOOTER, , strFooter, 1, 0)
+        If strFooter <> "" Then PutElement(XML_FOOTER, "", strFooter, 1, 0)
 
         'close printer
         PutTagClose(XML_PRINTER, 0)
 
         'close root
-        PutTagClose(XML_ROOT)
+        PutTagClose(XML_ROOT, 0)
 
         'Output close
         FileClose(2)
@@ -557,14 +557,14 @@ Partial Public Class Mainform
         End Try
 
     End Sub
-    Private Sub picArrow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picArrow.Click
+    Private Sub picArrow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picArrow.Click, LinkAdd.LinkClicked
         '矢印ボタン
         List1To2()
         ' nModified counts changes. Any value above zero means the list has unsaved edits.
         nModified += 1
     End Sub
 
-    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click, mnuPrint.Click
         If nPrintData = 0 Then err_200("印刷リストにデータが一つもありません", 0) : Exit Sub
         ' Titles and style are read from the form just before output, so printing uses what is
         ' shown.
@@ -573,7 +573,7 @@ Partial Public Class Mainform
         PrintAll()
     End Sub
 
-    Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
+    Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click, mnuPreview.Click
         If nPrintData = 0 Then err_200("印刷リストにデータが一つもありません", 0) : Exit Sub
         GetPrintTitle()
         GetPrintStyle()
@@ -700,6 +700,121 @@ Partial Public Class Mainform
 
     Private Sub mnuRecent3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRecent3.Click
         OpenRecentFile(3, sender, e)
+    End Sub
+
+    Private Sub mnuRecent4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRecent4.Click
+        OpenRecentFile(4, sender, e)
+    End Sub
+
+    Private Sub mnuRecent5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRecent5.Click
+        OpenRecentFile(5, sender, e)
+    End Sub
+
+    Private Sub btnPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPdf.Click, mnuPdf.Click
+        If nPrintData = 0 Then err_200("印刷リストにデータが一つもありません", 0) : Exit Sub
+        If SaveFileDialog2.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        PdfFileName = SaveFileDialog2.FileName
+        GetPrintTitle()
+        GetPrintStyle()
+        PrintPDF()
+    End Sub
+
+    Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click, mnuHelp.Click
+        If strHelp <> "" Then Help.ShowHelp(Me, strHelp)
+    End Sub
+
+    Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
+        Dim frm As New frmAbout
+        frm.ShowDialog()
+        frm.Dispose()
+    End Sub
+
+    Private Sub mnuOption_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOption.Click
+        Dim frm As New frmOption
+        If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then GetDefaultDir()
+        frm.Dispose()
+    End Sub
+
+    Private Sub LinkBrowse_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkBrowse.LinkClicked
+        FolderBrowserDialog1.SelectedPath = strCurDir
+        If FolderBrowserDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        strCurDir = FolderBrowserDialog1.SelectedPath
+        InitFileList()
+    End Sub
+
+    Private Sub LinkUpper_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkUpper.LinkClicked
+        ' the parent folder; out of a zip file, the folder holding it
+        Dim k As Integer = If(strCurDir, "").LastIndexOfAny(New Char() {"\"c, "/"c})
+        If k <= 0 Then Exit Sub
+        strCurDir = strCurDir.Substring(0, k)
+        InitFileList()
+    End Sub
+
+    Private Sub LinkDelete_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkDelete.LinkClicked
+        If ListView2.SelectedItems.Count = 0 Then err_200("データを選択してください", 1) : Exit Sub
+        GetPrintTitle()
+        Dim i, j As Integer
+        For i = ListView2.Items.Count - 1 To 0 Step -1
+            If ListView2.Items(i).Selected Then
+                For j = i + 1 To nPrintData - 1
+                    strPrintData(j, 0) = strPrintData(j + 1, 0) : strPrintData(j, 1) = strPrintData(j + 1, 1)
+                Next j
+                nPrintData -= 1
+                ListView2.Items.RemoveAt(i)
+            End If
+        Next i
+        nModified += 1
+    End Sub
+
+    Private Sub LinkUp_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkUp.LinkClicked, LinkDown.LinkClicked
+        ' moves the selected file one place up (LinkUp) or down (LinkDown) the print list
+        If Not QuerySelect() Then Exit Sub
+        Dim i As Integer = ListView2.SelectedIndices(0) + 1
+        Dim k As Integer = If(sender Is LinkUp, i - 1, i + 1)
+        If k < 1 Or k > nPrintData Then Exit Sub
+        GetPrintTitle()
+        Dim s0 As String = strPrintData(i, 0), s1 As String = strPrintData(i, 1)
+        strPrintData(i, 0) = strPrintData(k, 0) : strPrintData(i, 1) = strPrintData(k, 1)
+        strPrintData(k, 0) = s0 : strPrintData(k, 1) = s1
+        ListView2.Items.Clear()
+        For i = 1 To nPrintData
+            AddPrintData(i)
+        Next i
+        ListView2.Items(k - 1).Selected = True
+        nModified += 1
+    End Sub
+
+    Private Sub LinkClear_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkClear.LinkClicked
+        ListView2.Items.Clear()
+        nPrintData = 0
+        nModified += 1
+    End Sub
+
+    Private Sub LinkEdit_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkEdit.LinkClicked
+        ' the title is edited in place; GetPrintTitle takes it into the print list
+        If Not QuerySelect() Then Exit Sub
+        ListView2.LabelEdit = True
+        ListView2.SelectedItems(0).BeginEdit()
+        nModified += 1
+    End Sub
+
+    Private Sub ListView2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView2.DoubleClick
+        ' the titles of the file (frmShowTitle)
+        If Not QuerySelect() Then Exit Sub
+        GetPrintTitle()
+        nCurData = ListView2.SelectedIndices(0) + 1
+        strDataFile = strPrintData(nCurData, 0)
+        ShowTitleList()
+    End Sub
+
+    Private Sub Mainform_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If nModified = 0 Then Exit Sub
+        Dim nQuery As Integer = QuerySave()
+        If nQuery = 1 Then
+            mnuSave_Click(sender, e)
+        ElseIf nQuery = -1 Then
+            e.Cancel = True
+        End If
     End Sub
 
 End Class

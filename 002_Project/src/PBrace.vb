@@ -355,7 +355,7 @@ Public Class PBrace
             RC6Mod.pr_page_count = RC6Mod.pr_page_count + 1
             RC6Mod.pr_global_page = RC6Mod.pr_global_page + 1 '/* 全体のページカウント用  */
 
-            RC6Mod.c1pdf.NewPage()
+            RC6Mod._c1pdf.NewPage()
 
         Loop
     End Sub

@@ -9,7 +9,11 @@ Module RC6Mod
     '    RC-Suite Plus Series 共通 Module -------------------------------------------------
     Public Const KEY_START As String = "Software\Structure\RCS7\Startup3"
     Public Const KEY_PRINTER As String = "Software\Structure\RCS7\Printer"
+#If CHART Then
+    Public Const KEY_FILES As String = "Software\Structure\ChartPrint\RecentFiles"
+#Else
     Public Const KEY_FILES As String = "Software\Structure\RCS7\RecentFiles"
+#End If
     Public Const MAX_RECENT_FILES As Integer = 15
     Public Const XSL_SAMPLE As String = "Sample\xsl"
     Public Const SAMPLE_XSL_NAME As String = "Sample_R"
@@ -828,6 +832,10 @@ Module RC6Mod
         '<--Ver.6.4.8　追加
         '   副タイトルのデータID 
         data_id_r3 = CType(1900 + job_id, Short)
+#If CHART Then
+        ' Chart Print reads every family: the steel ids are 1000 and the SRC ids 2000 above the RC ones
+        data_id += 1000 * RC_S : data_id_r2 += 1000 * RC_S : data_id_r3 += 1000 * RC_S
+#End If
         '-->
     End Sub
     ''' <summary>
@@ -1460,6 +1468,9 @@ Module RC6Mod
         Dim ver As Integer
         Dim dat As Short
         ver = 1     'Ver.7.1 R1
+#If CHART Then
+        If RC_S = 1 Then Return read_data_steel(data_name)
+#End If
         ' Layout of a calculation file: Short record count, Short data ID, one flag byte, optional
         ' user material block, optional high-strength bar block, then the records. The records are
         ' copied byte for byte into FilWrk. File numbers 1 and 2 are used here, so the caller must
@@ -1473,7 +1484,11 @@ Module RC6Mod
             ver = 2
         ElseIf dataid = data_id_r3 Then
             ver = 3
+#If CHART Then
+        ElseIf dataid <> VERSION_ID + 1000 * RC_S And dataid <> data_id And Not (RC_S = 2 And dataid = 3510) Then
+#Else
         ElseIf dataid <> VERSION_ID And dataid <> data_id Then
+#End If
             err_100(38, 0)
             FileClose(1)
             Return 0
@@ -1715,7 +1730,11 @@ Module RC6Mod
         Try
             regkey = Registry.CurrentUser.OpenSubKey(KEY_FILES, True)
             cnt = 0
+#If CHART Then
+            str = strCurFilePath
+#Else
             str = cur_path
+#End If
             ' For a file opened from a zip, the entry is stored as zip path + "\" + name + ".Rnn".
             ' get_command_line recognises this form by checking the directory part for a .zip
             ' extension.
@@ -2015,6 +2034,16 @@ Module RC6Mod
                             ByRef line_space As Integer, ByRef caption_style As Integer, _
                             ByRef line_width As Integer)
         Dim regkey As RegistryKey
+#If CHART Then
+        If pr_style IsNot Nothing Then
+            pr_fname = pr_style(0) : pr_fsize1 = pr_style(1) : pr_fsize2 = pr_style(2) : left_margin = pr_style(3)
+            right_margin = pr_style(4) : top_margin = pr_style(5) : bottom_margin = pr_style(6) : centering = pr_style(7)
+            section_style = pr_style(8) : section_space = pr_style(9) : page_print = pr_style(10) : page_pos = pr_style(11)
+            line_space = pr_style(12) : caption_style = pr_style(13) : line_width = pr_style(14)
+            pr_page_print = page_print : pr_page_pos = page_pos : pr_caption_style = caption_style
+            Return
+        End If
+#End If
         Try
             regkey = Registry.CurrentUser.OpenSubKey(KEY_PRINTER, True)
             pr_fname = CType(regkey.GetValue("FontName", 0), Integer)
@@ -2360,6 +2389,10 @@ Module RC6Mod
         Dim spc As Integer
 
         sFont = New Font(pr_font_name, 9)
+#If CHART Then
+        page_num = pr_global_page
+        pr_head_foot(g)
+#End If
         If pr_page_print = 0 Then Return
 
         str_page = "(" + CType(pr_page_num + page_num - 1, String) + ")"
@@ -2526,7 +2559,11 @@ Module RC6Mod
         _rcpdf.Y = origin_y
         _rcpdf.Width = ftrect.Width
         _rcpdf.Height = ftrect.Height
+#If CHART Then
+        If pr_global_page = 1 Then _c1pdf.Clear()
+#Else
         _c1pdf.Clear()
+#End If
 
     End Sub
 

@@ -1,4 +1,3 @@
-Imports Microsoft.Win32
 
 ''' <summary>
 ''' The state that S6Mod.get_user_info leaves once the start (licence) check has passed: steel

@@ -9,10 +9,6 @@
 ' blank images of the ImageSize the designer sets (16x16 if it sets none). A list has as many
 ' images as its SetKeyName lines, or the count in Counts below if that is more.
 ' It deletes any .resx in a folder that no form reads.
-Imports System.IO
-Imports System.Resources
-Imports System.Runtime.Serialization
-Imports System.Text.RegularExpressions
 
 Module ResxGen
     ' Images the code uses beyond a list's SetKeyName lines: "folder/class/list" -> count.
