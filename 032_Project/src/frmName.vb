@@ -1,8 +1,7 @@
 ''' <summary>
 ''' Edits the name (説明) of one load; shared by 032, 024 and 045 through their load_name: the caller
 ''' sets strName, calls SetName, shows the dialog and reads strName back after OK. The name is stored
-''' in a 21-byte Shift_JIS field (name_fil), so it takes at most 20 bytes: 20 half-width or 10
-''' full-width characters.
+''' in a 21-byte Shift_JIS field (name_fil).
 ''' </summary>
 Public Class frmName
     Inherits System.Windows.Forms.Form
@@ -41,10 +40,6 @@ Public Class frmName
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-        If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(Trim(txtName.Text)) > 20 Then
-            err_200("説明は半角20文字（全角10文字）以内で入力して下さい", 0)
-            Exit Sub
-        End If
         strName = Trim(txtName.Text)
         Me.DialogResult = DialogResult.OK
     End Sub

@@ -235,18 +235,6 @@ Public Class CmqTests
                          Link(frm.LinkName0)
                      End Using
                      Assert.Equal("-", frm.lblName0.Text)
-                     ' the name field holds 20 Shift_JIS bytes: 11 full-width characters are refused
-                     Using answers As New ModalAnswers(Sub(f)
-                                                           Dim d = CType(f, frmName)
-                                                           d.txtName.Text = New String("梁"c, 11)
-                                                           d.btnOK.PerformClick()
-                                                           d.txtName.Text = New String("梁"c, 10)
-                                                           d.btnOK.PerformClick()
-                                                       End Sub, ModalAnswers.Ok)
-                         Link(frm.LinkName0)
-                         Assert.Contains("全角10文字", answers.Texts(1))
-                     End Using
-                     Assert.Equal(New String("梁"c, 10), frm.lblName0.Text)
                  End Using
              End Sub)
     End Sub
