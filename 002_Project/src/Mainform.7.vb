@@ -214,7 +214,7 @@ Partial Public Class Mainform
         PutDeclare()
 
         'root start
-        PutTagOpen(XML_ROOT, "", 0)
+        PutTagOpen(XML_ROOT, "", -1)
 
         '------ files ------
         'tag open
@@ -279,7 +279,7 @@ Partial Public Class Mainform
         PutTagClose(XML_PRINTER, 0)
 
         'close root
-        PutTagClose(XML_ROOT, 0)
+        PutTagClose(XML_ROOT, -1)
 
         'Output close
         FileClose(2)
