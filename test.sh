@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Builds every part (all.sln) and runs every test project under xvfb-run and mono.
+# Builds every part (all.sln) and runs every test project under Xvfb and mono.
 # Ends with one line "N passed, N failed"; exits non-zero on a failed build or test.
 set -u
 cd "$(dirname "$0")"
@@ -18,10 +18,30 @@ run_one() {   # one test assembly: tests/NNN/bin/Debug/Tests.dll
   # the tests' registry (~/.mono/registry: the start key that a passed check has opened) stays
   # out of the user's: each test assembly has a home of its own
   export HOME; HOME=$(mktemp -d)
-  # a display of its own for each assembly (xvfb-run -a races when several start at once)
-  timeout 1500 xvfb-run -n $((100 + 10#$name)) -s "-screen 0 1280x1024x24" mono "$runner" "$1" -noshadow -nologo \
-    -xml "$2/$name.xml" > "$2/$name.log" 2>&1
-  echo "$?" > "$2/$name.rc"
+  # a display of its own for each assembly (numbered after it, so no two runs share one)
+  local disp=$((100 + 10#$name)) xml="$2/$name.xml" rc=1 pid
+  # Xvfb signals USR1 to its parent when it accepts clients, if it starts with USR1 ignored
+  local ready=0
+  trap 'ready=1' USR1
+  (trap '' USR1; exec Xvfb ":$disp" -screen 0 1280x1024x24 -nolisten tcp -noreset >/dev/null 2>&1) &
+  local xvfb=$!
+  for _ in $(seq 600); do [ "$ready" = 1 ] && break; sleep 0.1; done
+  trap '' USR1
+  DISPLAY=":$disp" timeout 1500 mono "$runner" "$1" -noshadow -nologo \
+    -xml "$xml" > "$2/$name.log" 2>&1 &
+  pid=$!
+  # Mono may crash in libgdiplus's clean-up after the run and then hang: the result file counts
+  while kill -0 "$pid" 2>/dev/null; do
+    if grep -q "</assemblies>" "$xml" 2>/dev/null; then
+      for _ in $(seq 20); do kill -0 "$pid" 2>/dev/null || break; sleep 1; done
+      kill -9 "$pid" 2>/dev/null; break
+    fi
+    sleep 1
+  done
+  wait "$pid" 2>/dev/null
+  if grep -q "</assemblies>" "$xml" 2>/dev/null && ! grep -Eq '(failed|errors)="[1-9]' "$xml"; then rc=0; fi
+  kill "$xvfb"; wait "$xvfb" 2>/dev/null
+  echo "$rc" > "$2/$name.rc"
 }
 export -f run_one; export runner
 ls tests/*/bin/Debug/Tests.dll | xargs -P "${TEST_JOBS:-4}" -I{} bash -c 'run_one {} '"$out"

@@ -252,7 +252,7 @@ Public Class BeamTests
                  WriteCases(2)
                  Dim pages As Integer = 0
                  AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
-                 Using New ModalAnswers(Sub(f) f.DialogResult = DialogResult.Cancel)
+                 Using New ModalAnswers(ModalAnswers.Previewed)
                      frm.mnuPreview.PerformClick()
                  End Using
                  Assert.True(pages >= 1)
@@ -362,7 +362,7 @@ Public Class BeamTests
                      frm.mnuPrnset.PerformClick()
                  End Using
                  Assert.Equal(25, Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_PRINTER).GetValue("LeftMargin"))
-                 Using New ModalAnswers(Sub(f) CType(f, frmPrnData).btnPreview.PerformClick(), ModalAnswers.Cancel)
+                 Using New ModalAnswers(Sub(f) CType(f, frmPrnData).btnPreview.PerformClick(), ModalAnswers.Previewed)
                      frm.mnuDataPrint.PerformClick()
                  End Using
                  Assert.True(pages >= 1)

@@ -50,6 +50,13 @@ Public Class ModalAnswers
     Public Shared ReadOnly Yes As Action(Of Form) = Sub(f) Press(f, DialogResult.Yes)
     Public Shared ReadOnly No As Action(Of Form) = Sub(f) Press(f, DialogResult.No)
     Public Shared ReadOnly Cancel As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
+    ''' <summary>A preview window's answer: its pages drawn (as the screen shows them), then closed.</summary>
+    Public Shared ReadOnly Previewed As Action(Of Form) = Sub(f)
+                                                            For Each p In AllControls(f).OfType(Of PrintPreviewControl)()
+                                                                p.Refresh()
+                                                            Next
+                                                            f.DialogResult = DialogResult.Cancel
+                                                        End Sub
 
     ''' <summary>Clicks the window's button for the result (for OK: its accept button, else its
     ''' OK button by name), else sets the result.</summary>
