@@ -18,6 +18,8 @@ run_one() {   # one test assembly: tests/NNN/bin/Debug/Tests.dll
   # the tests' registry (~/.mono/registry: the start key that a passed check has opened) stays
   # out of the user's: each test assembly has a home of its own
   export HOME; HOME=$(mktemp -d)
+  # and a temp folder of its own: the programs name their work files by job and second
+  export TMPDIR; TMPDIR=$(mktemp -d)
   # a display of its own for each assembly (numbered after it, so no two runs share one)
   local disp=$((100 + 10#$name)) xml="$2/$name.xml" rc=1 pid
   # Xvfb signals USR1 to its parent when it accepts clients, if it starts with USR1 ignored
