@@ -410,7 +410,7 @@ Public Module ColGen
 
         '----- λ
 
-        lamda = 1 - (dati(5) / (2 * T_bu)) - Cu / (4 * T_bu)
+        lamda = 1 - (dati(3) / (2 * T_bu)) - Cu / (4 * T_bu)
 
         '----- ｔanθ
 
@@ -495,7 +495,7 @@ Public Module ColGen
 
         '----- Vc
 
-        pg = resf(58) / (ast * d)
+        pg = 1000 * resf(58) / (ast * d)
         ' Crack strength uses σ0 = N/(B·D) and ft = 0.33√Fc.
         gbar1 = 0.33 * Math.Sqrt(con_use)
 

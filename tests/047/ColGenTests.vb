@@ -89,6 +89,32 @@ Public Class ColGenTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub LambdaTakesTheHoopSpacingAndVcTheAxialStress()
+        OnUi(Sub()
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "issue column")
+                     frm.txtDatf0.Text = "500" : frm.txtDatf1.Text = "700" : frm.txtDatf2.Text = "2.8"
+                     frm.txtDatf3.Text = "2000" : frm.txtDatf4.Text = "300" : frm.txtDatf5.Text = "3500" : frm.txtDatf8.Text = "600"
+                     frm.cboFc.Text = "24" : frm.txtDatf7.Text = "45"
+                     frm.txtDati0.Value = 4 : frm.txtDati1.Value = 2 : frm.txtDati4.Value = 12 : frm.cboBar1.SelectedIndex = 4
+                     frm.txtDati2.Value = 3 : frm.txtDati3.Value = 80 : frm.cboBar2.SelectedIndex = 0
+                     frm.btnCalc.PerformClick()
+                     ' λ = 1 - s/(2jt) - bc/(4jt) with jt 1176, bc 194: 1 - 80/1176 - 194/2352 = 0.8495 (shown 0.849)
+                     Assert.StartsWith("0.849" & vbLf, frm.lblResf9.Text)
+                     ' σ0 = 1700·1000/(500·700) = 4.86 N/mm², ft = 0.33√24 = 1.617:
+                     ' Vc = √(1.617² + 1.617·4.86)·500·700/1.5 = 755 kN
+                     Assert.Equal("755", frm.lblResf11.Text)
+                     frm.txtDati3.Value = 150                ' @150: 1 - 150/1176 - 194/2352 = 0.7900
+                     frm.btnCalc.PerformClick()
+                     Assert.StartsWith("0.790" & vbLf, frm.lblResf9.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData(1, 100, "フープ本数")>
     <InlineData(4, 0, "フープ間隔")>
