@@ -560,7 +560,7 @@ Partial Public Class frmBase
             ' on the same path as write_data.
             If flag = 1 Then base_c_old_file(1)
 
-            get_str = write_data(SaveFileDialog1.FileName, flag, 2)
+            write_data(SaveFileDialog1.FileName, flag, 2)
 
             cur_path = SaveFileDialog1.FileName
             cur_name = Path.GetFileNameWithoutExtension(cur_path)

@@ -8,17 +8,6 @@ Imports System.Drawing.Printing
 
 Partial Public Class frmBase
     Inherits System.Windows.Forms.Form
-    Private pic_flag As Integer
-
-    Friend WithEvents txtDatf9 As System.Windows.Forms.TextBox
-    Friend WithEvents txtDatf10 As System.Windows.Forms.TextBox
-    Friend WithEvents picShape As System.Windows.Forms.PictureBox
-    Friend WithEvents radPic0 As System.Windows.Forms.RadioButton
-    Friend WithEvents chkXY As System.Windows.Forms.CheckBox
-    Friend WithEvents cboBar1 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboBar0 As System.Windows.Forms.ComboBox
-    Friend WithEvents cboPile As System.Windows.Forms.ComboBox
-    Friend WithEvents ImageListPile As System.Windows.Forms.ImageList
 
     Private Sub radPic0_CheckedChanged( _
                 ByVal sender As System.Object, _

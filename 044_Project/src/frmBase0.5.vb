@@ -120,7 +120,7 @@ Partial Public Class frmBase0
     'ver6 変更は無しですが、他にあわせて追加_20080311
     '*******************************************************************************
     '2005.08.13 cahnged
-    Private Sub chkXY_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkXY_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkXY.CheckedChanged
         If RC6Mod.frm_act <> 0 Then Exit Sub
 
         Call set_ctr()
