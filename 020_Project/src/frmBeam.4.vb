@@ -793,12 +793,12 @@ Partial Public Class frmBeam
         ' Export needs at least one case, and load_exp_xml must return a positive value before
         ' beam_190 runs.
         If (counter = 0) Then
-            stat = err_100(12, 0)
+            err_100(12, 0)
             Exit Sub
         End If
         stat = load_exp_xml()
         If stat > 0 Then
-            stat = beam_190(datf1, datf2, _
+            beam_190(datf1, datf2, _
             dati1, dati2, resf, opt, ud, _
             title, l_name, r_name, kei_mat)
 
