@@ -3273,7 +3273,7 @@ End Function
             pr_data_count = 0
             Exit Sub
         End If
-        pdf = 1
+        _pdf = 1
         Do
             pr_data_count = col_180(Nothing)
             If pr_data_count = 0 Then
@@ -3281,11 +3281,11 @@ End Function
                 Exit Do
             End If
             pr_page_count = pr_page_count + 1
-            c1pdf.NewPage()
+            _c1pdf.NewPage()
         Loop Until False
 
-        pdf = 0
-        c1pdf.Save(PdfFileName)
+        _pdf = 0
+        _c1pdf.Save(PdfFileName)
         rt = inf_200("このPDF文書を開きますか？")
         If rt = 1 Then
             Try
@@ -3301,8 +3301,10 @@ End Function
                                  ByVal kei_mat() As Integer) As Boolean
         Dim n As Integer
         col_old_data = False
+        datf1 = datf1.Clone() : datf2 = datf2.Clone() : dati1 = dati1.Clone() : dati2 = dati2.Clone()
+        resf = resf.Clone() : opt = opt.Clone() : ud = ud.Clone() : kei_mat = kei_mat.Clone()
         For n = 1 To SRC6Mod.counter
-            Call col_170(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, n, 1)
+            Call col_ref(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, n)
             If opt(4) >= 5 Then Exit Function
         Next n
         col_old_data = True

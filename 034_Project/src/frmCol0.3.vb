@@ -476,7 +476,7 @@ Partial Public Class frmCol0
 #Region "ヘルプ表示"
 #End Region
 #Region "フォームルーチン"
-    Private Sub frmUpdate_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmUpdate_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim i, j As Integer
         load0 = 1
         Me.Text = frm_caption()
@@ -618,7 +618,7 @@ Partial Public Class frmCol0
         mnuNext.Text = "次のデータを表示(&F)"
         mnuNext.Shortcut = Shortcut.CtrlF
     End Sub
-    Private Sub frmUpdate_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmUpdate_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         ' mode makes the body run once. Later activations return at once.
         If mode = 1 Then Exit Sub
         mode = 1
@@ -638,7 +638,7 @@ Partial Public Class frmCol0
         set_stat()
         title_set()
     End Sub
-    Private Sub frmUpdate_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmUpdate_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Closing is cancelled and the form is hidden, so the same instance and its state are
         ' reused.
         e.Cancel = True : Me.Visible = False
@@ -646,7 +646,7 @@ Partial Public Class frmCol0
     '-----------------------------------------------------------------------------
     '   ファイルメニュー（新規）
     '-----------------------------------------------------------------------------
-    Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNew.Click
         Dim ret As Integer
         ' inf_100(10) returning 0 cancels the action while calculated cases exist.
         If t_count > 0 Then
@@ -661,7 +661,7 @@ Partial Public Class frmCol0
     '-----------------------------------------------------------------------------
     '   ファイルメニュー（開く）
     '-----------------------------------------------------------------------------
-    Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
         Dim ret As Integer
         If t_count > 0 Then
             ret = inf_100(10)
@@ -699,7 +699,7 @@ Partial Public Class frmCol0
     '-----------------------------------------------------------------------------
     '   ファイル名
     '-----------------------------------------------------------------------------
-    Private Sub mnuName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuName.Click, mnuNameOld.Click
         Dim opt_old As Integer = 0
         Dim i As Integer
         ' Save-as-old is recognised by the menu text, so that text and this string must match
@@ -728,7 +728,7 @@ Partial Public Class frmCol0
     '-----------------------------------------------------------------------------
     '   PDF出力
     '-----------------------------------------------------------------------------
-    Private Sub mnuPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPdf.Click
         ' The trial build never writes PDF reports.
         If bTrial Then
             err_100(99, 1)
@@ -748,7 +748,7 @@ Partial Public Class frmCol0
     '-----------------------------------------------------------------------------
     '   ファイルメニュー（保存）
     '-----------------------------------------------------------------------------
-    Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
         Dim opt_old As Integer = 0
         ' With no file name yet, Save behaves as Save As.
         If cur_name = "" Then
@@ -768,7 +768,7 @@ Partial Public Class frmCol0
         saveZip.OverwriteZipFile(cur_path, cur_name)
         saveZip.Dispose()
     End Sub
-    Private Sub mnuOpenZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuOpenZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpenZip.Click
         Dim ret As Integer
         If t_count > 0 Then
             ret = inf_100(10)
@@ -801,7 +801,7 @@ Partial Public Class frmCol0
         End If
         openZip.Dispose()
     End Sub
-    Private Sub mnuSaveZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSaveZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveZip.Click
         get_val()
         do_write(current)
         ' The data is written to FilTmp before the zip dialog, which takes its content from there.
@@ -820,7 +820,7 @@ Partial Public Class frmCol0
     '-----------------------------------------------------------------------------
     '   XMLエクスポート
     '-----------------------------------------------------------------------------
-    Private Sub mnuExpXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuExpXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExpXml.Click
         ' Exporting with no cases shows error 12 and stops.
         If counter = 0 Then Call err_100(12, 0) : Exit Sub
         If load_exp_xml() <= 0 Then
