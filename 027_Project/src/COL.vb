@@ -2287,8 +2287,10 @@ Skip_1: Return cnt
                           ByVal kei_mat() As Integer) As Boolean
         Dim i As Integer
         col_old_data = False
+        datf1 = datf1.Clone() : datf2 = datf2.Clone() : dati1 = dati1.Clone() : dati2 = dati2.Clone()
+        resf = resf.Clone() : opt = opt.Clone() : ud = ud.Clone() : kei_mat = kei_mat.Clone()
         For i = 1 To counter
-            Call col_170(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, i, 1)
+            Call col_ref(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, i)
             If opt(4) >= 5 Then
                 Exit Function
             End If
