@@ -6,6 +6,7 @@ positions as VB's FileGet/FilePut use them, values little-endian (shared/survey/
 Blocks written here (the rest of the file is zero until a program that reads a block fills it):
   5818  Int32 user_mat_def = 0: no user material yet (frmMat2 writes 6 Int32 bars, 4 Singles)
   5862  Int32 hi_bar_def = 0: no high-strength stirrup yet (frmMat3 writes 6 Singles, a name ended by '\\')
+  1-3356, 5125, 5353-5756  040's and 009's slab tables, deflection rows and slab bar defaults (slab)
 Run: python3 tables/rc7w.py   (writes tables/RC7W.TBL beside this script)
 """
 import cmath, os, struct
@@ -77,11 +78,157 @@ def pile_q(buf):
                     put(buf, 3381 + 624 * head + 208 * tip + 2 * (26 * f + n), "h", round(1000 * v))
 
 
+def plate(edges, r, nx):
+    """A uniformly loaded rectangular plate, Poisson's ratio 0 (q = D = 1, lx = 1, ly = r), by
+    bicubic Hermite (Bogner-Fox-Schmit) elements on an nx x r·nx grid. edges: x = 0, x = lx
+    (the long edges), y = 0, y = ly (the short edges), each 'C' fixed, 'S' pinned, 'F' free.
+    Returns, each per q·lx² or q·lx: the largest |Mx| on fixed long edges, the largest Mx, the
+    largest |My| on fixed short edges, the largest My, the edge reaction at the middle of the
+    long and of the short edges (the larger of each pair), and the largest deflection / (q·lx⁴/D)."""
+    ny = round(r * nx)
+    hx, hy = 1.0 / nx, r / ny
+
+    def mats(h):                        # Hermite cubics on [0, h]: ∫NN, ∫N'N', ∫N''N'', ∫N
+        m0 = [[156, 22*h, 54, -13*h], [22*h, 4*h*h, 13*h, -3*h*h], [54, 13*h, 156, -22*h], [-13*h, -3*h*h, -22*h, 4*h*h]]
+        m1 = [[36, 3*h, -36, 3*h], [3*h, 4*h*h, -3*h, -h*h], [-36, -3*h, 36, -3*h], [3*h, -h*h, -3*h, 4*h*h]]
+        m2 = [[12, 6*h, -12, 6*h], [6*h, 4*h*h, -6*h, 2*h*h], [-12, -6*h, 12, -6*h], [6*h, 2*h*h, -6*h, 4*h*h]]
+        return ([[v * h / 420 for v in row] for row in m0], [[v / (30 * h) for v in row] for row in m1],
+                [[v / h ** 3 for v in row] for row in m2], [h / 2, h * h / 12, h / 2, -h * h / 12])
+    A0, A1, A2, ax = mats(hx)
+    B0, B1, B2, by = mats(hy)
+    X, Y = nx + 1, ny + 1
+    # element function (x function, y function, corner a, b, dof kind w, wx, wy, wxy)
+    loc = [(2*a + p, 2*b + q, a, b, p + 2*q) for b in (0, 1) for a in (0, 1) for q in (0, 1) for p in (0, 1)]
+    # energy ½∫(wxx² + wyy² + 2wxy²) - ∫w (ν = 0)
+    Ke = [[A2[u][s] * B0[v][t] + A0[u][s] * B2[v][t] + 2 * A1[u][s] * B1[v][t] for s, t, _, _, _ in loc] for u, v, _, _, _ in loc]
+    fe = [ax[u] * by[v] for u, v, _, _, _ in loc]
+    fixed = set()
+    for e, nodes, along in ((edges[0], [(0, j) for j in range(Y)], 2), (edges[1], [(nx, j) for j in range(Y)], 2),
+                            (edges[2], [(i, 0) for i in range(X)], 1), (edges[3], [(i, ny) for i in range(X)], 1)):
+        for i, j in nodes:
+            n = 4 * (j * X + i)
+            if e == 'C':
+                fixed.update(range(n, n + 4))
+            elif e == 'S':
+                fixed.update((n, n + along))
+    idx, free = {}, []
+    for d in range(4 * X * Y):
+        if d not in fixed:
+            idx[d] = len(free)
+            free.append(d)
+    N, bw = len(free), 4 * X + 8
+    K = [[0.0] * (bw + 1) for _ in range(N)]          # upper band, K[a][b - a]
+    F = [0.0] * (4 * X * Y)
+    dofs = lambda i, j: [4 * ((j + b) * X + i + a) + t for _, _, a, b, t in loc]
+    for j in range(ny):
+        for i in range(nx):
+            ds = dofs(i, j)
+            for k, d in enumerate(ds):
+                F[d] += fe[k]
+            g = [(idx[d], k) for k, d in enumerate(ds) if d in idx]
+            for a, ka in g:
+                for b, kb in g:
+                    if b >= a:
+                        K[a][b - a] += Ke[ka][kb]
+    for a in range(N):                                 # banded Cholesky K = UᵀU, U in K
+        ra, m = K[a], min(bw, N - 1 - a)
+        ra[0] = ra[0] ** 0.5
+        for t in range(1, m + 1):
+            ra[t] /= ra[0]
+        for t in range(1, m + 1):
+            if ra[t]:
+                rb, v = K[a + t], ra[t]
+                for s in range(t, m + 1):
+                    rb[s - t] -= v * ra[s]
+    z = [F[d] for d in free]
+    for a in range(N):
+        z[a] /= K[a][0]
+        for t in range(1, min(bw, N - 1 - a) + 1):
+            z[a + t] -= K[a][t] * z[a]
+    for a in range(N - 1, -1, -1):
+        z[a] = (z[a] - sum(K[a][t] * z[a + t] for t in range(1, min(bw, N - 1 - a) + 1))) / K[a][0]
+    w = [0.0] * (4 * X * Y)
+    for d, k in idx.items():
+        w[d] = z[k]
+    react = [0.0] * (4 * X * Y)                        # load less the elastic forces: the support's
+    mom = {}
+    d2 = lambda h, s: [(-6 + 12*s) / h / h, (-4 + 6*s) / h, (6 - 12*s) / h / h, (-2 + 6*s) / h]
+    v0 = lambda h, s: [1 - 3*s*s + 2*s**3, h * (s - 2*s*s + s**3), 3*s*s - 2*s**3, h * (s**3 - s*s)]
+    for j in range(ny):
+        for i in range(nx):
+            ds = dofs(i, j)
+            we = [w[d] for d in ds]
+            for k, d in enumerate(ds):
+                react[d] += fe[k] - sum(Ke[k][l] * we[l] for l in range(16))
+            for a in (0, 1):
+                for b in (0, 1):
+                    Dx, Vx, Dy, Vy = d2(hx, a), v0(hx, a), d2(hy, b), v0(hy, b)
+                    m = mom.setdefault((i + a, j + b), [0.0, 0.0, 0])
+                    m[0] -= sum(Dx[u] * Vy[v] * we[k] for k, (u, v, _, _, _) in enumerate(loc))
+                    m[1] -= sum(Vx[u] * Dy[v] * we[k] for k, (u, v, _, _, _) in enumerate(loc))
+                    m[2] += 1
+    MX = {n: m[0] / m[2] for n, m in mom.items()}      # a node's moments: the mean of its elements'
+    MY = {n: m[1] / m[2] for n, m in mom.items()}
+    return [max([0.0] + [abs(MX[i, j]) for i, e in ((0, edges[0]), (nx, edges[1])) if e == 'C' for j in range(Y)]),
+            max([0.0] + list(MX.values())),
+            max([0.0] + [abs(MY[i, j]) for j, e in ((0, edges[2]), (ny, edges[3])) if e == 'C' for i in range(X)]),
+            max([0.0] + list(MY.values())),
+            max([0.0] + [(react[4 * (ny // 2 * X + i)] + react[4 * ((ny + 1) // 2 * X + i)]) / 2 / hy
+                         for i, e in ((0, edges[0]), (nx, edges[1])) if e != 'F']),
+            max([0.0] + [react[4 * (j * X + nx // 2)] / hx for j, e in ((0, edges[2]), (ny, edges[3])) if e != 'F']),
+            max(w[0::4])]
+
+
+def slab(buf):
+    """040 スラブの設計 and 009 階段の設計 (plat_100, Slab.vb:601 and Kai.vb:634; slab_dlt, Slab.vb:795).
+
+    The plate tables of the reference named at Slab.vb:187-188, computed by plate theory with
+    Poisson's ratio 0 (that reference's own values agree: four edges fixed, ly/lx 1.5, give the
+    edge shears 0.515 and 0.465 w·lx that slab_str holds at Slab.vb:438-447 as 0x1417 and 0x1223;
+    its whole two rows are met within 2.5 %).
+    Each value is (4·v(20) - v(10))/3 of two grids of plate() with lx in 10 and 20 elements.
+    Table tp at byte 1 + 2·Σ counts before it (66 Int16, 186 for tp 2, 8, 13, 14; 77 for 6, 7),
+    rows of 11 (ly/lx 1.0-2.0) or 31 (1.0-4.0) columns: Mx at the fixed long edges, Mx in the
+    span, My at the fixed short edges, My in the span (x 10⁵, or 10⁴ where plat_100 has hu = 1),
+    then the edge reactions at the middle of the long and of the short edges (x 10⁴, or 10³ where
+    hu = 1, 10⁴ for tp 10-12). Deflection rows at 5353-5755: 12·wmax (so δ = value·w·lx⁴/(E·t³),
+    t³/12 for D), x 10⁴, ly/lx 1.0 by 0.1. The bar defaults at 5125 (12 Int16, per place a kei
+    index, smallest and largest pitch index): D10D13 from @100 to @200 across the short span and
+    to @300 along the long one, the largest spacings of slab bars in AIJ's RC standard.
+    """
+    tables = {1: ('CCCC', 11, 0), 2: ('CFCC', 31, 1), 3: ('CCCF', 11, 1), 4: ('CSCC', 11, 0), 5: ('CCCS', 11, 0),
+              10: ('CSCS', 11, 1), 11: ('SSCC', 11, 1), 12: ('CCSS', 11, 1), 13: ('CFCF', 31, 1), 14: ('SSSS', 31, 0),
+              15: ('CSSS', 11, 0), 16: ('SSCS', 11, 0)}
+    dlt = {'CCCC': (5353, 21), 'CFCC': (5395, 31), 'CCCF': (5457, 11), 'CSCC': (5479, 11), 'CCCS': (5501, 11),
+           'CFCF': (5523, 31), 'CSCS': (5585, 11), 'SSCC': (5607, 11), 'CCSS': (5629, 11), 'SSSS': (5651, 31),
+           'CSSS': (5713, 11), 'SSCS': (5735, 11)}
+    count = [0] + [66] * 18
+    for t in (2, 8, 13, 14):
+        count[t] = 186
+    count[6] = count[7] = 77
+    done = {}
+    for edges, (pos, n) in dlt.items():
+        for c in range(max(n, 11)):
+            a, b = plate(edges, 1 + 0.1 * c, 10), plate(edges, 1 + 0.1 * c, 20)
+            done[edges, c] = [(4 * y - x) / 3 for x, y in zip(a, b)]
+            if c < n:
+                put(buf, pos + 2 * c, "h", round(12e4 * done[edges, c][6]))
+    for tp, (edges, cols, hu) in tables.items():
+        start = 1 + 2 * sum(count[:tp])
+        scale = [10 ** (5 - hu)] * 4 + [10 ** (4 - hu + (tp in (10, 11, 12)))] * 2
+        for row in range(6):
+            for c in range(cols):
+                put(buf, start + 2 * (cols * row + c), "h", round(scale[row] * done[edges, c][row]))
+    for place, (kei, low, high) in enumerate(((1, 2, 6), (1, 2, 6), (1, 2, 10), (1, 2, 10))):
+        put(buf, 5125 + 6 * place, "hhh", kei, low, high)
+
+
 def build():
     buf = bytearray(SIZE)
     put(buf, 5818, "i", 0)
     put(buf, 5862, "i", 0)
     pile_q(buf)
+    slab(buf)
     return buf
 
 

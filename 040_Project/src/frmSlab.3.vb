@@ -243,7 +243,7 @@ Partial Public Class frmSlab
 
 #Region "イベントハンドラ(34) *4"
 
-	Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Dim i, j As Integer
 		Dim op1 As Short
 		Dim strXmlFileName As String
@@ -413,17 +413,17 @@ Partial Public Class frmSlab
 		End If
 	End Sub
 
-	Private Sub frmMain_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub frmMain_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
 		RC6Mod.mode = 0
 		update_stat()
 	End Sub
 
-	Private Sub frmMain_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub frmMain_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Closed
 		RC6Mod.put_win_pos(Me.Left, Me.Top, 0, 0)
 		frmUpdate.Dispose()
 	End Sub
 
-	Private Sub frmMain_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+	Private Sub frmMain_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 		Dim nAns As Integer
 
 		If t_count > 0 Then
@@ -439,7 +439,7 @@ Partial Public Class frmSlab
 		End If
 	End Sub
 
-	Private Sub mnuNew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuNew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuNew.Click
 		Dim yn As Integer
 
 		If t_count > 0 Then
@@ -456,7 +456,7 @@ Partial Public Class frmSlab
 		update_stat()
 	End Sub
 
-	Private Sub mnuOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOpen.Click
 		Dim nAns As Integer
 		If RC6Mod.t_count > 0 Then
 			nAns = RC6Mod.inf_100(10)
@@ -475,7 +475,7 @@ Partial Public Class frmSlab
 		End If
 	End Sub
 
-	Private Sub mnuName_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuNameOld.Click
+	Private Sub mnuName_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuNameOld.Click, mnuName.Click
 		Dim old_flag As Integer
 		old_flag = 0
 		' The old format is chosen by the exact menu caption. Calls from mnuSave or from closing
@@ -496,7 +496,7 @@ Partial Public Class frmSlab
 		End If
 	End Sub
 
-	Private Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
 		Dim path As String
 		Dim frmWriteZip As Project.frmWriteZip
 		If RC6Mod.cur_name = "" Then
@@ -516,7 +516,7 @@ Partial Public Class frmSlab
 		End If
 	End Sub
 
-	Private Sub mnuOpenZip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuOpenZip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOpenZip.Click
 		Dim frmReadZip As Project.frmReadZip
 		Dim nAns As Integer
 		If RC6Mod.t_count > 0 Then
@@ -541,7 +541,7 @@ Partial Public Class frmSlab
 		frmReadZip.Dispose()
 	End Sub
 
-	Private Sub mnuSaveZip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuSaveZip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSaveZip.Click
 		Dim frmWriteZip As Project.frmWriteZip
 		RC6Mod.write_data(RC6Mod.FilTmp, 0, 2)
 		frmWriteZip = New Project.frmWriteZip
@@ -613,7 +613,7 @@ Partial Public Class frmSlab
 		End If
 	End Sub
 
-	Private Sub mnuPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPrint.Click
 		If bTrial = True Then
 			err_100(99, 1)
 			Return
@@ -630,7 +630,7 @@ Partial Public Class frmSlab
 		End If
 	End Sub
 
-	Private Sub mnuPreview_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuPreview_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPreview.Click
 		Dim frmPreview As Project.frmPreview
 		frmPreview = New Project.frmPreview
 		pr_page_count = 1
@@ -642,11 +642,11 @@ Partial Public Class frmSlab
 		If frmPreview.ShowDialog() = Windows.Forms.DialogResult.OK Then mnuPrint_Click(eventSender, eventArgs)
 	End Sub
 
-	Private Sub mnuPrnset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuPrnset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPrnset.Click
 		Slab.load_prn_style()
 	End Sub
 
-	Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
 		job_flg = -1
 		If slab.load_print_data() <= 0 Then
 			pr_some_data = 0
@@ -663,11 +663,11 @@ Partial Public Class frmSlab
 		pr_some_data = 0
 	End Sub
 
-	Private Sub mnuEnd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuEnd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEnd.Click
 		Me.Close()
 	End Sub
 
-	Private Sub mnuCopy1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuCopy1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuCopy1.Click
 		If do_read(counter) <= 0 Then
 			Exit Sub
 		End If
@@ -675,7 +675,7 @@ Partial Public Class frmSlab
 		set_ctr()
 	End Sub
 
-	Private Sub mnuCopy2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuCopy2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuCopy2.Click
 		Dim n As Integer
 		job_flg = -1
 		n = slab.load_title()
@@ -690,7 +690,7 @@ Partial Public Class frmSlab
 		set_ctr()
 	End Sub
 
-	Private Sub mnuDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDelete.Click
 		Dim ret As Integer
 
 		job_flg = -1
@@ -704,7 +704,7 @@ Partial Public Class frmSlab
 	End Sub
 
 
-	Private Sub mnuSort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuSort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSort.Click
 		Dim ret As Integer
 
 		job_flg = -1
@@ -715,15 +715,15 @@ Partial Public Class frmSlab
 		set_stat()
 	End Sub
 
-	Private Sub mnuUpdate_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuUpdate_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUpdate.Click
 		Call show_update()
 	End Sub
 
-	Private Sub mnuCalc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuCalc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuCalc.Click
 		do_calc()
 	End Sub
 
-	Private Sub mnuWrite_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuWrite_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWrite.Click
 		Dim i As Integer
 
 		get_val()
@@ -769,7 +769,7 @@ Partial Public Class frmSlab
 
 	End Sub
 
-	Private Sub mnuBar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuBar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuBar.Click
 		Dim i As Integer
 		Dim bar As frmSlab1
 		For i = 0 To 11
@@ -804,23 +804,23 @@ Partial Public Class frmSlab
 		bar.Dispose()
 	End Sub
 
-	Private Sub mnuUserMat_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuUserMat_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUserMat.Click
 		Slab.load_mat2()
 	End Sub
 
-	Private Sub mnuContents_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuContents_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuContents.Click
 		If RC6Mod.help_file <> "" Then
 			Help.ShowHelp(Me, RC6Mod.help_file, System.Windows.Forms.HelpNavigator.TableOfContents)
 		End If
 	End Sub
 
-	Private Sub mnuSearch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mnuSearch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSearch.Click
 		If RC6Mod.help_file <> "" Then
 			Help.ShowHelp(Me, RC6Mod.help_file, System.Windows.Forms.HelpNavigator.KeywordIndex)
 		End If
 	End Sub
 
-	Private Sub ToolBar1_ButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ToolBarButtonClickEventArgs)
+	Private Sub ToolBar1_ButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
 
 		Select Case ToolBar1.Buttons.IndexOf(eventArgs.Button)
 			Case 0  'Open
@@ -837,7 +837,7 @@ Partial Public Class frmSlab
 
 	End Sub
 
-	Private Sub ToolBar2_ButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ToolBarButtonClickEventArgs)
+	Private Sub ToolBar2_ButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar2.ButtonClick
 		Select Case ToolBar2.Buttons.IndexOf(eventArgs.Button)
 			Case 0  '書込み
 				mnuWrite_Click(eventSender, eventArgs)

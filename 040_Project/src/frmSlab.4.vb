@@ -14,7 +14,7 @@ Partial Public Class frmSlab
 #Region "Control Events"
 
 
-    Private Sub cboBound_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboBound_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBound.SelectedIndexChanged
 
         ' Recalculate only while frm_act is 0.
         If frm_act = 0 Then

@@ -438,7 +438,7 @@ Partial Public Class frmSlab0
 
     End Sub
 
-    Private Sub mnuName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuName.Click
+    Private Sub mnuName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuName.Click, mnuNameOld.Click
         Dim i4 As Integer
 
         Dim readver As Integer = 0
@@ -546,7 +546,7 @@ Partial Public Class frmSlab0
         fmdlg.Dispose()
     End Sub
 
-    Private Sub mnuExpXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuExpXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExpXml.Click
         If counter = 0 Then
             Err_100(12, 0)
             Exit Sub
@@ -554,7 +554,7 @@ Partial Public Class frmSlab0
         If (load_exp_xml() > 0) Then slab_190()
     End Sub
 
-    Private Sub mnuImpXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuImpXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImpXml.Click
         If t_count > 0 Then
             If inf_100(10) = 0 Then Exit Sub
         End If
@@ -580,7 +580,7 @@ Partial Public Class frmSlab0
         End If
     End Sub
 
-    Private Sub mnuPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPdf.Click
         If (bTrial = True) Then
             Err_100(99, 1)
             Exit Sub
@@ -594,7 +594,7 @@ Partial Public Class frmSlab0
         End If
     End Sub
 
-    Private Sub mnuPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPreview.Click
         Dim fmprv As New Project.frmPreview()
         Call do_calc()
 
@@ -611,7 +611,7 @@ Partial Public Class frmSlab0
 
     End Sub
 
-    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
         If bTrial Then
             Err_100(99, 1)
             Exit Sub
@@ -632,7 +632,7 @@ Partial Public Class frmSlab0
         Call load_prn_style()
     End Sub
 
-    Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
         ' job_flg = -1 is the "not set" state. load_print_data sets it to 1 to print directly, and
         ' any other value means preview.
         job_flg = -1
@@ -648,23 +648,23 @@ Partial Public Class frmSlab0
         pr_some_data = 0
     End Sub
 
-    Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClose.Click
         Me.Visible = False
     End Sub
 
-    Private Sub mnuEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEnd.Click
         Slab.frmMain.Close()
     End Sub
 
-    Private Sub mnuBefore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBefore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBefore.Click
         show_before()
     End Sub
 
-    Private Sub mnuNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNext.Click
         show_next()
     End Sub
 
-    Private Sub mnuReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReturn.Click
         Dim i4 As Integer
         ' Reloads the stored case and discards edits on the form. Nothing is written.
         i4 = do_read(current)
@@ -674,7 +674,7 @@ Partial Public Class frmSlab0
         show_res()
     End Sub
 
-    Private Sub mnuErase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuErase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuErase.Click
         ' Erasing the only case empties the set and hides the form. The next activation then finds
         ' no case to show.
         If counter = 1 Then
@@ -699,7 +699,7 @@ Partial Public Class frmSlab0
         title_set()
     End Sub
 
-    Private Sub mnuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelete.Click
         Dim i As Integer
         job_flg = -1
         i = load_delete()
@@ -715,7 +715,7 @@ Partial Public Class frmSlab0
         title_set()
     End Sub
 
-    Private Sub mnuSort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSort.Click
         Dim i As Integer
         job_flg = -1
         i = load_sort()
@@ -730,31 +730,31 @@ Partial Public Class frmSlab0
         title_set()
     End Sub
 
-    Private Sub mnuAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdd.Click
         Slab.frmMain.Activate()
     End Sub
 
-    Private Sub mnuCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCalc.Click
         Call do_calc()
     End Sub
 
-    Private Sub mnuUserMat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuUserMat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUserMat.Click
         Call load_mat2()
     End Sub
 
-    Private Sub mnuContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuContents.Click
         If help_file <> "" Then
             Call Help.ShowHelp(Me, help_file, HelpNavigator.TableOfContents)
         End If
     End Sub
 
-    Private Sub mnuSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearch.Click
         If help_file <> "" Then
             Call Help.ShowHelp(Me, help_file, HelpNavigator.KeywordIndex)
         End If
     End Sub
 
-    Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
         Dim Btn As Integer = ToolBar1.Buttons.IndexOf(e.Button)
 
         Select Case Btn
@@ -769,7 +769,7 @@ Partial Public Class frmSlab0
         End Select
     End Sub
 
-    Private Sub ToolBar2_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub ToolBar2_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar2.ButtonClick
         Dim Btn As Integer = ToolBar2.Buttons.IndexOf(e.Button)
 
         Select Case Btn
@@ -783,17 +783,17 @@ Partial Public Class frmSlab0
     End Sub
 
 
-    Private Sub LinkBarMat_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkBarMat_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkBarMat.LinkClicked
         load_mat1(kei_mat)
     End Sub
 
-    Private Sub LinkBar2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkBar2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkBar2.LinkClicked
 
         Me.PanelBar.Visible = True
 
     End Sub
 
-    Private Sub LinkBarOK_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkBarOK_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkBarOK.LinkClicked
         Dim i As Integer, nStat As Integer = 0
         With Me
             For i = 0 To 3
@@ -815,7 +815,7 @@ Partial Public Class frmSlab0
         End With
     End Sub
 
-    Private Sub LinkBarClose_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkBarClose_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkBarClose.LinkClicked
         Dim i As Integer, nStat As Integer = 0
         ' Hiding the panel resets the boxes from bar_pla, dropping choices that were not applied.
         Me.PanelBar.Visible = False
@@ -834,7 +834,7 @@ Partial Public Class frmSlab0
         End With
     End Sub
 
-    Private Sub LinkBar1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkBar1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkBar1.LinkClicked
         Dim nStat As Integer, i As Integer, j As Integer
 
         ' This picks the bar set with a different test from show_res, which uses datf(2) < 0. Keep
@@ -881,26 +881,26 @@ Partial Public Class frmSlab0
 
     End Sub
 
-    Private Sub btnCalc_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCalc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalc.Click
         mnuCalc_Click(sender, e)
     End Sub
 
-    Private Sub cboBound_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboBound_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboBound.SelectedIndexChanged
         ' Skipped while show_dat fills the form, which calls set_ctr itself afterwards.
         If frm_act = 0 Then
             set_ctr()
         End If
     End Sub
 
-    Private Sub cboTitle_DropDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboTitle_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTitle.DropDown
         cur_title = Me.cboTitle.Text
     End Sub
 
-    Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
         Call err_100(98, 0)
     End Sub
 
-    Private Sub cboTitle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboTitle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTitle.SelectedIndexChanged
         ' Skipped while the form changes the list or its selection itself.
         If frm_act = 1 Then
             Exit Sub
@@ -917,7 +917,7 @@ Partial Public Class frmSlab0
             set_stat()
         Else
             ' If the picked case cannot be read, the selection goes back to the current case.
-            Me.cboTitle.SelectedIndex = Me.current - 1
+            Me.cboTitle.SelectedIndex = current - 1
         End If
     End Sub
 

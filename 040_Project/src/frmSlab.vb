@@ -2,6 +2,156 @@ Imports C1.C1Pdf
 
 Partial Public Class frmSlab
 	Inherits System.Windows.Forms.Form
+#Region " Windows フォーム デザイナで生成されたコード "
+
+	Public Sub New()
+		MyBase.New()
+
+		'Windows フォーム デザイナでは、この呼び出しが必要です。
+		InitializeComponent()
+
+	End Sub
+
+	'フォームは、コンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then
+			If Not components Is Nothing Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+
+	'Windows フォーム デザイナで必要です。
+	Private components As System.ComponentModel.IContainer
+
+	Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+	Friend WithEvents lblResf27 As System.Windows.Forms.Label
+	Friend WithEvents lblResf26 As System.Windows.Forms.Label
+	Friend WithEvents Label18 As System.Windows.Forms.Label
+	Friend WithEvents Label17 As System.Windows.Forms.Label
+	Friend WithEvents lblResf25 As System.Windows.Forms.Label
+	Friend WithEvents lblResf24 As System.Windows.Forms.Label
+	Friend WithEvents Label51 As System.Windows.Forms.Label
+	Friend WithEvents Label50 As System.Windows.Forms.Label
+	Friend WithEvents Label49 As System.Windows.Forms.Label
+	Friend WithEvents Label48 As System.Windows.Forms.Label
+	Friend WithEvents Label47 As System.Windows.Forms.Label
+	Friend WithEvents Label46 As System.Windows.Forms.Label
+	Friend WithEvents Label45 As System.Windows.Forms.Label
+	Friend WithEvents Label44 As System.Windows.Forms.Label
+	Friend WithEvents Label43 As System.Windows.Forms.Label
+	Friend WithEvents Label42 As System.Windows.Forms.Label
+	Friend WithEvents Label41 As System.Windows.Forms.Label
+	Friend WithEvents lblResf23 As System.Windows.Forms.Label
+	Friend WithEvents lblResf22 As System.Windows.Forms.Label
+	Friend WithEvents lblResf21 As System.Windows.Forms.Label
+	Friend WithEvents lblResf20 As System.Windows.Forms.Label
+	Friend WithEvents lblResf19 As System.Windows.Forms.Label
+	Friend WithEvents lblResf18 As System.Windows.Forms.Label
+	Friend WithEvents lblResf17 As System.Windows.Forms.Label
+	Friend WithEvents lblResf16 As System.Windows.Forms.Label
+	Friend WithEvents lblResf15 As System.Windows.Forms.Label
+	Friend WithEvents lblResf14 As System.Windows.Forms.Label
+	Friend WithEvents lblResf13 As System.Windows.Forms.Label
+	Friend WithEvents lblResf12 As System.Windows.Forms.Label
+	Friend WithEvents lblResf11 As System.Windows.Forms.Label
+	Friend WithEvents lblResf10 As System.Windows.Forms.Label
+	Friend WithEvents lblResf9 As System.Windows.Forms.Label
+	Friend WithEvents lblResf8 As System.Windows.Forms.Label
+	Friend WithEvents lblResf7 As System.Windows.Forms.Label
+	Friend WithEvents lblResf6 As System.Windows.Forms.Label
+	Friend WithEvents lblResf5 As System.Windows.Forms.Label
+	Friend WithEvents lblResf4 As System.Windows.Forms.Label
+	Friend WithEvents lblResf3 As System.Windows.Forms.Label
+	Friend WithEvents lblResf2 As System.Windows.Forms.Label
+	Friend WithEvents lblResf1 As System.Windows.Forms.Label
+	Friend WithEvents lblResf0 As System.Windows.Forms.Label
+	Friend WithEvents Label16 As System.Windows.Forms.Label
+	Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+	Friend WithEvents mnuFile As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuNew As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuOpen As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuName As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuSave As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuOpenZip As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuPrnset As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuPrint As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuDataPrint As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuPreview As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem13 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuEnd As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuEdit As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuCopy1 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuCopy2 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuSort As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuDelete As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuUpdate As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuRun As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuCalc As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuWrite As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuTool As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuBar As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuUserMat As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuContents As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuSearch As System.Windows.Forms.MenuItem
+	Friend WithEvents PanelTool1 As System.Windows.Forms.Panel
+	Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
+	Friend WithEvents ImgTool1 As System.Windows.Forms.ImageList
+	Friend WithEvents PanelTool2 As System.Windows.Forms.Panel
+	Friend WithEvents ToolBar2 As System.Windows.Forms.ToolBar
+	Friend WithEvents ImgTool2 As System.Windows.Forms.ImageList
+	Friend WithEvents PanelTool3 As System.Windows.Forms.Panel
+	Friend WithEvents txtTitle As System.Windows.Forms.TextBox
+	Friend WithEvents lblTitle As System.Windows.Forms.Label
+	Friend WithEvents txtDatf7 As System.Windows.Forms.TextBox
+	Friend WithEvents Label10 As System.Windows.Forms.Label
+	Friend WithEvents txtDatf6 As System.Windows.Forms.TextBox
+	Friend WithEvents Label9 As System.Windows.Forms.Label
+	Friend WithEvents Label15 As System.Windows.Forms.Label
+	Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+	Friend WithEvents cboChuo As System.Windows.Forms.ComboBox
+	Friend WithEvents cboTanbu As System.Windows.Forms.ComboBox
+	Friend WithEvents Label12 As System.Windows.Forms.Label
+	Friend WithEvents Label11 As System.Windows.Forms.Label
+	Friend WithEvents cboLoad As System.Windows.Forms.ComboBox
+	Friend WithEvents Label8 As System.Windows.Forms.Label
+	Friend WithEvents cboBound As System.Windows.Forms.ComboBox
+	Friend WithEvents Label7 As System.Windows.Forms.Label
+	Friend WithEvents Label6 As System.Windows.Forms.Label
+	Friend WithEvents Label5 As System.Windows.Forms.Label
+	Friend WithEvents Label4 As System.Windows.Forms.Label
+	Friend WithEvents Label3 As System.Windows.Forms.Label
+	Friend WithEvents Label2 As System.Windows.Forms.Label
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents txtDatf5 As System.Windows.Forms.TextBox
+	Friend WithEvents txtDatf4 As System.Windows.Forms.TextBox
+	Friend WithEvents txtDatf3 As System.Windows.Forms.TextBox
+	Friend WithEvents txtDatf2 As System.Windows.Forms.TextBox
+	Friend WithEvents Label23 As System.Windows.Forms.Label
+	Friend WithEvents Label21 As System.Windows.Forms.Label
+	Friend WithEvents mnuSaveZip As System.Windows.Forms.MenuItem
+#End Region
+
+#Region " 変数宣言 "
+	Dim datf(11) As Single
+	Dim resf(20) As Single
+	Private bar_pla(23) As Integer
+	Private opt(15) As Integer
+	Private kei_mat(10) As Integer
+	Private bound As Integer
+	Dim title As String
+	Dim lblResf(27) As System.Windows.Forms.Label
+	Dim cboBarKei(3) As System.Windows.Forms.ComboBox
+	Dim cboBarPitch(3) As System.Windows.Forms.ComboBox
+	Dim frmUpdate As New frmSlab0
+#End Region
+
 	''' <summary>
 	''' WithEvents lets any method with a Handles clause on these controls attach automatically.
 	''' Assigning a new instance moves those handlers to it, and assigning Nothing detaches them.

@@ -7,7 +7,7 @@ Partial Public Class frmSlab0
     Private Sub PrintDocument1_PrintPage( _
                     ByVal sender As Object, _
                     ByVal e As System.Drawing.Printing.PrintPageEventArgs _
-                )
+                ) Handles PrintDocument1.PrintPage
 
         ' Nothing prints unless both counters were made nonzero before printing started.
         If (pr_page_count = 0 Or pr_data_count = 0) Then Exit Sub
