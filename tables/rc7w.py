@@ -7,9 +7,10 @@ Blocks written here (the rest of the file is zero until a program that reads a b
   5818  Int32 user_mat_def = 0: no user material yet (frmMat2 writes 6 Int32 bars, 4 Singles)
   5862  Int32 hi_bar_def = 0: no high-strength stirrup yet (frmMat3 writes 6 Singles, a name ended by '\\')
   1-3356, 5125, 5353-5756  040's and 009's slab tables, deflection rows and slab bar defaults (slab)
+  4629-4908, 5339-5352  012's L/d reductions (既定値 and 登録値) and its saved options (pile_f)
 Run: python3 tables/rc7w.py   (writes tables/RC7W.TBL beside this script)
 """
-import cmath, os, struct
+import cmath, math, os, struct
 
 SIZE = 5862 + 4 + 6 * 4 + 50          # ends after the high-strength bar's name
 
@@ -223,11 +224,34 @@ def slab(buf):
         put(buf, 5125 + 6 * place, "hhh", kei, low, high)
 
 
+def pile_f(buf):
+    """012 杭の許容支持力 (get_val frmPile_f.3.vb:201-229, pile_f_150 Pile_f.vb:321-346, Load and
+    Closed frmPile_f.4.vb:340-360, :445-463).
+
+    4629 (既定値) and 4769 (登録値, registered in frmPile_f2; it starts as the same values): 70 Int16,
+    row 9 - kk for L/d = kk = 9, 8, 7, 6, 5, column (d/10 - 70)\10 for d = 700 ... 2000 mm, the
+    reduction of Ra2 in kN (the code takes 0.1 x value, x 10 for SI). The code names no source;
+    the values follow the rule Pile_f.vb:343-345 applies above 2000 mm, 100 x pi d^2/4 x (10 - L/d)
+    kN with d in m, so that both diameter ranges agree.
+    5339: opt(3..5) = 0 (tip bearing and L/d by the defaults, option 5 行なう) as 3 Int16, then
+    dat0(0..1) as 2 Single, the tip bearing per area of 右の値 x Ap for piles A and B: 2500 and
+    2125 kN/m2, the 250 tf/m2 of the code's own rule above 1500 mm (Pile_f.vb:317) and 0.85 of it,
+    the ratio of its B column to its A column.
+    """
+    for block in (4629, 4769):
+        for row, kk in enumerate((9, 8, 7, 6, 5)):
+            for col in range(14):
+                d = 0.7 + 0.1 * col
+                put(buf, block + 2 * (14 * row + col), "h", round(100 * math.pi * d * d / 4 * (10 - kk)))
+    put(buf, 5339, "hhhff", 0, 0, 0, 2500.0, 2125.0)
+
+
 def build():
     buf = bytearray(SIZE)
     put(buf, 5818, "i", 0)
     put(buf, 5862, "i", 0)
     pile_q(buf)
+    pile_f(buf)
     slab(buf)
     return buf
 
