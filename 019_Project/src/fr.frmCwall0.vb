@@ -31,6 +31,19 @@ Partial Public Class frmCwall0
     ''' </summary>
     Dim lblResf() As Label
 
+    Public Sub New()
+        MyBase.New()
+
+        datf = New Single(19) {}
+        dati = New Integer(24) {}
+        resf = New Single(59) {}
+        kei_mat = New Integer(10) {}
+        lblResf = New System.Windows.Forms.Label(33) {}
+
+        InitializeComponent()
+    End Sub
+
+
 #Region " Windows ĹЪÚŹ־³źӰÄ "
     Friend WithEvents Label41 As System.Windows.Forms.Label
     Friend WithEvents Label35 As System.Windows.Forms.Label
