@@ -692,7 +692,7 @@ End Sub
 ''' known points col_getx interpolates linearly. Below −(asx+dan), or at or above rna+dcn+asx, rm
 ''' stays 0. The load_case parameter hides the module-level variable of that name.
 ''' </summary>
-Private Sub col_base_rm(ByVal xy As Integer, _
+Public Sub col_base_rm(ByVal xy As Integer, _
                                     ByVal load_case As Integer, _
                                     ByVal b As Single, _
                                     ByVal d As Single, _
@@ -2249,9 +2249,11 @@ Function col_old_data(ByVal datf1() As Single, _
 
     Dim j As Integer
     col_old_data = False
+    datf1 = datf1.Clone() : datf2 = datf2.Clone() : dati1 = dati1.Clone() : dati2 = dati2.Clone()
+    resf = resf.Clone() : opt = opt.Clone() : ud = ud.Clone() : kei_mat = kei_mat.Clone()
 
     For j = 1 To counter
-        Call col_170(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, j, 1)
+        Call col_ref(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, j)
         If opt(4) >= 5 Then Exit Function
     Next
     col_old_data = True
