@@ -7,6 +7,7 @@ Blocks written here (the rest of the file is zero until a program that reads a b
   5818  Int32 user_mat_def = 0: no user material yet (frmMat2 writes 6 Int32 bars, 4 Singles)
   5862  Int32 hi_bar_def = 0: no high-strength stirrup yet (frmMat3 writes 6 Singles, a name ended by '\\')
   1-3356, 5125, 5353-5756  040's and 009's slab tables, deflection rows and slab bar defaults (slab)
+  5221  009's bar defaults (kai)
   4629-4908, 5339-5352  012's L/d reductions (既定値 and 登録値) and its saved options (pile_f)
 Run: python3 tables/rc7w.py   (writes tables/RC7W.TBL beside this script)
 """
@@ -246,6 +247,14 @@ def pile_f(buf):
     put(buf, 5339, "hhhff", 0, 0, 0, 2500.0, 2125.0)
 
 
+def kai(buf):
+    """009 階段の設計's bar defaults at 5221 (frmKai.3.vb:384, written back by frmKai1): 24 Int16,
+    per place (段床X上, 段床X下, 段床Y上, 段床Y下, 踊場X上, 踊場X下, 踊場Y上, 踊場Y下) a kei index,
+    the smallest and the largest pitch index: D10D13 from @100 to @200, as 040's short span."""
+    for place in range(8):
+        put(buf, 5221 + 6 * place, "hhh", 1, 2, 6)
+
+
 def build():
     buf = bytearray(SIZE)
     put(buf, 5818, "i", 0)
@@ -253,6 +262,7 @@ def build():
     pile_q(buf)
     pile_f(buf)
     slab(buf)
+    kai(buf)
     return buf
 
 
