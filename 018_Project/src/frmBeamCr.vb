@@ -18,8 +18,8 @@ Public Class frmBeamCr
     Dim resf(19) As Double
     Dim title As String
     ''' <summary>
-    ''' The order is average crack spacing, average bar strain, bar stress, average width at bar and
-    ''' at surface, maximum width and check result, then σt and M at the target width.
+    ''' The order is average crack spacing, average bar strain, bar stress, average width, maximum
+    ''' width and check result, then σt and M at the target width.
     ''' </summary>
     Dim lblResf(7) As System.Windows.Forms.Label
 	''' <summary>
