@@ -219,7 +219,7 @@ Partial Public Class frmSwall0
         frm_act = 0
     End Sub
 
-    Private Sub frmUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         load0 = 1
         Me.Text = frm_caption()
@@ -330,7 +330,7 @@ Partial Public Class frmSwall0
         txtDatf11.Text = "1.5"
     End Sub
 
-    Private Sub frmUpdate_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmUpdate_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' The body runs only when mode is not 1, and mode is set to 1 here, so repeated activation
         ' does not reload the record.
         If mode = 1 Then
@@ -357,7 +357,7 @@ Partial Public Class frmSwall0
     End Sub
 
     ' 閉じないことの動作の定義に関してのコード
-    Private Sub frmUpdate_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmUpdate_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Closing is cancelled and the form is only hidden, so the form and its fields stay alive;
         ' Me.Close() in this form therefore also just hides it.
         e.Cancel = True
@@ -365,7 +365,7 @@ Partial Public Class frmSwall0
     End Sub
 
     '   新規のデータを入力する場合
-    Private Sub mnuNew_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNew.Click
         ' t_count counts successful calculations since the last reset; while it is nonzero, the
         ' user is asked before the data is replaced.
         If t_count > 0 Then
@@ -384,7 +384,7 @@ Partial Public Class frmSwall0
     End Sub
 
     '   ファイルから追加でデータの読み込みを行う場合
-    Private Sub mnuOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
         If t_count > 0 Then
             If inf_100(10) = 0 Then
                 Exit Sub
@@ -416,7 +416,7 @@ Partial Public Class frmSwall0
     End Sub
 
     '   現在計算書に表示されているデータに名前を付けて保存する場合
-    Private Sub mnuName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNameOld.Click
+    Private Sub mnuName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuName.Click, mnuNameOld.Click
         Dim wk_f As Integer = 0
         ' The save format is chosen by comparing the clicked menu item's caption at run time, so
         ' renaming that menu text silently switches this path back to the normal format.
@@ -434,7 +434,7 @@ Partial Public Class frmSwall0
         Dim retval As DialogResult = SaveFileDialog1.ShowDialog()
         If retval = Windows.Forms.DialogResult.OK Then
             'ファイルの書き込む処理
-            write_data(SaveFileDialog1.FileName, wk_f, 0)
+            write_data(SaveFileDialog1.FileName, wk_f, 2)
             cur_path = SaveFileDialog1.FileName
             cur_name = Path.GetFileNameWithoutExtension(cur_path)
             cur_dir = Path.GetDirectoryName(cur_path)
@@ -444,7 +444,7 @@ Partial Public Class frmSwall0
     End Sub
 
     '   現在計算書に表示されているデータの上書き保存を行う場合　
-    Private Sub mnuSave_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSave.Click
         ' An empty cur_name means the data has no file yet, e.g. after an import, so saving asks
         ' for a name.
         If cur_name = "" Then
@@ -454,7 +454,7 @@ Partial Public Class frmSwall0
             '上書き保存
             get_val()
             do_write(current)
-            write_data(cur_path, 0, 0)
+            write_data(cur_path, 0, 2)
         End If
     End Sub
 
@@ -521,7 +521,7 @@ Partial Public Class frmSwall0
             End If
         End If
     End Sub
-    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
         '
         '   印刷の実行
         If bTrial = True Then
@@ -542,7 +542,7 @@ Partial Public Class frmSwall0
         End If
     End Sub
 
-    Private Sub mnuPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)	'印刷プレビュー処理
+    Private Sub mnuPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPreview.Click	'印刷プレビュー処理
         Dim retval As DialogResult
         Dim frmPrev As New frmPreview
         ' プレビュー画面を表示
@@ -560,7 +560,7 @@ Partial Public Class frmSwall0
         End If
     End Sub
 
-    Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)	'データをまとめて印刷
+    Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click	'データをまとめて印刷
         ' load_print_data sets job_flg to 1 for direct printing; any other value leads to a
         ' preview.
         job_flg = -1
@@ -576,30 +576,30 @@ Partial Public Class frmSwall0
         pr_some_data = 0
     End Sub
 
-    Private Sub mnuPrnset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'page 設定
+    Private Sub mnuPrnset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrnset.Click 'page 設定
         load_prn_style()
     End Sub
 
 
     '   画面を閉じる
-    Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClose.Click
         Me.Visible = False
     End Sub
 
-    Private Sub mnuEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEnd.Click
         frmMain.Close()
     End Sub
 
     '   画面の移動　by ツールバーとメニューは同じ処理
     'mnuBefore
-    Private Sub mnuBefore_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuBefore_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuBefore.Click
         show_before()
     End Sub
     'mnuNext
-    Private Sub mnuNext_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNext.Click
         show_next()
     End Sub
-    Private Sub mnuReturn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuReturn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuReturn.Click
         If do_read(current) > 0 Then
             show_dat()
             set_ctr()
@@ -607,7 +607,7 @@ Partial Public Class frmSwall0
         End If
     End Sub
 
-    Private Sub mnuErase_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuErase_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuErase.Click
         ' Deleting the only record leaves an empty set and hides the form.
         If counter = 1 Then
             If inf_100(3) = 1 Then
@@ -627,7 +627,7 @@ Partial Public Class frmSwall0
         End If
     End Sub
 
-    Private Sub mnuDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDelete.Click
         job_flg = -1
         If load_delete() > 0 Then
             ' load_delete reports the remaining record count through job_flg.
@@ -643,7 +643,7 @@ Partial Public Class frmSwall0
         End If
     End Sub
 
-    Private Sub mnuSort_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuSort_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSort.Click
         job_flg = -1
         If load_sort() > 0 Then
             current = counter
@@ -657,28 +657,28 @@ Partial Public Class frmSwall0
         End If
     End Sub
 
-    Private Sub mnuAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAdd.Click
         '追加データの入力画面へ
         frmMain.Activate()
     End Sub
 
     'mnuCalc
-    Private Sub mnuCalc_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuCalc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCalc.Click
         '計算の実行
         do_calc()
     End Sub
-    Private Sub mnuUserMat_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuUserMat_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuUserMat.Click
         load_mat2()
     End Sub
 
     '   ヘルプ表示
-    Private Sub mnuContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuContents.Click
         '目次
         If help_file <> "" Then
             System.Windows.Forms.Help.ShowHelp(Me, help_file, HelpNavigator.TableOfContents)
         End If
     End Sub
-    Private Sub mnuSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearch.Click
         '検索
         If help_file <> "" Then
             System.Windows.Forms.Help.ShowHelp(Me, help_file, HelpNavigator.KeywordIndex)
@@ -687,7 +687,7 @@ Partial Public Class frmSwall0
 
     '   ツールバー処理
     'ToolBar1
-    Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
         Select Case ToolBar1.Buttons.IndexOf(e.Button)
             Case 0
                 mnuOpen_Click(sender, e)
@@ -701,7 +701,7 @@ Partial Public Class frmSwall0
     End Sub
 
     'ToolBar2
-    Private Sub ToolBar2_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub ToolBar2_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar2.ButtonClick
         Select Case ToolBar2.Buttons.IndexOf(e.Button)
             Case 0
                 mnuAdd_Click(sender, e)
@@ -714,14 +714,14 @@ Partial Public Class frmSwall0
 
     '   データの選択をタイトルから行う場合
     '   データのNo.の直接入力は対象外
-    Private Sub cboTitle_DropDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboTitle_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTitle.DropDown
         cur_title = cboTitle.Text
     End Sub
 
-    Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
         err_100(98, 0)
     End Sub
-    Private Sub cboTitle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboTitle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTitle.SelectedIndexChanged
         ' Code that fills or edits cboTitle sets frm_act to 1 so that the change is not taken as a
         ' user picking another record; without this check, rebuilding the list would save and
         ' reload records.
@@ -814,7 +814,7 @@ Partial Public Class frmSwall0
     End Sub
 
     '   鉛直筋・水平筋の高強度追加の処理
-    Private Sub mnuHiBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuHiBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHiBar.Click
         load_mat3()
     End Sub
 
