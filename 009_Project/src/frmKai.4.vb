@@ -71,7 +71,7 @@ Partial Public Class frmKai
             End If
         End If
         '
-        If job_flg <= 1 Then        '複数配筋の移し処理
+        If job_flg <= 2 Then        '複数配筋の移し処理
             For ii = 0 To i
                 For jj = 0 To 2         '鉄筋径の移し
                     ' jj 0 to 2 takes the flag, diameter and pitch of one position; with j = 4 and

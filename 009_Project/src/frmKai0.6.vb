@@ -64,7 +64,7 @@ Partial Public Class frmKai0
 		Else
 			job_flg = 3
 		End If
-		If job_flg <= 1 Then
+		If job_flg <= 2 Then
 			For i = 0 To ien
 				For j = 0 To 2
 					' Slot 3*i+j keeps block j of face i+ist. With dati(2) below 2, i=1 and j=2
