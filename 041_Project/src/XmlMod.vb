@@ -72,8 +72,8 @@ Module XmlMod
     'タグ処理
     '########################################################
     Public Sub PutTagOpen(ByVal strTag As String, _
-                          ByVal strProp As String, _
-                          ByVal nIndent As Integer)
+                          Optional ByVal strProp As String = "", _
+                          Optional ByVal nIndent As Integer = 1)
         '--------------------------------------
         'タグ処理
         ' strTag  : タグ名
@@ -101,7 +101,7 @@ Module XmlMod
     End Sub
 
     Public Sub PutTagClose(ByVal strTag As String, _
-                          ByVal nIndent As Integer)
+                          Optional ByVal nIndent As Integer = 1)
         '--------------------------------------
         'タグ処理
         ' strTag  : タグ名
@@ -126,7 +126,7 @@ Module XmlMod
     Public Sub PutElement(ByVal strTag As String, _
                           ByVal strProp As String, _
                           ByVal strVal As String, _
-                          ByVal nIndent As Integer, _
+                          Optional ByVal nIndent As Integer = 1, _
                           Optional ByVal flag As Integer = 0)
         '--------------------------------------
         ' strTag  : タグ名
