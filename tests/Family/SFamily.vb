@@ -32,7 +32,7 @@ Public Module SFamily
         unit_conv = 1
         Dim si() As Integer = {195, 295, 215, 345, 215, 390, 195, 195, 295, 215, 490}
         For i As Integer = 0 To 10
-            bar_si(i) = 10 * si(i)
+            S6Mod.bar_si(i) = 10 * si(i)       ' 031's module has a bar_si of its own
         Next
         new_jis = 1
         new_fb = 1
