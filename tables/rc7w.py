@@ -8,6 +8,7 @@ Blocks written here (the rest of the file is zero until a program that reads a b
   5862  Int32 hi_bar_def = 0: no high-strength stirrup yet (frmMat3 writes 6 Singles, a name ended by '\\')
   1-3356, 5125, 5353-5756  040's and 009's slab tables, deflection rows and slab bar defaults (slab)
   5221  009's bar defaults (kai)
+  5269  006's bar defaults (yoh)
   4629-4908, 5339-5352  012's L/d reductions (既定値 and 登録値) and its saved options (pile_f)
 Run: python3 tables/rc7w.py   (writes tables/RC7W.TBL beside this script)
 """
@@ -255,6 +256,14 @@ def kai(buf):
         put(buf, 5221 + 6 * place, "hhh", 1, 2, 6)
 
 
+def yoh(buf):
+    """006 擁壁の設計's bar defaults at 5269 (&H1495, frmYoh.4.vb:479, written back by frmYoh1):
+    12 Int16, per place (壁体基部, 壁体中間, 底版前部, 底版後部) a kei index, the smallest and the
+    largest pitch index: D16 from @100 to @200."""
+    for place in range(4):
+        put(buf, 5269 + 6 * place, "hhh", 4, 2, 6)
+
+
 def build():
     buf = bytearray(SIZE)
     put(buf, 5818, "i", 0)
@@ -263,6 +272,7 @@ def build():
     pile_f(buf)
     slab(buf)
     kai(buf)
+    yoh(buf)
     return buf
 
 
