@@ -10,6 +10,7 @@ Blocks written here (the rest of the file is zero until a program that reads a b
   5221  009's bar defaults (kai)
   5269  006's bar defaults (yoh)
   4629-4908, 5339-5352  012's L/d reductions (既定値 and 登録値) and its saved options (pile_f)
+  4909-5124  004's registered PHC pile products (phc)
 Run: python3 tables/rc7w.py   (writes tables/RC7W.TBL beside this script)
 """
 import cmath, math, os, struct
@@ -264,6 +265,20 @@ def yoh(buf):
         put(buf, 5269 + 6 * place, "hhh", 4, 2, 6)
 
 
+def phc(buf):
+    """004 PHC杭の設計's registered products at 4909 (read by frmPhc's Load, written by frmPhc1):
+    12 x (外径 mm, 肉厚 mm, Ae cm2, Ie 10^3 cm4 as Single, 種別 Int16 0 = A). The standard PHC pile
+    sizes (JIS A 5373, outer diameter / wall thickness) 300/60 ... 1200/150; Ae and Ie are the
+    concrete annulus's pi/4 (D^2 - d^2) and pi/64 (D^4 - d^4) with d = D - 2t, in cm."""
+    sizes = ((300, 60), (350, 65), (400, 65), (450, 70), (500, 80), (600, 90), (700, 100),
+             (800, 110), (900, 120), (1000, 130), (1100, 140), (1200, 150))
+    for i, (dia, t) in enumerate(sizes):
+        do, di = dia / 10, (dia - 2 * t) / 10
+        ae = math.pi / 4 * (do ** 2 - di ** 2)
+        ie = math.pi / 64 * (do ** 4 - di ** 4) / 1000
+        put(buf, 4909 + 18 * i, "ffffh", dia, t, round(ae, 1), round(ie, 2), 0)
+
+
 def build():
     buf = bytearray(SIZE)
     put(buf, 5818, "i", 0)
@@ -273,6 +288,7 @@ def build():
     slab(buf)
     kai(buf)
     yoh(buf)
+    phc(buf)
     return buf
 
 
