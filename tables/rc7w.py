@@ -293,5 +293,6 @@ def build():
 
 
 if __name__ == "__main__":
+    data = build()                    # a few minutes (the plate tables): the old file stays till then
     with open(os.path.join(os.path.dirname(os.path.abspath(__file__)), "RC7W.TBL"), "wb") as f:
-        f.write(build())
+        f.write(data)
