@@ -1576,7 +1576,6 @@ Module Col_n
                 datf2(4 + i) = wf(i)
             Next
         End If
-        prn_stl(snb, datf2, -1, ts)
         typestr = XmlMod.MakeStrProp("ID", [type])
         XmlMod.PutElement("部材種別", typestr, "", 1, 0)
         For i = 0 To 1
@@ -1599,6 +1598,7 @@ Module Col_n
                 Status = 0
             End If
             '------部材-------
+            prn_stl(snb, datf2, -1, ts)
             typestr = XmlMod.MakeStrProp("ID", dati(0))
             typestr = typestr & XmlMod.MakeStrProp("Status", Status)
             XmlMod.PutElement("部材", typestr, ts, 2, 0)
