@@ -497,12 +497,11 @@ Public Module Col_n
                 talamday = 1 / lamday
                 resf(22) = (talamday - 1) / (2 * (1 - wo) * (talamday - wo)) * _
                                                     (bdv * (talamday - 1) + 2 * lbv)
-                ' resf(18) and resf(19) are reused here for Ey and B, and for box and pipe
-                ' resf(18) holds B. This replaces the ratios stored above. resi(6) and resi(7)
-                ' were already set from the original values.
-                resf(18) = Ey
-                resf(19) = B
-                resf(20) = D
+                ' Ey, B and D go to resf(23) to resf(25), and for box and pipe B to resf(24), so
+                ' that the ratios in resf(18) and resf(19) stay for the display and the print.
+                resf(23) = Ey
+                resf(24) = B
+                resf(25) = D
                 resf(21) = talamday
             Else
                 If snum = NS_BOX Then
@@ -523,7 +522,7 @@ Public Module Col_n
                         lbv = (talamday - 1) / (talamday - 0.3)
                         resf(22) = 51.35 * (2 * talamday + 0.1) * lbv * lbv
                     End If
-                    resf(18) = B
+                    resf(24) = B
                     resf(21) = talamday
                 Else
                     ' For pipes, 205000 / fy is divided by D/t without squaring.
@@ -532,7 +531,7 @@ Public Module Col_n
                     talamday = 1 / lamday
                     lbv = (talamday - 1) / (talamday - 0.3)
                     resf(22) = 44.07 * (2 * talamday + 0.1) * lbv * lbv
-                    resf(18) = B
+                    resf(24) = B
                     resf(21) = talamday
                 End If
             End If
@@ -1426,7 +1425,7 @@ Public Module Col_n
         ' The sample style sheet name is built from job_id as two digits. If that file is missing,
         ' the XML file remains but no HTML is written.
         If bMakeHtm Then
-            HtmFil = HtmFileName()
+            HtmFil = HtmFileName
             If bSampleXsl Then
                 s1 = "Sample_S" + Format(job_id, "00") + ".Xsl"
                 XslFil = xsl_path + "\" + s1
@@ -1435,7 +1434,7 @@ Public Module Col_n
                     Exit Sub
                 End If
             Else
-                XslFil = XslFileName()
+                XslFil = XslFileName
             End If
             ExportHtm(XmlFil, XslFil, HtmFil)
         End If
