@@ -541,7 +541,7 @@ Partial Public Class frmPile_f
     End Sub
 
     '名前を付けて保存(ファイルメニュー)
-    Private Sub mnuName_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuName.Click
+    Private Sub mnuName_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuName.Click, mnuNameOld.Click
 
         Dim ver_old As Integer = 0
         ' Two menu items share this handler, and the old-format flag comes from comparing the
@@ -808,7 +808,7 @@ Partial Public Class frmPile_f
     End Sub
 
     'オプション
-    Private Sub radOpt00_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles radOpt00.CheckedChanged
+    Private Sub radOpt00_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles radOpt00.CheckedChanged, radOpt01.CheckedChanged, radOpt02.CheckedChanged, radOpt03.CheckedChanged, radOpt04.CheckedChanged
 
         ' Ignored while frm_act is 1 during form setup; otherwise both set_ctr and set_default
         ' run.
@@ -853,7 +853,7 @@ Partial Public Class frmPile_f
     End Sub
 
     '計算実行ボタンクリック
-    Private Sub btnCalc1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCalc1.Click
+    Private Sub btnCalc1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCalc1.Click, btnCalc2.Click, btnCalc3.Click
 
         mnuCalc_Click(eventSender, eventArgs)
 
