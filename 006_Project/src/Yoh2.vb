@@ -1,7 +1,5 @@
 Partial Public Module Yoh
 
-    Public Const PitchErr As Integer = 11
-    Private Const NUM_DETAIL As Integer = 19
 
     '-------------------------------------------------------------------------------
     '　内訳の計算と描画

@@ -538,7 +538,7 @@ Partial Public Module Yoh
         tt_dd = (D1 + D2) / 2
 
         Dim zd_h, zd_x As Single
-        zd_h = H2 - D1
+        zd_h = H1 + H2 - D1
         zd_x = H1 + H2
 
         T1_tt = l1 + l2 + T1
