@@ -857,7 +857,7 @@ Public Module Base_s
             g_tmp = b_tmp * d_tmp * (a_tmp - d_tmp) + f_tmp * f_tmp * c_tmp / 4.0 _
                      + 0.4292 * e_tmp * e_tmp * (f_tmp - 0.4467 * e_tmp)
 
-            f_tmp = 2 * d_tmp + c_tmp * (a_tmp - 2.0 * d_tmp)
+            f_tmp = 2 * b_tmp * d_tmp + c_tmp * (a_tmp - 2.0 * d_tmp)
             h_tmp = f_tmp * stl_f(mat)
             If nd > h_tmp Then
                 base_s_153 = 0.0

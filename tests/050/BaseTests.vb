@@ -79,6 +79,24 @@ Public Class BaseTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PlasticMomentOfTheHColumnFallsWithItsAxialForce()
+        OnUi(Sub()
+                 Using frm As New frmBase_s
+                     frm.Show()
+                     Enter(frm, 0, "300", "20")
+                     frm.txtDatf5.Text = "500"
+                     frm.btnCalc.PerformClick()
+                     ' N = 30 + 2·50 = 130 t against Ny = A·F = (2·30·1.5 + 1·27)·2.35 = 274.95 t: 0.473 beyond
+                     ' tw·hw/2A = 0.115, so Mp = 1.14·(1 − 0.473)·3487.2 = 2095.8 t·cm; α·Mp = 1.3·209.6 = 272 kN·m
+                     Assert.Equal("272", Res(frm, "lblResf10"))
+                     ' Mu = 21.26·19 + 151.26·25·(1 − 151.26/446.25) = 2903.7 t·cm: 290 kN·m, above α·Mp
+                     Assert.Equal("290", Res(frm, "lblResf9"))
+                     Assert.Equal("< Mu", Res(frm, "lblResf18"))
+                 End Using
+             End Sub)
+    End Sub
+
     ''' <summary>□ column, N 100 kN, M 80 kN·m: e = 80 cm beyond D/6 + a/3, so xn is found by
     ''' halving [0, 50] on xn³ + 165·xn² − 1612.3·(44 − xn) = 0 down to the bracket
     ''' [15.820, 15.918] (xn 15.918). T = 10·(80 − 25 + 5.306)/(44 − 5.306) = 15.585 t:
