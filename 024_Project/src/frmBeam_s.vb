@@ -10,6 +10,16 @@ Partial Public Class frmBeam_s
 
     Private frmUpdate As frmBeam_s0
 
+    ' 処理コード (the literals of the twin handlers in frmBeam_s0.4.vb / .5.vb)
+    Private Const ACT_NOP As Integer = 0, ACT_STR As Integer = 1, MD_DATA As Integer = 0
+    Private Const WK_LABEL As Integer = 0, WK_SHAPE As Integer = 1, WK_SUPPORT As Integer = 2, WK_STRESS As Integer = 3, WK_JIJU As Integer = 4
+    Private Const WK_CMQ0 As Integer = 0, WK_CMQ1 As Integer = 1, WK_CMQ2 As Integer = 2
+    Private Const CANTI_NOR As Integer = 0, CANTI_CANTI As Integer = 1
+    Private Const INF_CLOSE As Integer = 9, INF_NEW As Integer = 10, INF_CMQ_DEL As Integer = 11
+    Private Const ERR_SELECTED As Integer = 12, ERR_GUIDE As Integer = 0, ERR_TRIAL As Integer = 99, ERR_CLOSE As Integer = 1
+    Private Const JOB_ALL As Integer = -1, PR_SOME_ON As Integer = 1, PR_SOME_OFF As Integer = 0
+    Private Const MODE_NOR As Integer = 0, MODE_COM As Integer = 2, USER_SHAPE_PRI As Integer = 2, WDW_HIDE As Integer = 0
+
     '　大梁用計算メイン入力データ   
     Private datf1() As Single
     ''' <summary>
