@@ -283,7 +283,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub frmUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim ii As Integer
 
@@ -372,7 +372,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub frmUpdate_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmUpdate_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' The body runs only while mode is not 1, so later activations skip loading and list
         ' rebuilding.
         If mode = 1 Then Exit Sub
@@ -394,14 +394,14 @@ Partial Public Class frmPile0
         title_set()
     End Sub
 
-    Private Sub frmUpdate_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmUpdate_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Closing is always cancelled, and the form is hidden instead. Its fields and current
         ' position survive until it is shown again.
         e.Cancel = True
         Me.Visible = False
     End Sub
 
-    Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNew.Click
         If t_count > 0 Then
             ' A zero answer to the discard prompt aborts.
             If inf_100(10) = 0 Then Exit Sub
@@ -414,7 +414,7 @@ Partial Public Class frmPile0
         Me.Visible = False
     End Sub
 
-    Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
 
         If t_count > 0 Then
             If inf_100(10) = 0 Then Exit Sub
@@ -444,7 +444,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNameOld.Click
+    Private Sub mnuName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuName.Click, mnuNameOld.Click
 
         Dim old_sel As Integer
 
@@ -475,7 +475,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
 
         ' Without a file name, saving falls through to Save As.
         If cur_name = "" Then
@@ -497,7 +497,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuOpenZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuOpenZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpenZip.Click
 
         If t_count > 0 Then
             If inf_100(10) = 0 Then Exit Sub
@@ -528,7 +528,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuSaveZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSaveZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveZip.Click
 
         get_val()
         do_write(current)
@@ -633,7 +633,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
 
         If bTrial = True Then
             Call err_100(99, 1)
@@ -653,7 +653,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPreview.Click
 
         Dim f As New frmPreview
         do_calc()
@@ -668,7 +668,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
 
         ' job_flg is set to -1 before the dialog. The dialog leaves 1 to print directly; any other
         ' value leads to preview.
@@ -686,27 +686,27 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuPrnset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPrnset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrnset.Click
         load_prn_style()
     End Sub
 
-    Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClose.Click
         Me.Visible = False
     End Sub
 
-    Private Sub mnuEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEnd.Click
         Pile.frmMain.Close()
     End Sub
 
-    Private Sub mnuBefore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBefore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBefore.Click
         show_before()
     End Sub
 
-    Private Sub mnuNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNext.Click
         show_next()
     End Sub
 
-    Private Sub mnuReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuReturn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReturn.Click
         If do_read(current) > 0 Then
             show_dat()
             set_ctr()
@@ -714,7 +714,7 @@ Partial Public Class frmPile0
         End If
     End Sub
 
-    Private Sub mnuErase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuErase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuErase.Click
 
         ' Deleting the only record empties the set and hides the form.
         If counter = 1 Then
@@ -739,7 +739,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelete.Click
 
         job_flg = -1
         If load_delete() > 0 Then
@@ -757,7 +757,7 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub mnuSort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSort.Click
         job_flg = -1
         If load_sort() > 0 Then
             ' After sorting, the last record becomes current.
@@ -772,31 +772,31 @@ Partial Public Class frmPile0
         End If
     End Sub
 
-    Private Sub mnuAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdd.Click
         Pile.frmMain.Activate()
     End Sub
 
-    Private Sub mnuCalc0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCalc0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCalc0.Click
         do_calc()
     End Sub
 
-    Private Sub mnuCalc1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCalc1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCalc1.Click
         do_calc(1)
     End Sub
 
-    Private Sub mnuUserMat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuUserMat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUserMat.Click
         load_mat2()
     End Sub
 
-    Private Sub mnuContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuContents.Click
         If help_file <> "" Then Help.ShowHelp(Me, help_file, HelpNavigator.TableOfContents)
     End Sub
 
-    Private Sub mnuSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearch.Click
         If help_file <> "" Then Help.ShowHelp(Me, help_file, HelpNavigator.KeywordIndex)
     End Sub
 
-    Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
         ' Button positions map to open, save, print and preview. Reordering the buttons changes
         ' the actions.
         Select Case ToolBar1.Buttons.IndexOf(e.Button)
@@ -811,7 +811,7 @@ Partial Public Class frmPile0
         End Select
     End Sub
 
-    Private Sub ToolBar2_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub ToolBar2_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar2.ButtonClick
         ' Positions 1 and 2 are previous and next, and set_stat enables and disables them by these
         ' indexes.
         Select Case ToolBar2.Buttons.IndexOf(e.Button)
@@ -824,17 +824,17 @@ Partial Public Class frmPile0
         End Select
     End Sub
 
-    Private Sub cboTitle_DropDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboTitle_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTitle.DropDown
         ' Records the title of the record being left, for get_val(1).
         cur_title = cboTitle.Text
     End Sub
 
-    Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
         ' A wheel over the title combo only shows message 98. It does not move through records.
         Call err_100(98, 0)
     End Sub
 
-    Private Sub cboTitle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboTitle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTitle.SelectedIndexChanged
 
         ' Skips changes made by code, which set frm_act to 1.
         If frm_act = 1 Then Exit Sub
@@ -857,11 +857,11 @@ Partial Public Class frmPile0
 
     End Sub
 
-    Private Sub btnCalc0_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCalc0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalc0.Click
         Call mnuCalc0_Click(sender, e)
     End Sub
 
-    Private Sub btnCalc1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCalc1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalc1.Click
         Call mnuCalc1_Click(sender, e)
     End Sub
 
@@ -869,12 +869,12 @@ Partial Public Class frmPile0
         Call load_mat1(kei_mat)
     End Sub
 
-    Private Sub LinkShowDetail_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkShowDetail_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkShowDetail.LinkClicked
         get_val()
         load_pile2(datf, dati, resf, kei_mat)
     End Sub
 
-    Private Sub txtDatf0_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDatf0_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDatf0.LostFocus
 
         ' An empty txtDatf7 defaults to the diameter entered in txtDatf0.
         If txtDatf7.Text = "" Then txtDatf7.Text = txtDatf0.Text
