@@ -666,7 +666,7 @@ Partial Public Class frmSetu0
 		SaveFileDialog1.InitialDirectory = cur_dir
 		
 		If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-			nx = write_data(SaveFileDialog1.FileName, nOld, 0)
+			write_data(SaveFileDialog1.FileName, nOld, 0)
 			cur_path = SaveFileDialog1.FileName
 			cur_name = System.IO.Path.GetFileNameWithoutExtension(cur_path)
 			cur_dir = System.IO.Path.GetDirectoryName(cur_path)
@@ -680,7 +680,7 @@ Partial Public Class frmSetu0
 		Dim nx As Integer
 		
 		If bTrial = True Then
-			nx = err_100(99, 1)
+			err_100(99, 1)
 			Exit Sub
 		End If
 		
@@ -708,11 +708,11 @@ Partial Public Class frmSetu0
 			' For an archive, the work file is written to FilTmp and then packed into the archive
 			' under cur_name.
 			If QueryZip(cur_path) = False Then
-				nx = write_data(cur_path, 0, 0)
+				write_data(cur_path, 0, 0)
 			Else
-				nx = write_data(FilTmp, 0, 0)
+				write_data(FilTmp, 0, 0)
 				Dim wZip As New frmWriteZip()
-				nx = wZip.OverwriteZipFile(cur_path, cur_name)
+				wZip.OverwriteZipFile(cur_path, cur_name)
 				wZip.Dispose()
 			End If
 		End If
@@ -763,7 +763,7 @@ Partial Public Class frmSetu0
 		Call get_val()
 		td = do_write(current)
 		
-		td = write_data(FilTmp, 0, 0)
+		write_data(FilTmp, 0, 0)
 		
 		Dim wZip As New frmWriteZip()
 		Call wZip.SaveZipFile()
@@ -783,7 +783,7 @@ Partial Public Class frmSetu0
 		Dim n As Integer
 		
 		If counter = 0 Then
-			n = err_100(12, 0)
+			err_100(12, 0)
 			Exit Sub
 		End If
 		
@@ -837,7 +837,7 @@ Partial Public Class frmSetu0
 		Dim nx As Integer
 		
 		If bTrial = True Then
-			nx = err_100(99, 1)
+			err_100(99, 1)
 			Exit Sub
 		End If
 		
@@ -896,7 +896,7 @@ Partial Public Class frmSetu0
 	Private Sub mnuPrnset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPrnset.Click
 		Dim nx As Integer
 		
-		nx = load_prn_style()
+		load_prn_style()
 		
 	End Sub
 	
@@ -1058,7 +1058,7 @@ Partial Public Class frmSetu0
 	Private Sub cboTitle_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
 		Dim i As Integer
 		
-		i = err_100(98, 0) 'カレントコントロールをフォーカス外へ
+		err_100(98, 0) 'カレントコントロールをフォーカス外へ
 		
 	End Sub
 	
