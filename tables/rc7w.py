@@ -9,6 +9,7 @@ Blocks written here (the rest of the file is zero until a program that reads a b
   1-3356, 5125, 5353-5756  040's and 009's slab tables, deflection rows and slab bar defaults (slab)
   5221  009's bar defaults (kai)
   5269  006's bar defaults (yoh)
+  5149, 5941-7476  015's bar defaults and wall plate tables (wall)
   4629-4908, 5339-5352  012's L/d reductions (既定値 and 登録値) and its saved options (pile_f)
   4909-5124  004's registered PHC pile products (phc)
 Run: python3 tables/rc7w.py   (writes tables/RC7W.TBL beside this script)
@@ -82,13 +83,14 @@ def pile_q(buf):
                     put(buf, 3381 + 624 * head + 208 * tip + 2 * (26 * f + n), "h", round(1000 * v))
 
 
-def plate(edges, r, nx):
+def plate(edges, r, nx, wall_load=None):
     """A uniformly loaded rectangular plate, Poisson's ratio 0 (q = D = 1, lx = 1, ly = r), by
     bicubic Hermite (Bogner-Fox-Schmit) elements on an nx x r·nx grid. edges: x = 0, x = lx
     (the long edges), y = 0, y = ly (the short edges), each 'C' fixed, 'S' pinned, 'F' free.
     Returns, each per q·lx² or q·lx: the largest |Mx| on fixed long edges, the largest Mx, the
     largest |My| on fixed short edges, the largest My, the edge reaction at the middle of the
-    long and of the short edges (the larger of each pair), and the largest deflection / (q·lx⁴/D)."""
+    long and of the short edges (the larger of each pair), and the largest deflection / (q·lx⁴/D).
+    wall_load 'u' (q) or 't' (q·x/lx, 0 at x = 0): the values a wall needs instead (wall())."""
     ny = round(r * nx)
     hx, hy = 1.0 / nx, r / ny
 
@@ -106,6 +108,8 @@ def plate(edges, r, nx):
     # energy ½∫(wxx² + wyy² + 2wxy²) - ∫w (ν = 0)
     Ke = [[A2[u][s] * B0[v][t] + A0[u][s] * B2[v][t] + 2 * A1[u][s] * B1[v][t] for s, t, _, _, _ in loc] for u, v, _, _, _ in loc]
     fe = [ax[u] * by[v] for u, v, _, _, _ in loc]
+    mx1 = [0.15 * hx * hx, hx ** 3 / 30, 0.35 * hx * hx, -hx ** 3 / 20]          # ∫N·(x - x_i)
+    fel = lambda i: [(i * hx * ax[u] + mx1[u]) * by[v] for u, v, _, _, _ in loc] if wall_load == 't' else fe
     fixed = set()
     for e, nodes, along in ((edges[0], [(0, j) for j in range(Y)], 2), (edges[1], [(nx, j) for j in range(Y)], 2),
                             (edges[2], [(i, 0) for i in range(X)], 1), (edges[3], [(i, ny) for i in range(X)], 1)):
@@ -128,7 +132,7 @@ def plate(edges, r, nx):
         for i in range(nx):
             ds = dofs(i, j)
             for k, d in enumerate(ds):
-                F[d] += fe[k]
+                F[d] += fel(i)[k]
             g = [(idx[d], k) for k, d in enumerate(ds) if d in idx]
             for a, ka in g:
                 for b, kb in g:
@@ -163,7 +167,7 @@ def plate(edges, r, nx):
             ds = dofs(i, j)
             we = [w[d] for d in ds]
             for k, d in enumerate(ds):
-                react[d] += fe[k] - sum(Ke[k][l] * we[l] for l in range(16))
+                react[d] += fel(i)[k] - sum(Ke[k][l] * we[l] for l in range(16))
             for a in (0, 1):
                 for b in (0, 1):
                     Dx, Vx, Dy, Vy = d2(hx, a), v0(hx, a), d2(hy, b), v0(hy, b)
@@ -173,6 +177,13 @@ def plate(edges, r, nx):
                     m[2] += 1
     MX = {n: m[0] / m[2] for n, m in mom.items()}      # a node's moments: the mean of its elements'
     MY = {n: m[1] / m[2] for n, m in mom.items()}
+    if wall_load:
+        mid = lambda i: (react[4 * (ny // 2 * X + i)] + react[4 * ((ny + 1) // 2 * X + i)]) / 2 / hy
+        return [max([0.0] + [abs(MX[0, j]) for j in range(Y) if edges[0] == 'C']), max([0.0] + list(MX.values())),
+                max([0.0] + [abs(MX[nx, j]) for j in range(Y) if edges[1] == 'C']),
+                max([0.0] + [abs(MY[i, j]) for j, e in ((0, edges[2]), (ny, edges[3])) if e == 'C' for i in range(X)]),
+                max([0.0] + list(MY.values())), mid(0) if edges[0] != 'F' else 0.0, mid(nx),
+                max([0.0] + [react[4 * (j * X + nx // 2)] / hx for j, e in ((0, edges[2]), (ny, edges[3])) if e != 'F'])]
     return [max([0.0] + [abs(MX[i, j]) for i, e in ((0, edges[0]), (nx, edges[1])) if e == 'C' for j in range(Y)]),
             max([0.0] + list(MX.values())),
             max([0.0] + [abs(MY[i, j]) for j, e in ((0, edges[2]), (ny, edges[3])) if e == 'C' for i in range(X)]),
@@ -279,6 +290,28 @@ def phc(buf):
         put(buf, 4909 + 18 * i, "ffffh", dia, t, round(ae, 1), round(ie, 2), 0)
 
 
+def wall(buf):
+    """015 地下外壁の設計's plate tables (wall_150, bounds 0-2): from byte 5941, for each support
+    (0 four edges fixed, 1 the top pinned, 2 the top free; the other three edges fixed) and each
+    load (0 uniform q, 1 triangular, 0 at the top to q at the bottom) 8 rows of 16 Int16 for L/H
+    0.5 to 2.0 by 0.1, x 10⁴: |M| at the top edge, the largest vertical M in the span, |M| at the
+    bottom edge (per q·H²), |M| at the side edges, the largest horizontal M (per q·H²), the edge
+    reactions at the middle of the top, the bottom and the sides (per q·H). From plate() with the
+    wall's height as lx (x down from the top), Poisson's ratio 0, extrapolated from two grids as
+    the slab tables are; the file grows to hold them. Its bar defaults at 5149 (frmWall1): 15 Int16,
+    per cell (縦筋上部, 縦筋中央, 縦筋下部, 横筋端部, 横筋中央) a kei index, the smallest and the
+    largest pitch index: D13 from @100 to @200."""
+    buf.extend(bytes(5941 + 768 * 2 - 1 - len(buf)))
+    for cell in range(5):
+        put(buf, 5149 + 6 * cell, "hhh", 2, 2, 6)
+    for b, edges in enumerate(("CCCC", "SCCC", "FCCC")):
+        for f in (0, 1):
+            for c in range(16):
+                v = [plate(edges, 0.5 + 0.1 * c, n, "ut"[f]) for n in (10, 20)]
+                for row in range(8):
+                    put(buf, 5941 + 2 * (256 * b + 128 * f + 16 * row + c), "h", round(1e4 * (4 * v[1][row] - v[0][row]) / 3))
+
+
 def build():
     buf = bytearray(SIZE)
     put(buf, 5818, "i", 0)
@@ -287,6 +320,7 @@ def build():
     pile_f(buf)
     slab(buf)
     kai(buf)
+    wall(buf)
     yoh(buf)
     phc(buf)
     return buf
