@@ -110,7 +110,7 @@ Module Deck
         ' Returns 0 after showing an error for the first missing input.
         deck_150 = 0
 
-        For j = 0 To 12
+        For j = 0 To 13
             ' Indices 0 to 9 are the deck section properties and must all be positive.
             If (j <= 9 Or j = 13) And datf(j) < 0.001 Then
                 If j <= 9 Then
@@ -1587,6 +1587,48 @@ Module Deck
         mdlg.ShowDialog()
         mdlg.Dispose()
 
+    End Sub
+
+    '------------------------------------------------------------------------------------
+    ' 登録デッキプレートの一覧 (SC7USR.TBL の 1701 バイト目から)
+    '------------------------------------------------------------------------------------
+    Sub get_deck_list()
+        Dim i As Integer
+        '[2009.09.17]
+        Dim d(9) As Single
+
+        deck_count = 0          '一覧の作成
+        ' File number 1 is fixed here, so it must not already be open when the form loads, and it
+        ' is closed right after the loop.
+        FileOpen(1, sc_usr, OpenMode.Binary, OpenAccess.Read)
+        For i = 0 To 9
+            Dim local_std_size As Integer = 0
+
+            Dim j As Integer
+            For j = 0 To 9
+                ' The first read seeks to byte 1701 (a 1-based position in Binary mode), and the
+                ' other reads follow on in sequence. Ten records of ten Singles take 400 bytes, so
+                ' the table spans bytes 1701 to 2100 of sc_usr.
+                If i = 0 And j = 0 Then
+                    FileGet(1, d(j), 1701)
+                Else
+                    FileGet(1, d(j))
+                End If
+                ' A value below 0.001 anywhere in a record marks the whole record as unused, so
+                ' none of its ten values is copied into deck_size.
+                If (d(j) < 0.001) Then
+                    local_std_size = -1
+                End If
+            Next
+
+            If (local_std_size = 0) Then
+                For j = 0 To 9
+                    deck_size(deck_count, j) = d(j)
+                Next
+                deck_count = i + 1
+            End If
+        Next
+        FileClose(1)
     End Sub
 
     Function load_deck2() As Integer

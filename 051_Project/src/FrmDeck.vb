@@ -4,15 +4,15 @@ Imports System.Runtime.InteropServices
 Partial Public Class frmDeck
     Inherits System.Windows.Forms.Form
 
-    Private frmUpdate As frmDeck0   '入力・編集フォーム
+    Private frmUpdate As New frmDeck0   '入力・編集フォーム
     '---内部変数---
-    Dim datf() As Single    '入力値2桁
-    Dim resf() As Single    '出力結果
-    Dim dati() As Integer   '入力値1桁
+    Dim datf(17) As Single    '入力値2桁
+    Dim resf(22) As Single    '出力結果
+    Dim dati(5) As Integer   '入力値1桁
     Dim title As String     'タイトル
     '---------------  
-    Dim lblResf() As Label  '結果表示ラベル
-    Dim txtDatf() As TextBox    '入力データボックス
+    Dim lblResf(7) As Label  '結果表示ラベル
+    Dim txtDatf(15) As TextBox    '入力データボックス
 
 #Region " コード モジュールが展開するコンポーネント "
 
@@ -299,12 +299,9 @@ Partial Public Class frmDeck
     '------------------------------------------------------------------------------------
     ' フォームのロード
     '------------------------------------------------------------------------------------
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim i As Integer
-
-        '[2009.09.17]
-        Dim d(9) As Single
 
         job_id = 9
         mode = 0
@@ -395,38 +392,7 @@ Partial Public Class frmDeck
         Call set_ctr()          '各種コントロールの状態のセット。
         frm_act = 0
 
-        deck_count = 0          '一覧の作成
-        ' File number 1 is fixed here, so it must not already be open when the form loads, and it
-        ' is closed right after the loop.
-        FileOpen(1, sc_usr, OpenMode.Binary, OpenAccess.Read)
-        For i = 0 To 9
-            Dim local_std_size As Integer = 0
-
-            Dim j As Integer
-            For j = 0 To 9
-                ' The first read seeks to byte 1701 (a 1-based position in Binary mode), and the
-                ' other reads follow on in sequence. Ten records of ten Singles take 400 bytes, so
-                ' the table spans bytes 1701 to 2100 of sc_usr.
-                If i = 0 And j = 0 Then
-                    FileGet(1, d(j), 1701)
-                Else
-                    FileGet(1, d(j))
-                End If
-                ' A value below 0.001 anywhere in a record marks the whole record as unused, so
-                ' none of its ten values is copied into deck_size.
-                If (d(j) < 0.001) Then
-                    local_std_size = -1
-                End If
-            Next
-
-            If (local_std_size = 0) Then
-                For j = 0 To 9
-                    deck_size(deck_count, j) = d(j)
-                Next
-                deck_count = i + 1
-            End If
-        Next
-        FileClose(1)
+        Call get_deck_list()    '一覧の作成
 
         If get_command_line() Then '-----[2009.09.17]-----
             Call show_update()  '-----[2009.09.17]-----
@@ -437,7 +403,7 @@ Partial Public Class frmDeck
     '------------------------------------------------------------------------------------
     ' フォームがアクティブ時の処理
     '------------------------------------------------------------------------------------
-    Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         ' The status and the deck list are rebuilt every time this form is activated, so changes
         ' made while another form was active show here.
@@ -450,7 +416,7 @@ Partial Public Class frmDeck
     '------------------------------------------------------------------------------------
     ' フォームのクロス処理 
     '------------------------------------------------------------------------------------
-    Private Sub frmMain_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
         put_win_pos(Me.Left, Me.Top, 0)
         ' frmUpdate is disposed with the main form.
@@ -461,7 +427,7 @@ Partial Public Class frmDeck
     '------------------------------------------------------------------------------------
     ' フォームのクロシング処理
     '------------------------------------------------------------------------------------
-    Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
         Dim ynCancel As Integer
 
@@ -485,7 +451,7 @@ Partial Public Class frmDeck
     '------------------------------------------------------------------------------------
     ' ファイル->新規作成
     '------------------------------------------------------------------------------------
-    Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNew.Click
 
         If t_count > 0 Then
             ' A result of 0 from the prompt aborts New. Otherwise the pending changes are dropped.
@@ -503,7 +469,7 @@ Partial Public Class frmDeck
     '------------------------------------------------------------------------------------
     ' ファイル->開く
     '------------------------------------------------------------------------------------
-    Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
 
         If t_count > 0 Then         '未保存のデータがある場合
             If inf_100(10) = 0 Then Exit Sub           'はい　→【上書き保存】　キャンセル　→　【中止】
@@ -596,7 +562,7 @@ Partial Public Class frmDeck
     '------------------------------------------------------------------------------------
     ' ファイル->開く(Zip)
     '------------------------------------------------------------------------------------
-    Private Sub mnuOpenZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuOpenZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpenZip.Click
 
         If t_count > 0 Then         '未保存のデータがある場合
             If inf_100(10) = 0 Then Exit Sub           'はい　→【上書き保存】　キャンセル　→　【中止】
@@ -625,7 +591,7 @@ Partial Public Class frmDeck
     '------------------------------------------------------------------------------------
     ' ファイル-> 名前を付けてZIP形式で保存
     '------------------------------------------------------------------------------------
-    Private Sub mnuSaveZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSaveZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveZip.Click
 
         ' FilTmp is written before the ZIP form opens, because that form packs this file.
         Call write_data(FilTmp, 0, 0)
