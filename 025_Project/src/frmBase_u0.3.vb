@@ -48,7 +48,7 @@ Partial Public Class frmBase_u0
             title = cur_title
         End If
         frm_act = 1
-        If current >= 1 And current <= cboTitle.Items.Count Then cboTitle.Items(current - 1) = title
+        If title IsNot Nothing And current >= 1 And current <= cboTitle.Items.Count Then cboTitle.Items(current - 1) = title
         frm_act = 0
     End Sub
 
