@@ -12,7 +12,7 @@ Partial Public Class frmWall0
     '''     印刷ＤＯＣ Print イベントハンドラ( PrintPage あり ) </summary>
     ''' -------------------------------------------------------------------------------
     Private Sub PrintDocument1_PrintPage(sender As Object, _
-                                         e As System.Drawing.Printing.PrintPageEventArgs)
+                                         e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
         'ページデータ件数が"0"までは処理を実行。
         If pr_page_count = 0 Or pr_data_count = 0 Then Exit Sub

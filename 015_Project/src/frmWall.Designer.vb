@@ -1,6 +1,116 @@
 Partial Public Class frmWall
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        MyBase.New()
+
+        'Windows フォーム デザイナでは、この呼び出しが必要です。
+        InitializeComponent()
+
+    End Sub
+
+    'フォームは、コンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not components Is Nothing Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents TabResult As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageResult As System.Windows.Forms.TabPage
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents picLoad As System.Windows.Forms.PictureBox
+    Friend WithEvents btnCalc As System.Windows.Forms.Button
+    Friend WithEvents PanelResult1 As System.Windows.Forms.Panel
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents lblResf29 As System.Windows.Forms.Label
+    Friend WithEvents lblResf28 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents LabelBar2 As System.Windows.Forms.Label
+    Friend WithEvents LabelBar1 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents lblResf7 As System.Windows.Forms.Label
+    Friend WithEvents lblResf6 As System.Windows.Forms.Label
+    Friend WithEvents lblResf5 As System.Windows.Forms.Label
+    Friend WithEvents lblResf4 As System.Windows.Forms.Label
+    Friend WithEvents lblResf3 As System.Windows.Forms.Label
+    Friend WithEvents lblResf2 As System.Windows.Forms.Label
+    Friend WithEvents lblResf1 As System.Windows.Forms.Label
+    Friend WithEvents lblResf0 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents LabelSendan As System.Windows.Forms.Label
+    Friend WithEvents lblResf30 As System.Windows.Forms.Label
+    Friend WithEvents PanelBar As System.Windows.Forms.Panel
+    Friend WithEvents cboBarPitch4 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBarKei4 As System.Windows.Forms.ComboBox
+    Friend WithEvents LinkBarClose As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkBarOK As System.Windows.Forms.LinkLabel
+    Friend WithEvents cboBarPitch3 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBarPitch2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBarPitch1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBarPitch0 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBarKei3 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBarKei2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBarKei1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboBarKei0 As System.Windows.Forms.ComboBox
+    Friend WithEvents mnuNameOld As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExpXml As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuImpXml As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPdf As System.Windows.Forms.MenuItem
+    Friend WithEvents ImgTool1 As System.Windows.Forms.ImageList
+    Friend WithEvents ImgTool2 As System.Windows.Forms.ImageList
+    Friend WithEvents TabInp As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageInp1 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txtDatw3 As System.Windows.Forms.TextBox
+    Friend WithEvents lblLoad2 As System.Windows.Forms.Label
+    Friend WithEvents txtDatw2 As System.Windows.Forms.TextBox
+    Friend WithEvents lblLoad1 As System.Windows.Forms.Label
+    Friend WithEvents cboEarth As System.Windows.Forms.ComboBox
+    Friend WithEvents lblEarth4 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents chkWater As System.Windows.Forms.CheckBox
+    Friend WithEvents txtOpt24 As System.Windows.Forms.TextBox
+    Friend WithEvents txtOpt23 As System.Windows.Forms.TextBox
+    Friend WithEvents txtOpt22 As System.Windows.Forms.TextBox
+    Friend WithEvents lblEarth2 As System.Windows.Forms.Label
+    Friend WithEvents lblEarth1 As System.Windows.Forms.Label
+    Friend WithEvents lblEarth3 As System.Windows.Forms.Label
+    Friend WithEvents lblEarth0 As System.Windows.Forms.Label
+    Friend WithEvents txtOpt21 As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtOpt20 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatw5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatw4 As System.Windows.Forms.TextBox
+    Friend WithEvents lblDatw3 As System.Windows.Forms.Label
+    Friend WithEvents lblDatw2 As System.Windows.Forms.Label
+    Friend WithEvents txtDatw1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDatw0 As System.Windows.Forms.TextBox
+    Friend WithEvents lblDatw1 As System.Windows.Forms.Label
+    Friend WithEvents lblDatw0 As System.Windows.Forms.Label
+    Friend WithEvents TabPageInp2 As System.Windows.Forms.TabPage
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents OpenFileDialog2 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog2 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents lblResf8 As System.Windows.Forms.Label
     Friend WithEvents lblResf9 As System.Windows.Forms.Label
     Friend WithEvents lblResf10 As System.Windows.Forms.Label
