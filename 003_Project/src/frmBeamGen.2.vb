@@ -1,11 +1,3 @@
-Option Strict Off
-Option Explicit On
-
-Imports C1.C1Pdf
-Imports System.Drawing.Printing
-Imports System.IO
-Imports VB = Microsoft.VisualBasic
-
 Partial Public Class frmBeamGen
     Inherits System.Windows.Forms.Form
 

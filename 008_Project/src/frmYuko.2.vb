@@ -1,12 +1,3 @@
-Option Strict Off
-Option Explicit On 
-
-Imports System
-Imports C1.C1Pdf
-Imports C1.C1Zip
-Imports System.Drawing
-Imports System.Windows.Forms
-
 Partial Public Class frmYuko
     Inherits System.Windows.Forms.Form
 

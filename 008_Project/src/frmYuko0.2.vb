@@ -1,9 +1,3 @@
-Option Strict Off
-Option Explicit On 
-Imports System.Drawing.Printing
-Imports C1.C1Pdf
-Imports C1.C1Zip
-
 Partial Public Class frmYuko0
     Inherits System.Windows.Forms.Form
     '****************************************************

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports C1.C1Pdf
-
 Partial Public Class frmYuko0
 	Inherits System.Windows.Forms.Form
 

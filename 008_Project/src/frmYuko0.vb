@@ -1,13 +1,3 @@
-Option Strict Off
-Option Explicit On
-Imports System
-Imports System.Drawing
-Imports System.Drawing.Printing
-Imports System.Windows.Forms
-Imports System.ComponentModel
-Imports System.Math
-Imports C1.C1Zip
-Imports C1.C1Pdf
 Partial Public Class frmYuko0
     Inherits System.Windows.Forms.Form
 

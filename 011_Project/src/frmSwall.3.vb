@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Drawing.Printing
-
 Partial Public Class frmSwall
     Inherits System.Windows.Forms.Form
 

@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On
 ''' <summary>
 ''' This is the main form for beam crack-width cases. The case being edited lives in datf, dati,
 ''' resf and title, which are passed to the beam_ routines for calculation, storage and output.

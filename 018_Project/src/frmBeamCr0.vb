@@ -1,9 +1,3 @@
-Imports Microsoft.Win32
-Imports System.IO
-Imports System.IO.Directory
-Imports System.IO.Path
-Imports System.Threading.Thread
-Imports C1.C1Pdf
 Public Class frmBeamCr0
     Inherits System.Windows.Forms.Form
 

@@ -1,12 +1,3 @@
-Option Strict Off
-Option Explicit On
-
-Imports C1.C1Zip
-Imports C1.C1Pdf
-Imports System
-Imports System.Drawing.Printing
-Imports System.IO
-
 Partial Public Class frmCol
 	Inherits System.Windows.Forms.Form
 

@@ -1,10 +1,3 @@
-Imports System.Math
-Imports System.Drawing.Drawing2D
-Imports C1.C1Pdf
-Imports System.Drawing.Printing
-Imports System.Windows.Forms.DataFormats
-Imports System.ComponentModel
-
 Partial Public Class frmCol
     Inherits System.Windows.Forms.Form
 

@@ -1,13 +1,3 @@
-Option Strict Off
-Option Explicit On
-
-Imports System.Math
-Imports System.Drawing
-Imports System.Drawing.Printing
-Imports System.Windows.Forms
-Imports System.Data.OleDb
-Imports VB = Microsoft.VisualBasic
-
 Partial Public Class frmCol0
 #Region " フォーム " 'frmGETA
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,3 @@
-Option Strict Off
-Option Explicit On
-
 Partial Class frmCol0
     Inherits System.Windows.Forms.Form
 #Region "Windows フォーム デザイナで生成されたコード "

@@ -1,7 +1,3 @@
-Imports System.Environment
-Imports System.Drawing.Printing
-Imports System.Drawing.Drawing2D
-
 Partial Public Class frmCol0
 	Inherits System.Windows.Forms.Form
 

@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On
 Public Class frmColSR1
 	Inherits System.Windows.Forms.Form
 	'----------------------------------------------------

@@ -1,6 +1,3 @@
-Option Strict Off
-Option Explicit On
-Imports System.IO
 ''' <summary>
 ''' Main form for the beam vibration case. It edits one case at a time in datf, dati and resf, while
 ''' counter holds the number of committed cases.

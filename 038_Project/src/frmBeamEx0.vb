@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On 
 ''' <summary>
 ''' Form for browsing and updating the stored beam data sets. SRC6Mod.current is the 1-based record
 ''' on screen and SRC6Mod.counter is the record count.

@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On
 Partial Class frmCol_n
 #Region "Windows フォーム デザイナによって生成されたコード "
     Public Sub New()

@@ -1,6 +1,3 @@
-Option Strict Off
-Option Explicit On
-
 Public Class frmCol_n
 	Inherits System.Windows.Forms.Form
 	'柱の構造区分

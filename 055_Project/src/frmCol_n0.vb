@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Drawing
-Imports System.Drawing.Printing
-Imports System.ComponentModel
-
 Partial Public Class frmCol_n0
     Inherits System.Windows.Forms.Form
 
