@@ -1,9 +1,3 @@
-Option Strict Off
-Option Explicit On
-
-Imports System.IO
-Imports System.Xml
-
 ''' <summary>
 ''' 地下外壁の設計 (R09): the basement wall under earth, water and surcharge pressure, as a plate
 ''' (bounds 0-2, the plate tables of RC7W.TBL) or a vertical strip (bounds 3-6). The record and the

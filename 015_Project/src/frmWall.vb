@@ -1,7 +1,3 @@
-Option Strict Off
-Option Explicit On
-Imports System.IO
-
 ' 地下外壁の設計（新規）: the handlers, as 006's frmYoh has them.
 Partial Public Class frmWall
     Inherits System.Windows.Forms.Form

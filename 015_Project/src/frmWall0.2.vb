@@ -1,7 +1,3 @@
-Option Strict Off
-Option Explicit On
-Imports System.IO
-
 ' 地下外壁の設計（更新）: the handlers, as 006's frmYoh0 has them.
 Partial Public Class frmWall0
     Inherits System.Windows.Forms.Form
