@@ -612,7 +612,13 @@ Public Module Phc
         Dim side As Single = 20 * chrx
         Dim x4, y4, x5, y5 As Single
 
-        Dim he As Single = fn.GetHeight(g)
+        ' A PDF page has no Graphics: its text height is 1.05 times the font size, as pdf_init takes it.
+        Dim he As Single
+        If g Is Nothing Then
+            he = CType(1.05 * pr_font_size2, Single)
+        Else
+            he = fn.GetHeight(g)
+        End If
         Dim ho As Single = 0.5 * he
 
         '<x-y座標>
