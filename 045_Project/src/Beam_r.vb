@@ -3729,4 +3729,163 @@ Partial Public Module Beam_r
 
 #End Region
 
+    ''' <summary>
+    ''' Writes case n to its own file get_temp_name(n), in the layout of the R17 record (12 Int16
+    ''' with dat_i0(12..17) packed into slots 1, 2, 4 and 5; 6 Single; the title as a 51-byte
+    ''' field at byte 49; the axis names; per span its name, 27 Int16, 35 Single, 5 Int16 and 25
+    ''' Single; 4 Single a span when dat_i0(17) > 0), then what the forms hold beyond it:
+    ''' dat_i0(18), E (dat_add(1)), φ a span and the load names (21-byte fields).
+    ''' </summary>
+    Public Function beam_r_170(ByVal dat_i0() As Integer, ByVal dat_i1(,) As Integer, ByVal dat_i2(,) As Integer, ByVal dat_f0() As Single, ByVal dat_f1(,) As Single, ByVal dat_f2(,,) As Single, ByVal dat_f3(,) As Single, ByVal dat_add() As Single, ByVal dat_phi() As Single, ByVal dat_c0 As String, ByVal dat_c1() As String, ByVal axis() As String, ByVal dat_name(,) As String, ByVal n As Integer) As Integer
+        Dim i, j, k As Integer
+        Dim dat_s As Short
+        Dim fname As String = get_temp_name(n)
+
+        ' Binary mode does not truncate, so a shorter case must not leave old bytes behind.
+        If System.IO.File.Exists(fname) Then System.IO.File.Delete(fname)
+        FileOpen(1, fname, OpenMode.Binary, OpenAccess.Write)
+        For i = 0 To 11
+            If i = 1 Then
+                dat_s = 1000 * dat_i0(16) + 100 * dat_i0(15) + 10 * dat_i0(13) + dat_i0(i)
+            ElseIf i = 2 Then
+                dat_s = 10 * dat_i0(14) + dat_i0(i)
+            ElseIf i = 4 Then
+                dat_s = 10 * dat_i0(12) + dat_i0(i)
+            ElseIf i = 5 Then
+                dat_s = 10 * dat_i0(17) + dat_i0(i)
+            Else
+                dat_s = dat_i0(i)
+            End If
+            FilePut(1, dat_s)
+        Next
+        For i = 0 To 5
+            FilePut(1, dat_f0(i))
+        Next
+        Call title_fil(dat_c0, 0, 49)
+        For i = 0 To 10
+            Call name_fil(axis(i), 0)
+        Next
+        For i = 0 To dat_i0(0) - 1
+            Call name_fil(dat_c1(i), 0)
+            For j = 0 To Sn
+                dat_s = dat_i1(i, j)
+                FilePut(1, dat_s)
+            Next
+            For j = 0 To 34
+                FilePut(1, dat_f1(i, j))
+            Next
+            For j = 0 To MAX_PIC
+                dat_s = dat_i2(i, j)
+                FilePut(1, dat_s)
+            Next
+            For j = 0 To MAX_PIC
+                For k = 0 To MAX_PIC
+                    FilePut(1, dat_f2(i, j, k))
+                Next
+            Next
+        Next
+        If dat_i0(17) > 0 Then
+            For i = 0 To dat_i0(0) - 1
+                For j = 0 To 3
+                    FilePut(1, dat_f3(i, j))
+                Next
+            Next
+        End If
+        dat_s = dat_i0(18)
+        FilePut(1, dat_s)
+        FilePut(1, dat_add(1))
+        For i = 0 To dat_i0(0) - 1
+            FilePut(1, dat_phi(i))
+            For j = 0 To MAX_PIC
+                Call name_fil(dat_name(i, j), 0, 21)
+            Next
+        Next
+        FileClose(1)
+        Return 1
+    End Function
+
+    ''' <summary>
+    ''' Reads case n back from get_temp_name(n), the mirror of beam_r_170; the tail after the R17
+    ''' record is read only when the file holds it. Returns 0 when the file cannot be read.
+    ''' </summary>
+    Public Function beam_r_ref(ByRef dat_i0() As Integer, ByRef dat_i1(,) As Integer, ByRef dat_i2(,) As Integer, ByRef dat_f0() As Single, ByRef dat_f1(,) As Single, ByRef dat_f2(,,) As Single, ByRef dat_f3(,) As Single, ByRef dat_add() As Single, ByRef dat_phi() As Single, ByRef dat_c0 As String, ByRef dat_c1() As String, ByRef axis() As String, ByRef dat_name(,) As String, ByVal n As Integer) As Integer
+        Dim i, j, k As Integer
+        Dim dat_s As Short
+        Dim fname As String = get_temp_name(n)
+
+        If Not System.IO.File.Exists(fname) Then Return 0
+        FileOpen(1, fname, OpenMode.Binary, OpenAccess.Read)
+        Try
+            For i = 0 To 11
+                FileGet(1, dat_s)
+                If i = 1 Then
+                    dat_i0(i) = dat_s Mod 10
+                    dat_i0(13) = (dat_s Mod 100) \ 10
+                    dat_i0(15) = (dat_s \ 100) Mod 10
+                    dat_i0(16) = dat_s \ 1000
+                ElseIf i = 2 Then
+                    dat_i0(i) = dat_s Mod 10
+                    dat_i0(14) = dat_s \ 10
+                ElseIf i = 4 Then
+                    dat_i0(i) = dat_s Mod 10
+                    dat_i0(12) = dat_s \ 10
+                ElseIf i = 5 Then
+                    dat_i0(i) = dat_s Mod 10
+                    dat_i0(17) = dat_s \ 10
+                Else
+                    dat_i0(i) = dat_s
+                End If
+            Next
+            For i = 0 To 5
+                FileGet(1, dat_f0(i))
+            Next
+            Call title_fil(dat_c0, 1, 49)
+            For i = 0 To 10
+                Call name_fil(axis(i), 1)
+            Next
+            For i = 0 To dat_i0(0) - 1
+                Call name_fil(dat_c1(i), 1)
+                For j = 0 To Sn
+                    FileGet(1, dat_s)
+                    dat_i1(i, j) = dat_s
+                Next
+                For j = 0 To 34
+                    FileGet(1, dat_f1(i, j))
+                Next
+                For j = 0 To MAX_PIC
+                    FileGet(1, dat_s)
+                    dat_i2(i, j) = dat_s
+                Next
+                For j = 0 To MAX_PIC
+                    For k = 0 To MAX_PIC
+                        FileGet(1, dat_f2(i, j, k))
+                    Next
+                Next
+            Next
+            If dat_i0(17) > 0 Then
+                For i = 0 To dat_i0(0) - 1
+                    For j = 0 To 3
+                        FileGet(1, dat_f3(i, j))
+                    Next
+                Next
+            End If
+            If Seek(1) <= LOF(1) Then
+                FileGet(1, dat_s)
+                dat_i0(18) = dat_s
+                FileGet(1, dat_add(1))
+                For i = 0 To dat_i0(0) - 1
+                    FileGet(1, dat_phi(i))
+                    For j = 0 To MAX_PIC
+                        Call name_fil(dat_name(i, j), 1, 21)
+                    Next
+                Next
+            End If
+        Catch ex As Exception
+            FileClose(1)
+            Return 0
+        End Try
+        FileClose(1)
+        Return 1
+    End Function
+
 End Module

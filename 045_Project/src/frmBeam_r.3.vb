@@ -35,8 +35,8 @@ Partial Public Class frmBeam_r
         Next
         ToolTip1.SetToolTip(LabelL, "スパン長")
         ToolTip1.SetToolTip(LabelB, "梁の幅")
-        ToolTip1.SetToolTip(LabelL, "梁のせい")
-        ToolTip1.SetToolTip(LabelL, "梁の断面二次モーメントの増大率")
+        ToolTip1.SetToolTip(LabelD, "梁のせい")
+        ToolTip1.SetToolTip(LabelPhi, "梁の断面二次モーメントの増大率")
 
         'DataGrid
         Beam_r.get_default(txtTawami.Text, txtAdd1.Text)
@@ -822,7 +822,7 @@ Partial Public Class frmBeam_r
         If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' file_chain runs before every write_data call in this region.
             Beam_r.file_chain()
-            r = write_data(SaveFileDialog1.FileName, k, 0)
+            write_data(SaveFileDialog1.FileName, k, 0)
             cur_path = SaveFileDialog1.FileName
             cur_name = Path.GetFileNameWithoutExtension(cur_path)
             cur_dir = Path.GetDirectoryName(cur_path)
@@ -840,13 +840,13 @@ Partial Public Class frmBeam_r
             ' existing archive under cur_name.
             If QueryZip(cur_path) Then
                 Beam_r.file_chain()
-                r = write_data(FilTmp, 0, 0)
+                write_data(FilTmp, 0, 0)
                 Dim W As New frmWriteZip()
                 W.OverwriteZipFile(cur_path, cur_name)
                 W.Dispose()
             Else
                 Beam_r.file_chain()
-                r = write_data(cur_path, 0, 0)
+                write_data(cur_path, 0, 0)
             End If
         End If
     End Sub
@@ -882,7 +882,7 @@ Partial Public Class frmBeam_r
         Dim r As Integer
         Beam_r.file_chain()
         ' FilTmp must be written before SaveZipFile, which packs it into the archive.
-        r = write_data(FilTmp, 0, 0)
+        write_data(FilTmp, 0, 0)
         Dim W As New frmWriteZip()
         W.SaveZipFile()
         If W.nStat > 0 Then

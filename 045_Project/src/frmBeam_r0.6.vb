@@ -32,8 +32,8 @@ Partial Public Class frmBeam_r0
 
         ToolTip1.SetToolTip(LabelL, "スパン長")
         ToolTip1.SetToolTip(LabelB, "梁の幅")
-        ToolTip1.SetToolTip(LabelL, "梁のせい")
-        ToolTip1.SetToolTip(LabelL, "梁の断面二次モーメントの増大率")
+        ToolTip1.SetToolTip(LabelD, "梁のせい")
+        ToolTip1.SetToolTip(LabelPhi, "梁の断面二次モーメントの増大率")
         get_default(txtTawami.Text, txtAdd1.Text)
 
         '   コンボ類を0にする
