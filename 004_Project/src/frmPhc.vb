@@ -1,9 +1,3 @@
-Option Strict Off
-Option Explicit On
-
-Imports System.Drawing.Printing
-Imports System.IO
-
 Partial Public Class frmPhc
     Inherits System.Windows.Forms.Form
 
