@@ -212,7 +212,12 @@ Public Class PPhc
         Dim zp0 As Single = y0 - w / 2
         Dim cen, ym, Dl As Single
 
-        his = fnt.GetHeight(g)
+        ' A PDF page has no Graphics: its text height is 1.05 times the font size, as pdf_init takes it.
+        If g Is Nothing Then
+            his = CType(1.05 * pr_font_size2, Single)
+        Else
+            his = fnt.GetHeight(g)
+        End If
         cen = his / 2
         'line5
         Call pr_line(g, x0 - 0.25 * w, y0, x0 + 1.25 * w, y0, 0, 1)

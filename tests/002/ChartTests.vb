@@ -65,13 +65,13 @@ Public Class ChartTests
     Public Sub PdfOfTheListHasEveryFamilysFiles()
         OnUi(Sub()
                  Add()
-                 Assert.Equal(13, frm.ListView2.Items.Count)
+                 Assert.Equal(14, frm.ListView2.Items.Count)
                  Dim pdf As String = IO.Path.Combine(RcFamily.Work, "list.pdf")
                  Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
                      frm.btnPdf.PerformClick()
                  End Using
                  Dim text As String = Gui.PdfText(pdf)
-                 For Each title In {"梁の設計(RC)", "柱の設計(RC)", "独立基礎の設計", "荷重項の計算", "柱梁接合部の設計(RC)", "大梁の設計(S)", "柱梁接合部の設計(SRC)"}
+                 For Each title In {"梁の設計(RC)", "柱の設計(RC)", "PHC杭の設計", "独立基礎の設計", "荷重項の計算", "柱梁接合部の設計(RC)", "大梁の設計(S)", "柱梁接合部の設計(SRC)"}
                      Assert.Contains(title, text)
                  Next
              End Sub)
@@ -181,7 +181,7 @@ Public Class ChartTests
                  End Using
                  Assert.Contains("梁の設計(RC)", Gui.PdfText(pdf))
                  Gui.ClickLink(frm.LinkUpper)
-                 Assert.Equal(14, frm.ListView1.Items.Count)
+                 Assert.Equal(15, frm.ListView1.Items.Count)
              End Sub)
     End Sub
 
