@@ -9,6 +9,10 @@ Public Module RcFamily
     Public Sub Start()
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
         IO.Directory.CreateDirectory(Work)
+        ' a work file is named by job and second: an earlier test's, of the same second, is not this start's
+        For Each wrk In IO.Directory.GetFiles(IO.Path.GetTempPath(), "*.WRK")
+            IO.File.Delete(wrk)
+        Next
         RC_S = 0
         bTrial = False
         bTaskBar = False
