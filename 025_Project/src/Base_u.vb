@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On
 Public Module Base_u
     ''' <summary>
     ''' Upper bounds of datf1, dati1, dati2 and resf, as frmBase_u0 declares them. A record holds

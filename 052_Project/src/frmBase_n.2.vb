@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On
 Partial Public Class frmBase_n
 	Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,3 @@
-Imports C1.C1Zip
 Partial Public Class frmBase_n
     Inherits System.Windows.Forms.Form
 

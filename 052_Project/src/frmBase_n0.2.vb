@@ -1,7 +1,3 @@
-Option Strict Off
-Option Explicit On
-Imports VB = Microsoft.VisualBasic
-Imports System.IO
 Partial Public Class frmBase_n0
 	Inherits System.Windows.Forms.Form
 

@@ -1,10 +1,3 @@
-Option Strict Off
-Option Explicit On 
-
-Imports C1.C1Pdf
-Imports System.Drawing.Printing
-Imports C1.C1Zip
-
 Partial Public Class frmBase_n0
     Inherits System.Windows.Forms.Form
 

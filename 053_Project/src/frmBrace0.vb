@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On
 Partial Public Class frmBrace0
     Inherits System.Windows.Forms.Form
 
