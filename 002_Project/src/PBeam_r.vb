@@ -1293,6 +1293,19 @@ Public Class PBeam_r
                 ' from whatever dat_f3 already holds.
                 dat_i0(17) = 1
             End If
+            ' the block after it that 045's beam_r_170 writes: dat_i0(18), dat_add(1), then each
+            ' span's dat_phi and its five load names (21 bytes each), which beam_r_1810 prints
+            If Seek(3) <= LOF(3) Then
+                FileGet(3, dat_s)
+                dat_i0(18) = dat_s
+                FileGet(3, dat_add(1))
+                For i = 0 To dat_i0(0) - 1
+                    FileGet(3, dat_phi(i))
+                    For j = 0 To MAX_PIC
+                        Call beam_r_name(dat_name(i, j), 1, 21)
+                    Next
+                Next
+            End If
         Catch ex As Exception
             Exit Try
         End Try
@@ -1320,8 +1333,8 @@ Public Class PBeam_r
 
         Else
             ' FileGet into a String reads as many characters as the string already holds. The 20
-            ' spaces set the text width, and flag's single character makes the read at head + 20
-            ' one byte.
+            ' spaces set the text width; the flag is read at the field's last byte, head + 50, as
+            ' written above, so the names follow at head + 51.
             dat0 = New String(" "c, 20)
             FileGet(3, dat0, head)
             ret = InStr(dat0, "\")
@@ -1329,7 +1342,7 @@ Public Class PBeam_r
                 dat0 = Microsoft.VisualBasic.Left(dat0, ret - 1)
             End If
 
-            FileGet(3, flag, head + 21 - 1)
+            FileGet(3, flag, head + 51 - 1)
             title = dat0
         End If
     End Sub

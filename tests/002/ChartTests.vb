@@ -13,11 +13,13 @@ Public Class ChartTests
     Public Sub New()
         OnUi(Sub()
                  RcFamily.Start()
+                 ' data/ as it ships (no zip or renamed file of an earlier test), and the detail blocks off
+                 If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
                  IO.Directory.CreateDirectory(dir)
                  For Each f In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"))
                      IO.File.Copy(f, IO.Path.Combine(dir, IO.Path.GetFileName(f)), True)
                  Next
-                 pr_stat = 0
+                 pr_stat = 0 : pr_detail1 = 0 : pr_detail2 = 0 : pr_detail3 = 0
                  strCurFilePath = "" : strCurFileName = "無題"
                  FilTmp = IO.Path.Combine(RcFamily.Work, "ChartPrint.TMP")
                  Registry.CurrentUser.DeleteSubKeyTree("Software\Structure\ChartPrint", False)
@@ -65,13 +67,21 @@ Public Class ChartTests
     Public Sub PdfOfTheListHasEveryFamilysFiles()
         OnUi(Sub()
                  Add()
-                 Assert.Equal(14, frm.ListView2.Items.Count)
+                 Assert.Equal(52, frm.ListView2.Items.Count)
                  Dim pdf As String = IO.Path.Combine(RcFamily.Work, "list.pdf")
                  Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
                      frm.btnPdf.PerformClick()
                  End Using
                  Dim text As String = Gui.PdfText(pdf)
-                 For Each title In {"梁の設計(RC)", "柱の設計(RC)", "PHC杭の設計", "独立基礎の設計", "荷重項の計算", "柱梁接合部の設計(RC)", "大梁の設計(S)", "柱梁接合部の設計(SRC)"}
+                 For Each title In {"スラブの設計", "梁の設計(RC)", "柱の設計(RC)", "場所打ち杭の設計", "PHC杭の設計", "杭の許容支持力", "杭の地震時応力",
+                                    "耐震壁の設計(RC)", "地下外壁の設計", "独立基礎の設計", "連続基礎の設計", "杭基礎の設計", "階段の設計", "擁壁の設計",
+                                    "荷重項の計算", "連続梁の一連計算", "柱梁接合部の設計(RC)", "梁筋の付着の検定", "梁の変形能力", "柱の変形能力",
+                                    "耐震壁の変形能力", "壁付き梁の設計", "壁付き柱の設計",
+                                    "小梁の設計(S)", "耐風梁の設計", "大梁の設計(S)", "合成梁の設計", "柱の設計(S)", "露出柱脚の設計", "根巻き柱脚の設計",
+                                    "埋込み柱脚の設計", "デッキ床の設計", "保有耐力横補剛", "保有耐力継手部", "プレース接合部の設計", "柱梁耐力比",
+                                    "柱梁接合部(S)", "梁の構造区分", "柱の構造区分",
+                                    "梁の設計(SRC)", "柱の設計(SRC)", "非埋込み柱脚の設計", "埋込み柱脚の設計(SRC)", "柱梁接合部の設計(SRC)",
+                                    "耐震壁の設計(SRC)", "床の振動", "梁の振動", "床のひび割れ", "梁のひび割れ", "有孔梁の設計(RC)", "有孔梁の設計(SRC)"}
                      Assert.Contains(title, text)
                  Next
              End Sub)
@@ -96,21 +106,24 @@ Public Class ChartTests
     <Fact>
     Public Sub PreviewAndPrintDrawEveryFile()
         OnUi(Sub()
-                 Add("梁の設計(RC)", "大梁の設計(S)", "柱梁接合部の設計(SRC)")
+                 ' every file of data/: one page each, but two for the two-record files of 028 013 044 009, the R17 (two
+                 ' beams' loads and sections) and the SRC beam, column, embedded base and vibration files, and
+                 ' four for the R14 (stability and wall pages of each record): 41 + 10 x 2 + 4 = 65
+                 Add()
                  Dim pages As Integer = 0
                  AddHandler frm.PrintDocument1.PrintPage, Sub(o, e) pages += 1
                  Using New ModalAnswers(ModalAnswers.Cancel)
                      frm.mnuPreview.PerformClick()
                  End Using
-                 Assert.Equal(3, pages)
+                 Assert.Equal(65, pages)
                  pages = 0
                  frm.PrintDocument1.PrintController = New PreviewPrintController
                  Using New ModalAnswers(ModalAnswers.Ok)
                      frm.btnPrint.PerformClick()
                  End Using
-                 Assert.Equal(3, pages)
+                 Assert.Equal(65, pages)
                  ' the pages are numbered on through the list
-                 Assert.Equal(3, pr_global_page)
+                 Assert.Equal(65, pr_global_page)
              End Sub)
     End Sub
 
@@ -181,7 +194,7 @@ Public Class ChartTests
                  End Using
                  Assert.Contains("梁の設計(RC)", Gui.PdfText(pdf))
                  Gui.ClickLink(frm.LinkUpper)
-                 Assert.Equal(15, frm.ListView1.Items.Count)
+                 Assert.Equal(53, frm.ListView1.Items.Count)
              End Sub)
     End Sub
 
