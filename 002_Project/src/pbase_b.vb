@@ -295,6 +295,7 @@ Public Class PBase_b
                     End If
                 Next m
                 Call pr_print2(g, f2, 8 + 10 * i, 11, ss(16) & ss(17), 26, ss(18) & ss(19))
+                ss(16) = "" : ss(17) = "" : ss(18) = "" : ss(19) = ""
                 If dati2(6) > 0 Then
                     For m = 0 To 1
                         If resf(i, 13 + 2 * m) > 0.001 Then

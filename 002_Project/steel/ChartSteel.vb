@@ -12,6 +12,8 @@ Public Class ChartSteel
     Public Shared Sub SetFile(ByVal unit_si As Integer, ByVal unit_conv As Integer, ByVal job_id As Integer, ByVal filwrk As String)
         S6Mod.unit_si = unit_si : S6Mod.unit_conv = unit_conv : S6Mod.job_id = job_id : S6Mod.FilWrk = filwrk
         S6Mod.data_id = CShort(2700 + job_id) : S6Mod.data_id_r2 = CShort(2800 + job_id) : S6Mod.data_id_r3 = CShort(2900 + job_id)
+        ' the deck plates' ft, as a steel program's start check (get_user_info) leaves them
+        S6Mod.deck_si(0) = 135 : S6Mod.deck_si(1) = 155
     End Sub
     Public Shared Function read_data(ByVal data_name As String, ByRef counter As Integer, ByRef unit_si As Integer) As Integer
         read_data = S6Mod.read_data(data_name)

@@ -84,6 +84,8 @@ Public Class ChartTests
                                     "耐震壁の設計(SRC)", "床の振動", "梁の振動", "床のひび割れ", "梁のひび割れ", "有孔梁の設計(RC)", "有孔梁の設計(SRC)"}
                      Assert.Contains(title, text)
                  Next
+                 ' the deck's ft (decks.S09, 構造スラブ of the first deck kind): 135 as a steel program starts with it
+                 Assert.Contains("Ze+ = 35, Ze- = 30, ft = 135", text)
              End Sub)
     End Sub
     <Fact>
