@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On
 Partial Public Class frmCol_s
     Inherits System.Windows.Forms.Form
 

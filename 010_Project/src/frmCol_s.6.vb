@@ -1,7 +1,3 @@
-Option Strict Off
-Option Explicit On
-Imports System.IO
-
 Partial Public Class frmCol_s
 	Inherits System.Windows.Forms.Form
 

@@ -1,9 +1,3 @@
-Option Strict Off
-Option Explicit On
-
-Imports C1.C1Zip
-Imports C1.C1Pdf
-
 Partial Public Class frmCol_s
 #Region "Windowsフォーム作成のコードを使用しています。"
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,3 @@
-Option Strict Off
-Option Explicit On
-
 Partial Public Class frmCol_s0
 	Inherits System.Windows.Forms.Form
 

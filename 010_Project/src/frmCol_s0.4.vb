@@ -1,4 +1,3 @@
-Imports System.Drawing.Printing
 Partial Public Class frmCol_s0
     Inherits System.Windows.Forms.Form
 

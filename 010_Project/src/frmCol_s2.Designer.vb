@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On 
 Partial Class frmCol_s2
 #Region "Windows フォーム デザイナで生成されたコード "
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,3 @@
-Option Strict Off
-Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Public Class frmCol_s2
     Inherits System.Windows.Forms.Form
 
