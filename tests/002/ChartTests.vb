@@ -67,7 +67,7 @@ Public Class ChartTests
     Public Sub PdfOfTheListHasEveryFamilysFiles()
         OnUi(Sub()
                  Add()
-                 Assert.Equal(52, frm.ListView2.Items.Count)
+                 Assert.Equal(53, frm.ListView2.Items.Count)
                  Dim pdf As String = IO.Path.Combine(RcFamily.Work, "list.pdf")
                  Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
                      frm.btnPdf.PerformClick()
@@ -77,7 +77,7 @@ Public Class ChartTests
                                     "耐震壁の設計(RC)", "地下外壁の設計", "独立基礎の設計", "連続基礎の設計", "杭基礎の設計", "階段の設計", "擁壁の設計",
                                     "荷重項の計算", "連続梁の一連計算", "柱梁接合部の設計(RC)", "梁筋の付着の検定", "梁の変形能力", "柱の変形能力",
                                     "耐震壁の変形能力", "壁付き梁の設計", "壁付き柱の設計",
-                                    "小梁の設計(S)", "耐風梁の設計", "大梁の設計(S)", "合成梁の設計", "柱の設計(S)", "露出柱脚の設計", "根巻き柱脚の設計",
+                                    "小梁の設計(S)", "間柱の設計(S)", "耐風梁の設計", "大梁の設計(S)", "合成梁の設計", "柱の設計(S)", "露出柱脚の設計", "根巻き柱脚の設計",
                                     "埋込み柱脚の設計", "デッキ床の設計", "保有耐力横補剛", "保有耐力継手部", "プレース接合部の設計", "柱梁耐力比",
                                     "柱梁接合部(S)", "梁の構造区分", "柱の構造区分",
                                     "梁の設計(SRC)", "柱の設計(SRC)", "非埋込み柱脚の設計", "埋込み柱脚の設計(SRC)", "柱梁接合部の設計(SRC)",
@@ -110,22 +110,22 @@ Public Class ChartTests
         OnUi(Sub()
                  ' every file of data/: one page each, but two for the two-record files of 028 013 044 009, the R17 (two
                  ' beams' loads and sections) and the SRC beam, column, embedded base and vibration files, and
-                 ' four for the R14 (stability and wall pages of each record): 41 + 10 x 2 + 4 = 65
+                 ' four for the R14 (stability and wall pages of each record): 42 + 10 x 2 + 4 = 66
                  Add()
                  Dim pages As Integer = 0
                  AddHandler frm.PrintDocument1.PrintPage, Sub(o, e) pages += 1
                  Using New ModalAnswers(ModalAnswers.Cancel)
                      frm.mnuPreview.PerformClick()
                  End Using
-                 Assert.Equal(65, pages)
+                 Assert.Equal(66, pages)
                  pages = 0
                  frm.PrintDocument1.PrintController = New PreviewPrintController
                  Using New ModalAnswers(ModalAnswers.Ok)
                      frm.btnPrint.PerformClick()
                  End Using
-                 Assert.Equal(65, pages)
+                 Assert.Equal(66, pages)
                  ' the pages are numbered on through the list
-                 Assert.Equal(65, pr_global_page)
+                 Assert.Equal(66, pr_global_page)
              End Sub)
     End Sub
 
@@ -196,7 +196,7 @@ Public Class ChartTests
                  End Using
                  Assert.Contains("梁の設計(RC)", Gui.PdfText(pdf))
                  Gui.ClickLink(frm.LinkUpper)
-                 Assert.Equal(53, frm.ListView1.Items.Count)
+                 Assert.Equal(54, frm.ListView1.Items.Count)
              End Sub)
     End Sub
 
