@@ -368,7 +368,8 @@ Public Module Base
         For i = 0 To 10
             x = kei_mat(i) : FilePut(1, x)
         Next
-        x = dati2(1) + 10 * dati2(0) : FilePut(1, x)
+        ' hundreds digit 1: the bond check is made (Chart Print prints τa1 then); thousands 0: fa, not 0.8fa
+        x = dati2(1) + 10 * dati2(0) + 100 : FilePut(1, x)
         x = dati2(2) + 10 * dati2(3) + 100 * dati2(4) + 1000 * dati2(5) : FilePut(1, x)
         FileClose(1)
         Return 1

@@ -298,7 +298,7 @@ Public Class BaseTests
                      Dim shorts = r + 51 + 15 * 4 + 36 * 4
                      Assert.Equal(180S, BitConverter.ToInt16(b, shorts))         ' resi(0, 0)
                      Assert.Equal(1S, BitConverter.ToInt16(b, shorts + 14))      ' ls(1)
-                     Assert.Equal(12S, BitConverter.ToInt16(b, shorts + 38))     ' D13 (2), calculated (1)
+                     Assert.Equal(112S, BitConverter.ToInt16(b, shorts + 38))    ' D13 (2), calculated (1), bond checked (1)
                      Assert.Equal(11S, BitConverter.ToInt16(b, shorts + 40))     ' moments on, hook
                      Using answers As New ModalAnswers(ModalAnswers.Yes)
                          frm.mnuNew.PerformClick()
