@@ -36,6 +36,19 @@ Public Class BaseTests
         Return Box(frm, name).Text.Trim()
     End Function
 
+    ''' <summary>A shown frmBase_s with n confirmed H-column cases titled J1..Jn (N 200 + 100·k kN).</summary>
+    Private Shared Function WithCases(n As Integer) As frmBase_s
+        Dim frm As New frmBase_s
+        frm.Show()
+        IO.File.Delete(FilWrk)
+        Active(frm)
+        For i As Integer = 1 To n
+            Enter(frm, 0, CStr(200 + 100 * i), "20", "J" & i)
+            frm.mnuWrite.PerformClick()
+        Next
+        Return frm
+    End Function
+
     Private Shared Function Update0() As frmBase_s0
         Dim u = Application.OpenForms.OfType(Of frmBase_s0)().Last()
         Active(u)
@@ -251,6 +264,201 @@ Public Class BaseTests
                          frm.mnuPrint.PerformClick()
                      End Using
                      Assert.True(drawn >= 1)
+                 End Using
+             End Sub)
+    End Sub
+    ' ---- cases, files, print, help and end --------------------------------------------
+
+    <Fact>
+    Public Sub WriteCopySortDeleteAndToolbars()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     Assert.Equal(3, counter)
+                     Assert.Equal("", frm.txtTitle.Text)
+                     Assert.Equal("", frm.txtDatf2.Text)                 ' the loads and plate are cleared
+                     PressTool(frm.ToolBar1, 4)              ' copy the last case
+                     Assert.Equal("J3", frm.txtTitle.Text)
+                     Assert.Equal("500", frm.txtDatf2.Text)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmTitle).lstTitle.SelectedIndex = 0
+                                                           CType(f, frmTitle).btnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuCopy2.PerformClick()
+                     End Using
+                     Assert.Equal("J1", frm.txtTitle.Text)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim s = CType(f, frmSort)
+                                                           s.lstTitle.SelectedIndex = 2
+                                                           s.btnUp.PerformClick()
+                                                           s.btnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuSort.PerformClick()
+                     End Using
+                     frm.mnuCopy1.PerformClick()
+                     Assert.Equal("J2", frm.txtTitle.Text)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmDelete).lstTitle.SetItemChecked(0, True)
+                                                           f.BeginInvoke(New Action(AddressOf CType(f, frmDelete).btnOK.PerformClick))
+                                                       End Sub, ModalAnswers.Yes)
+                         Active(frm) : frm.mnuDelete.PerformClick()
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("2", frm.lblCount.Text)
+                     Enter(frm, 0, "300", "20", "J4")
+                     PressTool(frm.ToolBar2, 0)              ' 確定
+                     Assert.Equal(3, counter)
+                     PressTool(frm.ToolBar2, 1)              ' 更新
+                     Assert.True(Update0().Visible)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateWindowBrowsesEditsAndErases()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     Assert.Equal("J3", u.cboTitle.Text)
+                     Assert.Equal("3 / 3", u.lblCount.Text)
+                     u.mnuBefore.PerformClick()
+                     Assert.Equal("J2", u.cboTitle.Text)
+                     PressTool(u.ToolBar2, 1)                ' before
+                     Assert.Equal("J1", u.cboTitle.Text)
+                     Assert.Equal("300", u.txtDatf2.Text)
+                     PressTool(u.ToolBar2, 2)                ' next
+                     Assert.Equal("J2", u.cboTitle.Text)
+                     u.mnuNext.PerformClick()
+                     u.cboTitle.SelectedIndex = 0
+                     Assert.Equal("J1", u.cboTitle.Text)
+                     ' an edit is kept: Q 100 kN, γ·Q = 200
+                     u.txtDatf4.Text = "100"
+                     u.btnCalc.PerformClick()
+                     Assert.Equal("200", Res(u, "lblResf13"))
+                     u.cboTitle.Text = "edited"
+                     u.mnuReturn.PerformClick()
+                     Assert.Equal("J1", u.cboTitle.Text)
+                     Assert.Equal("100", u.txtDatf4.Text)
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         u.mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("1 / 2", u.lblCount.Text)
+                     Assert.Equal("J2", u.cboTitle.Text)
+                     PressTool(u.ToolBar2, 0)                ' add: back to the main form
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         GetType(Control).GetMethod("OnMouseWheel", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(u.cboTitle, {New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120)})
+                         Assert.Single(answers.Texts)
+                     End Using
+                     u.mnuClose.PerformClick()
+                     Assert.False(u.Visible)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OldFormatIsTheConvertersLayoutAndOpens()
+        OnUi(Sub()
+                 Dim file = TempFile("old.S08")
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(file))
+                         frm.mnuNameOld.PerformClick()
+                     End Using
+                     Dim b = IO.File.ReadAllBytes(file)
+                     Assert.Equal(5 + 2 * 269, b.Length)                 ' records cut to the old 269 bytes
+                     Assert.Equal(2610S, BitConverter.ToInt16(b, 2))         ' the steel converter's id
+                     counter = 0
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(file))
+                         frm.mnuOpen.PerformClick()
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("J2", Update0().cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ZipSaveAndOpen()
+        OnUi(Sub()
+                 Dim zip = TempFile("bases.zip")
+                 If IO.File.Exists(zip) Then IO.File.Delete(zip)
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(zip),
+                                                       Sub(f)
+                                                           CType(f, frmWriteZip).TextBox1.Text = "bases"
+                                                           CType(f, frmWriteZip).btnOk.PerformClick()
+                                                       End Sub)
+                         frm.mnuSaveZip.PerformClick()
+                     End Using
+                     Assert.Contains("bases.S08", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(zip)))
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         frm.mnuNew.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(zip), Sub(f) CType(f, frmReadZip).btnOk.PerformClick())
+                         frm.mnuOpenZip.PerformClick()
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("J2", Update0().cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewDataPrintAndStyle()
+        OnUi(Sub()
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(ModalAnswers.Previewed)
+                         PressTool(frm.ToolBar1, 3)
+                         Assert.Equal("印刷プレビュー: ", answers.Texts.Single())
+                     End Using
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(0, False)
+                                                           d.btnPreview.PerformClick()
+                                                       End Sub, ModalAnswers.Previewed)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                         Assert.StartsWith("印刷プレビュー", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(0, onoff(1))
+                     Assert.Equal(1, onoff(2))
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         Active(frm) : frm.mnuPrnset.PerformClick()
+                         Assert.Single(answers.Texts)
+                     End Using
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TrialRefusesPrintAndPdf()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Try
+                         bTrial = True
+                         Using answers As New ModalAnswers(ModalAnswers.Ok, ModalAnswers.Ok)
+                             frm.mnuPrint.PerformClick()
+                             frm.mnuPdf.PerformClick()
+                             Assert.Equal(2, answers.Texts.Count)
+                             Assert.All(answers.Texts, Sub(t) Assert.Contains("体験版", t))
+                         End Using
+                     Finally
+                         bTrial = False
+                     End Try
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HelpWithoutItsFileAndEndAsks()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuContents.PerformClick()          ' no help file here: nothing opens
+                     frm.mnuSearch.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Cancel)
+                         frm.mnuEnd.PerformClick()
+                         Assert.Contains("保存を行わずに終了", answers.Texts.Single())
+                     End Using
+                     Assert.True(frm.Visible)
                  End Using
              End Sub)
     End Sub
