@@ -373,6 +373,9 @@ Public Class BaseTests
                      End Using
                      Assert.Equal(2, counter)
                      Assert.Equal("J2", Update0().cboTitle.Text)
+                     IO.File.Delete(file)
+                     PressTool(frm.ToolBar1, 1)              ' 上書き保存
+                     Assert.True(IO.File.Exists(file))
                  End Using
              End Sub)
     End Sub
