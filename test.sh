@@ -29,18 +29,29 @@ run_one() {   # one test assembly: tests/NNN/bin/Debug/Tests.dll
   local xvfb=$!
   for _ in $(seq 600); do [ "$ready" = 1 ] && break; sleep 0.1; done
   trap '' USR1
-  DISPLAY=":$disp" timeout 1500 mono "$runner" "$1" -noshadow -nologo \
-    -xml "$xml" > "$2/$name.log" 2>&1 &
-  pid=$!
-  # Mono may crash in libgdiplus's clean-up after the run and then hang: the result file counts
-  while kill -0 "$pid" 2>/dev/null; do
-    if grep -q "</assemblies>" "$xml" 2>/dev/null; then
-      for _ in $(seq 20); do kill -0 "$pid" 2>/dev/null || break; sleep 1; done
-      kill -9 "$pid" 2>/dev/null; break
-    fi
-    sleep 1
+  local try hung waited
+  for try in 1 2; do
+    DISPLAY=":$disp" timeout 1500 mono "$runner" "$1" -noshadow -nologo \
+      -xml "$xml" > "$2/$name.log" 2>&1 &
+    pid=$!
+    hung=0 waited=0
+    # Mono may crash in libgdiplus's clean-up after the run and then hang: the result file counts
+    while kill -0 "$pid" 2>/dev/null; do
+      if grep -q "</assemblies>" "$xml" 2>/dev/null; then
+        for _ in $(seq 20); do kill -0 "$pid" 2>/dev/null || break; sleep 1; done
+        pkill -9 -P "$pid" 2>/dev/null; kill -9 "$pid" 2>/dev/null; break
+      fi
+      # it may also hang unloading the tests' domain once they have finished, before the result
+      # file is written: such a run is ended and the assembly run once more
+      if grep -q "Finished:" "$2/$name.log" 2>/dev/null; then
+        waited=$((waited + 1))
+        if [ "$waited" -gt 120 ]; then pkill -9 -P "$pid" 2>/dev/null; kill -9 "$pid" 2>/dev/null; hung=1; break; fi
+      fi
+      sleep 1
+    done
+    wait "$pid" 2>/dev/null
+    [ "$hung" = 1 ] || break
   done
-  wait "$pid" 2>/dev/null
   if grep -q "</assemblies>" "$xml" 2>/dev/null && ! grep -Eq '(failed|errors)="[1-9]' "$xml"; then rc=0; fi
   kill "$xvfb"; wait "$xvfb" 2>/dev/null
   echo "$rc" > "$2/$name.rc"
