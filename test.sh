@@ -30,7 +30,7 @@ run_one() {   # one test assembly: tests/NNN/bin/Debug/Tests.dll
   for _ in $(seq 600); do [ "$ready" = 1 ] && break; sleep 0.1; done
   trap '' USR1
   local try hung waited
-  for try in 1 2; do
+  for try in 1 2 3; do
     DISPLAY=":$disp" timeout 1500 mono "$runner" "$1" -noshadow -nologo \
       -xml "$xml" > "$2/$name.log" 2>&1 &
     pid=$!
@@ -46,6 +46,11 @@ run_one() {   # one test assembly: tests/NNN/bin/Debug/Tests.dll
       if grep -q "Finished:" "$2/$name.log" 2>/dev/null; then
         waited=$((waited + 1))
         if [ "$waited" -gt 120 ]; then pkill -9 -P "$pid" 2>/dev/null; kill -9 "$pid" 2>/dev/null; hung=1; break; fi
+      fi
+      # or crash in native code (libgdiplus freeing a font on the finalizer thread, seen on 027),
+      # after which Mono hangs in its crash report: that run is ended and run once more too
+      if grep -q "Native Crash Reporting" "$2/$name.log" 2>/dev/null; then
+        sleep 5; pkill -9 -P "$pid" 2>/dev/null; kill -9 "$pid" 2>/dev/null; hung=1; break
       fi
       sleep 1
     done

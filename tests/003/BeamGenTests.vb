@@ -38,7 +38,7 @@ Public Class BeamGenTests
 
     Private Shared Function Update0() As frmBeamGen0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmBeamGen0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmBeamGen0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function

@@ -35,7 +35,7 @@ Public Class PhcTests
 
     Private Shared Function Update0() As frmPhc0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmPhc0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmPhc0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function

@@ -40,7 +40,7 @@ Public Class BwallTests
 
     Private Shared Function Update0() As frmBwall0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmBwall0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmBwall0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function

@@ -48,7 +48,7 @@ Public Class YohTests
 
     Private Shared Function Update0() As frmYoh0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmYoh0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmYoh0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function

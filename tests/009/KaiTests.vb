@@ -51,7 +51,7 @@ Public Class KaiTests
 
     Private Shared Function Update0() As frmKai0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmKai0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmKai0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function

@@ -43,7 +43,7 @@ Public Class SwallTests
 
     Private Shared Function Update0() As frmSwall0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmSwall0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmSwall0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function

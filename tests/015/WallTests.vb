@@ -48,7 +48,7 @@ Public Class WallTests
 
     Private Shared Function Update0() As frmWall0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmWall0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmWall0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function

@@ -73,7 +73,7 @@ Public Class SlabCrTests
     End Sub
 
     Private Function Update0() As frmSlabCr0
-        Dim u = Application.OpenForms.OfType(Of frmSlabCr0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmSlabCr0)().Last()
         Active(u)
         Return u
     End Function

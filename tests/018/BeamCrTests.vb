@@ -72,7 +72,7 @@ Public Class BeamCrTests
     End Sub
 
     Private Function Update0() As frmBeamCr0
-        Dim u = Application.OpenForms.OfType(Of frmBeamCr0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmBeamCr0)().Last()
         Active(u)
         Return u
     End Function

@@ -42,7 +42,7 @@ Public Class CwallTests
 
     Private Shared Function Update0() As frmCwall0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmCwall0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmCwall0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function

@@ -84,7 +84,7 @@ Public Class BeamTests
     End Sub
 
     Private Function Update0() As frmBeam0
-        Dim u = Application.OpenForms.OfType(Of frmBeam0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmBeam0)().Last()
         Active(u)
         Return u
     End Function

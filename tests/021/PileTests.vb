@@ -32,7 +32,7 @@ Public Class PileTests
     End Function
 
     Private Shared Function Update0() As frmPile0
-        Dim u = Application.OpenForms.OfType(Of frmPile0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmPile0)().Last()
         Active(u)
         Return u
     End Function

@@ -85,7 +85,7 @@ Public Class ColTests
     End Sub
 
     Private Function Update0() As frmCol0
-        Dim u = Application.OpenForms.OfType(Of frmCol0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmCol0)().Last()
         Active(u)
         Return u
     End Function

@@ -37,7 +37,7 @@ Public Class BaseTests
     End Function
 
     Private Shared Function Update0() As frmBase0
-        Dim u = Application.OpenForms.OfType(Of frmBase0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmBase0)().Last()
         Active(u)
         Return u
     End Function

@@ -33,7 +33,7 @@ Public Class CmqTests
     End Function
 
     Private Shared Function Update0() As frmCmq00
-        Dim u = Application.OpenForms.OfType(Of frmCmq00)().First()
+        Dim u = Application.OpenForms.OfType(Of frmCmq00)().Last()
         Active(u)
         Return u
     End Function

@@ -109,7 +109,7 @@ Public Class PanelTests
     End Sub
 
     Private Function Update0() As frmPanel0
-        Dim u = Application.OpenForms.OfType(Of frmPanel0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmPanel0)().Last()
         Active(u)
         Return u
     End Function

@@ -72,7 +72,7 @@ Public Class SWallTests
     End Sub
 
     Private Function Update0() As frmSWall0
-        Dim u = Application.OpenForms.OfType(Of frmSWall0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmSWall0)().Last()
         Active(u)
         Return u
     End Function

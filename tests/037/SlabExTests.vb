@@ -72,7 +72,7 @@ Public Class SlabExTests
     End Sub
 
     Private Function Update0() As frmSlabEx0
-        Dim u = Application.OpenForms.OfType(Of frmSlabEx0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmSlabEx0)().Last()
         Active(u)
         Return u
     End Function

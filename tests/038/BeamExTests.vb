@@ -83,7 +83,7 @@ Public Class BeamExTests
     End Sub
 
     Private Function Update0() As frmBeamEx0
-        Dim u = Application.OpenForms.OfType(Of frmBeamEx0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmBeamEx0)().Last()
         Active(u)
         Return u
     End Function

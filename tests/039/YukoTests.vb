@@ -79,7 +79,7 @@ Public Class YukoTests
     End Sub
 
     Private Function Update0() As frmYuko0
-        Dim u = Application.OpenForms.OfType(Of frmYuko0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmYuko0)().Last()
         Active(u)
         Return u
     End Function

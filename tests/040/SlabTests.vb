@@ -43,7 +43,7 @@ Public Class SlabTests
 
     Private Shared Function Update0() As frmSlab0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmSlab0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmSlab0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function

@@ -51,7 +51,7 @@ Public Class BeamRTests
     End Function
 
     Private Shared Function Update0() As frmBeam_r0
-        Dim u = Application.OpenForms.OfType(Of frmBeam_r0)().First()
+        Dim u = Application.OpenForms.OfType(Of frmBeam_r0)().Last()
         Active(u)
         Return u
     End Function

@@ -37,7 +37,7 @@ Public Class ColGenTests
 
     Private Shared Function Update0() As frmColGen0
         Application.DoEvents()
-        Dim u = Application.OpenForms.OfType(Of frmColGen0)().First(Function(f) f.Visible)
+        Dim u = Application.OpenForms.OfType(Of frmColGen0)().Last(Function(f) f.Visible)
         Active(u)
         Return u
     End Function
