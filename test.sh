@@ -42,15 +42,11 @@ run_one() {   # one test assembly: tests/NNN/bin/Debug/Tests.dll
         pkill -9 -P "$pid" 2>/dev/null; kill -9 "$pid" 2>/dev/null; break
       fi
       # it may also hang unloading the tests' domain once they have finished, before the result
-      # file is written: such a run is ended and the assembly run once more
-      if grep -q "Finished:" "$2/$name.log" 2>/dev/null; then
-        waited=$((waited + 1))
-        if [ "$waited" -gt 120 ]; then pkill -9 -P "$pid" 2>/dev/null; kill -9 "$pid" 2>/dev/null; hung=1; break; fi
-      fi
-      # or crash in native code (libgdiplus freeing a font on the finalizer thread, seen on 027),
-      # after which Mono hangs in its crash report: that run is ended and run once more too
-      if grep -q "Native Crash Reporting" "$2/$name.log" 2>/dev/null; then
-        sleep 5; pkill -9 -P "$pid" 2>/dev/null; kill -9 "$pid" 2>/dev/null; hung=1; break
+      # file is written, or crash in native code (libgdiplus freeing a font on the finalizer thread,
+      # seen on 027) and hang in its crash report: such a run is ended and the assembly run once more
+      grep -q "Finished:" "$2/$name.log" 2>/dev/null && waited=$((waited + 1))
+      if [ "$waited" -gt 120 ] || grep -q "Native Crash Reporting" "$2/$name.log" 2>/dev/null; then
+        pkill -9 -P "$pid" 2>/dev/null; kill -9 "$pid" 2>/dev/null; hung=1; break
       fi
       sleep 1
     done
