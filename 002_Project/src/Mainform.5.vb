@@ -292,13 +292,13 @@ Partial Public Class Mainform
                 Dim wk_beam_s As New PBeam_s
                 wk_beam_s.ext_def()
                 get_file_name()
-                ' The count picks the converter: 1 uses beam_s_convert and 2 or 3 use
-                ' beam_s_convert1. shape_check runs for any positive count, including counts with
-                ' no conversion.
+                ' The count picks the converter: 1 uses beam_s_convert and 2 uses beam_s_convert1;
+                ' 3 (data_id_r3) is already the 534-byte layout. shape_check runs for any positive
+                ' count, including counts with no conversion.
                 data_count = read_data(strDataFile, 1)
                 If (data_count = 1) Then
                     wk_beam_s.beam_s_convert()
-                Else If (data_count = 2 Or data_count = 3) Then	' ### 06/10/05
+                Else If (data_count = 2) Then	' ### 06/10/05
                     wk_beam_s.beam_s_convert1()  ' 07/12/15
                 End If
                 If (data_count > 0) Then

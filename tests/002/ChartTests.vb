@@ -67,7 +67,7 @@ Public Class ChartTests
     Public Sub PdfOfTheListHasEveryFamilysFiles()
         OnUi(Sub()
                  Add()
-                 Assert.Equal(53, frm.ListView2.Items.Count)
+                 Assert.Equal(54, frm.ListView2.Items.Count)
                  Dim pdf As String = IO.Path.Combine(RcFamily.Work, "list.pdf")
                  Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
                      frm.btnPdf.PerformClick()
@@ -86,6 +86,10 @@ Public Class ChartTests
                  Next
                  ' the deck's ft (decks.S09, 構造スラブ of the first deck kind): 135 as a steel program starts with it
                  Assert.Contains("Ze+ = 35, Ze- = 30, ft = 135", text)
+                 ' koba.S01, 024's own save (2901: the 534-byte layout as it is, not converted): 小梁A
+                 ' M = (4·2.5 + 0.60)·7.2²/8 = 68.7, 小梁B M = 3.5·3·5²/8 = 32.8 (own weight not counted)
+                 Assert.Contains("M = 68.7, Q = 38.2", text) : Assert.Contains("BH-400x200x8x12(SS400)", text)
+                 Assert.Contains("M = 32.8, Q = 26.3", text) : Assert.Contains("BH-300x150x6.5x9(SM490)", text)
              End Sub)
     End Sub
     <Fact>
@@ -110,22 +114,22 @@ Public Class ChartTests
         OnUi(Sub()
                  ' every file of data/: one page each, but two for the two-record files of 028 013 044 009, the R17 (two
                  ' beams' loads and sections) and the SRC beam, column, embedded base and vibration files, and
-                 ' four for the R14 (stability and wall pages of each record): 42 + 10 x 2 + 4 = 66
+                 ' four for the R14 (stability and wall pages of each record): 43 + 10 x 2 + 4 = 67
                  Add()
                  Dim pages As Integer = 0
                  AddHandler frm.PrintDocument1.PrintPage, Sub(o, e) pages += 1
                  Using New ModalAnswers(ModalAnswers.Cancel)
                      frm.mnuPreview.PerformClick()
                  End Using
-                 Assert.Equal(66, pages)
+                 Assert.Equal(67, pages)
                  pages = 0
                  frm.PrintDocument1.PrintController = New PreviewPrintController
                  Using New ModalAnswers(ModalAnswers.Ok)
                      frm.btnPrint.PerformClick()
                  End Using
-                 Assert.Equal(66, pages)
+                 Assert.Equal(67, pages)
                  ' the pages are numbered on through the list
-                 Assert.Equal(66, pr_global_page)
+                 Assert.Equal(67, pr_global_page)
              End Sub)
     End Sub
 
@@ -196,7 +200,7 @@ Public Class ChartTests
                  End Using
                  Assert.Contains("梁の設計(RC)", Gui.PdfText(pdf))
                  Gui.ClickLink(frm.LinkUpper)
-                 Assert.Equal(54, frm.ListView1.Items.Count)
+                 Assert.Equal(55, frm.ListView1.Items.Count)
              End Sub)
     End Sub
 
