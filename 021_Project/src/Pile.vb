@@ -1206,9 +1206,7 @@ Quit190:
         ' mm (times 10).
         PutElement("Name", "", title, 1, 0)
         s = MakeStrProp("ID", CStr(dati(8)))
-
-        s = "Fc" & Format(Int(datf(12) + UNT1), "####")
-        PutElement("コンクリート材料", "", s, 1, 0)
+        PutElement("コンクリート材料", s, "Fc" & Format(Int(datf(12) + UNT1), "####"), 1, 0)
         s = MakeStrProp("ID", CStr(kei_mat(CInt(dati(6)))))
         PutElement("主筋材料", s, bar_m_c(kei_mat(CInt(dati(6)))), 1, 0)
         s = MakeStrProp("ID", CStr(kei_mat(CInt(dati(7)))))

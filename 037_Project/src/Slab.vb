@@ -620,8 +620,7 @@ Module Slab
         dati(1) = 1
         dati(2) = 3
 
-        ' Clearing starts at index 1, so resf(0) keeps its previous value.
-        For i = 1 To 14
+        For i = 0 To 14
             resf(i) = 0
         Next
 

@@ -480,7 +480,7 @@ EXIT_150:
         ' under the habitability guide.
         dati(3) = 1
         dati(4) = 1
-        For i = 1 To Sn   '初期化
+        For i = 0 To Sn   '初期化
             resf(i) = 0
         Next i
         title = ""

@@ -292,6 +292,35 @@ Public Class PileTests
              End Sub)
     End Sub
 
+    ' 泥水 (con_mat 1) at Fc 24 (con_use 240): fs = 1.5 min(240 / 45, (4.9 + 2.4) / 1.5) = 7.30 kgf/cm²
+    ' → 0.73; without it 1.5 min(240 / 40, 7.3 x 3 / 4) = 8.21 → 0.82. Qa at the head: square side
+    ' √(π 120² / 4) = 106.35 cm, dt = 10 + 0.1 (14 + 28 / 2) = 12.8, pw = 2 x 1.27 / (10.635 x 100) =
+    ' 0.00239; 0.001 x 106.35 x 93.55 x 0.875 x (7.30 + 0.5 x 2950 x 0.00039) = 68.5 tf → 685 kN.
+    <Fact>
+    Public Sub XmlRoundTripKeepsTheSlurry()
+        OnUi(Sub()
+                 Dim xml = InWork("slurry.xml"), htm = InWork("slurry.htm")
+                 Using frm = WithCases(0)
+                     Enter(frm, "杭A")
+                     frm.txtDatf0.Text = "1200" : frm.txtDatf1.Text = "3000" : frm.txtDatf2.Text = "600" : frm.cboFc.Text = "24"
+                     frm.cboBar1.SelectedIndex = 5 : frm.cboBar2.SelectedIndex = 1 : frm.chkWater.Checked = True : frm.chkHoop.Checked = True
+                     frm.txtDati0.Value = 16 : frm.txtDati3.Value = 16 : frm.txtDati2.Value = 100 : frm.txtDati5.Value = 100
+                     frm.btnCalc0.PerformClick()
+                     Assert.Equal({"0.73", "685"}, {frm.lblResf10.Text.Trim(), frm.lblResf12.Text.Trim()})
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(ExportTo(xml, htm))
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Dim u = Update0()
+                     u.btnCalc0.PerformClick()
+                     Assert.Equal("0.73", u.lblResf10.Text.Trim())
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub SeismicStressesOf043Import()
         OnUi(Sub()

@@ -281,12 +281,16 @@ Public Class SlabExTests
                  Assert.Contains("<fv>8.78</fv>", text)
                  Assert.Contains("S1", IO.File.ReadAllText(htm))
                  Run(Sub() Click(frm.mnuNew), ModalAnswers.Yes)
+                 Enter("X") : frm.txtDatf10.Text = "5" : Click(frm.mnuCalc)   ' M = 500 x 800 x 15 x 24E-4 / 980 = 14.69
                  Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml))
                  Assert.Equal(2, counter)
                  Dim u = Update0()
                  Assert.Equal("S2", u.cboTitle.Text)
                  Assert.Equal({"6", "8", "150", "3", "0.05", "1", "21"}, {u.txtDatf10.Text, u.txtDatf11.Text, u.txtDatf12.Text, u.txtDatf13.Text, u.txtDatf14.Text, u.txtDatf17.Text, u.cboFc.Text})
                  Assert.Equal(0, u.cboGuide.SelectedIndex)
+                 Assert.Equal("", u.lblResf0.Text)                      ' not X's 14.69: the import keeps no result
+                 Click(u.mnuCalc)
+                 Assert.Equal("17.63", u.lblResf0.Text)
              End Sub)
     End Sub
 

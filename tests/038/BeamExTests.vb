@@ -307,12 +307,16 @@ Public Class BeamExTests
                  Assert.Contains("<fv>12.00</fv>", text)
                  Assert.Contains("S1", IO.File.ReadAllText(htm))
                  Run(Sub() Click(frm.mnuNew), ModalAnswers.Yes)
+                 EnterSteel("X") : Click(frm.mnuCalc)                   ' fv 13.2, as in SteelBeamByTheGuidelineAndFrequencyFromDeflection
                  Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml))
                  Assert.Equal(2, counter)
                  Dim u = Update0()
                  Assert.Equal("S2", u.cboTitle.Text)
                  Assert.Equal({"400", "800", "6", "300", "200", "2", "24"}, {u.txtDatf10.Text, u.txtDatf11.Text, u.txtDatf17.Text, u.txtDatf110.Text, u.txtDatf113.Text, u.txtDatf114.Text, u.cboFc.Text})
                  Assert.Equal({0, 1, 0}, {u.cboKind.SelectedIndex, u.cboFreq.SelectedIndex, u.cboGuide.SelectedIndex})
+                 Assert.Equal("", u.lblResf0.Text)                      ' not X's 13.2: the import keeps no result
+                 Click(u.mnuCalc)
+                 Assert.Equal("12.0", u.lblResf0.Text)                  ' S2's own fv, as in CalcShowsTheResponseAndTheVerdict
              End Sub)
     End Sub
 
