@@ -539,7 +539,7 @@ Nextj:
                         If dati1((6 * j + 4 + i)) = 0 Then
                             resf(j, 7) = resf(j, 7) + resf(j, 28)
                         Else
-                            resf(j, 7) = resf(j, 7) + wd((Dn1 * j + 9 + i))
+                            resf(j, 7) = resf(j, 7) + SRC6Mod.kn_to_t(wd((Dn1 * j + 9 + i)))
                         End If
                     Next i
                     resf(j, 7) = resf(j, 7) / wd((Dn1 * j + 11))

@@ -68,14 +68,15 @@ Public Class BaseTests
                      frm.Show()
                      Enter(frm, "known")
                      frm.btnCalc.PerformClick()
-                     ' Zp = 200·13·387 + 8·374²/4 = 1 285 952 mm³, sMo = Zp·235 = 302.2 kN·m
-                     Assert.Equal("302", Res(frm, 1))
+                     ' Zp = 200·13·387 + 8·374²/4 + fillets 0.4292·13²·(374 − 0.4467·13) = 1 312 659 mm³,
+                     ' sMo = Zp·235 = 308.5 kN·m
+                     Assert.Equal("308", Res(frm, 1))
                      ' be = 200; fB = √(600/200)·2·24/3 = 27.71 N/mm²
                      Assert.Equal("200", Res(frm, 2))
                      Assert.Equal("27.7", Res(frm, 3))
-                     ' p = be·fB = 5542.6 N/mm, V = 2·sMo/3000 = 201 466 N:
-                     ' bh = V/p + √(2V²/p² + 4M/p) = 36.35 + 469.82 = 506 mm
-                     Assert.Equal("506", Res(frm, 0))
+                     ' p = be·fB = 5542.6 N/mm, V = 2·sMo/3000 = 205 650 N:
+                     ' bh = V/p + √(2V²/p² + 4M/p) = 37.10 + 474.74 = 512 mm
+                     Assert.Equal("512", Res(frm, 0))
                      Assert.Equal(Color.Black, frm.lblResf0.ForeColor)
                      ' sQd/(be·fB) = 150 000 / 5542.6 = 27 mm
                      Assert.Equal("600 > 27", Res(frm, 4))
@@ -117,6 +118,27 @@ Public Class BaseTests
                      ' p = 747.5 N/mm: bh = 1753 mm > 600 given
                      Assert.Equal("1753", Res(frm, 0))
                      Assert.Equal(Color.Red, frm.lblResf0.ForeColor)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RolledHTakesItsFilletsIntoSMo()
+        OnUi(Sub()
+                 Using frm As New frmBase_u
+                     frm.Show()
+                     Enter(frm, "fillet")
+                     frm.txtDatf10.Text = "700" : frm.txtDatf11.Text = "700" : frm.txtDatf16.Text = "3.4"
+                     frm.cboShape.SelectedIndex = 2 : frm.cboMem.SelectedIndex = 6     ' H-広幅, row 6
+                     Assert.Equal("H- 200 x 204 x 12 x 12", frm.cboMem.Text)
+                     frm.btnCalc.PerformClick()
+                     ' plates 204·12·188 + 12·176²/4 = 553 152 mm³, fillets (r 13) 0.4292·13²·(176 − 0.4467·13)
+                     ' = 12 345: Zp = 565 497 mm³, sMo = Zp·235 = 132.9 kN·m (plates alone 130.0)
+                     Assert.Equal("133", Res(frm, 1))
+                     frm.cboShape.SelectedIndex = 3                      ' BH of the same plates: no fillets
+                     frm.txtDatf20.Text = "200" : frm.txtDatf21.Text = "204" : frm.txtDatf22.Text = "12" : frm.txtDatf23.Text = "12"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("130", Res(frm, 1))
                  End Using
              End Sub)
     End Sub
@@ -201,7 +223,7 @@ Public Class BaseTests
                      Assert.Equal("C3", u.cboTitle.Text)
                      Assert.Equal("3 / 3", u.lblCount.Text)
                      Assert.Equal("H- 400 x 200 x 8 x 13", u.cboMem.Text)
-                     Assert.Equal("506", Res(u, 0))
+                     Assert.Equal("512", Res(u, 0))
                      Assert.Equal("< 400", Res(u, 6))
                      u.mnuBefore.PerformClick()
                      Assert.Equal("C2", u.cboTitle.Text)
@@ -264,7 +286,7 @@ Public Class BaseTests
                      Assert.Equal(600.0F, BitConverter.ToSingle(b, r + 51 + 20))       ' datf1(0)
                      Assert.Equal(300.0F, BitConverter.ToSingle(b, r + 51 + 20 + 16))  ' MS, datf1(4)
                      Assert.Equal(400.0F, BitConverter.ToSingle(b, r + 51 + 80 + 16))  ' H, datf2(4)
-                     Assert.Equal(50.617F, BitConverter.ToSingle(b, r + 51 + 112 + 52), 2) ' bh cm, resf(13)
+                     Assert.Equal(51.184F, BitConverter.ToSingle(b, r + 51 + 112 + 52), 2) ' bh cm, resf(13)
                      Assert.Equal(24S, BitConverter.ToInt16(b, r + 51 + 196 + 4))     ' φ, dati1(2)
                      Assert.Equal(14S, BitConverter.ToInt16(b, r + 51 + 220 + 6))     ' member, dati2(3)
                      Using answers As New ModalAnswers(ModalAnswers.Yes)
@@ -310,7 +332,7 @@ Public Class BaseTests
                      Dim doc As New Xml.XmlDocument
                      doc.Load(xml)
                      Assert.Equal(3, doc.GetElementsByTagName("Record").Count)
-                     Assert.Equal("506", doc.GetElementsByTagName("必要埋込み長さ")(0).InnerText)
+                     Assert.Equal("512", doc.GetElementsByTagName("必要埋込み長さ")(0).InnerText)
                      Assert.Contains("C2", IO.File.ReadAllText(htm))
                      Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
                          frm.mnuImpXml.PerformClick()
@@ -344,7 +366,7 @@ Public Class BaseTests
                  Dim text = PdfText(pdf)
                  Assert.Contains("C2", text)
                  Assert.Contains("埋込み柱脚の設計", text)
-                 Assert.Contains("506mm", text)
+                 Assert.Contains("512mm", text)
              End Sub)
     End Sub
 

@@ -153,6 +153,19 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub RQdFromTheBeamsYieldMoments()
+        OnUi(Sub()
+                 Enter("K1")
+                 frm.cboOpt0.SelectedIndex = 1                           ' X: rQd = ΣrMy/h'
+                 frm.cboOpt2.SelectedIndex = 1 : frm.cboOpt4.SelectedIndex = 1   ' 梁降伏 at both ends
+                 frm.txtQs0.Text = "900" : frm.txtQs1.Text = "700" : frm.txtQs2.Text = "3.2"
+                 frm.btnCalc.PerformClick()
+                 ' (900 + 700) / 3.2 = 500 kN (the typed kN·m were taken as t·m: 5000)
+                 Assert.Equal("500", frm.lblResf6.Text)
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData(0, "両方向とも「計算しない」となっています")>
     <InlineData(1, "[ コンクリート断面寸法 ] の値が誤っています")>
