@@ -435,9 +435,9 @@ Module Bwall
                     Dim pw_min, pw_max, gpw, gpw_ft, asf0 As Single
 
                     ' A stirrup index above 10 means a high-strength stirrup. Its area, ft and pw
-                    ' limits come from hi_bar_data, and those limits are stored as percentages.
+                    ' limits come from hi_bar_data: the minimum as a fraction, the maximum as a percentage.
                     If dati(6) > 10 Then
-                        pw_min = 0.01 * hi_bar_data(4)
+                        pw_min = hi_bar_data(4)
                         pw_max = 0.01 * hi_bar_data(5)
                         pwf = dati(5) * hi_bar_data(1)
                         gpw_ft = hi_bar_data(3)

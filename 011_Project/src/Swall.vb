@@ -123,7 +123,7 @@ Module Swall
         If s = HI_SCREEN Then
             at = 100 * hi_bar_data(1)
             wft = hi_bar_data(3)
-            pwmin = 0.01 * hi_bar_data(4)
+            pwmin = hi_bar_data(4)
             pwmax = 0.01 * hi_bar_data(5)
         Else
             at = 100 * bar_at(s)

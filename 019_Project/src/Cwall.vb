@@ -268,7 +268,7 @@ Module Cwall
                 dh = hi_bar_data(0)
                 hoop_a = 100 * hi_bar_data(1)
                 wft = hi_bar_data(3)
-                pwmin = 0.01 * hi_bar_data(4)
+                pwmin = hi_bar_data(4)
                 pwmax = 0.01 * hi_bar_data(5)
             Else
                 dh = db1(dati(4))

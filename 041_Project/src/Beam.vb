@@ -1447,7 +1447,7 @@ Module Beam
         Else
             fm = 1
             If l_case = 1 And bar_use_s > 10 Then
-                pwmin = 0.01 * hi_bar_data(4)
+                pwmin = hi_bar_data(4)
                 pwmax = 0.01 * hi_bar_data(5)
             Else
                 pwmin = 0.002

@@ -487,7 +487,9 @@ Public Class BwallTests
                      Enter(frm, "hi")
                      frm.cboBar21.SelectedIndex = 11
                      frm.btnCalc.PerformClick()
-                     Assert.NotEqual("", frm.lblResf21.Text)
+                     ' 2-高強度@200: pw = 2·127/(400·200) = 0.003175 less 最小pw 0.002 as stored, Qg = 0.8·400·800·(1.05 +
+                     ' 0.5·785·0.001175) = 387, Qw = 2·71/(150·200)·150·900·295 = 189: QA = 575
+                     Assert.Equal("575 > 300", frm.lblResf21.Text)
                      ' user allowable stresses (許容応力度の定義): fs 0.5 N/mm² gives 150·1800·0.5 = 135 kN
                      Using answers As New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
                                                                                 Dim m = CType(f, frmMat2)

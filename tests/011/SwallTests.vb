@@ -447,7 +447,11 @@ Public Class SwallTests
 
     ''' <summary>
     ''' 高強度 is refused until it is defined; then the hoop counts with its own area, ft and pw limits
-    ''' and is stored as 11 in the record. User allowable stresses: short-term fs 0.75 gives
+    ''' and is stored as 11 in the record. Wall A (l 6.5, h 3.4, columns 650², Fc 24 (fs 1.095), left
+    ''' 4-高強度@100, right 4-D13@100, wall bars @150): r = 1 - √(1.2/(3.4·6.5)) = 0.767; pw = 4·127/(650·100)
+    ''' = 0.00782 less 最小pw 0.002 as stored: Qc = 650·516.25·(1.6425 + 0.5·785·0.00582) = 1317, r·Qc = 1010;
+    ''' right 650·516.25·(1.6425 + 0.5·295·0.00582) = 839, Qw = 2·71/(180·150)·180·5850·295 = 1634,
+    ''' r·QA = 0.767·3790 = 2907. User allowable stresses: short-term fs 0.75 gives
     ''' Q1 = 180·6000·0.75 = 810, r·Q1 = 0.761·810 = 616 (Q1 only).
     ''' </summary>
     <Fact>
@@ -479,6 +483,11 @@ Public Class SwallTests
                      Assert.Equal(11S, BitConverter.ToInt16(IO.File.ReadAllBytes(FilWrk), 51 + 120 + 2 * 9))
                      frm.mnuCopy1.PerformClick()
                      Assert.Equal(10, frm.cboBar23.SelectedIndex)
+                     frm.txtDatf1.Text = "6.5" : frm.txtDatf2.Text = "3.4" : frm.cboFc.Text = "24" : frm.txtDati0.Value = 150
+                     frm.txtDatf6.Text = "650" : frm.txtDatf7.Text = "650" : frm.txtDatf8.Text = "650" : frm.txtDatf9.Text = "650"
+                     frm.txtDati4.Value = 4 : frm.txtDati6.Value = 4 : frm.cboBar24.SelectedIndex = 1
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal({"1010", "2907"}, Shown(frm, 7, 9))
                      Using answers As New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
                                                                                 Dim m = CType(f, frmMat2)
                                                                                 m.txtBar0.Text = "195" : m.txtBar1.Text = "295" : m.txtBar2.Text = "215"

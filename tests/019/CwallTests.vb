@@ -545,8 +545,11 @@ Public Class CwallTests
                                                                             End Sub))
                          frm.mnuHiBar.PerformClick()
                      End Using
+                     ' 550² column, Fc 24 (fs 1.095), 2-高強度@100: pw = 2·127/(550·100) = 0.00462 less 最小pw 0.002
+                     ' as stored: Qc = 0.8·550·550·(1.095 + 0.5·785·0.00262) = 514
+                     frm.txtDatf0.Text = "550" : frm.txtDatf1.Text = "550" : frm.cboFc.Text = "24"
                      frm.btnCalc.PerformClick()
-                     Assert.NotEqual("", frm.lblResf33.Text)
+                     Assert.Equal("514", frm.lblResf32.Text)
                      ' user allowable stresses (許容応力度の定義): short-term fs 0.75 N/mm² gives Q1 = 200·1600·0.75 = 240 kN
                      Using answers As New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
                                                                                 Dim m = CType(f, frmMat2)
@@ -558,7 +561,7 @@ Public Class CwallTests
                          frm.mnuUserMat.PerformClick()
                      End Using
                      Assert.Equal(1, user_mat)
-                     frm.cboBar21.SelectedIndex = 0
+                     Enter(frm, "user")
                      frm.btnCalc.PerformClick()
                      Assert.Equal("240", frm.lblResf28.Text)
                      Using answers As New ModalAnswers(ModalAnswers.Cancel)

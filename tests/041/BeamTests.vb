@@ -397,6 +397,30 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 2-高強度 (13φ, 1.27 cm², 785 N/mm², 最小pw 0.002) at the picked 200: pw = 2·127/(400·200) = 0.003175
+    ''' less 0.002 as stored; d - dt = 700 - (40 + 13 + 25/2) = 634.5, α = 4/(250/(220·0.6345) + 1) = 1.433:
+    ''' short-term QA = 400·0.875·634.5·(1.433·1.05 + 0.5·785·0.001175) = 437 kN, QS/QA = 270/437 = 0.62.
+    ''' </summary>
+    <Fact>
+    Public Sub HighStrengthStirrupsTakeTheStoredMinimumPw()
+        OnUi(Sub()
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                 Dim d = CType(f, frmMat3)
+                                                                 d.txtBarName.Text = "KH785"
+                                                                 d.txtBar0.Text = "13" : d.txtBar1.Text = "1.27" : d.txtBar2.Text = "295"
+                                                                 d.txtBar3.Text = "785" : d.txtBar4.Text = "0.002" : d.txtBar5.Text = "1.2"
+                                                                 d.chkHiBar.Checked = True
+                                                             End Sub))
+                     frm.mnuHiBar.PerformClick()
+                 End Using
+                 EnterBeam("大梁1")
+                 frm.cboBar2.SelectedIndex = 11
+                 frm.btnCalc0.PerformClick()
+                 Assert.Equal({"0.62", "0.32"}, {frm.lblResf18.Text.Trim(), frm.lblResf21.Text.Trim()})
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub RequiredBarsChartAndToolbars()
         OnUi(Sub()
