@@ -443,7 +443,6 @@ Public Class PCol_s
         ' Records are datsize bytes and FileGet positions are 1-based, so record n starts at byte
         ' (n-1)*datsize+1. Later FileGet calls read on from there, so the read order below is the
         ' record layout and must not change.
-        Try
         RC6Mod.title_fil(title, 1, (n - 1) * RC6Mod.datsize + 1)
 
         For i = 0 To 7
@@ -501,9 +500,7 @@ Public Class PCol_s
         dati3(9) = (wki Mod 100) \ 10
         dati3(10) = (wki \ 100) Mod 10
         dati3(11) = wki \ 1000
-        Catch ex As Exception
-            Exit Try
-        End Try
+
         FileSystem.FileClose(1)
 
         dati3(3) = dati3(0)
@@ -516,7 +513,7 @@ Public Class PCol_s
         icnt = 0
 
         FileSystem.FileOpen(1, RC6Mod.FilWrk, OpenMode.Binary, OpenAccess.ReadWrite)
-        Try
+
         For i = 1 To RC6Mod.counter
             j = 0
             ' Start of record i in the 1-based file, then 51 + 129 + 79 = 259 bytes further to the
@@ -557,9 +554,7 @@ Public Class PCol_s
             icnt = icnt + j
 
         Next
-        Catch ex As Exception
-            Exit Try
-        End Try
+
         FileSystem.FileClose(1)
 
     End Sub

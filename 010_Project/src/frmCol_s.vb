@@ -13,7 +13,7 @@ Partial Public Class frmCol_s
     Private Const INF_CLOSE As Integer = 9, INF_NEW As Integer = 10, INF_CMQ_DEL As Integer = 11
     Private Const ERR_SELECTED As Integer = 12, ERR_GUIDE As Integer = 0, ERR_TRIAL As Integer = 99, ERR_CLOSE As Integer = 1
     Private Const JOB_ALL As Integer = -1, PR_SOME_ON As Integer = 1, PR_SOME_OFF As Integer = 0
-    Private Const MODE_NOR As Integer = 0, MODE_COM As Integer = 2, USER_SHAPE_PRI As Integer = 2, WDW_HIDE As Integer = 0
+    Private Const MODE_NOR As Integer = 0, MODE_COM As Integer = 1, USER_SHAPE_PRI As Integer = 2, WDW_HIDE As Integer = 0
 
     '　大梁用計算メイン入力データ   
     Private datf1() As Single

@@ -264,7 +264,7 @@ Partial Public Class frmCol_s0
         ' The three save items share this handler and are told apart only by their menu text. A
         ' text change here or in the designer silently turns that item into a plain save.
         If sender.text = "旧版の形式で保存(&L)..." Then
-            mode = 2
+            mode = 1
         End If
 
         get_val(0)

@@ -262,33 +262,24 @@ Public Class ChartTests
              End Sub)
     End Sub
     <Fact>
-    Public Sub AnOldLayoutColumnFileLeavesTheFileFreeForTheNext()
+    Public Sub AColumnFileOfThePreviousVersionPrints()
         OnUi(Sub()
-                 ' old.S02: 010's 旧版の形式で保存 (2610, its two records cut to 257 bytes, 5 + 2 x 257 = 519 bytes);
-                 ' PCol_s reads a 2610 file in 287-byte records, so shape_check's record 2 (byte 287 + 260)
-                 ' lies past the file's end: the reader closes file 1 on that error and the titles show
+                 ' old.S02: 010's 旧版の形式で保存 (2610, its two 287-byte records as they are). Its B2: w 3 kN/m² over
+                 ' 3 m on L 4 m, M = 9·4²/8 = 18 kN·m, N = 100 kN on BH-346x174x6x9 (Z = 616.1 cm3, A = 51.0 cm2):
+                 ' σb/fb = 18000/616.1/110 = 0.27, σc/fc = 100000/5100/84.6 = 0.23, 0.50 in all
                  IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "old.S02"), IO.Path.Combine(dir, "old.S02"))
                  Reenter()
                  Add("間柱の設計(S)")
-                 Dim old = frm.ListView2.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "old")
-                 old.Selected = True
-                 Dim titles() As String = Nothing
-                 Using New ModalAnswers(Sub(f)
-                                            titles = CType(f, frmShowTitle).lstTitle.Items.Cast(Of String).ToArray()
-                                            f.Close()
-                                        End Sub)
-                     DoubleClick(frm.ListView2)
-                 End Using
-                 Assert.Equal("B1", titles(0))
-                 ' then cols.S02 alone prints: file 1 is free. Its B2: M = 12 kN·m, N = 100 kN on
-                 ' BH-346x174x6x9 (Z = 616.1 cm3, A = 51.0 cm2): σb/fb = 12000/616.1/110 = 0.18,
-                 ' σc/fc = 100000/5100/84.6 = 0.23, 0.41 in all
+                 For Each it As ListViewItem In frm.ListView2.Items
+                     it.Selected = it.SubItems(1).Text = "cols"
+                 Next
                  Gui.ClickLink(frm.LinkDelete)
-                 Dim pdf As String = IO.Path.Combine(RcFamily.Work, "cols.pdf")
+                 Assert.Equal({"old:間柱の設計(S)"}, Listed())
+                 Dim pdf As String = IO.Path.Combine(RcFamily.Work, "old.pdf")
                  Using New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
                      frm.btnPdf.PerformClick()
                  End Using
-                 Assert.Contains("0.18 + 0.23 = 0.41", Gui.PdfText(pdf))
+                 Assert.Contains("0.27 + 0.23 = 0.50", Gui.PdfText(pdf))
              End Sub)
     End Sub
 End Class

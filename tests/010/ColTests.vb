@@ -338,14 +338,22 @@ Public Class ColTests
                          u.mnuOpen.PerformClick()
                      End Using
                      Assert.Equal("3", Update0().txtDatf0_1.Text)
-                     ' the older layout (048's converter: 2610) over the same file reads back as well
+                     ' the previous version's layout (2610: 048's converter writes 010's 287-byte records under it) over
+                     ' the same file: reopened, B2 has its title, inputs and member and recalculates as before
+                     Dim ratio As String = Res(u, 6)
                      Using answers As New ModalAnswers(ModalAnswers.FileName(file), ModalAnswers.Yes)
                          u.mnuNameOld.PerformClick()
                      End Using
                      Assert.Equal(2610S, BitConverter.ToInt16(IO.File.ReadAllBytes(file), 2))
-                     counter = 0
-                     Assert.True(read_data(file, 0) > 0)
-                     Assert.Equal(2, counter)
+                     Assert.Equal(5 + 2 * 287, IO.File.ReadAllBytes(file).Length)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(file))
+                         u.mnuOpen.PerformClick()
+                     End Using
+                     u = Update0()
+                     Assert.Equal({"B1", "B2"}, u.cboTitle.Items.Cast(Of String)())
+                     Assert.Equal("3", u.txtDatf0_1.Text)
+                     u.btnCalc.PerformClick()
+                     Assert.NotEqual("", ratio) : Assert.Equal(ratio, Res(u, 6))
                  End Using
              End Sub)
     End Sub
