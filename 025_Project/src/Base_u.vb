@@ -138,7 +138,7 @@ Public Module Base_u
             Case Else 'H, BH
                 t = datf2(7)
                 zp = datf2(5) * t * (datf2(4) - t) + datf2(6) * (datf2(4) - 2 * t) ^ 2 / 4.0
-                If dati2(0) < 3 Then zp = zp + 0.4292 * f(4) ^ 2 * (datf2(4) - 2 * t - 0.4467 * f(4)) '圧延Hはフィレットを加える
+                If dati2(0) < 3 Then sh_zp(f, zp) : zp = 1000 * zp '圧延Hはフィレットを含むZp (cm3)
                 be = datf2(5)
         End Select
         If be >= datf1(0) Then
