@@ -324,6 +324,9 @@ Public Class PBase_a
             ft(1) = 0.8 * ft(1)
         End If
         For j = 0 To 1
+            For k = 0 To 27
+                pos(k) = ""
+            Next k
             If ls(j) > 0 Then
                 For k = 0 To 2
                     num_out_60(t_to_kn(resf(j, k)), str)
@@ -479,6 +482,9 @@ Public Class PBase_a
         pr_scale_x = ey * chrx / 220
         pr_scale_y = pr_scale_x
         Call base_a_182(g, datf)
+        font_b.Dispose()
+        font_s.Dispose()
+        font_g.Dispose()
 
 
     End Sub
@@ -524,6 +530,7 @@ Public Class PBase_a
             ' A zero dimension would leave nothing to draw and could make scalef zero. In that
             ' case the figure is skipped.
             If datf(i) < 0.001 Then
+                font_b.Dispose()
                 Exit Sub
             End If
         Next
@@ -638,6 +645,7 @@ Public Class PBase_a
         Call pr_line(g, x0 + p0f + 54, y0 + 100, x0 + p0f + 54, y0 + 100 - p4f, 0, 0)
         Call pr_line(g, x0 + p0f + 46, y0 + 100, x0 + p0f + 54, y0 + 100, 0, 0)
         Call pr_line(g, x0 + p0f + 46, y0 + 100 - p4f, x0 + p0f + 54, y0 + 100 - p4f, 0, 0)
+        font_b.Dispose()
     End Sub
     ''' <summary>
     ''' Reads record n, which starts at byte (n - 1) * datsize + 1. The file is opened and closed on
