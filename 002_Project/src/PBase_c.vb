@@ -362,6 +362,9 @@ Public Class PBase_c
             fa(1) = CSng(0.8 * fa(1))
         End If
         For i_st = 0 To 1
+            For l_st = 0 To 22
+                meisho(l_st) = ""
+            Next
             If (ls(i_st) > 0) Then
                 For l_st = 0 To 2
                     num_out_60(t_to_kn(resf(i_st, l_st)), tmp_st)
@@ -455,7 +458,7 @@ Public Class PBase_c
         Next
         pr_print2(g, p_font1, 22, 17, meisho(21), 32, meisho(22))
         pr_line(g, 0, line_h, 0, (pr_yw - 1) * line_h, 0, 1) 'LIB_SNG
-        For j_st = 0 To 7
+        For j_st = 0 To 8
             ' Rows run at the table1 offsets, across the 41 characters left beside the sketch (77
             ' - 36).
             pr_line(g, 0, table1(j_st) * line_h, (pr_xw - tmp_x) * chrx, table1(j_st) * line_h, 0, 1)
@@ -472,6 +475,9 @@ Public Class PBase_c
         pr_scale_x = CSng(tmp_x * chrx / 240)
         pr_scale_y = pr_scale_x
         base_c_182(g, datf, dati2(4))
+        p_font1.Dispose()
+        p_font2.Dispose()
+        p_font3.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the section (baseline y_base + 100) and the plan (baseline y_base + 230) with piles
@@ -569,6 +575,7 @@ Public Class PBase_c
 
         If w_l < 0.001 Or w_m < 0.001 Then
             ' A zero width would make y_under 0 and every scaled size infinite.
+            p_font1.Dispose()
             Exit Sub
         End If
 
@@ -857,6 +864,7 @@ Public Class PBase_c
 
         Next
 
+        p_font1.Dispose()
     End Sub
     Private Function base_c_ref(ByRef datf() As Single, ByRef dati1() As Integer, ByRef dati2() As Integer, ByRef resf(,) As Single, ByRef resi(,) As Integer, ByRef ls() As Integer, ByRef title As String, ByRef kei_mat() As Integer, ByVal n As Integer) As Integer
         Dim dat_t As Short
