@@ -296,6 +296,7 @@ Public Class PBase_n
             kp = kp + 1.0!
             pr_print1(g, kj_font, kp, 2.0!, "ベースプレート下面のせん断力  " + pstr(0) + pstr(1) + pstr(2))
         End If
+        kj_font.Dispose()
 
     End Sub
     Function base_n_ref(ByRef datf() As Single, ByRef dati() As Integer, _
