@@ -481,6 +481,7 @@ Public Class PBeam
         RC6Mod.pr_line(g, 25.0! * RC6Mod.chrx, RC6Mod.line_h, 25.0! * RC6Mod.chrx, (RC6Mod.pr_yw - 1) * RC6Mod.line_h, 0, 1)
         RC6Mod.pr_line(g, 38.0! * RC6Mod.chrx, RC6Mod.line_h, 38.0! * RC6Mod.chrx, (RC6Mod.pr_yw - 1) * RC6Mod.line_h, 0, 1)
         RC6Mod.pr_line(g, 51.0! * RC6Mod.chrx, RC6Mod.line_h, 51.0! * RC6Mod.chrx, (RC6Mod.pr_yw - 1) * RC6Mod.line_h, 0, 1)
+        strf.Dispose()
     End Sub
     ''' <summary>
     ''' This returns "v1(v2)". It returns "" when the position is absent (id &lt; 0) or when v1
