@@ -201,6 +201,7 @@ Public Class PBeamCr
         st = "σt(N/mm2) = " & Format(resf(12), "####0.0")
         st = st & ", M(kN･m) = " & Format(resf(13), "####0.0")
         pr_print1(g, fnt, 10.0F, xx, st)
+        fnt.Dispose()
 
     End Sub
 
