@@ -292,6 +292,7 @@ Public Class PBeamEx
         RC6Mod.cur_x = RC6Mod.cur_x + 20 * RC6Mod.chrx
         RC6Mod.cur_y = RC6Mod.cur_y + 13 * RC6Mod.line_h
         beam_182(g, dati, resf)
+        pr_font1.Dispose()
     End Sub
 
     'V[135]
@@ -501,7 +502,7 @@ Public Class PBeamEx
         pr_grid_type = 4
 
         'V[392]
-        If dati(0) = 0 Then
+        If dati(2) = 0 Then
 
             For i = 0 To MAX_RESF
 
@@ -582,6 +583,8 @@ Public Class PBeamEx
         RC6Mod.pr_print0(g, pr_font1, OriginX + 212 + 5 * pr_chrx, yb - pr_chry, "変位 (μm)")
 
         beam_183(g, resf(0), resf(3))
+        pr_font1.Dispose()
+        pr_font0.Dispose()
 
     End Sub
 
