@@ -501,6 +501,8 @@ Public Class PBeamF
         Call pr_line(g, (Rn - 1) * chrx, (8 + 1) * line_h, pr_xw * chrx, (8 + 1) * line_h, 0, 1)
         Call pr_line(g, (Rn - 1) * chrx, (10 + 1) * line_h, pr_xw * chrx, (10 + 1) * line_h, 0, 1)
         Call pr_line(g, (Rn - 1) * chrx, (12 + 1) * line_h, pr_xw * chrx, (12 + 1) * line_h, 0, 1)
+        fnt1.Dispose()
+        fnt2.Dispose()
     End Sub
 
     ''' <summary>
