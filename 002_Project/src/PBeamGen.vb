@@ -355,6 +355,7 @@ Public Class PBeamGen
         
         Call pr_line(g, 67 * chrx, 5 * line_h, 67 * chrx, 10 * line_h, 0, 1)
         
+        rfont1.Dispose()
     End Sub
     
     
