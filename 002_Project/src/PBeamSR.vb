@@ -314,8 +314,8 @@ Public Class PBeamSR
 
         '継手長さ
         For d = 0 To 1
-            ' ud(0) and ud(3) control the two joint lengths. They read datf1(9) and datf1(29).
-            If ud(d * 3) <> -1 Then
+            ' ud(1) and ud(3) control the two joint lengths. They read datf1(9) and datf1(29).
+            If ud(d * 2 + 1) <> -1 Then
                 d_ssn(4 + d) = "(継手長：" + Format(datf1(2 * d * Dn1 + 9), "###0.00") + ")"
             Else
                 d_ssn(4 + d) = ""
@@ -589,6 +589,8 @@ Public Class PBeamSR
             ' will not line up.
             Call pr_line(g, (30 + lsp * d) * chrx, 6 * line_h, (30 + 13 * d) * chrx, 23 * line_h, 0, 1)
         Next
+
+        font.Dispose()
 
     End Sub
 
