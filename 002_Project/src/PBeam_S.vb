@@ -126,13 +126,15 @@ Public Class PBeam_s
 						If pr_xn = 1 Or pn = 1 Then
 							Return k
 						Else
+							pn = 1
 							cur_x = section_x
 							cur_y = origin_y
 						End If
 					End If
 
 					beam_s_181(g, datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, dat_name, title)
-					cur_x = origin_x : cur_y = cur_y + pr_yw * line_h
+					If pn = 1 Then cur_x = section_x Else cur_x = origin_x
+					cur_y = cur_y + pr_yw * line_h
 				Else
 					Return 0
 				End If
@@ -434,6 +436,7 @@ Public Class PBeam_s
 		End If
 
 		beam_s_182(g, datf1, datf2, dati1, dati2, dat_name)
+		f.Dispose()
 
 	End Sub
 	Private Sub beam_s_182(ByVal g As System.Drawing.Graphics, _
@@ -498,6 +501,7 @@ Public Class PBeam_s
 
 		' cur_y is restored so the caller's row advance is unaffected by the sketches.
 		cur_y = yy
+		f.Dispose()
 	End Sub
 	Private Function beam_s_ref(ByRef datf1() As Single, ByRef datf2(,) As Single, _
 															   ByRef datf3() As Single, ByRef dati1() As Integer, _
@@ -615,7 +619,7 @@ Public Class PBeam_s
 					flg = 1 : siz = 114
 				End If
 			ElseIf typ = MAX_SHAPE Then
-				If siz > h_pat Then
+				If siz > h_pat And h_pat <> 0 Then
 					flg = 1 : siz = h_pat
 				Else
 					' With no user H patterns, type 11 falls back to type 2, size 73.
