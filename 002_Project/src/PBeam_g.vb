@@ -402,6 +402,8 @@ Public Class PBeam_g
             pr_line(g, (25 + 13 * i) * chrx, 3 * line_h, (25 + 13 * i) * chrx, 11 * line_h, 0, 1)
         Next i
 
+        fnt_9.Dispose()
+
     End Sub
 
     Private Function beam_g_182(ByVal w As Single) As String
@@ -529,12 +531,13 @@ Public Class PBeam_g
             FileGet(1, sh(1))
             FileGet(1, sh(2))
 
-            ' If any of the three has code 4 with a shape above h_pat, all three are rewritten
-            ' together. With h_pat 0 every st becomes 2 and every sh becomes 73; otherwise only sh
-            ' is set and st is left as it was.
+            ' If any of the three has code 4 with a shape above h_pat, the ones at fault are
+            ' rewritten. With h_pat 0 their st becomes 2 and sh 73; otherwise only sh is set and st is
+            ' left as it was.
             If (st(0) = 4 And sh(0) > h_pat) Or (st(1) = 4 And sh(1) > h_pat) Or (st(2) = 4 And sh(2) > h_pat) Then
                 k = k + 1
                 For j = 0 To 2
+                    If st(j) <> 4 Or sh(j) <= h_pat Then Continue For
                     If h_pat = 0 Then
                         st(j) = 2 : sh(j) = 73
                     Else
