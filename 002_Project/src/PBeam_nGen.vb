@@ -194,6 +194,8 @@ Public Class PBeam_nGen
             Else
                 ss(2) = ss(2) & " > 1.0"
             End If
+        Else
+            ss(2) = ""
         End If
         ss(3) = " → 区分 " & KUBUN1(dati(2))
         If resi(0) = 1 Then
@@ -264,6 +266,7 @@ Public Class PBeam_nGen
             i = i + 1
             Call pr_print1(g, f, i, 2, ss(0) & ss(1))
         End If
+        f.Dispose()
 
     End Sub
     Private Function beam_n_ref(ByRef datf1() As Single, ByRef datf2() As Single, ByRef dati() As Integer, ByRef resf() As Single, ByRef resi() As Integer, ByRef title As String, n As Integer) As Integer
