@@ -294,6 +294,7 @@ Fin:
 
         'はりピクト図
         beam_s_182(g, datf1, datf2, dati1, dati2, dati3(11))
+        pfont.Dispose()
 
     End Sub
 
@@ -339,6 +340,7 @@ Fin:
             End If
         Next
         RC6Mod.cur_y = py '...........................cur_ yを元に戻す
+        pfont.Dispose()
     End Sub
 
     '================================================================
