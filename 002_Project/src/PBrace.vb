@@ -260,6 +260,7 @@ Public Class PBrace
         tex = tex + " ( le = " + Format(resf(15), "######0")
         tex = tex + ", A5 = " + Format(resf(16), "######0") + " )"
         RC6Mod.pr_print2(g, ft, pp(buff1), 2.0!, "5.溶接部", bf, tex)
+        ft.Dispose()
     End Sub
 
     ''' <summary>
