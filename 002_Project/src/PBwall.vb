@@ -341,6 +341,16 @@ Public Class PBwall
             Else
                 strp(3) = " < " & temp
             End If
+        ElseIf resf(MaxDati) > 0.001 Then
+            strp(0) = "σc = " + set_str_len(Format(resf(21), "#####"), 2)
+            strp(1) = ", σt = " + set_str_len(Format(resf(22), "#####"), 3)
+            strp(2) = ", Ma = " + Format(resf(23), "#####")
+            temp = set_str_len(Format(resf(MaxDati), "#####"), 4) & "kN･m"
+            If resf(25) < 1 Then
+                strp(3) = " > " & temp
+            Else
+                strp(3) = " < " & temp
+            End If
         End If
         pr_print1(g, fnt_g, 10, ipos, "長期曲げの検討")
         pr_print1(g, fnt_s, 10, ipos + 26, strp(0) + strp(1) + strp(2) + strp(3))
@@ -418,6 +428,9 @@ Public Class PBwall
         strp(0) = strp(0) & ", ps = " & Format(100 * resf(40), "#0.00") & "%"
         strp(0) = strp(0) & ", pw = " & Format(100 * resf(42), "#0.00") & "% )"
         pr_print1(g, fnt_s, 15, ipos, strp(0))
+
+        fnt_s.Dispose()
+        fnt_g.Dispose()
 
     End Sub
 
