@@ -174,6 +174,7 @@ Public Class PCmq0
             "M = " & res_name(0) & ", Q = " & res_name(3))
         End If
         Call cmq0_182(g, datf1, datf2, dati1, dati2, dat_name)
+        ft1.Dispose()
     End Sub
 
     Private Sub cmq0_182(ByVal g As Graphics, _
@@ -247,6 +248,7 @@ Public Class PCmq0
                 End If
             End If
         Next i
+        ft2.Dispose()
 
     End Sub
 
