@@ -412,12 +412,12 @@ Public Class PCol
             d_str(1) = ""
 
             For i = 0 To 1
-                ' This row prints only when ud = 0, not for every ud >= 0. The angle resf(32) is
+                ' This row prints only when ud = 0, not for every ud >= 0. The angle resf(32 + i) is
                 ' converted from radians to degrees.
                 If ud(i) = 0 And dati(17 + i) > 0 Then
                     d_str(i) = CStr(dati(17 + i)) + "-" + bar_d_c(dati(12))
                     col_183("999999", d_str(i))
-                    num_out_22(resf(32) * 180.0 / 3.1415927F, str)
+                    num_out_22(resf(32 + i) * 180.0 / 3.1415927F, str)
                     d_str(i) = d_str(i) + "(" + str + ")"
                 Else
                     d_str(i) = ""
@@ -568,6 +568,8 @@ Public Class PCol
         pr_line(g, 12 * chrx, line_h, 12 * chrx, (pr_yw - 1) * line_h, 0, 1)
         pr_line(g, 25 * chrx, line_h, 25 * chrx, (pr_yw - 1) * line_h, 0, 1)
         pr_line(g, 38 * chrx, line_h, 38 * chrx, (pr_yw - 1) * line_h, 0, 1)
+
+        drawFont.Dispose()
 
 
     End Sub
