@@ -522,6 +522,7 @@ Public Class PColBaseA
         Call pr_line(g, 33 * chrx, line_h, 33 * chrx, 21 * line_h, 0, 1)
 
         Call pr_line(g, t_r1 * chrx, line_h, t_r1 * chrx, (pr_yw - 1) * line_h, 0, 1)
+        font.Dispose()
         '#############################
         '
     End Sub
