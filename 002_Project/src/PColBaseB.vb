@@ -205,7 +205,7 @@ Public Class PColBaseB
         For k = 0 To 1
             ' dati1 holds six entries per direction (X 0 to 5, Y 6 to 11); index k * 6 is the main
             ' bar count.
-            kstr1(k) = dati1(k * 6) & "-" + bar_d_c(opt(6))
+            If ud(k) <> -1 Then kstr1(k) = dati1(k * 6) & "-" + bar_d_c(opt(6)) Else kstr1(k) = ""
         Next k
         pr_print2(g, fn, pp(rline), mo_ofs, kstr1(0), mo_ofs + point, kstr1(1))
 
@@ -463,6 +463,7 @@ Label_2:
         pr_line(g, 17 * chrx, line_h, 17 * chrx, 24 * line_h, 0, 1)
         pr_line(g, 33 * chrx, line_h, 33 * chrx, 24 * line_h, 0, 1)
         pr_line(g, mo_ofs * chrx, line_h, mo_ofs * chrx, (pr_yw - 1) * line_h, 0, 1)
+        fn.Dispose()
 
     End Sub
 
