@@ -373,6 +373,7 @@ Public Class PColGen
         Call pr_line(g, 49 * chrx, 5 * line_h, 49 * chrx, 8 * line_h, 0, 1)
         Call pr_line(g, 56 * chrx, 5 * line_h, 56 * chrx, 8 * line_h, 0, 1)
         Call pr_line(g, 63 * chrx, 5 * line_h, 63 * chrx, 8 * line_h, 0, 1)
+        my_font.Dispose()
 
     End Sub
 
