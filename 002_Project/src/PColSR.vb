@@ -292,6 +292,7 @@ Public Class PColSR
             For k = 0 To 1
                 If k = 0 And opt(4) = 4 Then
                     'ok
+                    Continue For
                 ElseIf k = 1 And opt(4) = 3 Then
                     Exit For
                     'end
@@ -581,6 +582,7 @@ Public Class PColSR
         RC6Mod.pr_line(g, 17 * RC6Mod.chrx, RC6Mod.line_h, 17 * RC6Mod.chrx, 23 * RC6Mod.line_h, 0, 1)
         RC6Mod.pr_line(g, 33 * RC6Mod.chrx, RC6Mod.line_h, 33 * RC6Mod.chrx, 23 * RC6Mod.line_h, 0, 1)
         RC6Mod.pr_line(g, csp * RC6Mod.chrx, RC6Mod.line_h, csp * RC6Mod.chrx, (RC6Mod.pr_yw - 1) * RC6Mod.line_h, 0, 1)
+        gfont.Dispose()
     End Sub
     '
     Private Function col_182(ByVal s As Single) As String
