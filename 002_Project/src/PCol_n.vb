@@ -469,6 +469,7 @@ Public Class PCol_n
         Call pr_line(g, k * chrx, line_h, k * chrx, (pr_yw - 1) * line_h, 0, 1)
         Call pr_line(g, 15 * chrx, line_h, 15 * chrx, (pr_yw - 1) * line_h, 0, 1)
         Call pr_line(g, 31 * chrx, 2 * line_h, 31 * chrx, (pr_yw - 1) * line_h, 0, 1)
+        myFont.Dispose()
 
     End Sub
 
