@@ -324,7 +324,7 @@ Public Class PCol_nGen 'Generated
             If resi(6) = 1 Then
                 mess2(2) = s & " < 0.25"
             Else
-                mess2(2) = s & " < 0.25"
+                mess2(2) = s & " > 0.25"
             End If
         ElseIf dati(3) = 1 Then
             s = "N/fNc = " & Format(resf(19), "###0.000")
@@ -395,6 +395,7 @@ Public Class PCol_nGen 'Generated
             pr_print1(g, pf, stp, 2, mess2(0) & mess2(1))  'K14
         End If
 
+        pf.Dispose()
     End Sub
 
     ''' <summary>
