@@ -188,7 +188,7 @@ Public Class PCol_s
 
         RC6Mod.pr_print1(g, f1, 1, 2, s2)
 
-        If dati1(0) = 0 Then
+        If dati3(10) <> 0 Then
             RC6Mod.pr_print1(g, f1, 5, 9, "応力は直接入力による")
         End If
 
@@ -552,6 +552,10 @@ Public Class PCol_s
             End If
 
             icnt = icnt + j
+            If j = 1 Then
+                FileSystem.FilePut(1, wki, k)
+                FileSystem.FilePut(1, w1)
+            End If
 
         Next
 
