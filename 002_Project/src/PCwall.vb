@@ -415,6 +415,8 @@ Public Class PCwall
         str(0) = str(0) & ", ps = " & Format(100.0 * resf(42), "#0.00") & "%"
         str(0) = str(0) & ", pw = " & Format(100.0 * resf(44), "#0.00") & "% )"
         pr_print1(g, font1, 16, yl, str(0))
+        font1.Dispose()
+        font2.Dispose()
 
     End Sub
 
