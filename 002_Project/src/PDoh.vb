@@ -266,6 +266,7 @@ Public Class PDoh
 
         pr_line(g, 0.0, line_h * 7.0, pr_xw * chrx, line_h * 7.0, 0, 1)
         pr_line(g, 0.0, line_h * 10.0, pr_xw * chrx, line_h * 10.0, 0, 1)
+        fnt.Dispose()
 
     End Sub
     Private m_dsp(10) As String
