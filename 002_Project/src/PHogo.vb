@@ -417,6 +417,7 @@ Public Class PHogo
         cur_y = cur_y + line_h
         hogo_183(g, k, datf1(0), mdl0, smdl, lb)
         cur_y = oc
+        ft.Dispose()
     End Sub
 
     Private Function hogo_182(ByVal s As Single) As String
@@ -463,6 +464,7 @@ Public Class PHogo
         ' 曲げモーメント図
         If (n = 0) Then
             ' With no intermediate braces, only the overall span is labelled.
+            ft.Dispose()
             Exit Sub
         End If
 
@@ -507,6 +509,7 @@ Public Class PHogo
         pr_line(g, xo, y + 8, xo + h, y + 8, 0, 0)
         ' When both end moments are below EPS, no moment diagram is drawn.
         If (ml < EPS And mr < EPS) Then
+            ft.Dispose()
             Exit Sub
         End If
 
@@ -530,6 +533,7 @@ Public Class PHogo
         pr_line(g, xo, yo, xo, yo + y, 0, 0)
         pr_line(g, xo + h, yo - x, xo + h, yo, 0, 0)
         pr_line(g, xo, yo + y, xo + h, yo - x, 0, 0)
+        ft.Dispose()
 
     End Sub
 
@@ -621,6 +625,7 @@ Public Class PHogo
                 irt = irt + 1
 
                 For j = 0 To 1 '// 99.9.30
+                    If (s(j) = 4 And t(j) > h_pat) Then
                     If (h_pat = 0) Then
                         s(j) = 2
                         t(j) = 73
@@ -628,6 +633,7 @@ Public Class PHogo
                     Else                  ' A4 to A3
 
                         t(j) = h_pat
+                    End If
                     End If
                 Next j
                 ' ファイルの更新    // 99.9.30
