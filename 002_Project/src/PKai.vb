@@ -303,7 +303,7 @@ Public Class PKai
         pr_print1(g, pr_tfont, 23, 8, "下")
 
         For i = 0 To 7
-            If refr(dati(2), i) > 0 Then
+            If dati(2) >= 0 AndAlso refr(dati(2), i) > 0 Then
                 num_out_41(t_to_kn(resf(0, i)), st(0)) 'Mmax
                 num_out_41(t_to_kn(resf(2, i)), st(1)) 'Mmin
 
@@ -379,6 +379,7 @@ Public Class PKai
         ' Drawing coordinates are in units with 280 across the drawing area.
         pr_scale_x = tmp_n * chrx / 280 : pr_scale_y = pr_scale_x
         kai_182(g, datf, opt1)
+        pr_tfont.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the stair plan and a three-step section with dimensions.
@@ -478,6 +479,7 @@ Public Class PKai
 
         ' Flight-to-landing lines are drawn only when opt1(1) = 1, with the weight chosen above.
         If opt1(1) = 1 Then
+            m = 3
             pr_line(g, box(5, 0), box(5, 1), box(1, 0), box(1, 1), 0, m)
             pr_line(g, box(6, 0), box(6, 1), box(2, 0), box(2, 1), 0, m)
         End If
@@ -566,6 +568,7 @@ Public Class PKai
         pr_line(g, x_satu + 7 + 7, y_satu - 2 * yp, x_satu + 7, y_satu - yp, 0, 0)
         pr_line(g, tx + 7 + 7, ty - 2 * yp, x_satu + 7 + 7, y_satu - 2 * yp, 0, 0)
 
+        pr_tfont.Dispose()
     End Sub
     ''' <summary>
     ''' Reads record n, which starts at byte (n - 1) * datsize + 1. After the title, fields are read
@@ -621,7 +624,7 @@ Public Class PKai
     Private Sub kai_bar_list(ByVal dati() As Integer, ByVal bar_pla() As Integer, ByVal kei_mat() As Integer)
         Dim i As Integer
         For i = 0 To 7
-            If refr(dati(2), i) > 0 Then
+            If dati(2) >= 0 AndAlso refr(dati(2), i) > 0 Then
                 If refr(dati(2), i) = 2 Then
                     set_bar_list(0, dati(1), kei_mat)
                 Else
@@ -637,7 +640,8 @@ Public Class PKai
         Dim i, y As Integer
         Dim x As Integer = 10
         For i = 0 To 7
-            If refr(dati(2), i) > 0 Then
+            If dati(2) >= 0 AndAlso refr(dati(2), i) > 0 Then
+                y = x
                 If refr(dati(2), i) = 2 Then
                     y = dati(1)
                 Else
@@ -646,5 +650,6 @@ Public Class PKai
                 If y < x Then x = y
             End If
         Next i
+        Return kei_mat(x)
     End Function
 End Class
