@@ -317,6 +317,7 @@ Public Class PPanel_sGen
 			End If
 		End If
 		Call RC6Mod.pr_print1(g, font1, 5, 2, pstr(0) & pstr(1) & pstr(2))
+		font1.Dispose()
 		
 	End Sub
 	'------------------------------------------------
@@ -773,6 +774,7 @@ Public Class PPanelSR
 		' This line separates the block at eight line heights, inside the box drawn with pr_yw =
 		' 12.
 		Call RC6Mod.pr_line(g, 0, 8 * RC6Mod.line_h, RC6Mod.pr_xw * RC6Mod.chrx, 8 * RC6Mod.line_h, 0, 1)
+		font1.Dispose()
 		
 	End Sub
 	
