@@ -505,6 +505,9 @@ Public Class PPanel
             pr_print1(g, font_m, pp(ist), 4.0, m_st(0) + m_st(1))
         End If
 
+        font_m.Dispose()
+        font_m_c.Dispose()
+
     End Sub
 
 
