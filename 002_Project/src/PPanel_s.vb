@@ -276,6 +276,7 @@ Public Class PPanel_s
         End If
 
         pr_print1(g, font_m, 5.0, 2.0, m_st(0) + m_st(1) + m_st(2))
+        font_m.Dispose()
 
     End Sub
 
