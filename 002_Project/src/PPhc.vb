@@ -145,6 +145,7 @@ Public Class PPhc
         cmt = "せん断  τmax =  " & Trim(dspk(6)) & " " & dspk(7) & " " & Trim(dspk(8))
         Call pr_print1(g, fnt, 7, 2, cmt)
         Call phc_draw(g, datf, dati, 1)
+        fnt.Dispose()
     End Sub
     Public Sub phc_draw(ByRef g As Graphics, ByVal datf() As Single, ByVal dati() As Integer, Optional ByVal flag As Integer = 0)  ''グラフ作成
         Dim d, L, B, xc, ak, xmin, xmax, m0, [ME], sgc As Single
@@ -203,6 +204,7 @@ Public Class PPhc
         Dim fnt As Font
         Dim his As Single
         fnt = New Font(pr_font_name, pr_font_size2)
+        Try
         Dim str As String
         Dim w As Single = 20 * chrx
         ' The M axis sits where N is zero, splitting the width in the ratio nmin:nmax. nmin=100,
@@ -294,6 +296,9 @@ Public Class PPhc
         Call pr_line(g, k1, ym, k2, ym, width, 1)
         Call pr_line(g, k1, ym, k1, y0, width, 1)
         Call pr_line(g, k2, ym, k2, y0, width, 1)
+        Finally
+            fnt.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' Fills m_dsp in threes (value, "&lt;" or "&gt;", limit) for compression, tension and shear.
