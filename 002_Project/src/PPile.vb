@@ -325,6 +325,7 @@ Public Class PPile
         Call pr_line(g, 12 * chrx, line_h, 12 * chrx, (pr_yw - 1) * line_h, 0, 1)
         Call pr_line(g, 25 * chrx, line_h, 25 * chrx, (pr_yw - 1) * line_h, 0, 1)
         Call pr_line(g, 38 * chrx, line_h, 38 * chrx, (pr_yw - 1) * line_h, 0, 1)
+        list_t.Dispose()
     End Sub
     Private Function pile_182(v1 As Single, v2 As Single) As String
         Dim outstr As String
