@@ -546,10 +546,11 @@ Public Class PSetu
             ' stl_shp.
             FileGet(1, resf(0), seek + Rn)
             FileGet(1, resf(1))
-            ' If either member exceeds h_pat, both members are rewritten.
+            ' Only the member that exceeds h_pat is rewritten.
             If (datr(0) = 4 And resf(0) > h_pat) Or (datr(1) = 4 And resf(1) > h_pat) Then
                 k = k + 1
                 For j = 0 To 1
+                    If datr(j) <> 4 Or resf(j) <= h_pat Then Continue For
                     If h_pat = 0 Then
                         datr(j) = 2
                         resf(j) = 73
