@@ -246,6 +246,7 @@ Public Class PSig
         pr_print1(g, fn, sfk, 2, "最大耐力 Mu =" & cname(0) & "   +" & cname(1) & "   = " & cname(2) & cname(3) & " = " & cname(4))
         sfk = sfk + 1
         pr_print1(g, fn, sfk, 15, "(フランジ)  (ウェブ)")
+        fn.Dispose()
 
     End Sub
 
