@@ -383,6 +383,7 @@ Public Class PSlab
                 11 * line_h, 0, 1)
             j = j + 1
         Loop
+        f.Dispose()
     End Sub
 
     Private Sub slab_dsp(ByVal datf() As Single, ByVal resf() As Single, _
