@@ -191,6 +191,7 @@ sk1:
 		s = "σt(N/mm2) = " & Format(resf(12), "####0.0")
 		s = s & ", M(kN･m/m) = " & Format(resf(13), "####0.00")
 		pr_print1(g, fn, 11, yt, s)
+		fn.Dispose()
 	End Sub
 
 	Private Function pp(ByRef k As Single) As Single
