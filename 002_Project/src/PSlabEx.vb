@@ -258,6 +258,7 @@ Public Class PSlabEx
         cur_x = cur_x + 20 * chrx
         cur_y = cur_y + 12 * line_h
         Call slab_182(g, dati, resf)
+        small.Dispose()
 
     End Sub
 
@@ -477,6 +478,8 @@ Public Class PSlabEx
         Call pr_print0(g, small, OriginX + 212.0! + 5 * cx, y1 - cy, "変位 (μm)")
 
         Call slab_183(g, resf(2), resf(5))
+        small.Dispose()
+        mark.Dispose()
 
     End Sub
 
