@@ -250,7 +250,7 @@ jump100:
 
         message(0) = "Q2 = ΣQw + ΣQc = " & Format(resf(16), "#####0")
         message(0) = message(0) & " + " & Format(resf(15), "#####0") & " = "
-        message(0) = message(0) & Format(resf(18), "#####0") & "kN"
+        message(0) = message(0) & Format(resf(16) + resf(15), "#####0") & "kN"
         pr_print1(g, f2, (dy + 8), dkiri, message(0))
 
         message(0) = "QA = " & Format(resf(18), "#####0") & "kN "
@@ -312,7 +312,7 @@ jump100:
         pr_print1(g, f2, dykei, dkiri, message(0) & message(1))
 
         ' The opening panel on the right is drawn only when both opening flags are set.
-        If dati(21) = 0 Or dati(24) = 0 Then Exit Sub
+        If dati(21) = 0 Or dati(24) = 0 Then f2.Dispose() : Exit Sub
 
         ' The right panel starts at column 64, and its frame lines sit one column to the left of
         ' that.
@@ -455,6 +455,7 @@ jump100:
         End If
         message(1) = message(1) & "抵抗力 " & Format(resf(64), "#####0")
         pr_print1(g, f2, 16, dkiri + 2, message(0) & message(1))
+        f2.Dispose()
 
     End Sub
 
