@@ -440,6 +440,7 @@ Public Class PWall
         cur_x = m_x
         cur_y = m_y
 
+        f0.Dispose()
     End Sub
     ''' <summary>
     ''' Pressure diagram. Height LH stands for the wall height datw(0). Width LB stands for the
@@ -604,6 +605,7 @@ Public Class PWall
             Call pr_print0(g, f0, r_x - 3 * ScPx - Len(str) * chrx, (h1 + u2) / 2 - chry / 2, str)
         End If
 
+        f0.Dispose()
     End Sub
     ''' <summary>
     ''' Fills m_dsp: 0 to 4 moments, 5 to 9 at, 10 to 14 shear, 15 to 24 bars, 25 to 29 ratios
@@ -674,8 +676,8 @@ Public Class PWall
 
                 If (i <= 4) Then
                     Call num_out_41(t_to_kn(rsw2(i)), str)
+                    m_dsp(10 + i) = str
                 End If
-                m_dsp(10 + i) = str
             End If
         Next
 
