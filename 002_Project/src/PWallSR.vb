@@ -403,6 +403,7 @@ Public Class PWallSR
 
         End If
 
+        ff.Dispose()
     End Sub
 
     Private Function swall_182(ByVal s As Single) As String
