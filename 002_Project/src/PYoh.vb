@@ -794,6 +794,9 @@ zzzz1:
         Else
             yoh_182_b(g, datf, opt, res1, load_flg)
         End If
+        rc_font1.Dispose()
+        rc_font2.Dispose()
+        rc_font3.Dispose()
         '
     End Sub
     '
@@ -1084,10 +1087,10 @@ zzzz1:
                 Call RC6Mod.pr_line(g, p_n(0, 0) + p_xmax, p_n(0, 1) + k_l, p_n(0, 0), p_n(0, 1) + k_l + 20.0, 0, 0)
                 p_slope = 20.0 / (300.0 * res1(12) / k_len)
             End If
-            p_xmax = p_n(0, 0)
+            If res1(14) < 0.001F And res1(15) > 0.001F Then p_xmax = p_n(1, 0) - 3.0 * p_wx / k_len Else p_xmax = p_n(0, 0)
             p_hk = p_yl
-            ' Hatches every 5 units and stops at the heel or where the diagram height falls below
-            ' 0.
+            ' Hatches every 5 units from the toe, or from the triangle's start when only the heel is
+            ' loaded, and stops at the heel or where the diagram height falls below 0.
             Do
                 p_xmax = p_xmax + 5.0
                 p_hk = p_hk - 5.0 * p_slope
@@ -1301,12 +1304,12 @@ zzzz1:
                 p_slope = (p_yl - p_ymax) / (p_n(1, 0) - p_n(0, 0))
             Else
                 Call RC6Mod.pr_line(g, p_n(0, 0), p_n(0, 1) + k_l, p_n(0, 0), p_n(0, 1) + k_l + 20.0, 0, 0)
-                p_xmax = 100.0 * res1(12) / k_len
+                p_xmax = 300.0 * res1(12) / k_len
                 p_yl = 20.0
                 Call RC6Mod.pr_line(g, p_n(0, 0) + p_xmax, p_n(0, 1) + k_l, p_n(0, 0), p_n(0, 1) + k_l + 20.0, 0, 0)
-                p_slope = 20.0 / (100.0 * res1(12) / k_len)
+                p_slope = 20.0 / (300.0 * res1(12) / k_len)
             End If
-            p_xmax = p_n(0, 0)
+            If res1(14) < 0.001F And res1(15) > 0.001F Then p_xmax = p_n(1, 0) - 3.0 * p_wx / k_len Else p_xmax = p_n(0, 0)
             p_hk = p_yl
             Do
                 p_xmax = p_xmax + 5.0
