@@ -291,6 +291,7 @@ Public Class PYukoRC
 
         sheet = "→ 安全率 Qsuo / Q = " & Format(resf(22), "#0.00")
         RC6Mod.pr_print1(g, myFont, 12, 2, sheet)
+        myFont.Dispose()
 
     End Sub
 
@@ -671,6 +672,7 @@ Public Class PYukoSRC
 
         sheet = "上記の設計せん断力から求められる必要ウェブ厚 " & Format(resf(34), "##0.00") & "mm"
         RC6Mod.pr_print1(g, myFont, 14, 2, sheet)
+        myFont.Dispose()
 
     End Sub
 
