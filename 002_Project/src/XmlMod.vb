@@ -14,9 +14,9 @@ Module XmlMod
 		' Any XmlCode other than 1, 2 or 3, including 0, falls back to Shift-JIS.
 		Select Case XmlCode
 			Case 1
-				strCode = "UFT-8"
+				strCode = "UTF-8"
 			Case 2
-				strCode = "UFT-16"
+				strCode = "UTF-16"
 			Case 3
 				strCode = "EUC-JP"
 			Case Else
@@ -92,7 +92,7 @@ Module XmlMod
 		If strVal = "" Then
 			strAns = strAns & " />"
 		Else
-			strAns = strAns & ">" & Trim(strVal) & "</" & strTag & ">"
+			strAns = strAns & ">" & Replace(Replace(Replace(Trim(strVal), "&", "&amp;"), "<", "&lt;"), ">", "&gt;") & "</" & strTag & ">"
 		End If
 		'インデントを追加
 		For k = 1 To nIndent + 1
@@ -118,8 +118,8 @@ Module XmlMod
 			dstFile = ""
 		Else
 			dstPath = System.IO.Path.GetDirectoryName(srcPath)
-			' The folder part always ends in a backslash: C:\a\b.txt gives C:\a\ and b.txt.
-			If Right(dstPath, 1) <> "\" Then
+			' A nonempty folder part always ends in a backslash: C:\a\b.txt gives C:\a\ and b.txt.
+			If dstPath <> "" And Right(dstPath, 1) <> "\" Then
 				dstPath = dstPath & "\"
 			End If
 			dstFile = System.IO.Path.GetFileName(srcPath)
