@@ -233,6 +233,7 @@ Public Class PBase_u
 			txt2(0) = txt2(0) + " < "
 		End If
 		Call pr_print1(g, fp, pp(wf), 2, "ベースプレート下面の許容せん断耐力 " & txt2(0) & "設計せん断力 " & txt2(1))
+		fp.Dispose()
 	End Sub
 	''' <summary>
 	''' Advances the row counter and returns it, so each pr_print1 call lands on the next row.
