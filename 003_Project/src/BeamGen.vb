@@ -803,7 +803,7 @@ Module BeamGen
 
                     ln_cnt = ln_cnt + 1
                     ' One column holds pr_yn records. pl_cnt 1 means the second column is in use.
-                    If i < counter And ln_cnt = pr_yn Then
+                    If i < y_no And ln_cnt = pr_yn Then
                         ln_cnt = 0
 
                         'プリント制御
@@ -983,6 +983,7 @@ Module BeamGen
         Call pr_line(g, 53 * chrx, 5 * line_h, 53 * chrx, 10 * line_h, 0, 1)
         Call pr_line(g, 60 * chrx, 5 * line_h, 60 * chrx, 10 * line_h, 0, 1)
         Call pr_line(g, 67 * chrx, 5 * line_h, 67 * chrx, 10 * line_h, 0, 1)
+        font.Dispose()
 
     End Sub
 
@@ -1305,6 +1306,16 @@ Module BeamGen
                             dati(10) = GetIntAttr(reader, "ID")
                         Case "付着破壊の考慮"
                             dati(POS_GAP) = GetIntAttr(reader, "ID")
+                        Case "主筋材料"
+                            kei_mat(dati(6)) = GetIntAttr(reader, "ID")
+                        Case "スタラップ筋材料"
+                            If dati(7) <= 10 Then
+                                kei_mat(dati(7)) = GetIntAttr(reader, "ID")
+                            End If
+                            sub_str = reader.GetAttribute("かぶり厚")
+                            If Not sub_str Is Nothing Then
+                                datf(5) = str_to_float(sub_str)
+                            End If
                     End Select
                 ElseIf reader.NodeType = Xml.XmlNodeType.Text Then
                     str = reader.Value
