@@ -526,7 +526,7 @@ Public Module Phc
                     ' There are at most two columns, since lp goes from 0 to 1 once. When a column
                     ' fills and records remain, a one-column layout or a full second column ends
                     ' the page and returns the next index to print.
-                    If i < counter And dan = pr_yn Then
+                    If i < ps And dan = pr_yn Then
                         dan = 0
                         If pr_xn = 1 Or lp = 1 Then
                             phc_180 = i + 1 : Exit Function
@@ -596,6 +596,7 @@ Public Module Phc
 
         '-- 描画処理
         phc_draw(g, datf, dati, 1)
+        fn.Dispose()
 
     End Sub
     '-------------------------------------------------------------------------------
@@ -608,6 +609,7 @@ Public Module Phc
         Dim Col3 As Integer = 12
         Dim fn As System.Drawing.Font
         fn = New System.Drawing.Font(pr_font_name, pr_font_size2)
+        Try
         Dim txt As String
         Dim side As Single = 20 * chrx
         Dim x4, y4, x5, y5 As Single
@@ -675,6 +677,9 @@ Public Module Phc
         Call pr_line(g, x4, y4, x5, y4, 2, 1)
         Call pr_line(g, x4, y4, x4, y0, 2, 1)
         Call pr_line(g, x5, y4, x5, y0, 2, 1)
+        Finally
+            fn.Dispose()
+        End Try
 
     End Sub
     '-------------------------------------------------------------------------------
