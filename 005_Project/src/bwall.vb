@@ -878,7 +878,7 @@ Module Bwall
                         n = n + 1
                         ' pr_yn records fill a column. With pr_xn = 2 the page gets a second
                         ' column (loop1 = 1) before a new page is started.
-                        If j < counter And n = pr_yn Then
+                        If j < cls And n = pr_yn Then
                             n = 0
                             If pr_xn = 1 Or loop1 = 1 Then
                                 bwall_180 = j + 1
@@ -1072,6 +1072,18 @@ Module Bwall
                 Else
                     tmp_msg(3) = " < " + stemp
                 End If
+            ElseIf resf(24) > 0.001 Then
+                tmp_msg(0) = "σc = " + _
+                   set_str_len(Format(resf(21), "#####"), 2)
+                tmp_msg(1) = ", σt = " + _
+                   set_str_len(Format(resf(22), "#####"), 3)
+                tmp_msg(2) = ", Ma = " + Format(resf(23), "#####")
+                stemp = set_str_len(Format(resf(24), "#####"), 4) + "kN･m"
+                If resf(25) < 1.0# Then
+                    tmp_msg(3) = " > " + stemp
+                Else
+                    tmp_msg(3) = " < " + stemp
+                End If
             End If
         End If
 
@@ -1159,6 +1171,8 @@ Module Bwall
         tmp_msg(0) = tmp_msg(0) + ", ps = " + Format(100.0 * resf(40), "#0.00") + "%"
         tmp_msg(0) = tmp_msg(0) + ", pw = " + Format(100.0 * resf(42), "#0.00") + "% )"
         Call pr_print1(g, font_p, 15, le_row, tmp_msg(0))
+        font_p.Dispose()
+        font_p_b.Dispose()
 
     End Sub
 
@@ -1260,14 +1274,25 @@ Module Bwall
         dstr = dstr + "-" + bar_d_c(dati(4))
         Call PutElement("下端主筋", "", dstr, 1, 0)
         dstr = Format(dati(5), "##") + "-"
-        dstr = dstr + bar_d_c(dati(6)) + "@" + Format(dati(7), "###")
+        If dati(6) <= 10 Then
+            dstr = dstr + bar_d_c(dati(6))
+        Else
+            dstr = dstr + hi_bar_name
+        End If
+        dstr = dstr + "@" + Format(dati(7), "###")
         Call PutElement("ST", "", dstr, 1, 0)
         bar_used(dati(4)) = 1
-        bar_used(dati(6)) = 1
+        If dati(6) <= 10 Then
+            bar_used(dati(6)) = 1
+        End If
         ' ps is written unclamped from resf(39).
         str_p = MakeStrProp("ps", Format(100.0 * resf(39), "#0.00"))
 
-        dstr = "2-" & Trim(kei(dati(10)))
+        If dati(13) = 0 Then
+            dstr = "2-" & Trim(kei(dati(10)))
+        Else
+            dstr = "1-" & Trim(kei(dati(10)))
+        End If
         dstr = dstr + "@" + Format(dati(11), "###")
         Call PutElement("壁縦筋", str_p, dstr, 1, 0)
 
@@ -1435,11 +1460,12 @@ Module Bwall
                         Case "割増率"
                             datf(10) = str_to_float(ss)
                         ' Both tag names are accepted for the wall bars; k takes outputs not used
-                        ' here.
+                        ' here, except a wall-bar count of 1 ("1-"), which is a single layer.
                         Case "壁縦筋", "壁筋"
                             Call get_bar_data2(ss, kei, _
                                9, k, _
                                dati(10), dati(11))
+                            If k = 1 Then dati(13) = 1
                         Case "一段目の曲げ補強筋"
                             Call get_bar_data1(ss, bar_d_c, 11, _
                                 dati(14), k, dati(16))
