@@ -445,6 +445,7 @@ Partial Public Class frmBwall
             ret = inf_100(9)
             If ret = 0 Then
                 mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf ret = -1 Then
                 e.Cancel = True
                 Return
@@ -711,6 +712,7 @@ Partial Public Class frmBwall
         If fp.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
+        fp.Dispose()
 
     End Sub
     '**************************************************************************
