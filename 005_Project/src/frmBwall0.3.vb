@@ -604,6 +604,7 @@ Partial Public Class frmBwall0
         If frmDlg.ShowDialog() = DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
+        frmDlg.Dispose()
 
     End Sub
 
@@ -765,6 +766,9 @@ Partial Public Class frmBwall0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         Call err_100(98, 0)
     End Sub
 
@@ -781,7 +785,12 @@ Partial Public Class frmBwall0
         Dim n As Integer
 
         get_val(1)
-        Call do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            Me.cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         n = Me.cboTitle.SelectedIndex + 1
 
         If Me.do_read(n) > 0 Then
