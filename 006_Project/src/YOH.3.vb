@@ -19,6 +19,7 @@ Partial Public Module Yoh
         ' fh is the font height divided by PicScale and sets every text offset; w0, half of it, is
         ' the horizontal text step.
         fh = Font.Height / PicScale
+        Font.Dispose()
         w0 = fh / 2.0#
 
         ' The input is copied because an array passed ByVal is still the caller's array, so
@@ -303,9 +304,10 @@ Partial Public Module Yoh
                 qq = 20.0# / (300.0# * res1(12) / wid)
             End If
             lm = xy(0, 0) : r0 = hgt
-            ' Hatches every 5 px from the left edge, changing depth by 5 × qq each step. It stops
-            ' past the right edge or once the depth drops below zero, which ends the hatching at a
-            ' triangle's tip.
+            If (res1(14) < 0.001) And (res1(15) > 0.001) Then lm = xy(1, 0) - 3.0# * xx4 / wid
+            ' Hatches every 5 px from the left edge, or from the triangle's start when only the right
+            ' edge is loaded, changing depth by 5 × qq each step. It stops past the right edge or
+            ' once the depth drops below zero, which ends the hatching at a triangle's tip.
             Do
                 lm = lm + 5 : r0 = r0 - 5.0# * qq
                 If (lm > xy(1, 0)) Or (r0 < 0) Then Exit Do
@@ -333,6 +335,7 @@ Partial Public Module Yoh
         Dim i As Integer
 
         fh = Font.Height / PicScale
+        Font.Dispose()
         w0 = fh / 2.0#
 
         ' Copied for the same reason as in yoh_draw_shape_a; datf0 needs at least 31 elements.
@@ -509,11 +512,12 @@ Partial Public Module Yoh
                 qq = (hgt - ymax) / (xy(1, 0) - xy(0, 0))
             Else
                 Nline(g, xy(0, 0), xy(0, 1) + y0, xy(0, 0), xy(0, 1) + y0 + 20, 3, 0, 1)
-                r0 = 100.0# * res1(12) / wid : hgt = 20
+                r0 = 300.0# * res1(12) / wid : hgt = 20
                 Nline(g, xy(0, 0) + r0, xy(0, 1) + y0, xy(0, 0), xy(0, 1) + y0 + 20, 3, 0, 1)
-                qq = 20.0# / (100.0# * res1(12) / wid)
+                qq = 20.0# / (300.0# * res1(12) / wid)
             End If
             lm = xy(0, 0) : r0 = hgt
+            If (res1(14) < 0.001) And (res1(15) > 0.001) Then lm = xy(1, 0) - 3.0# * xx4 / wid
             Do
                 lm = lm + 5 : r0 = r0 - 5.0# * qq
                 If (lm > xy(1, 0)) Or (r0 < 0) Then Exit Do
