@@ -537,6 +537,9 @@ Partial Public Module Yoh
         Else
             yoh_182_b(g, datf, opt, res1, load_flg)
         End If
+        fnt.Dispose()
+        fnt_small.Dispose()
+        fnt_goth.Dispose()
     End Sub
 
 End Module
