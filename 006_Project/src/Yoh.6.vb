@@ -325,7 +325,7 @@ Partial Public Module Yoh
                 dxd = 20.0# / (300.0# * res1(12) / scl)
             End If
 
-            dxr = wx(0, 0)
+            If (res1(14) < 0.001F And res1(15) > 0.001F) Then dxr = wx(1, 0) - 3.0# * dyr / scl Else dxr = wx(0, 0)
             dyd = hleft
             ' Hatch every 5 units. The x bound alone guarantees the loop ends, even when dxd is
             ' zero or negative.
@@ -352,6 +352,8 @@ Partial Public Module Yoh
             Call pr_print0(g, pr_font11, dxr, dyd, str)
 
         End If
+        pr_font11.Dispose()
+        pr_font22.Dispose()
     End Sub
 
 End Module
