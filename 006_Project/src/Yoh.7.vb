@@ -243,12 +243,16 @@ Partial Public Module Yoh
                 sc = (sca - sc2) / (c(1, 0) - c(0, 0))
             Else
                 pr_line(g, c(0, 0), c(0, 1) + yc, c(0, 0), c(0, 1) + yc + 20, 0, 0)
-                xt = 100 * res1(12) / scx
+                xt = 300 * res1(12) / scx
                 sca = 20
                 pr_line(g, c(0, 0) + xt, c(0, 1) + yc, c(0, 0), c(0, 1) + yc + 20, 0, 0)
-                sc = 20 / (100 * res1(12) / scx)
+                sc = 20 / (300 * res1(12) / scx)
             End If
             xc = c(0, 0)
+            If res1(14) < 0.001 And res1(15) > 0.001 Then
+                xc = c(1, 0) - xt
+                sca = 0
+            End If
             ' Hatches every 5 units from the left until the right edge is passed or the height
             ' drops below zero.
             While True
@@ -269,6 +273,7 @@ Partial Public Module Yoh
             pr_print0(g, fon, c(1, 0) + sc1, c(1, 1) + yc, st1)
         End If
 
+        fon.Dispose()
     End Sub
 
     ''' <summary>
