@@ -117,7 +117,7 @@ Partial Public Module Yoh
         End If
 
         If opt(13) > 0 Then
-            XmlMod.PutElement("前面土の重量", "", "")
+            XmlMod.PutElement("前面土の重量", "", "考慮する")
         End If
 
         If opt(15) > 0 Then
@@ -447,6 +447,8 @@ Partial Public Module Yoh
                         Case "前面土の受動土圧"
                             nd = det_senmen_uden
                             opt(17) = 1
+                        Case "前面土の重量"
+                            If n = 0 Then opt(13) = 1
                         Case "土圧係数の計算"
                             ' The method is taken only from normal-state records, because for
                             ' seismic load yoh_191 writes Method 4 whenever opt(12) is not 3.
