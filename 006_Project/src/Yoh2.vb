@@ -292,6 +292,8 @@ Partial Public Module Yoh
             s(0) = "ΣQ =" & s(0) & " -" & s(1) & " -" & s(2) & " = " & s(3)
             Call pr_print1(g, font1, pp(xs), ys2, s(0))
         End If
+        font1.Dispose()
+        font2.Dispose()
     End Sub
 
     '   計算式説明用
