@@ -204,6 +204,7 @@ Partial Public Module Yoh
 
         Dim bLightGray As System.Drawing.Brush = New SolidBrush(Color.LightGray)
         g.FillPolygon(bLightGray, pnts)
+        bLightGray.Dispose()
 
         'âîå`ÅCîÿï¿
         Nline(g, motoV(0, 0), motoV(0, 1), motoV(1, 0), motoV(1, 1), 0, 0, 1)
@@ -292,6 +293,7 @@ Partial Public Module Yoh
 
         Dim bLightGray As System.Drawing.Brush = New SolidBrush(Color.LightGray)
         g.FillPolygon(bLightGray, pnts)
+        bLightGray.Dispose()
 
         'âîå`ÅCîÿï¿
         Nline(g, motoV(0, 0), motoV(0, 1), motoV(1, 0), motoV(1, 1), 0, 0, 1)
