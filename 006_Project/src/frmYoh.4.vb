@@ -320,6 +320,7 @@ Partial Public Class frmYoh
 		
 		grp = picShape.CreateGraphics()
 		grp.Clear(System.Drawing.Color.White)
+		grp.Dispose()
 	End Sub
 	
 	Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -714,6 +715,7 @@ Partial Public Class frmYoh
         If fs.ShowDialog() = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        fs.Dispose()
     End Sub
 	
 	Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
