@@ -433,6 +433,7 @@ Partial Public Class frmYoh0
         g = picShape.CreateGraphics
 
         g.Clear(Color.White)
+        g.Dispose()
 
     End Sub
 
@@ -703,7 +704,12 @@ Partial Public Class frmYoh0
         get_val(1)
 
         '現在の表示位置に保存
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         ' Titles are listed in case order, so list index 0 is case 1.
         n = cboTitle.SelectedIndex + 1
@@ -1064,6 +1070,7 @@ Partial Public Class frmYoh0
             mnuPrint_Click(sender, e)
 
         End If
+        p.Dispose()
 
     End Sub
 
