@@ -292,8 +292,10 @@ Partial Public Module Yoh
         End If
         ' Must follow the dispatch, because both branches clear res1 and res3 first. It is added
         ' to res3 even when no seismic case is run.
-        res1(1) = res1(1) + datf(28)
-        res3(1) = res3(1) + datf(28)
+        If yoh_150 = 1 Then
+            res1(1) = res1(1) + datf(28)
+            res3(1) = res3(1) + datf(28)
+        End If
 
     End Function
     Private Function yoh_150_a(ByRef datf() As Single, ByRef bar_pla() As Integer,
@@ -390,7 +392,7 @@ Partial Public Module Yoh
                     Call yoh_ka_e(datf, sp_ka1, a1, s)
                     res3(17) = s
                 Else
-                    Call yoh_ka2(0, 0, datf, a1, s, ka_t2)
+                    Call yoh_ka2(0, 1, datf, a1, s, ka_t2)
                     If datf(7) > 0.001 Then
                         If 100 * datf(DnOld) / Tan(GtoR(datf(16))) < datf(7) + datf(15) Then
                             u_ka_t2 = datf(16)
@@ -701,13 +703,11 @@ Partial Public Module Yoh
             End If
             u_sfa3_ft = u_sfa1_ft
         End If
-        If unit_si = 0 Then
-            res2(3, 0) = 1000! * res2(2, 0) / (u_sfa1_ft * (datf(8) - datf(12)) * 0.875)
-            res2(3, 1) = 1000! * res2(2, 1) / (u_sfa1_ft * (ut3 - datf(12)) * 0.875)
-            res2(3, 2) = 1000! * res2(2, 2) / (u_sfa1_ft * (datf(10) - datf(13)) * 0.875)
+        res2(3, 0) = 1000! * res2(2, 0) / (u_sfa1_ft * (datf(8) - datf(12)) * 0.875)
+        res2(3, 1) = 1000! * res2(2, 1) / (u_sfa1_ft * (ut3 - datf(12)) * 0.875)
+        res2(3, 2) = 1000! * res2(2, 2) / (u_sfa1_ft * (datf(10) - datf(13)) * 0.875)
 
-            res2(3, 3) = 1000! * res2(2, 3) / (u_sfa3_ft * (datf(10) - datf(13)) * 0.875)
-        End If
+        res2(3, 3) = 1000! * res2(2, 3) / (u_sfa3_ft * (datf(10) - datf(13)) * 0.875)
         ' Rows 1, 3 and 4 become magnitudes for the capacity checks. Moment and shear (rows 0 and
         ' 2) keep their sign.
         For i = 0 To 3
