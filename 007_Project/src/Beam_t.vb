@@ -599,6 +599,7 @@ Public Module Beam_t
 
             beam_t_160 = 1
         End If
+        fm.Dispose()
 
     End Function
 
@@ -1026,9 +1027,9 @@ Public Module Beam_t
                     beam_t_181(g, datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, title)
                     jj += 1
                     ' pr_yn records fill a column. The page ends at a full column when pr_xn = 1,
-                    ' or at the second full column. j < counter keeps the last record from opening
+                    ' or at the second full column. j < i keeps the last printed record from opening
                     ' an empty page.
-                    If j < counter And jj = pr_yn Then
+                    If j < i And jj = pr_yn Then
                         jj = 0
                         If pr_xn = 1 Or il = 1 Then
                             Return j + 1
@@ -1224,6 +1225,7 @@ Public Module Beam_t
         pr_line(g, 44 * chrx, 12 * line_h, 44 * chrx, (pr_yw - 1) * line_h, 0, 1)
 
         beam_s_182(g, datf1, datf2, dati1, dati2, dati3(11))      'V4.0.6
+        fnt.Dispose()
 
     End Sub
 
@@ -1286,6 +1288,7 @@ Public Module Beam_t
         Next i
 
         cur_y = by_set
+        fnt.Dispose()
 
     End Sub
 
