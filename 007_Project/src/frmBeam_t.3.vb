@@ -431,6 +431,7 @@ Partial Public Class frmBeam_t
         Dim g As Graphics = picCmq(nTarget).CreateGraphics
 
         g.Clear(Color.White)
+        g.Dispose()
     End Sub
 
 
@@ -786,6 +787,7 @@ Partial Public Class frmBeam_t
 			Dim p_ans As Integer = inf_100(9)
 			If p_ans = 0 Then
 				mnuSave_Click(eventSender, eventArgs)
+				If cur_name = "" Then eventArgs.Cancel = True
 			ElseIf p_ans = -1 Then
                 eventArgs.Cancel = True
 				Exit Sub
@@ -1042,6 +1044,7 @@ Partial Public Class frmBeam_t
 			' flag and resets the counters again.
 			mnuPrint_Click(eventSender, eventArgs)
 		End If
+		PrViewForm.Dispose()
 
 	End Sub
 
