@@ -379,6 +379,7 @@ Partial Public Class frmBeam_t0
         Dim g As Graphics
         g = picCmq(nTarget).CreateGraphics
         g.Clear(Color.White)
+        g.Dispose()
     End Sub
     Private Sub show_cmq_label(ByVal nTarget As Integer)
         Dim j, nLoadNo As Integer
@@ -710,6 +711,7 @@ Partial Public Class frmBeam_t0
         show_dat()      '画面にデータをセット
         set_ctr(0)         'コントロール設定
         show_res()      '結果表示
+        show_section()      '公称断面
 
         set_stat()
 
