@@ -18,6 +18,7 @@ Partial Public Class frmBeam_t0
         If frmPreview.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frmPreview.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
@@ -193,6 +194,9 @@ Partial Public Class frmBeam_t0
         cur_title = cboTitle.Text
     End Sub
     Private Sub cboTitle_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
     ''' <summary>
@@ -207,7 +211,12 @@ Partial Public Class frmBeam_t0
         If frm_act = 1 Then Exit Sub
 
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         rec_no = cboTitle.SelectedIndex + 1
 
         If do_read(rec_no) > 0 Then
