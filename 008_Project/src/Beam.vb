@@ -494,7 +494,7 @@ Module Beam
                 If beam_ref(datf, dati, resf, kei_mat, title, n) > 0 Then
                     beam_181(g, datf, dati, resf, kei_mat, title)
                     row = row + 1
-                    If n < SRC6Mod.counter And row = SRC6Mod.pr_yn Then
+                    If n < last_no And row = SRC6Mod.pr_yn Then
                         row = 0
                         ' A page holds pr_yn rows in one column, or in two when pr_xn is not 1.
                         ' The page ends after the last column fills.
@@ -613,6 +613,7 @@ Module Beam
 
         s = "→ 安全率 Qsuo / Q = " & Format(resf(22), "#0.00")
         SRC6Mod.pr_print1(g, fnt, 12, 2, s)
+        fnt.Dispose()
     End Sub
 
     Private Function pp(ByRef k As Single) As Single
