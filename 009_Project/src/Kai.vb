@@ -1159,6 +1159,7 @@ Public Module Kai
         Dim dh As Single, dd As Single
 
         l_sn = fnt.Height / PicScale
+        fnt.Dispose()
         l_dt = l_sn / 2
 
         For j = 0 To Dn
@@ -1402,7 +1403,7 @@ Public Module Kai
                     xc = xc + 1
                     ' pr_yn records fill a column. A second column is used only when pr_xn allows
                     ' it.
-                    If n3 < counter And xc = pr_yn Then
+                    If n3 < n2 And xc = pr_yn Then
                         xc = 0
                         If pr_xn = 1 Or yc = 1 Then
                             kai_180 = n3 + 1
@@ -1533,7 +1534,7 @@ Public Module Kai
         pr_print1(g, fonta, 23, 8, "下")
 
         For i = 0 To 7
-            If refr(dati(2), i) > 0 Then
+            If dati(2) >= 0 AndAlso refr(dati(2), i) > 0 Then
                 num_out_41(t_to_kn(resf(0, i)), ss(0))
 
                 num_out_41(t_to_kn(resf(2, i)), ss(1))
@@ -1612,6 +1613,7 @@ Public Module Kai
         pr_scale_x = wx * chrx / 280
         pr_scale_y = pr_scale_x
 
+        fonta.Dispose()
         kai_182(g, datf, opt1)
 
     End Sub
@@ -1709,6 +1711,7 @@ Public Module Kai
         pr_line(g, l(0, 0), l(0, 1), l(3, 0), l(3, 1), 0, l4)
 
         If opt1(1) = 1 Then
+            l4 = 3
             pr_line(g, l(5, 0), l(5, 1), l(1, 0), l(1, 1), 0, l4)
             pr_line(g, l(6, 0), l(6, 1), l(2, 0), l(2, 1), 0, l4)
 
@@ -1801,6 +1804,7 @@ Public Module Kai
         pr_line(g, dw + 7 + 7, dd3 - 2 * dd, dw + 7, dd3 - dd, 0, 0)
         pr_line(g, p2 + 7 + 7, p3 - 2 * dd, p2 + 7, p3 - dd, 0, 0)
         pr_line(g, dw + 7 + 7, dd3 - 2 * dd, p2 + 7 + 7, p3 - 2 * dd, 0, 0)
+        fontb.Dispose()
 
     End Sub
     Public Sub kai_190()
@@ -1918,6 +1922,7 @@ Public Module Kai
         Else
             j1 = 2 : tmp = "一方向版"
         End If
+        ss(0) = XmlMod.MakeStrProp("ID", CStr(j1))
         XmlMod.PutElement("踊場の計算", ss(0), tmp, 1, 0)
         If datf(11) - 1 > 0.001 Then
             num_out_22(datf(11), tmp)
@@ -1936,11 +1941,13 @@ Public Module Kai
         Next
 
         For i = 0 To 7
-            ss(0) = XmlMod.MakeStrProp("Status", CStr(refr(dati(2), i)))
+            j1 = 0
+            If dati(2) >= 0 Then j1 = refr(dati(2), i)
+            ss(0) = XmlMod.MakeStrProp("Status", CStr(j1))
             ss(0) = ss(0) & XmlMod.MakeStrProp("Name", posname(i))
             XmlMod.PutTagOpen("Place", ss(0), 1)
 
-            If refr(dati(2), i) > 0 Then
+            If j1 > 0 Then
                 num_out_41(t_to_kn(resf(0, i)), ss(0))          'm
                 num_out_41(t_to_kn(resf(2, i)), ss(1))          'q
                 If refr(dati(2), i) = 2 Then
@@ -1956,6 +1963,8 @@ Public Module Kai
                 Else
                     If bar_pla(i) > 0 Then
                         ss(2) = kei(bar_pla(8 + i)) & at_n(bar_pla(16 + i))
+                    Else
+                        ss(2) = ""
                     End If
                 End If
                 num_out_50(100 * resf(1, i), tmp)       'qratio
@@ -2001,7 +2010,8 @@ Public Module Kai
         Dim i, j As Integer, b_max As Integer, bm As Integer
         b_max = 10
         For i = 0 To 7
-            If refr(dati(2), i) > 0 Then
+            If dati(2) >= 0 AndAlso refr(dati(2), i) > 0 Then
+                bm = b_max
                 If refr(dati(2), i) = 2 Then
                     bm = dati(1)
                 ElseIf bar_pla(i) > 0 Then
@@ -2012,7 +2022,7 @@ Public Module Kai
                 End If
             End If
         Next
-        kai_bar_mat = j
+        kai_bar_mat = kei_mat(b_max)
 
     End Function
 
