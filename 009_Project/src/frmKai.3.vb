@@ -230,6 +230,7 @@ Partial Public Class frmKai
         ' repaint redraws it.
         myGraphics = picShape.CreateGraphics()
 		myGraphics.Clear(System.Drawing.Color.White)
+		myGraphics.Dispose()
 	End Sub
 
     Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -410,6 +411,7 @@ Partial Public Class frmKai
 			r = inf_100(9)
 			If r = 0 Then
 				mnuSave_Click(eventSender, eventArgs)
+				If cur_name = "" Then eventArgs.Cancel = True
 			ElseIf r = -1 Then
 				eventArgs.Cancel = True
 				Exit Sub
@@ -590,6 +592,7 @@ Partial Public Class frmKai
             ' OK in the preview leads to the print dialog.
             mnuPrint_Click(eventSender, eventArgs)
 		End If
+		frm.Dispose()
 	End Sub
 
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
