@@ -290,6 +290,7 @@ Partial Public Class frmKai0
 		
 		gr = picShape.CreateGraphics()
 		gr.Clear(System.Drawing.Color.White)
+		gr.Dispose()
 		
 	End Sub
 	
@@ -775,6 +776,7 @@ Partial Public Class frmKai0
 		set_ctr()
 		show_res()
 		set_stat()
+		update_draw()
 		
 	End Sub
 	
@@ -835,7 +837,10 @@ Partial Public Class frmKai0
 		
 		pForm.PrintPreviewControl1.Document = PrintDocument1
 		
-		If pForm.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+		Dim dRes As System.Windows.Forms.DialogResult = pForm.ShowDialog()
+		pForm.Dispose()
+		
+		If dRes <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 		
 		mnuPrint_Click(eventSender, eventArgs)
 		
@@ -1047,6 +1052,9 @@ Partial Public Class frmKai0
 	
 	Private Sub cboTitle_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
 		
+		If TypeOf eventArgs Is System.Windows.Forms.HandledMouseEventArgs Then
+			DirectCast(eventArgs, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+		End If
 		Call err_100(98, 0)
 		
 	End Sub
@@ -1056,7 +1064,12 @@ Partial Public Class frmKai0
 		If frm_act = 1 Then Exit Sub
 		
 		get_val(1)
-		Call do_write(current)
+		If do_write(current) <= 0 Then
+			frm_act = 1
+			cboTitle.SelectedIndex = current - 1
+			frm_act = 0
+			Exit Sub
+		End If
 		
 		Dim new_cur As Integer
 		
