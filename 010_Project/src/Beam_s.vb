@@ -456,7 +456,7 @@ Module Beam_s
 			Else
 				t0 = al3 / 1.4142
 				t1 = 0.1 * sp(0) / 1.4142
-				t2 = ai(5) * 1.4142
+				t2 = t1 - ai(5) * 1.4142
 				t3 = Math.Abs(t0 / (ai(2) / t1))
 				t3 = t3 + Math.Abs(t0 / (ai(3) / t2))
 				resf(5) = t3 / als0
@@ -496,8 +496,8 @@ Module Beam_s
 				resf(6) = (-an) / ai(0) / als0
 			Else
 				If d <> 6 Then
-					t2 = (al3 / ai(3)) / als0
-					t3 = (al3 / ai(3)) / als2
+					t2 = (al3 / ai(3 + dati(8))) / als0
+					t3 = (al3 / ai(3 + dati(8))) / als2
 					t0 = t2 - an / ai(0) / als0
 					t1 = t3 + an / ai(0) / als2
 					If t0 > t1 Then
@@ -987,7 +987,7 @@ Module Beam_s
 				If col_s_ref(ag, _datf2, ag1, dati1, dati2, dati3, opt, ag0, title, i) > 0 Then
 					col_s_181(g, ag, _datf2, ag1, dati1, dati2, dati3, opt, ag0, title)
 					d = d + 1
-					If (i < counter) And (d = pr_yn) Then
+					If (i < pd) And (d = pr_yn) Then
 						d = 0
 						If (pr_xn = 1) Or (c = 1) Then
 							Return (i + 1)
@@ -1045,7 +1045,7 @@ Module Beam_s
 		End If
 
 		Call pr_print1(g, pr_font, 1.0, 2.0, al)
-		If dati1(0) = 0 Then
+		If dati3(10) <> 0 Then
 			Call pr_print1(g, pr_font, 5.0, 9.0, "応力は直接入力による")
 		End If
 		Call num_out_51(resf(0), dum)
@@ -1205,6 +1205,7 @@ Module Beam_s
 		Call pr_line(g, 0, (9 * line_h), pr_xw * chrx, (9 * line_h), 0, 1)
 		Call pr_line(g, 0, (13 * line_h), pr_xw * chrx, (13 * line_h), 0, 1)
 		Call col_s_182(g, datf1, datf2, dati1, dati2)
+		pr_font.Dispose()
 	End Sub
 
 	Private Sub col_s_182(ByVal g As Graphics, _
@@ -1249,6 +1250,7 @@ Module Beam_s
 		Next
 		' Restores cur_y so that the diagrams do not shift the lines printed after them.
 		cur_y = by
+		pr_font.Dispose()
 	End Sub
 
 	'XMLへの出力
