@@ -78,6 +78,7 @@ Partial Public Class frmSwall0
         End If
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -180,6 +181,7 @@ Partial Public Class frmSwall0
             chkDati1.Checked = True
         End If
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 
@@ -558,6 +560,7 @@ Partial Public Class frmSwall0
             ' dialog and recalculates.
             mnuPrint_Click(sender, e)
         End If
+        frmPrev.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click	'データをまとめて印刷
@@ -612,6 +615,7 @@ Partial Public Class frmSwall0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
         ElseIf inf_100(6) = 1 Then
@@ -727,11 +731,16 @@ Partial Public Class frmSwall0
         ' reload records.
         If frm_act = 1 Then Exit Sub
         Dim isel As Integer
-        ' By now cboTitle.Text already shows the newly picked title, so the title captured at
-        ' DropDown (cur_title) is used; otherwise the current record would be saved under the
+        ' By now cboTitle.Text already shows the newly picked title, so the title kept when the
+        ' record was shown or at DropDown (cur_title) is used; otherwise the current record would be saved under the
         ' other record's name.
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         ' The list index is 0-based while records are 1-based, e.g. the third entry is record 3.
         isel = cboTitle.SelectedIndex + 1
         If do_read(isel) > 0 Then
