@@ -474,6 +474,7 @@ Partial Public Class frmPile_f
             Dim ans As Integer = inf_100(9)
             If ans = 0 Then
                 mnuSave_Click(eventSender, eventArgs)
+                If cur_name = "" Then eventArgs.Cancel = True
             ElseIf ans = -1 Then
                 eventArgs.Cancel = True
             End If
@@ -740,6 +741,7 @@ Partial Public Class frmPile_f
         If Pform.ShowDialog() = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        Pform.Dispose()
 
     End Sub
 
