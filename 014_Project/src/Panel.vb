@@ -289,8 +289,8 @@ Public Module Panel
             ' cross, 3 and 4 are ┴ and ┬, 1 and 2 are ├ and ┤, and 5 to 8 are the corners.
             Select Case dt0
                 Case 0 : resf(14) = 10 : resf(6) = 1
-                Case 3, 4 : resf(14) = 7 : resf(6) = 0.7
-                Case 1, 2 : resf(14) = 5 : resf(6) = 0.7
+                Case 3, 4 : resf(14) = 5 : resf(6) = 0.7
+                Case 1, 2 : resf(14) = 7 : resf(6) = 0.7
                 Case Else : resf(14) = 3 : resf(6) = 0.4
             End Select
             ' con_fs receives the strength scaled by 10, and its results are scaled back by 0.1;
@@ -356,6 +356,7 @@ Public Module Panel
         End If
         'ファイルを開く
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Write)
+        Try
         ' Records are 1-based and spaced datsize bytes apart, and Binary positions start at 1.
         title_fil(title, 0, ((n - 1) * datsize) + 1)
         'ここで用いる要素の配列上の位置は必ずntrus_var()の並びと同じにしなければならない。
@@ -380,7 +381,9 @@ Public Module Panel
             sv = kei_mat(i)
             FilePut(1, sv)
         Next
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
         panel_170 = 1
     End Function
     Public Function panel_ref(ByRef datf() As Single, ByRef dati() As Integer, ByRef resf() As Single, ByRef title As String, ByRef kei_mat() As Integer, ByVal n As Integer) As Integer
@@ -533,7 +536,7 @@ Public Module Panel
                     npage = npage + 1
                     ' A page holds pr_yn records per column. With two columns, the first full
                     ' column moves output to the second instead of ending the page.
-                    If i < counter And npage = pr_yn Then
+                    If i < ed And npage = pr_yn Then
                         npage = 0
                         If pr_xn = 1 Or yoff = 1 Then
                             Return i + 1
@@ -712,6 +715,8 @@ Public Module Panel
             Call pr_print1(g, Gothic14, pp(sx), 2, "終局強度による検討")
             Call pr_print1(g, Gothic12, pp(sx), 4, txt(0) + txt(1))
         End If
+        Gothic12.Dispose()
+        Gothic14.Dispose()
     End Sub
     Private Function pp(ByRef k As Single) As Single
         k = k + 1 : pp = k
