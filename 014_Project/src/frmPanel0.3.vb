@@ -83,6 +83,7 @@ Partial Public Class frmPanel0
 
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -193,19 +194,19 @@ Partial Public Class frmPanel0
         lblDatf24.Enabled = Not (bDQ)
         txtDatf24.Enabled = Not (bDQ)
 
-        ' These run after the bUse1/bUse2 assignments above, so for the txtDati boxes and bar
-        ' combos cboQd alone decides the final state.
-        txtDati1.Enabled = bDQ
-        txtDati2.Enabled = bDQ
-        txtDati3.Enabled = bDQ
-        txtDati4.Enabled = bDQ
-        txtDati5.Enabled = bDQ
-        txtDati6.Enabled = bDQ
+        ' These run after the bUse1/bUse2 assignments above; the txtDati boxes and bar combos
+        ' are enabled only when both cboQd and the panel type allow them.
+        txtDati1.Enabled = bDQ And bUse1
+        txtDati2.Enabled = bDQ And bUse1
+        txtDati3.Enabled = bDQ And bUse1
+        txtDati4.Enabled = bDQ And bUse2
+        txtDati5.Enabled = bDQ And bUse2
+        txtDati6.Enabled = bDQ And bUse2
 
-        cboBar0.Enabled = bDQ
-        cboBar1.Enabled = bDQ
-        cboBar2.Enabled = bDQ
-        cboBar3.Enabled = bDQ
+        cboBar0.Enabled = bDQ And bUse1
+        cboBar1.Enabled = bDQ And bUse1
+        cboBar2.Enabled = bDQ And bUse2
+        cboBar3.Enabled = bDQ And bUse2
 
         Dim BuseQ As Boolean
 
@@ -339,6 +340,7 @@ Partial Public Class frmPanel0
         txtDatf25.Text = float_to_str(datf(25), 0)
 
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
 
@@ -883,6 +885,8 @@ clean:
             Call mnuPrint_Click(sender, e)
         End If
 
+        f.Dispose()
+
     End Sub
 
     '-------------------------------------------------------------------------------
@@ -982,6 +986,7 @@ clean:
         If counter = 1 Then
             If inf_100(3) <> 1 Then Exit Sub
             counter = 0
+            current = 0
             Me.Close()
             Exit Sub
         End If
@@ -1149,7 +1154,12 @@ clean:
         ' shows the newly picked entry. The outgoing record keeps its own title.
         get_val(1)
 
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         Dim item As Integer
         ' The combo index is 0-based while record numbers start at 1.
