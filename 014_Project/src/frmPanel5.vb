@@ -150,18 +150,18 @@ Partial Public Class frmPanel
         lblDatf24.Enabled = Not bl
         txtDatf24.Enabled = Not bl
 
-        ' These assignments come after the panel-type block and overwrite it. The bar-count and
-        ' bar-size inputs follow only cboQd, while their labels still follow the panel type.
-        txtDati1.Enabled = bl
-        txtDati2.Enabled = bl
-        txtDati3.Enabled = bl
-        txtDati4.Enabled = bl
-        txtDati5.Enabled = bl
-        txtDati6.Enabled = bl
-        cboBar0.Enabled = bl
-        cboBar1.Enabled = bl
-        cboBar2.Enabled = bl
-        cboBar3.Enabled = bl
+        ' These assignments come after the panel-type block. The bar-count and bar-size inputs
+        ' are enabled only when both cboQd and the panel type allow them.
+        txtDati1.Enabled = bl And a2
+        txtDati2.Enabled = bl And a2
+        txtDati3.Enabled = bl And a2
+        txtDati4.Enabled = bl And a3
+        txtDati5.Enabled = bl And a3
+        txtDati6.Enabled = bl And a3
+        cboBar0.Enabled = bl And a2
+        cboBar1.Enabled = bl And a2
+        cboBar2.Enabled = bl And a3
+        cboBar3.Enabled = bl And a3
 
         ' chkQu alone decides whether chkBoth and txtDatf25 can be edited.
         bl = chkQu.Checked
@@ -466,6 +466,7 @@ Partial Public Class frmPanel
 			ret = inf_100(9)
 			If ret = 0 Then
                 mnuSave_Click(eventSender, eventArgs)
+                If cur_name = "" Then eventArgs.Cancel = True
             ElseIf ret = -1 Then
                 eventArgs.Cancel = True
                 Exit Sub
@@ -731,6 +732,7 @@ Partial Public Class frmPanel
         If frmPreview.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        frmPreview.Dispose()
 
     End Sub
 	
@@ -872,6 +874,7 @@ Partial Public Class frmPanel
         txtDatf3.Text = ""
         txtDatf4.Text = ""
         txtDatf6.Text = ""
+        txtDatf7.Text = ""
         txtDatf8.Text = ""
         txtDatf9.Text = ""
         txtDatf10.Text = ""
