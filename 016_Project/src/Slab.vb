@@ -130,7 +130,7 @@ Public Module [Slab]
         Dim fn As Integer
         Dim h_slab, h_kabu, dak, sk, ej, ect, es, pc, l, dzsh As Double
         Dim j, m, fc, n, w, u, x, y, g As Double
-        Dim sn1, sn2, sc As Double
+        Dim sn1, sn2, sc, ec As Double
         Dim kj, kn, bs, xi As Double
 
         ' Returns 1 with resf filled, or 0 after reporting the first invalid input. On a 0 return,
@@ -257,7 +257,7 @@ Public Module [Slab]
             ' spacing mandatory in the input check.
             If dati(2) = 0 Then
                 '圧縮側鉄筋を考慮する場合
-                Call SetBarData(dati(1), sc, ej)
+                Call SetBarData(dati(1), sc, ec)
                 kn = sc * 1000 / datf(5) / sn1
                 ' Compression steel counts for at most the tension steel area.
                 If kn > 1 Then kn = 1
@@ -306,7 +306,10 @@ Public Module [Slab]
         If resf(10) < datf(6) Then resf(11) = 1.1
 
         '逆算
-        If datf(6) < 0.001 Then Exit Function
+        If datf(6) < 0.001 Then
+            slab_150 = 1
+            Exit Function
+        End If
 
         ' The target maximum width in mm is turned into cm and divided by 1.5 to give an average
         ' width. It is then multiplied by g/u to move it from the surface to the bar level. The
@@ -391,6 +394,7 @@ Public Module [Slab]
         ' Doubles (60 + 20 + 160 = 240 bytes) of the 291, so changing Dn, Sn or Rn shifts every
         ' record unless DATA_BYTE changes with them.
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Write)
+        Try
 
         'タイトル出力
         Call title_fil(title, 0, (n - 1) * datsize + 1)
@@ -411,7 +415,9 @@ Public Module [Slab]
             FilePut(1, resf(i))
         Next i
 
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
 
         slab_170 = 1
 
@@ -480,7 +486,7 @@ Public Module [Slab]
         dati(2) = 1
 
         'データの初期化(結果)
-        For fn = 1 To Rn
+        For fn = 0 To Rn
             resf(fn) = 0
         Next fn
 
@@ -587,7 +593,7 @@ Public Module [Slab]
                     counts = counts + 1
 
                     'カレントデータ数の設定
-                    If jj < counter And counts = pr_yn Then
+                    If jj < ii And counts = pr_yn Then
                         ' A column holds pr_yn records. mark = 1 means the second column has
                         ' started. The page ends after one column when pr_xn = 1, otherwise after
                         ' two.
@@ -708,6 +714,8 @@ Public Module [Slab]
         st = "σt(N/mm2) = " & Format(resf(12), "####0.0")
         st = st & ", M(kN･m/m) = " & Format(resf(13), "####0.00")
         Call pr_print1(g, ft, 11, sp, st)
+
+        ft.Dispose()
 
     End Sub
 
