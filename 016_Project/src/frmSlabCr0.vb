@@ -52,6 +52,7 @@ Public Class frmSlabCr0
         dati(2) = bool_to_int(chkGamma.Checked)
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             ' The title is taken from the value saved when the drop-down opened. By the time the
             ' selection changes, the box already shows the newly chosen record's title, and that
@@ -121,6 +122,7 @@ Public Class frmSlabCr0
         chkFace.Checked = int_to_bool(dati(3))
         chkGamma.Checked = int_to_bool(dati(2))
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
 
     End Sub
@@ -429,6 +431,7 @@ Public Class frmSlabCr0
             ' OK in the preview goes on to the print dialog.
             mnuPrint_Click(sender, e)
         End If
+        dlg.Dispose()
     End Sub
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
 
@@ -476,7 +479,7 @@ Public Class frmSlabCr0
 
         If counter = 1 Then
             ' Erasing the only record, once confirmed, empties the set and hides the form.
-            If inf_100(3) = 1 Then counter = 0 : Me.Close()
+            If inf_100(3) = 1 Then counter = 0 : current = 0 : Me.Close()
             Exit Sub
         End If
         If inf_100(6) <> 1 Then Exit Sub
@@ -564,7 +567,13 @@ Public Class frmSlabCr0
         If frm_act = 1 Then Exit Sub                        ' フォーム連動中
         ' Saves the record being left before loading the chosen one. get_val(1) takes the title
         ' captured at DropDown, not the newly selected text.
-        get_val(1) : do_write(current)
+        get_val(1)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         ' List positions are 0-based and record numbers are 1-based, so item 0 is record 1.
         tno = cboTitle.SelectedIndex + 1
