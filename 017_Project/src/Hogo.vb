@@ -338,6 +338,7 @@ Public Module Hogo
 
         ' One step already covers the span, so no brace is placed.
         If dlt > span Then
+            lb(0) = span
             hogo_152(ai0, ai1, span, jl, nn, lb, sc, ft, resf, resi)
             nh = 0
             Exit Sub
@@ -355,7 +356,7 @@ Public Module Hogo
                 aa = m
             End If
             Do
-                aa = aa + L1 * ma
+                If L1 > 0 Then aa = aa + dlt * ma
                 L1 = L1 + dlt
                 ' The walk stops once the moment drops below the smaller My, or when a side
                 ' already has 12 steps, the size of f.
@@ -572,6 +573,7 @@ Public Module Hogo
         ' The field order and types must match hogo_ref exactly. After title_fil come 16 Singles,
         ' then 2x8 Singles, 56 Singles and 4 Singles, then 11 Shorts and 12 Shorts.
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Write)
+        Try
         title_fil(title, 0, (n - 1) * datsize + 1)
         For i = 0 To Dn
             FilePut(1, datf1(i))
@@ -619,7 +621,9 @@ Public Module Hogo
             s = resi(i)
             FilePut(1, s)
         Next
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
         hogo_170 = 1
     End Function
 
@@ -741,8 +745,8 @@ Public Module Hogo
 
     ''' <summary>
     ''' In every record, a type-4 member whose shape number exceeds h_pat is replaced. With h_pat 0
-    ''' it becomes a fixed member; otherwise it becomes shape h_pat. Both positions are rewritten
-    ''' when either one matches, and message 52 reports any change.
+    ''' it becomes a fixed member; otherwise it becomes shape h_pat. Only the position that matches
+    ''' is rewritten, and message 52 reports any change.
     ''' </summary>
     Public Sub shape_check()
         Dim count As Integer, addr As Integer, htc As Integer, i As Integer
@@ -760,11 +764,13 @@ Public Module Hogo
             If mem(0) = 4 And hsh(0) > h_pat Or mem(1) = 4 And hsh(1) > h_pat Then
                 count = count + 1
                 For htc = 0 To 1
+                    If mem(htc) = 4 And hsh(htc) > h_pat Then
                     If h_pat = 0 Then
                         mem(htc) = 2
                         hsh(htc) = 73
                     Else
                         hsh(htc) = h_pat
+                    End If
                     End If
                 Next
                 FilePut(1, mem(0), addr)
@@ -827,7 +833,7 @@ Public Module Hogo
                 If hogo_ref(datf1, datf2, dati, keisu, resf, resi, s, c) > 0 Then
                     hogo_181(g, datf1, datf2, dati, keisu, resf, resi, s)
                     m1 = m1 + 1
-                    If c < counter Then
+                    If c < data_count Then
                         If m1 = pr_yn Then
                             m1 = 0
                             ' A page holds pr_yn records per column and one or two columns; n1
@@ -1094,6 +1100,7 @@ Public Module Hogo
         cur_y = cur_y + line_h
         hogo_183(g, n, datf1(0), ml, mr, lb)
         cur_y = s1
+        fnt.Dispose()
     End Sub
 
     Private Function hogo_182(ByVal s As Single) As String
@@ -1132,7 +1139,7 @@ Public Module Hogo
         pr_print0(g, fnt, xsta + xr / 2 - Len(s) * ytya / 2, y - 4 - yty, s)
 
         '補剛点
-        If n = 0 Then Exit Sub
+        If n = 0 Then fnt.Dispose() : Exit Sub
         xtx = xr
         d = 4
         L1(0) = xsta
@@ -1164,7 +1171,7 @@ Public Module Hogo
         pr_line(g, xsta + xr, y, xsta + xr, y + 8, 0, 0)
         pr_line(g, xsta, y + 8, xsta + xr, y + 8, 0, 0)
 
-        If ml < EPS And mr < EPS Then Exit Sub
+        If ml < EPS And mr < EPS Then fnt.Dispose() : Exit Sub
         ' The larger end moment is drawn 20 units tall and the other is scaled to it. The left
         ' moment hangs below the axis and the right one rises above it.
         If ml > mr Then
@@ -1181,6 +1188,7 @@ Public Module Hogo
         pr_line(g, xsta, fz, xsta, fz + y, 0, 0)
         pr_line(g, xsta + xr, fz - yr, xsta + xr, fz, 0, 0)
         pr_line(g, xsta, fz + y, xsta + xr, fz - yr, 0, 0)
+        fnt.Dispose()
     End Sub
 
     ''' <summary>
@@ -1333,7 +1341,7 @@ Public Module Hogo
             PutElement("iy", "", Format(resf(0), "###0.00"), 1, 0)
             PutElement("My-端部", "", float_to_int_to_str(resf(4)), 1, 0)
             PutElement("My-中央", "", float_to_int_to_str(resf(5)), 1, 0)
-            PutElement("応力割増率", "", Format(keisu(kl), "###0.00"), 1, 0)
+            PutElement("応力割増率", "", Format(keisu(If(dati(2) < 2, 0, 1)), "###0.00"), 1, 0)
 
             okNg = 0
             For i = 0 To Mn
