@@ -673,6 +673,7 @@ Partial Public Class frmHogo
 			result = inf_100(9)
 			If result = 0 Then
 				mnuSave_Click(eventSender, eventArgs)
+				If cur_name = "" Then eventArgs.Cancel = True
 			ElseIf result = -1 Then
 				eventArgs.Cancel = True
 				Exit Sub
@@ -886,6 +887,7 @@ Partial Public Class frmHogo
 		If frmPre.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 			mnuPrint_Click(eventSender, eventArgs)
 		End If
+		frmPre.Dispose()
 
 	End Sub
 
