@@ -110,6 +110,7 @@ Partial Public Class frmHogo0
         dati(14) = cboSteelMat1.SelectedIndex
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -316,6 +317,7 @@ Partial Public Class frmHogo0
 
         frm_act = 1
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 
@@ -784,6 +786,8 @@ Partial Public Class frmHogo0
                 title_set()
                 current = counter
                 If do_read(current) = 0 Then
+                    System.IO.File.Delete(FilTmp)
+                    frmReadZip1.Dispose()
                     Exit Sub
                 End If
                 show_dat()
@@ -898,6 +902,7 @@ Partial Public Class frmHogo0
         ' Printing from the preview goes through mnuPrint_Click, which repeats the trial check and
         ' the calculation.
         If dlgPrintPreview1.ShowDialog() = Windows.Forms.DialogResult.OK Then mnuPrint_Click(eventSender, eventArgs)
+        dlgPrintPreview1.Dispose()
 
     End Sub
 
@@ -953,6 +958,7 @@ Partial Public Class frmHogo0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
             Exit Sub
