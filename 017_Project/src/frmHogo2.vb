@@ -31,6 +31,7 @@ Public Class frmHogo2
         KAC = 120
         font = New System.Drawing.Font("MS UI Gothic", 9)
         hh = font.Height / PicScale
+        font.Dispose()
         kk = hh / 2
         Nline(g, xc - 1, yc, xc + KAC + 1, yc, 0, 0, 1)
         Nline(g, xc - 1, yc - 5, xc - 1, yc + 5, 0, 0, 1)
