@@ -189,11 +189,11 @@ Public Module Beam
             ' This call overwrites d1, d2, phi and phiSt with compression-side values. dist was
             ' already taken from the tension-side d1, so it must stay above this call. phi and
             ' phiSt keep their values because both sides use dati(0) and dati(1).
-            bar_dtf(lav, dati(0), dati(1), dati(4), dati(5), dc, d1, d2, phi, phiSt)
+            bar_dtf(0.1 * datf(2), dati(0), dati(1), dati(4), dati(5), dc, d1, d2, phi, phiSt)
             Asc = bar_at(dati(0)) * (dati(4) + dati(5))
             b = Asc / Asd
             c = 1 + b
-            c = c * c + 2 * (1 + b * d / de) / (n * pw)
+            c = c * c + 2 * (1 + b * dc / de) / (n * pw)
             ka = de * n * pw * (System.Math.Sqrt(c) - 1 - b)
             c = (n - 1) * (ka - dc) * b * pw * xc * de * (de - dc) / ka
             c = c + ka * xc * (de - ka / 3) / 2
@@ -497,7 +497,7 @@ Public Module Beam
                 If beam_ref(datf, dati, resf, title, i) > 0 Then
                     beam_181(g, datf, dati, resf, title)
                     k_line = k_line + 1
-                    If i < SRC6Mod.counter And k_line = pr_yn Then
+                    If i < start_ And k_line = pr_yn Then
                         k_line = 0
                         If pr_xn = 1 Or add_flag = 1 Then
                             beam_180 = i + 1
@@ -589,6 +589,7 @@ Public Module Beam
         c_line = "σt(N/mm2) = " & Format(resf(12), "####0.0")
         c_line = c_line & ", M(kN･m) = " & Format(resf(13), "####0.0")
         pr_print1(g, mfont, 10, k, c_line)
+        mfont.Dispose()
     End Sub
     Private Function pp(ByRef k As Single) As Single
         k = k + 1.0!
