@@ -415,6 +415,7 @@ Partial Public Class frmCwall
         i = inf_100(9)
         If i = 0 Then
             Call mnuSave_Click(sender, e)
+            If cur_name = "" Then e.Cancel = True
         ElseIf i = -1 Then
             e.Cancel = True
         End If
@@ -639,6 +640,7 @@ Partial Public Class frmCwall
         If frmPreview.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
+        frmPreview.Dispose()
 
     End Sub
     '
