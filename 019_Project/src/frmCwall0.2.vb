@@ -612,11 +612,12 @@ Partial Public Class frmCwall0
                 title_set()
                 current = counter
                 i = do_read(current)
-                If i = 0 Then Exit Sub
-                show_dat()
-                set_ctr()
-                show_res()
-                set_stat()
+                If i <> 0 Then
+                    show_dat()
+                    set_ctr()
+                    show_res()
+                    set_stat()
+                End If
             End If
             ' The temporary file is removed whenever the zip dialog returned a file, even if
             ' read_data failed.
@@ -775,6 +776,7 @@ Partial Public Class frmCwall0
         If Frm.ShowDialog() = System.Windows.Forms.DialogResult.OK = True Then
             mnuPrint_Click(sender, e)
         End If
+        Frm.Dispose()
 
     End Sub
 
@@ -982,6 +984,9 @@ Partial Public Class frmCwall0
 
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
 
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98)
 
     End Sub
@@ -994,7 +999,12 @@ Partial Public Class frmCwall0
         End If
 
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         curtmp = cboTitle.SelectedIndex + 1
         If do_read(curtmp) > 0 Then
             current = curtmp
