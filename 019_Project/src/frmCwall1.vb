@@ -129,6 +129,9 @@ Public Class frmCwall1
             letter = Format(Cwall.mnval(9, 0), "######0")
             g.DrawString(letter, fo, br, g1 + 2, gg(9, 1) - h \ 2)
         End If
+        pen1.Dispose()
+        fo.Dispose()
+        br.Dispose()
 
     End Sub
 
@@ -142,6 +145,7 @@ Public Class frmCwall1
         ' The bitmap starts transparent, so it is cleared to the box's white background.
         g.Clear(Color.White)
         cwall_draw(g)
+        g.Dispose()
 
         Dim da As New DataObject
         da.SetData(bmp)
