@@ -466,7 +466,7 @@ EXTRACT:
             ' The right joint sits at x = L - Lj右, measured from the left end.
             mdl = stl_span - datf1(Dn1maxOld)
             resk(0, 3) = alp * mdl * mdl + bet * mdl + z
-            resk(3, 3) = Math.Abs(resk(3, 4) - mdl * (resk(3, 0) + resk(3, 4)) / stl_span)
+            resk(3, 3) = Math.Abs(resk(3, 0) - mdl * (resk(3, 0) + resk(3, 4)) / stl_span)
         End If
 
         ' The centre moment is negated so that resk(0, 2) equals the curve value at midspan.
@@ -1270,7 +1270,7 @@ NEXT_J3:
         Dim dt As Single
 
         For j = 0 To 2
-            If ud(j) = -1 Then GoTo NEXT_J
+            If ud(2 * j) = -1 Then GoTo NEXT_J
 
             If (dati(j * 6) + dati(j * 6 + 1)) > (dati(j * 6 + 2) + dati(j * 6 + 3)) Then
                 n1 = dati(j * 6)
@@ -1816,7 +1816,7 @@ NEXT_I_3:
                     y_cnt += 1
 
                     ' A page holds pr_yn records down and at most two columns.
-                    If i < counter And y_cnt = pr_yn Then
+                    If i < pa And y_cnt = pr_yn Then
                         y_cnt = 0
 
                         If pr_xn = 1 Or x_cnt = 1 Then
@@ -1986,7 +1986,7 @@ NEXT_I_3:
         Call pr_print2(g, fnt, pp(j_f), 18, v_s(0), k, v_s(2))
 
         For j = 0 To 1
-            If ud(3 * j) <> -1 Then
+            If ud(1 + 2 * j) <> -1 Then
                 ' Indices 9 and 29 are Lj左 and Lj右.
                 v_s(4 + j) = "(継手長：" & Format(datf1(2 * j * Dn1 + 9), "###0.00") & ")"
             Else
@@ -2256,6 +2256,7 @@ NEXT_I_3:
             ' Start and end x both use a step of 13, so the lines stay vertical.
             Call pr_line(g, (30 + j_f_sz * j) * chrx, 6 * line_h, (30 + 13 * j) * chrx, 23 * line_h, 0, 1)
         Next j
+        fnt.Dispose()
 
     End Sub
 
