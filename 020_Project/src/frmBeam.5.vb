@@ -39,6 +39,7 @@ Partial Public Class frmBeam
         PrintDocument1.DocumentName = cur_name
         pform.PrintPreviewControl1.Document = PrintDocument1
         Dim res As DialogResult = pform.ShowDialog()
+        pform.Dispose()
         If res = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
