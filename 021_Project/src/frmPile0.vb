@@ -665,6 +665,7 @@ Partial Public Class frmPile0
         If f.ShowDialog() = DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
+        f.Dispose()
 
     End Sub
 
@@ -831,6 +832,9 @@ Partial Public Class frmPile0
 
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
         ' A wheel over the title combo only shows message 98. It does not move through records.
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         Call err_100(98, 0)
     End Sub
 
@@ -839,7 +843,12 @@ Partial Public Class frmPile0
         ' Skips changes made by code, which set frm_act to 1.
         If frm_act = 1 Then Exit Sub
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         Dim tmp_current As Integer
         tmp_current = cboTitle.SelectedIndex + 1
