@@ -42,6 +42,7 @@ Public Class frmPile2 : Inherits System.Windows.Forms.Form
         Dim sz1 As Single
         Dim gn(30) As Integer
         sz1 = fnd.Height / PicScale
+        fnd.Dispose()
         dsi = sz1 / 2
         d = Pile.svf2(section, 0)
         hp = Pile.svf2(section, 1)
@@ -455,6 +456,7 @@ Public Class frmPile2 : Inherits System.Windows.Forms.Form
         Dim g As System.Drawing.Graphics
         g = picGraph.CreateGraphics
         g.Clear(Color.White)
+        g.Dispose()
         ' Refresh raises Paint, which redraws the chart for the new section and bar size.
         picGraph.Refresh()
     End Sub
@@ -464,6 +466,7 @@ Public Class frmPile2 : Inherits System.Windows.Forms.Form
         Dim g As Graphics = Graphics.FromImage(bmp)
         g.Clear(Color.White)
         show_graph1(g)
+        g.Dispose()
         Dim data As New DataObject()
         data.SetData(bmp)
         ' True keeps the image on the clipboard after the program exits.
