@@ -517,7 +517,7 @@ Module Panel_s
                     ' When pr_yn records fill a column and more remain, printing moves to the
                     ' right-hand column. If there is only one column, or the right one is already
                     ' used, this returns the next record number for a new page.
-                    If i < counter And j = pr_yn Then           '改ページ
+                    If i < i_end And j = pr_yn Then           '改ページ
                         j = 0
                         '全部ブロックに収まらず
                         If pr_xn = 1 Or left_pos = 1 Then Return i + 1
@@ -668,6 +668,7 @@ Module Panel_s
         End If
         '改行して印字
         Call pr_print1(g, m_font, 5, 2, xt(0) & xt(1) & xt(2))
+        m_font.Dispose()
 
     End Sub
 
@@ -946,6 +947,7 @@ Module Panel_s
                             If GetIntAttr(reader, "Status") = 0 Then joint = -1
                         Case "下の柱"
                             joint = 2
+                            If GetIntAttr(reader, "Status") = 0 Then joint = -1
                         Case "上の柱"
                             joint = 3
                             If GetIntAttr(reader, "Status") = 0 Then joint = -1
