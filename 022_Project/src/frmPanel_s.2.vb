@@ -311,6 +311,7 @@ Partial Public Class frmPanel_s
 			ret = inf_100(9)
 			If (ret = 0) Then
 				Call mnuSave_Click(sender, e)
+				If cur_name = "" Then e.Cancel = True
 			ElseIf (ret = -1) Then
 				e.Cancel = True
 				Exit Sub
@@ -513,6 +514,7 @@ Partial Public Class frmPanel_s
 		If (sFrm.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
 			mnuPrint_Click(sender, e)
 		End If
+		Call sFrm.Dispose()
 	End Sub
 
 	Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
