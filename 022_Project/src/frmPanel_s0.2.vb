@@ -600,6 +600,7 @@ Partial Public Class frmPanel_s0
         If w.ShowDialog = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        w.Dispose()
     End Sub
     Private Sub mnuDataPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
         Dim n As Integer
@@ -764,6 +765,9 @@ Partial Public Class frmPanel_s0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
@@ -775,7 +779,12 @@ Partial Public Class frmPanel_s0
         If frm_act = 1 Then Exit Sub
 
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         n = cboTitle.SelectedIndex + 1
         ' If the chosen case cannot be read, the selection goes back to the case still on screen.
