@@ -80,7 +80,7 @@ Public Class frmUserShape
             temp_str = "C- " & float_to_str(temp(0)) & " x " & float_to_str(temp(1))
             temp_str = temp_str & " x " & float_to_str(temp(2)) & " x " & float_to_str(temp(3))
         ElseIf cur_sel = SHAPE_L Then
-            temp_str = "L- " & float_to_str(temp(0)) & " x " & float_to_str(temp(0))
+            temp_str = "L- " & float_to_str(temp(0)) & " x " & float_to_str(temp(1))
             temp_str = temp_str & " x " & float_to_str(temp(2))
         End If
         get_shape_str = temp_str
