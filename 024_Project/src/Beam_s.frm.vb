@@ -298,6 +298,10 @@ Partial Public Class frmBeam_s
 			yn = inf_100(INF_CLOSE)
 			If yn = 0 Then
 				mnuSave_Click(eventSender, eventArgs)
+				If cur_name = "" Then
+					eventArgs.Cancel = True
+					Exit Sub
+				End If
 			ElseIf yn = -1 Then 
 				eventArgs.Cancel = True
 				Exit Sub
@@ -525,6 +529,7 @@ Partial Public Class frmBeam_s
         If frm.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+		Call frm.Dispose()
 	End Sub
 
 	Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
