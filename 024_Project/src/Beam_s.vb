@@ -599,7 +599,7 @@ Module Beam_s
             Else
                 cst_flg = 8
                 qa = 0.1 * sp(0) / 1.4142
-                va = ai(5) * 1.4142
+                va = qa - ai(5) * 1.4142
                 shear_q = Math.Abs(sinx * asnp / (ai(2) / qa))
                 shear_q = shear_q + Math.Abs(cosx * asnp / (ai(3) / va))
                 resf(6) = fc_c
@@ -1287,7 +1287,7 @@ Module Beam_s
         datf1(14) = 21.0#
         For i = 0 To 2
             For j = 0 To 4
-                datf2(2, j) = 0.0#
+                datf2(i, j) = 0.0#
             Next
         Next
         For i = 0 To DATF3_NEW
@@ -1513,11 +1513,12 @@ Module Beam_s
                 Else
                     cur_x = section_x
                     cur_y = origin_y
+                    over_flg = 1
                 End If
             End If
             beam_s_181(g, datf1, datf2, datf3, dati1, dati2, _
                        dati3, prn_select, resf, line_title, title)
-            cur_x = origin_x
+            If over_flg = 1 Then cur_x = section_x Else cur_x = origin_x
             cur_y = cur_y + pr_yw * line_h
         Next
         Return 0
@@ -1809,6 +1810,7 @@ Module Beam_s
         End If
         ' 図の書き込み
         Call beam_s_182(g, datf1, datf2, dati1, dati2, dat_name)
+        tmp_frm.Dispose()
         Exit Sub
     End Sub
 
@@ -1864,6 +1866,7 @@ Module Beam_s
 
         Next
         cur_y = ziku
+        frmd.Dispose()
     End Sub
 
     ''' <summary>
@@ -2030,7 +2033,7 @@ Module Beam_s
 
         Call num_out_32(datf1(1), str_buf)
         Call PutElement("lb", "", str_buf, 1, 0)
-        If datf1(1) > EPS Then
+        If datf1(1) > EPS And resf(DATF1_NEW) > EPS Then
             Call num_out_41(100 * datf1(1) / resf(DATF1_NEW), str_buf)
             Call PutElement("lb_i", "", str_buf, 1, 0)
         End If
