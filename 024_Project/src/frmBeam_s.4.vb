@@ -429,6 +429,7 @@ Partial Public Class frmBeam_s
             txtHogo3.Enabled = enab
             txtHogo4.Enabled = enab
             txtHogo5.Enabled = enab
+            txtHogo6.Enabled = enab
 
             chkHogo2.Enabled = enab
 
@@ -782,6 +783,7 @@ Partial Public Class frmBeam_s
         Dim grp As Graphics = picCmq(nTarget).CreateGraphics()
 
         grp.Clear(Color.White)
+        grp.Dispose()
 
     End Sub
 
