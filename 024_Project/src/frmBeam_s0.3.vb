@@ -727,8 +727,9 @@ Partial Public Class frmBeam_s0
 
 	Private Sub pic_clear(ByVal nTarget As Integer)
 
-		Dim g As System.Drawing.Graphics = picCmq(nTarget).CreateGraphics
-		g.Clear(System.Drawing.Color.White)
+		Using g As System.Drawing.Graphics = picCmq(nTarget).CreateGraphics
+			g.Clear(System.Drawing.Color.White)
+		End Using
 
 	End Sub
 
