@@ -377,6 +377,9 @@ Function col_150(ByRef datf10() As Single, ByRef datf2(,) As Single, ByRef dati1
     con_mat = opt(8)
 
     col_152(datf12, dati1, opt, resf, ud, kei_mat, r_gegw, b_ct, wk1)
+    For j = 0 To 1
+        If wk1(j, 1) - 2 * wk1(j, 2) < UNT1 Then Exit Function
+    Next
     ' col_152 receives wk1 ByVal, but the array reference is shared, so wk1(k,0..2) now hold B, D
     ' and dt of each direction. Here the X plate width (slot 9) is compared with the X depth, and
     ' the Y plate width (slot 23) with the X width.
@@ -1331,7 +1334,7 @@ Function col_180(ByVal g As System.Drawing.Graphics) As Integer
                 Call col_181(g, datf1, datf2, dati1, stl_kei, resf, opt, ud, titles, kei_mat)
 
                 ind1 = ind1 + 1
-                If i < counter And ind1 = pr_yn Then
+                If i < ind2 And ind1 = pr_yn Then
                     ind1 = 0
                     If pr_xn = 1 Or ind3 = 1 Then
                         col_180 = i + 1
@@ -1696,6 +1699,7 @@ Sub col_181(ByVal g As System.Drawing.Graphics, _
     Call pr_line(g, 17 * chrx, line_h, 17 * chrx, 21 * line_h, 0, 1)
     Call pr_line(g, 33 * chrx, line_h, 33 * chrx, 21 * line_h, 0, 1)
     Call pr_line(g, t * chrx, line_h, t * chrx, (pr_yw - 1) * line_h, 0, 1)
+    f1.Dispose()
 
 End Sub
 Private Function col_182(ByVal s As Single) As String
@@ -2089,7 +2093,7 @@ Private Function col_201(ByRef datf1() As Single, ByRef datf2(,) As Single, ByRe
                         If direct <> -1 And txt <> "" Then
                             Call get_stl_memb(txt, jk, jk1, ksg, 0)
                             'transform into extended marker
-                            If aip(direct) < 5 Then
+                            If aip(direct) < 6 Then
                                 dati2(2 + direct) = jk1
                                 If jk < 3 Then
                                     dati2(direct) = jk
@@ -2397,6 +2401,7 @@ Sub load_col1(ByVal opt() As Integer, ByVal resf(,) As Single)
     cur_top = frm_p.Top
 
     frm_c1.ShowDialog()
+    frm_c1.Dispose()
 End Sub
 Function load_exp_xml() As Integer
     Dim frm_p As Form
