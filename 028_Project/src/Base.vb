@@ -236,7 +236,7 @@ Public Module Base
         r_mode = dati2(3)
 
         For i = 0 To 1
-            For j = 0 To 24
+            For j = 0 To Rn
                 resf(i, j) = 0
             Next
             For j = 0 To 1
@@ -1417,6 +1417,7 @@ Public Module Base
             If resf(i) < 0.001 Then
                 Call Nprint(g, 10, 10, "データの内容に誤りが", 0)
                 Call Nprint(g, 10, 12 + y1, "あるため描画できません", 0)
+                fon.Dispose()
                 Exit Sub
             End If
         Next i
@@ -1541,6 +1542,7 @@ Public Module Base
         Call Nline(g, lx + lx1 + 54, ly + 100, lx + lx1 + 54, ly + 100 - dt, 3, 0, 1)
         Call Nline(g, lx + lx1 + 46, ly + 100, lx + lx1 + 54, ly + 100, 3, 0, 1)
         Call Nline(g, lx + lx1 + 46, ly + 100 - dt, lx + lx1 + 54, ly + 100 - dt, 3, 0, 1)
+        fon.Dispose()
 
     End Sub
 
@@ -1598,7 +1600,7 @@ Public Module Base
                     ' sp counts records in the current column. When pr_yn is reached and records
                     ' remain, a second column starts, unless the layout has one column or the
                     ' second column is full, which ends the page.
-                    If (i < counter) And (sp = pr_yn) Then
+                    If (i < counter1) And (sp = pr_yn) Then
                         sp = 0
                         If pr_xn = 1 Or sx = 1 Then
                             Return i + 1
@@ -1716,10 +1718,6 @@ Public Module Base
                 Call pr_print1(g, font2, 10.25 + 11 * k, 7.25, "PA")
             Next
         End If
-        ' s() is cleared once per record, not once per load case.
-        For j = 0 To 27
-            s(j) = ""
-        Next
         '
         con_use = datf(17)         	'計算用fc
         con_use = 10 * con_use  'in kg/cm2
@@ -1730,6 +1728,10 @@ Public Module Base
             fb(1) = 0.8 * fb(1)
         End If
         For k = 0 To 1
+            ' s() is cleared for each load case, so the short-term rows never show long-term strings.
+            For j = 0 To 27
+                s(j) = ""
+            Next
             If ls(k) > 0 Then
                 '           'ΣN,N',
                 For j = 0 To 2
@@ -1864,6 +1866,9 @@ Public Module Base
         pr_scale_x = x2 * chrx / 220
         pr_scale_y = pr_scale_x
         Call base_a_182(g, datf)
+        font1.Dispose()
+        font2.Dispose()
+        font3.Dispose()
     End Sub
 
     ''' <summary>
@@ -1898,6 +1903,7 @@ Public Module Base
         For i = 2 To 7
             If resf(i) < 0.001 Then
                 Call err_100(1, 0)
+                fon.Dispose()
                 Exit Sub
             End If
         Next i
@@ -2019,6 +2025,7 @@ Public Module Base
         Call pr_line(g, lx + lx1 + 54, ly + 100, lx + lx1 + 54, ly + 100 - dt, 0, 0)
         Call pr_line(g, lx + lx1 + 46, ly + 100, lx + lx1 + 54, ly + 100, 0, 0)
         Call pr_line(g, lx + lx1 + 46, ly + 100 - dt, lx + lx1 + 54, ly + 100 - dt, 0, 0)
+        fon.Dispose()
 
     End Sub
 
