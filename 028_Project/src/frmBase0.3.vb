@@ -254,6 +254,7 @@ Partial Public Class frmBase0
     Private Sub pic_clear()
         Dim g As Graphics = picShape.CreateGraphics()
         g.Clear(System.Drawing.Color.White)
+        g.Dispose()
     End Sub
 
     Private Sub update_draw()
@@ -471,6 +472,9 @@ Partial Public Class frmBase0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
@@ -482,7 +486,12 @@ Partial Public Class frmBase0
         ' Save the case being left, under its own title, before loading the selected one.
         ' Otherwise the edits on the form are lost.
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         Dim i As Integer = cboTitle.SelectedIndex + 1
 
         If do_read(i) > 0 Then
@@ -801,8 +810,10 @@ mnuOpenZip_Click_exit:
         ' Only an OK from the preview leads to printing. That goes through the print dialog and
         ' recalculates once more.
         If o.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            o.Dispose()
             Exit Sub
         End If
+        o.Dispose()
 
         mnuPrint_Click(sender, e)
 
