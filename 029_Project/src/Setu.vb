@@ -674,6 +674,7 @@ Public Module Setu
         End If
 
         tp = 2 * tp_r
+        If i1 = 1 Then tp = 0
 
         For j = 1 To (i1 \ 2 - 1)
             tp_r = tp_r + 0.1 * resf(7)
@@ -1066,9 +1067,10 @@ Public Module Setu
             ' 範囲外の部材を指定している場合
             If sp(0) = 4 And sw(0) > h_pat Or sp(1) = 4 And sw(1) > h_pat Then
                 ind = ind + 1
-                ' Both parts are rewritten once either is out of range. With h_pat = 0 they become
+                ' Only the part that is out of range is rewritten. With h_pat = 0 it becomes
                 ' kind 2, section 73; otherwise the section number is set to h_pat.
                 For i = 0 To 1
+                    If sp(i) <> 4 Or sw(i) <= h_pat Then Continue For
                     If h_pat = 0 Then
                         sp(i) = 2
                         sw(i) = 73
@@ -1159,9 +1161,9 @@ Public Module Setu
                     Call setu_181(g, datf1, datf2, dati, opt, keisu, resf, title)
                     nn = nn + 1
 
-                    ' The last record in the file never returns a next page, so no empty page
+                    ' The last record to print never returns a next page, so no empty page
                     ' follows it.
-                    If ptr < counter And nn = pr_yn Then
+                    If ptr < cont And nn = pr_yn Then
                         nn = 0
                         If pr_xn = 1 Or n = 1 Then
                             setu_180 = ptr + 1
@@ -1751,7 +1753,7 @@ Public Module Setu
 
         If opt(7) < 2 Then
             ' 塑性化領域範囲
-            If dati(1) = 3 Then
+            If dati(1) = 3 Or dati(1) = 4 Then
                 k1 = 0.002 * datf2(0, 0)
 
             Else
@@ -1860,6 +1862,7 @@ Public Module Setu
                     AndAlso reader.Name = "Record" Then
 
                     Call setu_init(datf1, datf2, dati, opt, keisu, resf, title)
+                    opt(8) = 0
 
                     If setu_201(datf1, datf2, dati, opt, keisu, resf, title, reader) > 0 Then
 
