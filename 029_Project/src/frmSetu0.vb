@@ -869,7 +869,10 @@ Partial Public Class frmSetu0
 		
 		' OK from the preview goes through the print dialog, which recalculates again.
 		If prev_form.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+			prev_form.Dispose()
 			Call mnuPrint_Click(eventSender, eventArgs)
+		Else
+			prev_form.Dispose()
 		End If
 		
 	End Sub
@@ -1058,6 +1061,9 @@ Partial Public Class frmSetu0
 	Private Sub cboTitle_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
 		Dim i As Integer
 		
+		If TypeOf eventArgs Is System.Windows.Forms.HandledMouseEventArgs Then
+			DirectCast(eventArgs, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+		End If
 		err_100(98, 0) 'カレントコントロールをフォーカス外へ
 		
 	End Sub
@@ -1074,7 +1080,12 @@ Partial Public Class frmSetu0
 		
 		' Store the record being left, under its own title, before loading the picked one.
 		Call get_val(1)
-		nx = do_write(current)
+		If do_write(current) <= 0 Then
+			frm_act = 1
+			cboTitle.SelectedIndex = current - 1
+			frm_act = 0
+			Exit Sub
+		End If
 		nval = cboTitle.SelectedIndex + 1
 		nx = do_read(nval)
 		If nx > 0 Then
