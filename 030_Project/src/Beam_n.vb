@@ -105,6 +105,7 @@ Public Module Beam_n
         Dim young As Single
         Dim ass, asw, m0, cha As Single
         Dim d1, d2, d3, d4 As Single
+        Dim fbr(1) As Single
         Dim fb, fs As Single
         Dim s_loc(1) As Integer
         Dim hrat(1) As Single 'H22.5.16
@@ -112,6 +113,7 @@ Public Module Beam_n
         Dim rate1(8) As Single
         Dim cen_s(2) As Single
         Dim dsec(2) As Single
+        Dim hw(2) As Single
         '-------------------------------
         beam_n_150 = 0
         'ヤング係数
@@ -240,7 +242,7 @@ Public Module Beam_n
             resf(3) = ass * d1 * d1 + asw * d1 + m0
             resf(7) = resf(8) - cha * dat10(2)
             resf(11) = Math.Abs(resf(3)) + resf(7)
-            resf(15) = Math.Abs(resf(16) - d1 * (dat10(11) + dat10(12)) / dat10(0)) 'H19.2.13
+            resf(15) = Math.Abs(resf(16) - dat10(2) * (dat10(11) + dat10(12)) / dat10(0)) 'H19.2.13
             resf(19) = resf(15) + cha
         End If
         For i = 0 To 1
@@ -348,6 +350,7 @@ Public Module Beam_n
             Else
                 Call stl_shp(dati(3 + i), temp_sz, sz)
             End If
+            hw(i) = temp_sz(0) - 2.0# * temp_sz(3)
             '
             If i <> 1 Then
                 stl_mat = opt(0)
@@ -375,15 +378,15 @@ Public Module Beam_n
                 If resf(41) > 1.5 * d2 Then 'H20.9.9
                     resf(41) = 1.5 * d2
                 End If
-                Call stl_fb(shp_num, temp_sz, sz, 100.0# * dat10(5), 0.0#, secz(0, 2), d1, rate_sec(0, 2))
-                Call stl_fb(shp_num, temp_sz, sz, 100.0# * dat10(5), 0.0#, secz(1, 2), d2, rate_sec(0, 2)) 'H20.9.9
+                Call stl_fb(shp_num, temp_sz, sz, 100.0# * dat10(5), 0.0#, secz(0, 2), fbr(0), rate_sec(0, 2))
+                Call stl_fb(shp_num, temp_sz, sz, 100.0# * dat10(5), 0.0#, secz(1, 2), fbr(1), rate_sec(1, 2)) 'H20.9.9
             End If
             If i = 2 And shp_num <= 3 And opt(0) = opt(5) Then 'H20.4.16
-                If resf(40) > d1 Then
-                    resf(40) = d1
+                If resf(40) > fbr(0) Then
+                    resf(40) = fbr(0)
                 End If
-                If resf(42) > 1.5 * d2 Then 'H20.9.9
-                    resf(42) = 1.5 * d2
+                If resf(42) > 1.5 * fbr(1) Then 'H20.9.9
+                    resf(42) = 1.5 * fbr(1)
                 End If
             ElseIf i = 1 Then
                 For j = 0 To 4
@@ -499,7 +502,7 @@ Public Module Beam_n
                 ' d1*tf*(H - tf) in mm^3, scaled to cm^3. For example, d1 48, tf 13 and H 400 give
                 ' 0.001 * 48 * 13 * 387 = 241.5 cm^3. dsec(0) is that hole area in cm^2.
                 d3 = d3 - 0.001 * d1 * temp_sgma(3) * (temp_sgma(0) - temp_sgma(3))
-                dsec(0) = 0.002 * d1 * temp_sgma(3)
+                dsec(0) = 0.02 * d1 * temp_sgma(3)
             End If
             ' Joint web effectiveness reduces Z only when the web counts. It always reduces the
             ' joint web area d4 and the net area.
@@ -593,7 +596,7 @@ Public Module Beam_n
                 If (i = 0 Or i = 4) And web_num = 0 And dat10(14) < 1.0# - EPS And dat10(14) > EPS Then
                     d1 = dat10(14)
                 ElseIf (i = 0 Or i = 4) And web_num = 1 Then
-                    d4 = temp_sz(0) - 2.0# * temp_sz(3)
+                    d4 = hw(i \ 2)
                     If d4 > 70.0# Then
                         d1 = (d4 - 70.0#) / d4
                     End If
@@ -715,7 +718,7 @@ Public Module Beam_n
                         fb = resf(42)
                     End If
                     d3 = d1 / fb
-                    d4 = rate1(i) / stl_f(opt(5))
+                    d4 = rate1(5 + i) / stl_f(opt(5))
                     If d2 + d4 > resf(26 + i) - d3 Then
                         resf(26 + i) = d2 + d4
                     Else
@@ -1097,9 +1100,10 @@ Public Module Beam_n
                 Next
             ElseIf (sha(0) = 5 And sze(0) > h_pat) Or (sha(1) = 5 And sze(1) > h_pat) Or (sha(2) = 5 And sze(2) > h_pat) Then
                 j = j + 1
-                ' Applies to all three pieces of the record. With h_pat 0, each becomes kind 2,
+                ' Applies only to the pieces at fault. With h_pat 0, each becomes kind 2,
                 ' size 73.
                 For jj = 0 To 2
+                    If sha(jj) <> 5 Or sze(jj) <= h_pat Then Continue For
                     If h_pat = 0 Then
                         sha(jj) = 2 : sze(jj) = 73
                     Else
@@ -1208,7 +1212,7 @@ Public Module Beam_n
                     pr_cnt2 = pr_cnt2 + 1
                     ' When a column is full, printing moves to the second column, or the page ends
                     ' if it has one column or the second is full.
-                    If k < counter And pr_cnt2 = pr_yn Then
+                    If k < i And pr_cnt2 = pr_yn Then
                         pr_cnt2 = 0
                         If pr_xn = 1 Or pr_cnt1 = 1 Then
                             beam_n_180 = k + 1
@@ -1840,8 +1844,10 @@ Public Module Beam_n
                             datf1(15) = str_to_float(n)
                         Case "継手部の断面欠損"
                             opt(4) = get_list_index(n, blt_c, 4)
-                        Case "軸力"
+                        Case "NL"
                             datf1(17) = str_to_float(n)
+                        Case "NS"
+                            datf1(18) = str_to_float(n) - datf1(17)
                         Case "部材"
                             If p_indx <> -1 Then
                                 get_stl_memb(n, shp_id, ret, secf, 0)
