@@ -110,10 +110,10 @@ Partial Public Class frmBeam_n
         Next i
         ' A shared size implies a shared shape. Value 1 makes member 2 follow member 0, and value
         ' 2 makes members 1 and 2 both follow it.
-        If dati(11) = 1 Or dati(12) = 1 Then
-            dati(2) = dati(0)
-        ElseIf dati(11) = 2 Or dati(12) = 2 Then
+        If dati(11) = 2 Or dati(12) = 2 Then
             dati(1) = dati(0)
+            dati(2) = dati(0)
+        ElseIf dati(11) = 1 Or dati(12) = 1 Then
             dati(2) = dati(0)
         End If
         ' Size indexes follow the same sharing, so lookups by dati(3 + i) see member 0's section.
@@ -594,6 +594,7 @@ Partial Public Class frmBeam_n
             n = inf_100(9)
             If n = 0 Then
                 mnuSave_Click(eventSender, eventArgs)
+                If cur_name = "" Then eventArgs.Cancel = True
             ElseIf n = -1 Then
                 eventArgs.Cancel = True
                 Exit Sub
@@ -850,6 +851,7 @@ Partial Public Class frmBeam_n
         If Dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        Dlg.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
