@@ -120,12 +120,12 @@ Partial Public Class frmBeam_n0
 
         ' Runs after the loop so slot 0 overwrites whatever the disabled combos still hold.
         ' set_ctr disables slot 2 for setting 1, and slots 1 and 2 for setting 2.
-        If dati(11) = 1 Or dati(12) = 1 Then
-            '梁端
-            dati(2) = dati(0)
-        ElseIf dati(11) = 2 Or dati(12) = 2 Then
+        If dati(11) = 2 Or dati(12) = 2 Then
             '梁中間部
             dati(1) = dati(0)
+            dati(2) = dati(0)
+        ElseIf dati(11) = 1 Or dati(12) = 1 Then
+            '梁端
             dati(2) = dati(0)
         End If
         If dati(12) = 1 Then
@@ -1034,7 +1034,9 @@ Partial Public Class frmBeam_n0
         frmPrev.PrintPreviewControl1.Document = PrintDocument1
         ' Confirming the preview prints through mnuPrint_Click, which checks bTrial, shows the
         ' print dialog and recalculates once more.
-        If frmPrev.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        Dim prevRet As Windows.Forms.DialogResult = frmPrev.ShowDialog
+        frmPrev.Dispose()
+        If prevRet <> Windows.Forms.DialogResult.OK Then Exit Sub
         mnuPrint_Click(eventSender, eventArgs)
 
     End Sub
