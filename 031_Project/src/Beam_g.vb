@@ -105,7 +105,7 @@ Public Module Beam_g
         Dim b1 As Single, t1 As Single, b As Single, t As Single, c As Single, b2 As Single
         Dim m7 As Integer, i7 As Integer, v(1) As Single
         Dim sm(5) As Single, si(4, 5) As Single '2005/04/26
-        Dim sa(4) As Single, gs(4) As Single '2005/04/26
+        Dim sa(4) As Single, gs(4) As Single, hw(4) As Single '2005/04/26
         Dim sik_min As Single, sik_28 As Single
         bd = New Single(6) {} '2005/04/26
         sh = New Single(17) {} '2005/04/26
@@ -266,7 +266,7 @@ Public Module Beam_g
                 resf(7) = resf(8) - d * sh(2) '2005/04/26
                 resf(11) = Math.Abs(resf(3)) + resf(7)
                 If resf(3) < 0.0 Then resf(11) = -1.0 * resf(11) '2005/04/26
-                resf(SnOld) = Math.Abs(resf(DnOld) - t1 * (sh(11) + sh(12)) / sh(0))
+                resf(SnOld) = Math.Abs(resf(DnOld) - sh(2) * (sh(11) + sh(12)) / sh(0))
                 resf(19) = resf(SnOld) + d
 
             End If
@@ -330,6 +330,7 @@ Public Module Beam_g
                 ' 0.01*8*374 = 29.92. It is built from sa, not bd, so any web efficiency reduction
                 ' is applied later in the shear check.
                 gs(2 * j) = 0.01 * sa(2) * (sa(0) - 2.0# * sa(3)) '2005/04/26
+                hw(2 * j) = sa(0) - 2.0# * sa(3)
                 ' Results go into row 2*j of si. Rows 0, 2 and 4 are the left end, centre and
                 ' right end; rows 1 and 3 are the joints, filled further down.
                 beam_g_151(sh(3), sh(4), sh(5), 0.1 * sa(0), resf(48), bd(0), bd(1), sm)
@@ -366,8 +367,8 @@ Public Module Beam_g
                 'ウェッブが無視されていない(下記のAIの出し方違！）
                 t1 = 0.1 * (sa(0) - 2.0# * sa(3))
                 b1 = 0.1 * (1.0# - sh(SnOld)) * sa(2)
-                bd(0) = bd(0) - 0.01 * t1 * b1
-                bd(1) = bd(1) - 0.0001 * b1 * t1 * t1 * t1 / 12.0#
+                bd(0) = bd(0) - t1 * b1
+                bd(1) = bd(1) - b1 * t1 * t1 * t1 / 12.0#
             End If
             ' These are the joint composite properties of the reduced centre section, shared by
             ' both joints.
@@ -523,7 +524,7 @@ Public Module Beam_g
                     If (i7 = 0 Or i7 = 4) And m7 = 0 And sh(14) < 1.0# - EPS And sh(14) > EPS Then
                         t1 = sh(14)
                     ElseIf (i7 = 0 Or i7 = 4) And m7 = 1 Then
-                        b1 = sa(0) - 2.0# * sa(3)
+                        b1 = hw(i7)
                         ' In scallop mode the effective web fraction is (hw - 70)/hw, with hw in
                         ' mm. Example: hw = 400 gives 330/400 = 0.825, and the ratio is divided by
                         ' 0.825.
@@ -833,11 +834,12 @@ Public Module Beam_g
             FileGet(1, knsu5(0)) '2005/06/14
             FileGet(1, knsu5(1)) '2005/06/14
             FileGet(1, knsu5(2)) '2005/06/14
-            ' If any shape-4 position has an index beyond h_pat, all three positions are
-            ' rewritten, not just the one at fault.
+            ' If any shape-4 position has an index beyond h_pat, only the positions at fault are
+            ' rewritten.
             If (shape5(0) = 4 And knsu5(0) > h_pat) Or (shape5(1) = 4 And knsu5(1) > h_pat) Or (shape5(2) = 4 And knsu5(2) > h_pat) Then
                 add = add + 1 '2005/06/14
                 For j = 0 To 2
+                    If shape5(j) <> 4 Or knsu5(j) <= h_pat Then Continue For
                     If h_pat = 0 Then
                         shape5(j) = 2 '2005/06/14
                         knsu5(j) = 73 '2005/06/14
@@ -890,14 +892,12 @@ Public Module Beam_g
                 If onoff(i) = 1 Then cflag = i '2006/07/27
             Next i
         End If
-        ' The For bound is evaluated once, so reusing cflag for the read result below does not
-        ' change where the loop ends.
+        ' cflag stays the last record to print, so the page break below can test against it.
         For i = pn To cflag '2006/07/27
             flag = 1
             If pr_some_data = 1 Then flag = onoff(i)
             If flag = 0 Then Continue For '2006/07/31
-            cflag = beam_g_ref(datf10, pa26, pi26, po7, pr54, title, i)
-            If cflag <= 0 Then
+            If beam_g_ref(datf10, pa26, pi26, po7, pr54, title, i) <= 0 Then
                 beam_g_180 = 0 : Exit Function
             End If
             beam_g_181(g, datf10, pa26, pi26, po7, pr54, title)
@@ -906,7 +906,7 @@ Public Module Beam_g
             ' pn2 counts rows in the current column. A page is full after pr_yn rows in the only
             ' column, or in the second column. The function returns the next record to print; the
             ' last record never triggers this.
-            If i < counter And pn2 = pr_yn Then
+            If i < cflag And pn2 = pr_yn Then
                 pn2 = 0
                 If pr_xn = 1 Or j = 1 Then
                     beam_g_180 = i + 1 '2006/07/27
@@ -1111,6 +1111,7 @@ l4:     '2005/04/26 : end
         For i = 0 To 3
             pr_line(g, (25 + 13 * i) * chrx, 3.0 * line_h, (25 + 13 * i) * chrx, 11.0 * line_h, 0, 1)
         Next i
+        pa2.Dispose()
     End Sub
     Private Function beam_g_182(ByVal w As Single) As String '2005/04/26
         Dim buf As String
