@@ -130,12 +130,11 @@ Partial Public Class frmBeam_g
 		
 		' Mirrors set_ctr. Mode 1 takes position 2 from position 0, and mode 2 takes positions 1
 		' and 2 from position 0. Values left in the disabled combos are overwritten here. The
-		' first matching branch wins, so with dati(16) = 1 and dati(17) = 2 only position 2 is
-		' copied.
-		If dati(16) = 1 Or dati(17) = 1 Then
-			dati(2) = dati(0)
-		ElseIf dati(16) = 2 Or dati(17) = 2 Then 
+		' first matching branch wins, so mode 2 in either combo copies both positions.
+		If dati(16) = 2 Or dati(17) = 2 Then
 			dati(1) = dati(0)
+			dati(2) = dati(0)
+		ElseIf dati(16) = 1 Or dati(17) = 1 Then 
 			dati(2) = dati(0)
 		End If
 		If dati(17) = 1 Then
@@ -568,6 +567,7 @@ Partial Public Class frmBeam_g
 			id = inf_100(9)
 			If id = 0 Then
 				mnuSave_Click(eventSender, eventArgs)
+				If cur_name = "" Then eventArgs.Cancel = True
 			ElseIf id = -1 Then 
 				eventArgs.Cancel = True
 				Exit Sub
@@ -840,6 +840,7 @@ Partial Public Class frmBeam_g
 		If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 			mnuPrint_Click(eventSender, eventArgs)
 		End If
+		frm.Dispose()
 	End Sub
 	
 	Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
