@@ -67,10 +67,10 @@ Partial Public Class frmBeam_g0
         ' A shared size also forces a shared shape, since one member number only fits one shape.
         ' Setting 1 copies member 0 into slot 2, and setting 2 copies it into slots 1 and 2. The
         ' shape test runs first so the size copy below uses matching shapes.
-        If dati(16) = 1 Or dati(17) = 1 Then
-            dati(2) = dati(0)
-        ElseIf dati(16) = 2 Or dati(17) = 2 Then
+        If dati(16) = 2 Or dati(17) = 2 Then
             dati(1) = dati(0)
+            dati(2) = dati(0)
+        ElseIf dati(16) = 1 Or dati(17) = 1 Then
             dati(2) = dati(0)
         End If
         If dati(17) = 1 Then
@@ -743,6 +743,7 @@ Partial Public Class frmBeam_g0
         If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frm.Dispose()
 
     End Sub
 
