@@ -340,9 +340,9 @@ Module Cmq0
                     '改行
                     iline = iline + 1
                     ' After pr_yn rows the page moves to a second column if pr_xn allows one.
-                    ' Otherwise it breaks the page. The j < counter check means a full page that
+                    ' Otherwise it breaks the page. The j < nItem check means a full page that
                     ' ends on the last record does not ask for an empty next page.
-                    If (j < counter) And (iline = pr_yn) Then
+                    If (j < nItem) And (iline = pr_yn) Then
                         iline = 0
                         If (pr_xn = 1) Or (nline = 1) Then
                             Return j + 1
@@ -622,7 +622,9 @@ Module Cmq0
                         i0 = i0 + 1
                         ' cmq0_170 recomputes resf from the loads, so the CL to QR values in the
                         ' XML are never used. Names are not in the XML and are stored as "-".
-                        Call cmq0_170(datf1, datf2, dati1, dati2, resf, dat_name, title, i0, 1)
+                        If cmq0_170(datf1, datf2, dati1, dati2, resf, dat_name, title, i0, 1) = 0 Then
+                            i0 = i0 - 1
+                        End If
                     End If
                 End If
             Loop
