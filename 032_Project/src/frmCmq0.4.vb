@@ -298,6 +298,7 @@ Partial Public Class frmCmq0
         Dim g As System.Drawing.Graphics
         g = picCmq(nTarget).CreateGraphics
         g.Clear(Color.White)
+        g.Dispose()
     End Sub
     '/*******************************************************
     '' ラベルコントロールに部材荷重項目の表示
@@ -669,6 +670,7 @@ Partial Public Class frmCmq0
             ret = inf_100(9)    'YN選択
             If ret = 0 Then     '上書き保存へ
                 mnuSave_Click(eventSender, eventArgs)
+                If cur_name = "" Then eventArgs.Cancel = True
             ElseIf ret = -1 Then
                 eventArgs.Cancel = True
                 Exit Sub
@@ -784,7 +786,11 @@ Partial Public Class frmCmq0
         ' An nStat of zero or below leaves the current records and path unchanged.
         If frmRdZip.nStat <= 0 Then
         Else
-            If read_data(FilTmp, 1) > 0 Then
+            Dim ret As Integer = read_data(FilTmp, 1)
+            If ret = 1 Then
+                cmq0_convert()
+            End If
+            If ret > 0 Then
                 cur_path = frmRdZip.strZip
                 cur_name = Path.GetFileNameWithoutExtension(frmRdZip.strFile)
                 cur_dir = Path.GetDirectoryName(cur_path)
@@ -911,6 +917,7 @@ Partial Public Class frmCmq0
         If frmPr.ShowDialog = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        frmPr.Dispose()
 
     End Sub
     '/*******************************************************
