@@ -357,6 +357,7 @@ Partial Public Class frmCmq00
         ' replaces it.
         ig = picCmq(nTarget).CreateGraphics()
         ig.Clear(Color.White)
+        ig.Dispose()
     End Sub
     '------------------------------------------------------------------------------------------------------------------- 
     '［機能］  ラベル等の更新 
@@ -807,6 +808,9 @@ Partial Public Class frmCmq00
         frmRead.OpenZipFile()
         If frmRead.nStat > 0 Then
             nErr = read_data(FilTmp, 1)
+            If nErr = 1 Then
+                cmq0_convert()
+            End If
             If nErr > 0 Then
                 cur_path = frmRead.strZip
                 ' cur_path keeps the archive path, while cur_name comes from the file inside the
@@ -939,6 +943,7 @@ Partial Public Class frmCmq00
         If frmPrev.ShowDialog() = DialogResult.OK Then
             Call mnuPrint_Click(eventSender, eventArgs)
         End If
+        frmPrev.Dispose()
 
     End Sub
 
