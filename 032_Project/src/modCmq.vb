@@ -164,6 +164,7 @@ Module modCmq
         ' font in drawing units, and the width as half the height. This must come before any of
         ' those helpers run.
         chryg = pp_font.Height / PicScale : chrxg = chryg / 2
+        pp_font.Dispose()
         ' wm is the largest parameter drawn as a height. Types without one use 0 and keep the full
         ' width.
         Select Case nLoad
@@ -1146,6 +1147,7 @@ Module modCmq
         If nLoad > MAX_CMQ_NORMAL Then
             pr_line(g, x, y - 8, x, y + 8, 0, 2)
         End If
+        pp_font.Dispose()
     End Sub
 
     ''' <summary>
@@ -2049,7 +2051,8 @@ Module modCmq
             Case 2
                 dtyp_10(al, al / 3, al / 3, al / 3, a, a)
             Case 3
-                n = b : c = al / (n + 1) : d = 0
+                n = b : If n <= 0 Then n = 3
+                c = al / (n + 1) : d = 0
                 For i = 1 To n
                     d += c
                     dtyp_10(al, d, al - d, 0, a, 0)
