@@ -292,6 +292,7 @@ Public Class frmSwall
             Dim ret As Integer = RC6Mod.inf_100(9)
             If ret = 0 Then
                 mnuSave_Click(sender, e)
+                If RC6Mod.cur_name = "" Then e.Cancel = True
             ElseIf ret = -1 Then
                 e.Cancel = True
                 Exit Sub
@@ -470,6 +471,7 @@ Public Class frmSwall
         If frm.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
