@@ -649,7 +649,9 @@ err_exit:
         pr_data_count = 1
         PrintDocument1.DocumentName = cur_name
         f.PrintPreviewControl1.Document = PrintDocument1
-        If f.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Dim dr As DialogResult = f.ShowDialog()
+        f.Dispose()
+        If dr <> DialogResult.OK Then Exit Sub
         Call mnuPrint_Click(sender, e)
     End Sub
     '---------------------------------------------------------------------
@@ -866,6 +868,9 @@ err_exit:
     '   コンボボックスマウスホイール時の処理        [cboTtitle_MouseWheel]
     '-----------------------------------------------------------------------
     Private Sub cboTitle_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
     '-----------------------------------------------------------------------
@@ -882,7 +887,12 @@ err_exit:
         ' shows the newly picked record's title, which would otherwise overwrite the current
         ' record's title.
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         n = Me.cboTitle.SelectedIndex + 1
         If do_read(n) <= 0 Then
