@@ -103,6 +103,7 @@ Partial Public Class frmCol
         ' Printing from the preview goes through mnuPrint_Click. That resets the counters the
         ' preview used up and applies the trial check.
         If wForm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then mnuPrint_Click(eventSender, eventArgs)
+        wForm.Dispose()
     End Sub
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
         ' After load_print_data, job_flg 1 prints directly, and any other value opens the preview.
