@@ -704,6 +704,8 @@ Partial Public Class frmCol0
         Dim i As Integer
         ' Save-as-old is recognised by the menu text, so that text and this string must match
         ' exactly.
+        get_val()
+        i = do_write(current)
         If sender.text = "旧版の形式で保存(&L)..." Then
             If col_old_data(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat) = False Then
                 err_200("鋼管コンクリートのデータがあるため旧版に変換できません", 0)
@@ -712,8 +714,6 @@ Partial Public Class frmCol0
                 opt_old = 1
             End If
         End If
-        get_val()
-        i = do_write(current)
         SaveFileDialog1.InitialDirectory = cur_dir
         If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
             Exit Sub
