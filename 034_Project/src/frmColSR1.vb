@@ -101,6 +101,7 @@ Public Class frmColSR1
 
 		Dim x_scale As Single = fnt.Height / PicScale
 		Dim scale As Single = x_scale / 2
+		fnt.Dispose()
 
 		' This local copy keeps the whole drawing on one direction.
 		Dim disp_dir As Integer = Me.disp_dir
@@ -417,6 +418,7 @@ Public Class frmColSR1
 		g.Clear(Color.White)
 
 		Me.col_n_draw(g)
+		g.Dispose()
 
 		Dim dao As New DataObject
 		dao.SetData(bmp)
