@@ -443,7 +443,7 @@ Partial Class frmCol0
         'mnuNext
         '
         Me.mnuNext.Index = 7
-        Me.mnuNext.Shortcut = System.Windows.Forms.Shortcut.CtrlN
+        Me.mnuNext.Shortcut = System.Windows.Forms.Shortcut.CtrlF
         Me.mnuNext.Text = "次のデータを表示(&N)"
         '
         'mnuRun
