@@ -371,6 +371,7 @@ Public Class frmBeamCr
             res = inf_100(9)
             If res = 0 Then
                 mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf res = -1 Then
                 e.Cancel = True
                 Exit Sub
@@ -601,6 +602,7 @@ Public Class frmBeamCr
         If Dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        Dlg.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
