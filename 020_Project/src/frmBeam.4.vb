@@ -645,6 +645,7 @@ Partial Public Class frmBeam
             stat = inf_100(9)
             If (stat = 0) Then
                 mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf (stat = -1) Then
                 e.Cancel = True
                 Exit Sub
