@@ -439,6 +439,7 @@ Partial Public Class frmPile
             ans = inf_100(9)
             If ans = 0 Then
                 mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf ans = -1 Then
                 e.Cancel = True
             End If
@@ -623,6 +624,7 @@ Partial Public Class frmPile
         If mina.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        mina.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
