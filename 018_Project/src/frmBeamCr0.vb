@@ -431,6 +431,7 @@ Public Class frmBeamCr0
             ' OK in the preview goes on to the print dialog.
             mnuPrint_Click(sender, e)
         End If
+        dlg.Dispose()
     End Sub
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
 
@@ -555,6 +556,9 @@ Public Class frmBeamCr0
     End Sub
 
     Private Sub cboTitle_MouseWheel(sender As Object, e As MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0) : Exit Sub
     End Sub
 
@@ -566,7 +570,13 @@ Public Class frmBeamCr0
         If frm_act = 1 Then Exit Sub                        ' フォーム連動中
         ' Saves the record being left before loading the chosen one. get_val(1) takes the title
         ' captured at DropDown, not the newly selected text.
-        get_val(1) : do_write(current)
+        get_val(1)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         ' List positions are 0-based and record numbers are 1-based, so item 0 is record 1.
         tno = cboTitle.SelectedIndex + 1
