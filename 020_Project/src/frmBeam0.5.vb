@@ -87,8 +87,10 @@ Partial Public Class frmBeam0
         pwin.PrintPreviewControl1.Document = PrintDocument1
 
         If pwin.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            pwin.Dispose()
             Exit Sub
         End If
+        pwin.Dispose()
 
         ' OK in the preview leads to a real print, which shows the print dialog and recalculates
         ' again.
@@ -259,6 +261,9 @@ Partial Public Class frmBeam0
     End Sub
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
 
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
 
     End Sub
@@ -275,7 +280,12 @@ Partial Public Class frmBeam0
         End If
 
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         n = cboTitle.SelectedIndex + 1
 
