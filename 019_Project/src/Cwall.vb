@@ -620,7 +620,7 @@ Module Cwall
                         Call cwall_181(g, datf, dati, resf, title, kei_mat)
                         n = n + 1
                         ' pr_yn records fill a column; with pr_xn = 2 a second column follows.
-                        If j < counter And n = pr_yn Then
+                        If j < cls And n = pr_yn Then
                             n = 0
                             If pr_xn = 1 Or loop1 = 1 Then
                                 Return j + 1
@@ -759,6 +759,8 @@ Module Cwall
         str(0) &= ", ps = " & Format(100.0 * resf(42), "#0.00") & "%"
         str(0) &= ", pw = " & Format(100.0 * resf(44), "#0.00") & "% )"
         pr_print1(g, font1, 16, yl, str(0))
+        font1.Dispose()
+        font2.Dispose()
     End Sub
 
     ''' <summary>
