@@ -939,6 +939,7 @@ Public Module Pile
             Next
         End If
         Dim k As Integer
+        Dim k_end As Integer = pr_ok
         For k = data_counter To pr_ok
             ' The For bound was fixed when the loop began, so pr_ok can be reused here as record
             ' k's on/off flag without changing how far the loop runs.
@@ -952,7 +953,7 @@ Public Module Pile
                     pile_181(g, datc, dati, datf, data_str, kei_mat)
                     j_s = j_s + 1
                     '行数が設定値と等しくなったらＣＲ
-                    If k < counter And j_s = pr_yn Then
+                    If k < k_end And j_s = pr_yn Then
                         j_s = 0
                         If pr_xn = 1 Or i_flag = 1 Then
                             '列数が一のときは、一行出力したとき
@@ -1114,6 +1115,7 @@ Public Module Pile
         pr_line(g, 12 * chrx, 1 * line_h, 12 * chrx, (pr_yw - 1) * line_h, 0, 1)
         pr_line(g, 25 * chrx, 1 * line_h, 25 * chrx, (pr_yw - 1) * line_h, 0, 1)
         pr_line(g, 38 * chrx, 1 * line_h, 38 * chrx, (pr_yw - 1) * line_h, 0, 1)
+        pr_font.Dispose()
 
     End Sub
     Private Function pile_182(ByVal v1 As Single, ByVal v2 As Single) As String
