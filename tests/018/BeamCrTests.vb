@@ -113,9 +113,10 @@ Public Class BeamCrTests
              End Sub)
     End Sub
 
-    ' With the compression bars (2-D22, dc = 6.1 + 1.0 = 7.1): n 15, pw = 11.61 / (30 x 53.9) =
-    ' 0.00718, γ = 2/3: xn = d n pw (√((1 + γ)² + 2 (1 + γ dc / d) / (n pw)) - 1 - γ) = 18.01 cm and
-    ' σt = n M (d - xn) / (xn I / ...) = 1866.3 (186.6), εtav 8.18E-4, M at 0.3 mm 105.2. A second
+    ' With the compression bars (2-D22, dc = 4.0 + 0.1 (10 + 22 / 2) = 6.1, the stirrup counted once
+    ' as on the tension side): n 15, pw = 11.61 / (30 x 53.9) = 0.00718, γ = 2/3: xn = d n pw (√((1 +
+    ' γ)² + 2 (1 + γ dc / d) / (n pw)) - 1 - γ) = 18.01 cm and σt = n M (d - xn) / (xn I / ...) =
+    ' 1826.0 (182.6), εtav 7.96E-4, M at 0.3 mm 107.5. A second
     ' layer of 2 bars (d2 = 6.1 + 0.1 (33 + 22) = 11.6, centroid 8.3) gives lav 174.4. M 200
     ' doubles σt (365.3): εtav 17.29E-4, Wmax = 1.5 x 18.72 x 19.29E-4 x 10 = 0.54 mm > 0.3, in red.
     <Fact>
@@ -124,7 +125,7 @@ Public Class BeamCrTests
                  Enter("S1")
                  frm.chkTension.Checked = False
                  Click(frm.mnuCalc)
-                 Assert.Equal({"186.6", "8.18 x1.0E-4", "105.2"}, {frm.lblResf2.Text, frm.lblResf1.Text, frm.lblResf7.Text})
+                 Assert.Equal({"182.6", "7.96 x1.0E-4", "107.5"}, {frm.lblResf2.Text, frm.lblResf1.Text, frm.lblResf7.Text})
                  Enter("S1")
                  frm.txtDati3.Text = "2"
                  Click(frm.mnuCalc)
@@ -134,6 +135,21 @@ Public Class BeamCrTests
                  Assert.Equal({"365.3", "17.29 x1.0E-4", "0.54"}, {frm.lblResf2.Text, frm.lblResf1.Text, frm.lblResf4.Text})
                  Assert.Equal("目標性能が確保されていない", frm.lblResf5.Text)
                  Assert.Equal(Color.Red, frm.lblResf5.ForeColor)
+             End Sub)
+    End Sub
+
+    ' Tension 3/2-D22 (centroid d = (3 x 6.1 + 2 x 11.6) / 5 = 8.3, depth 51.7, As 19.35) against
+    ' one layer of 2-D22 at dc = 6.1: pw = 0.01248, γ = 0.4, xn = 51.7 x 15 pw (√(1.4² + 2 (1 + 0.4
+    ' x 6.1 / 51.7) / (15 pw)) - 1.4) = 21.54 cm (with the tension centroid 8.3 in place of dc it
+    ' would be 21.78). σt = 1171.4 (117.1), εtav 4.65E-4, M at 0.3 mm 177.7.
+    <Fact>
+    Public Sub CalcWithCompressionBarsAtAnotherDepthThanTheTensionBars()
+        OnUi(Sub()
+                 Enter("S1")
+                 frm.txtDati3.Text = "2"
+                 frm.chkTension.Checked = False
+                 Click(frm.mnuCalc)
+                 Assert.Equal({"117.1", "4.65 x1.0E-4", "177.7"}, {frm.lblResf2.Text, frm.lblResf1.Text, frm.lblResf7.Text})
              End Sub)
     End Sub
 
@@ -331,6 +347,24 @@ Public Class BeamCrTests
                                        End Sub, ModalAnswers.Ok))
                  Assert.Equal({0, 0, 1}, onoff.Take(3))
                  Assert.Equal(0, pr_some_data)
+             End Sub)
+    End Sub
+
+    ' The selection ends with the record that fills the first page; the unselected one after it
+    ' must not start a second, empty page.
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoEmptyPage()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Pages(frm.PrintDocument1, Sub() PressTool(frm.ToolBar1, 2), ModalAnswers.Ok)
+                 Dim full = pr_xn * pr_yn                               ' records on one page
+                 WriteCases(full)
+                 Assert.Equal(1, Pages(frm.PrintDocument1, Sub() Click(frm.mnuDataPrint),
+                                       Sub(f)
+                                           Dim d = CType(f, frmPrnData)
+                                           d.lstTitle.SetItemChecked(full, False)
+                                           d.btnPrint.PerformClick()
+                                       End Sub, ModalAnswers.Ok))
              End Sub)
     End Sub
 

@@ -594,4 +594,24 @@ Public Class CwallTests
                  End Try
              End Sub)
     End Sub
+
+    ' "No" to the question saves first; the file has no name yet, so Save As opens, and cancelling
+    ' it must keep the window and its unsaved case.
+    <Fact>
+    Public Sub EndKeepsTheCasesWhenTheirSaveAsIsCancelled()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     cur_name = ""
+                     Using answers As New ModalAnswers(ModalAnswers.No, ModalAnswers.Cancel)
+                         frm.mnuEnd.PerformClick()
+                         Assert.Equal(2, answers.Texts.Count)
+                     End Using
+                     Assert.True(frm.Visible)
+                     Assert.Equal(1, t_count)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
 End Class

@@ -149,6 +149,34 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ' QL runs from +100 at the left end to -60 at the right: at the right joint (Lj右 2 m, x = 8 - 2
+    ' = 6 m) QL = 100 - 6 x (100 + 60) / 8 = -20, so its short-term shear is QE + |QL| = 80 + 20 = 100
+    ' (the right end: 80 + 60 = 140).
+    <Fact>
+    Public Sub RightJointShearIsTakenAtItsDistanceFromTheLeftEnd()
+        OnUi(Sub()
+                 Enter("G1")
+                 frm.txtDatf113.Text = "60"
+                 frm.txtDatf119.Text = "2"
+                 frm.btnCalc.PerformClick()
+                 Assert.Equal({"100", "140"}, {frm.lblResf8.Text, frm.lblResf9.Text})
+             End Sub)
+    End Sub
+
+    ' No left joint. The centre is built like the ends (400 x 800, 2-D22 top and bottom, cover 40,
+    ' D10 stirrups): dt = 4.0 + 0.1 (11 + 25 / 2) = 6.35 cm, d = 73.65, pt = 7.742 / (40 x 73.65) =
+    ' 0.00263, γ 1, n 15: xn1 = 0.224, k = (1 - xn1)(3 - xn1) - (xn1 - dt/d)(3 dt/d - xn1) = 2.149,
+    ' steel governs: C = pt x 3450 / (3 (1 - xn1)) x k = 8.37 and short-term rMo = 8.37 x 40 x
+    ' 73.65² x 1E-5 x 10 = 182 kN·m at the centre as at the ends (with dt left 0 it would be 203).
+    <Fact>
+    Public Sub CentreSectionKeepsItsEffectiveDepthWithoutALeftJoint()
+        OnUi(Sub()
+                 Enter("G1")
+                 frm.btnCalc.PerformClick()
+                 Assert.Equal({"182", "182", "182"}, {frm.lblResf50.Text, frm.lblResf52.Text, frm.lblResf54.Text})
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData("", "0", "[ スパン長 ] の値が誤っています")>
     <InlineData("8", "9", "[ スパン長 ] または [ 継手長 ] の値が誤っています")>
@@ -359,6 +387,40 @@ Public Class BeamTests
                                End Sub, ModalAnswers.Ok)
                  Assert.Equal(1, n)
                  Assert.Equal(0, pr_some_data)
+             End Sub)
+    End Sub
+
+    ' The selection ends with the record that fills the first page; the unselected one after it
+    ' must not start a second, empty page.
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoEmptyPage()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Pages(frm.PrintDocument1, Sub() Press(frm.ToolBar1, 2), ModalAnswers.Ok)
+                 Dim full = pr_xn * pr_yn                               ' records on one page
+                 WriteCases(full)
+                 Dim n = Pages(frm.PrintDocument1, Sub() Click(frm.mnuDataPrint),
+                               Sub(f)
+                                   Dim d = CType(f, frmPrnData)
+                                   d.lstTitle.SetItemChecked(full, False)
+                                   d.btnPrint.PerformClick()
+                               End Sub, ModalAnswers.Ok)
+                 Assert.Equal(1, n)
+             End Sub)
+    End Sub
+
+    ' No left joint, a right joint of 2 m: only the right joint's length is printed.
+    <Fact>
+    Public Sub PdfPrintsOnlyTheJointsThatExist()
+        OnUi(Sub()
+                 Enter("G1")
+                 frm.txtDatf119.Text = "2"
+                 Press(frm.ToolBar2, 0)
+                 Dim pdf = Path("j.pdf")
+                 Run(Sub() Click(frm.mnuPdf), ModalAnswers.FileName(pdf), ModalAnswers.No)
+                 Dim text = PdfText(pdf)
+                 Assert.Contains("(継手長：2.00)", text)
+                 Assert.DoesNotContain("継手長：0.00", text)
              End Sub)
     End Sub
 

@@ -368,6 +368,36 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ' An exported case whose lower column is switched off (Status 0) but still holds its member,
+    ' NL and NE: like the other three members, it is not read in.
+    <Fact>
+    Public Sub XmlImportSkipsALowerColumnSwitchedOff()
+        OnUi(Sub()
+                 Dim xml = TempFile("off.xml")
+                 Using frm = WithCases(1)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmExpXml).txtXmlPath.Text = xml
+                                                           CType(f, frmExpXml).BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim doc As New Xml.XmlDocument
+                     doc.Load(xml)
+                     CType(doc.GetElementsByTagName("下の柱")(0), Xml.XmlElement).SetAttribute("Status", "0")
+                     doc.Save(xml)
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Assert.Equal(1, counter)
+                     Dim datf1(9) As Single, datf2(17) As Single, dati(Sn) As Integer, opt(Sn) As Integer
+                     Dim resf(Rn) As Single, resi(Sn) As Integer, title As String = ""
+                     Assert.Equal(1, panel_s_ref(datf1, datf2, dati, opt, resf, resi, title, 1))
+                     Assert.Equal({0, 1}, {opt(2), opt(3)})
+                     Assert.Equal({0.0F, 0.0F, 400.0F}, {datf1(0), datf2(10), datf1(2)})
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- print -------------------------------------------------------------------------
 
     <Fact>
@@ -442,6 +472,36 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ' The selection ends with the record that fills the first page; the unselected one after it
+    ' must not start a second, empty page.
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoEmptyPage()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim drawn As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) drawn += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.mnuPrint.PerformClick()
+                     End Using
+                     Dim full = pr_xn * pr_yn                           ' records on one page
+                     For i As Integer = 1 To full
+                         Enter(frm, "K" & i)
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     drawn = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, drawn)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- start, help and end -------------------------------------------------------------
 
     <Fact>
@@ -466,6 +526,23 @@ Public Class PanelTests
                          Assert.Contains("保存を行わずに終了", answers.Texts.Single())
                      End Using
                      Assert.True(frm.Visible)
+                 End Using
+             End Sub)
+    End Sub
+
+    ' "No" to the question saves first; the file has no name yet, so Save As opens, and cancelling
+    ' it must keep the window and its unsaved case.
+    <Fact>
+    Public Sub EndKeepsTheCasesWhenTheirSaveAsIsCancelled()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     cur_name = ""
+                     Using answers As New ModalAnswers(ModalAnswers.No, ModalAnswers.Cancel)
+                         frm.mnuEnd.PerformClick()
+                         Assert.Equal(2, answers.Texts.Count)
+                     End Using
+                     Assert.True(frm.Visible)
+                     Assert.Equal(1, t_count)
                  End Using
              End Sub)
     End Sub
