@@ -304,6 +304,7 @@ Module Swall
             If swall_150(datf, dati, resf, kei_mat) = 0 Then Return 0
         End If
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Write)
+        Try
         Call title_fil(title, 0, (n - 1) * datsize + 1)
         For i = 0 To Dn
             FilePut(1, datf(i))
@@ -323,7 +324,9 @@ Module Swall
             s = CShort(kei_mat(i))
             FilePut(1, s)
         Next i
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
         Return 1
     End Function
 
@@ -474,7 +477,7 @@ Module Swall
                         Call swall_181(g, datf, dati, resf, title, kei_mat)
                         n = n + 1
                         ' pr_yn records fill a column; with pr_xn = 2 a second column follows.
-                        If j < counter And n = pr_yn Then
+                        If j < cls And n = pr_yn Then
                             n = 0
                             If pr_xn = 1 Or loop1 = 1 Then
                                 Return j + 1
@@ -545,7 +548,7 @@ Module Swall
         End Select
         pr_print1(g, f2, 11, dk, m(0))
 
-        If dati(21) = 0 Then Exit Sub
+        If dati(21) = 0 Then f2.Dispose() : Exit Sub
         pr_print1(g, f2, 12, dk, "開口補強筋 (設計せん断力 " & Format(resf(30), "#####0") & "kN)  作用力(kN)  必要at(mm2)  設計at(mm2)")
         For i = 0 To 2
             m(0) = tag(i) & " " & dati(2 + 2 * i) & "-" & bar_d_c(dati(3 + 2 * i))
@@ -555,6 +558,7 @@ Module Swall
             pr_print1(g, f2, 13 + i, dk + 2, m(0) & m(1) & m(2))
         Next i
         pr_print1(g, f2, 16, dk + 2, "( )内は縦横筋の有効atを控除した斜め筋の必要at")
+        f2.Dispose()
     End Sub
 
     ''' <summary>
