@@ -347,6 +347,7 @@ Public Module Base
             If base_b_150(datf, dati1, dati2, resf, resi, ls, kei_mat) = 0 Then Return 0
         End If
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Write)
+        Try
         Call title_fil(title, 0, (n - 1) * datsize + 1)
         For i = 0 To Dn
             FilePut(1, datf(i))
@@ -371,7 +372,9 @@ Public Module Base
         ' hundreds digit 1: the bond check is made (Chart Print prints τa1 then); thousands 0: fa, not 0.8fa
         x = dati2(1) + 10 * dati2(0) + 100 : FilePut(1, x)
         x = dati2(2) + 10 * dati2(3) + 100 * dati2(4) + 1000 * dati2(5) : FilePut(1, x)
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
         Return 1
     End Function
 
@@ -647,7 +650,7 @@ Public Module Base
                 If base_b_ref(datf0, dati1, dati2, resf, resi, ls, bt, kei_mat, i) > 0 Then
                     Call base_b_181(g, datf0, dati1, dati2, resf, resi, ls, bt, kei_mat)
                     sp = sp + 1
-                    If (i < counter) And (sp = pr_yn) Then
+                    If (i < counter1) And (sp = pr_yn) Then
                         sp = 0
                         If pr_xn = 1 Or sx = 1 Then
                             Return i + 1
@@ -819,6 +822,8 @@ Public Module Base
         pr_scale_x = xs * chrx / 220
         pr_scale_y = pr_scale_x
         Call base_b_182(g, datf)
+        f1.Dispose()
+        f2.Dispose()
     End Sub
 
     ''' <summary>
@@ -838,7 +843,7 @@ Public Module Base
         For i = 3 To 9
             datf(i) = 0.1 * datf(i)
         Next i
-        If datf(3) < 0.001 Or datf(6) < 0.001 Or datf(7) < 0.001 Or (datf(4) + datf(5)) < 0.001 Then Exit Sub
+        If datf(3) < 0.001 Or datf(6) < 0.001 Or datf(7) < 0.001 Or (datf(4) + datf(5)) < 0.001 Then sf.Dispose() : Exit Sub
         xc = chrx * pr_font_size2 / pr_font_size1
         yc = chry * pr_font_size2 / pr_font_size1
         Dim sw1, ss1, sw2, ss2 As Single
@@ -901,6 +906,7 @@ Public Module Base
         Call pr_line(g, xpos + sw1 + 54, ypos + 100, xpos + sw1 + 54, ypos + 100 - sh, 0, 0)
         Call pr_line(g, xpos + sw1 + 46, ypos + 100, xpos + sw1 + 54, ypos + 100, 0, 0)
         Call pr_line(g, xpos + sw1 + 46, ypos + 100 - sh, xpos + sw1 + 54, ypos + 100 - sh, 0, 0)
+        sf.Dispose()
     End Sub
 
     Public Sub base_b_190(ByVal datf() As Single, ByVal dati1() As Integer,
