@@ -369,6 +369,7 @@ Module Wall
         End If
         ' the layout wall_ref (and Chart Print's PWall.vb) reads: title, 43 Singles, 31 Shorts
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Write)
+        Try
         title_fil(title, 0, (n - 1) * datsize + 1)
         For j = 0 To Dn
             FilePut(1, datw(j))
@@ -396,7 +397,9 @@ Module Wall
         Next
         s = CShort(bound) : FilePut(1, s)
         s = CShort(ltp) : FilePut(1, s)
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
         Return 1
     End Function
 
@@ -731,6 +734,7 @@ Module Wall
             Dim z0 As Single = If(ltp = 1, h - rsw3(2), If(ltp = 3, h - rsw3(2) - rsw3(3), 0))
             g.DrawString(str.Trim(), f, System.Drawing.Brushes.Black, x0 + lb * rsw3(0) / rsw3(1) + 2, y0 + lh * z0 / h)
         End If
+        f.Dispose()
     End Sub
 
     ''' <summary>Prints one page from record pr_data_count; returns the next record, or 0 at the end.</summary>
@@ -856,6 +860,7 @@ Module Wall
             Call pr_line(g, (12 + 13 * i) * chrx, 9 * line_h, (12 + 13 * i) * chrx, 15 * line_h, 0, 1)
         Next
         Call wall_182(g, datw, rsw3, ltp)
+        f0.Dispose()
     End Sub
 
     ''' <summary>The pressure diagram on the page, 56 characters right and 3 lines down of the wall's box.</summary>
@@ -866,7 +871,7 @@ Module Wall
         Dim h As Single = datw(0)
         Dim i As Integer
         Dim str As String = ""
-        If h < 0.001 Or rsw3(1) < 0.001 Then Exit Sub
+        If h < 0.001 Or rsw3(1) < 0.001 Then f0.Dispose() : Exit Sub
         Call pr_line(g, x0, y0, x0, y0 + lh, 0, 1)
         Call pr_line(g, x0, y0 + lh, x0 + lb, y0 + lh, 0, 1)
         For i = 1 To 20
@@ -877,6 +882,7 @@ Module Wall
         Call pr_print0(g, f0, x0 + lb, y0 + lh - chry / 2, str & "(kN/m2)")
         Call num_out_32(h, str)
         Call pr_print0(g, f0, x0 - 2 * chrx - Len(str) * chrx, y0 + lh / 2 - chry / 2, str)
+        f0.Dispose()
     End Sub
 
     Public Sub wall_pdf()
