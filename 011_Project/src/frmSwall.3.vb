@@ -301,6 +301,7 @@ Partial Public Class frmSwall
             Dim ret As Integer = inf_100(9)
             If ret = 0 Then
                 mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf ret = -1 Then
                 e.Cancel = True
             End If
@@ -427,6 +428,7 @@ Partial Public Class frmSwall
         If frm.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
