@@ -278,6 +278,7 @@ Partial Public Class frmBase
             ans = inf_100(9)
             If ans = 0 Then
                 mnuSave_Click(eventSender, eventArgs)
+                If cur_name = "" Then Cancel = True
             ElseIf ans = -1 Then
                 Cancel = True
             End If
@@ -428,6 +429,7 @@ Partial Public Class frmBase
         If mina.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        mina.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
