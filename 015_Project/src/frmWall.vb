@@ -151,6 +151,7 @@ Partial Public Class frmWall
             ans = inf_100(9)
             If ans = 0 Then
                 mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf ans = -1 Then
                 e.Cancel = True
             End If
