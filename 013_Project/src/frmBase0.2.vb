@@ -53,6 +53,7 @@ Partial Public Class frmBase0
         ' nStat = 1 (a pick in cboTitle): the title of the record left is the one kept on DropDown
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -96,6 +97,7 @@ Partial Public Class frmBase0
         chkWeight2.Checked = int_to_bool(dati2(4))
         chkWeight1.Checked = int_to_bool(dati2(5))
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 
@@ -308,7 +310,12 @@ Partial Public Class frmBase0
         ' Save the case being left, under its own title, before loading the selected one.
         ' Otherwise the edits on the form are lost.
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         Dim i As Integer = cboTitle.SelectedIndex + 1
 
         If do_read(i) > 0 Then
@@ -538,10 +545,12 @@ Partial Public Class frmBase0
         ' Only an OK from the preview leads to printing. That goes through the print dialog and
         ' recalculates once more.
         If o.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            o.Dispose()
             Exit Sub
         End If
 
         mnuPrint_Click(sender, e)
+        o.Dispose()
 
     End Sub
 
@@ -609,6 +618,7 @@ mnuDataPrint_Click_exit:
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Close()
             End If
         Else
