@@ -18,6 +18,7 @@ Partial Public Class frmWall0
     ''' <summary>Recalculates the shown case and stores it in its place (a case that has its bars keeps them).</summary>
     Private Function do_calc() As Integer
         wall_get_val(Me, datw, opt0, opt2, bound, title)
+        cur_title = title
         If do_write(current) > 0 Then
             wall_show_res(Me, datw, rsw1, rsw2, bar_plw, opt0)
             t_count = t_count + 1
@@ -49,6 +50,7 @@ Partial Public Class frmWall0
     ''' <summary>Shows case n (its data, results and diagram).</summary>
     Private Sub show_case(ByVal n As Integer)
         wall_show_dat(Me, datw, opt0, opt2, bound, title)
+        cur_title = title
         wall_set_ctr(Me)
         wall_show_res(Me, datw, rsw1, rsw2, bar_plw, opt0)
         LinkBar1.Enabled = True
@@ -147,7 +149,12 @@ Partial Public Class frmWall0
         wall_get_val(Me, datw, opt0, opt2, bound, title)
         ' the case left keeps the title it had when the list was dropped down
         title = cur_title
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         Dim n As Integer = cboTitle.SelectedIndex + 1
         If do_read(n) > 0 Then
             show_case(n)
@@ -314,6 +321,7 @@ Partial Public Class frmWall0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
             Exit Sub
