@@ -251,6 +251,47 @@ Public Class SwallTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ErasingTheOnlyCaseLetsTheNextOneShow()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         u.mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "C9")
+                     frm.txtDatf10.Text = "900"
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     u = Update0()
+                     ' the new case 1, not the erased one left on screen
+                     Assert.Equal({"C9", "900", "1 / 1"}, {u.cboTitle.Text, u.txtDatf10.Text, u.lblCount.Text})
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TitlePickedByKeyKeepsTheTitleOfTheCaseLeft()
+        OnUi(Sub()
+                 Dim frm = WithCases(2)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0            ' an arrow key: no drop-down
+                     Assert.Equal("C1", u.cboTitle.Text)
+                     Assert.Equal("C2", get_title(2))
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>

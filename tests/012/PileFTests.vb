@@ -227,6 +227,25 @@ Public Class PileFTests
     End Sub
 
     <Fact>
+    Public Sub CloseWhoseSaveAsIsCancelledStaysOpen()
+        OnUi(Sub()
+                 Using frm = Known()
+                     cur_name = "" : cur_path = ""
+                     Assert.True(t_count > 0)
+                     ' 保存を行わずに終了? No: save first; then the Save As dialog is cancelled
+                     Using answers As New ModalAnswers(ModalAnswers.No, ModalAnswers.Cancel)
+                         frm.Close()
+                         Assert.Equal(2, answers.Texts.Count)
+                     End Using
+                     Assert.False(frm.IsDisposed)
+                     Assert.True(frm.Visible)
+                     Assert.Equal("1963", Cell(frm.DataGrid1, 0, 4))
+                     t_count = 0
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ZipSaveAndOpen()
         OnUi(Sub()
                  Dim zip = InWork("piles.zip")

@@ -61,6 +61,20 @@ Public Class PanelTests
     End Sub
 
     <Fact>
+    Public Sub ExteriorJointTakesKappaSeven()
+        OnUi(Sub()
+                 Using frm = Opened()
+                     Enter(frm, "")
+                     frm.cboPanel.SelectedIndex = 1        ' ト形: no left beam
+                     frm.btnCalc.PerformClick()
+                     ' one beam: Dj = 0.75·60 = 45, bj = 40 + 2·min((60 − 40)/4, 45/4) = 50;
+                     ' QAj = 0.1·κA 7·(1.05 − 0.5)·50·60 = 1155 kN (Ｔ形 would take 5)
+                     Assert.Equal("1155", frm.lblResf2.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MissingBeamSectionIsReportedAndResultsCleared()
         OnUi(Sub()
                  Using frm = Opened()
@@ -276,6 +290,34 @@ Public Class PanelTests
                          frm.mnuPdf.PerformClick()
                      End Using
                      Assert.Equal("%PDF", IO.File.ReadAllText(InWork("a.pdf")).Substring(0, 4))
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SelectedRecordsFillingThePageGiveNoBlankPage()
+        OnUi(Sub()
+                 Using frm = Opened("X1")
+                     Dim pages As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.mnuPrint.PerformClick()
+                     End Using
+                     ' a page holds pr_xn columns of pr_yn records: fill one, then one record more
+                     Dim per As Integer = pr_xn * pr_yn
+                     For i As Integer = 2 To per + 1
+                         Enter(frm, "X" & i)
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     pages = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmPrnData).lstTitle.SetItemChecked(per, False)
+                                                           CType(f, frmPrnData).btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, pages)
                  End Using
              End Sub)
     End Sub

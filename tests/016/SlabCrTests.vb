@@ -133,6 +133,20 @@ Public Class SlabCrTests
              End Sub)
     End Sub
 
+    ' With no target width the widths of the first case stand (Wmax 0.19 mm), nothing is worked
+    ' back, and the case is stored.
+    <Fact>
+    Public Sub NoTargetWidthStillCalculatesAndStores()
+        OnUi(Sub()
+                 Enter("S1")
+                 frm.txtDatf16.Text = "0"
+                 Assert.Empty(Run(Sub() Click(frm.mnuCalc)))
+                 Assert.Equal({"162.3", "0.13", "0.19", "", ""}, {frm.lblResf0.Text, frm.lblResf3.Text, frm.lblResf5.Text, frm.lblResf7.Text, frm.lblResf8.Text})
+                 Click(frm.mnuWrite)
+                 Assert.Equal(1, counter)
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData("txtDatf10", "", "スラブ厚")>
     <InlineData("txtDatf11", "200", "主筋のかぶり厚")>
@@ -208,6 +222,19 @@ Public Class SlabCrTests
     End Sub
 
     <Fact>
+    Public Sub EndWhoseSaveAsIsCancelledStaysOpen()
+        OnUi(Sub()
+                 WriteCases(1)
+                 cur_name = "" : cur_path = ""             ' never saved
+                 ' 保存を行わずに終了? No: save first; then the Save As dialog is cancelled
+                 Assert.Equal(2, Run(Sub() Click(frm.mnuEnd), ModalAnswers.No, ModalAnswers.Cancel).Count)
+                 Assert.False(frm.IsDisposed)
+                 Assert.True(frm.Visible)
+                 Assert.Equal(1, counter)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ZipSaveAndOpen()
         OnUi(Sub()
                  WriteCases(2)
@@ -266,6 +293,20 @@ Public Class SlabCrTests
                  Assert.Equal("S2", u.cboTitle.Text)
                  Assert.Equal({"150", "10", "200", "21"}, {u.txtDatf10.Text, u.txtDatf12.Text, u.txtDatf14.Text, u.cboFc.Text})
                  Assert.Equal(1, u.cboBar0.SelectedIndex)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub XmlImportAfterACalculationShowsNoResults()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Dim xml = Path("r.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Run(Sub() Click(frm.mnuNew), ModalAnswers.Yes)
+                 Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml))
+                 Dim u = Update0()
+                 ' imported inputs are stored without results until they are calculated again
+                 Assert.Equal({"", "", ""}, {u.lblResf0.Text, u.lblResf5.Text, u.lblResf6.Text})
              End Sub)
     End Sub
 

@@ -102,6 +102,77 @@ Public Class HogoTests
              End Sub)
     End Sub
 
+    ''' <summary>The shown case exported to XML (its one Record).</summary>
+    Private Shared Function Exported(frm As frmHogo) As Xml.XmlDocument
+        Dim xml = TempFile("one.xml")
+        Using answers As New ModalAnswers(Sub(f)
+                                              CType(f, frmExpXml).txtXmlPath.Text = xml
+                                              CType(f, frmExpXml).BtnOK.PerformClick()
+                                          End Sub)
+            Active(frm) : frm.mnuExpXml.PerformClick()
+        End Using
+        Dim doc As New Xml.XmlDocument
+        doc.Load(xml)
+        Return doc
+    End Function
+
+    ''' <summary>
+    ''' 端部に配置, hinge at the left end only, right end moment 1 kN·m, span 16 m: y = 1.2·Mp 308 =
+    ''' 369.6, m = 1.2, slope 370.8/16 = 23.17 per m. The step is min(250·26/40, 65·4.5685)/100 =
+    ''' 1.625 m, 37.66 kN·m of moment. From the left the moment at 0, 1.625 and 3.25 m (369.6, 331.9,
+    ''' 294.3) stays above My 275 and at 4.875 m (256.6) falls below it: 3 braces at 1.625 m, the
+    ''' rest 16 − 4.875 = 11.125 (exported to two places).
+    ''' </summary>
+    <Fact>
+    Public Sub EndBracingWalksTheMomentLinearly()
+        OnUi(Sub()
+                 Using frm As New frmHogo
+                     frm.Show()
+                     Enter(frm, "G4", "16")
+                     frm.cboMethod.SelectedIndex = 1
+                     frm.cboHinge.SelectedIndex = 1
+                     frm.txtDatf13.Text = "1"
+                     frm.mnuWrite.PerformClick()
+                     Dim doc = Exported(frm)
+                     Assert.Equal("3", doc.GetElementsByTagName("補剛数")(0).InnerText.Trim())
+                     Assert.Equal({"1.63", "1.63", "1.63", "11.13"}, doc.GetElementsByTagName("lb").Cast(Of Xml.XmlNode).Select(Function(x) x.InnerText.Trim()).ToArray())
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>Span 1.5 m under one step of 1.625 m: no brace, one segment of the whole span.</summary>
+    <Fact>
+    Public Sub EndBracingOnAShortSpanReportsTheWholeSpan()
+        OnUi(Sub()
+                 Using frm As New frmHogo
+                     frm.Show()
+                     Enter(frm, "G5", "1.5")
+                     frm.cboMethod.SelectedIndex = 1
+                     frm.cboHinge.SelectedIndex = 0
+                     frm.mnuWrite.PerformClick()
+                     Dim doc = Exported(frm)
+                     Assert.Equal("0", doc.GetElementsByTagName("補剛数")(0).InnerText.Trim())
+                     Assert.Equal({"1.50"}, doc.GetElementsByTagName("lb").Cast(Of Xml.XmlNode).Select(Function(x) x.InnerText.Trim()).ToArray())
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>End steel 4 (490N class) takes the moment factor keisu(1) 1.10 in the calculation.</summary>
+    <Fact>
+    Public Sub ExportedMomentFactorIsTheOneUsed()
+        OnUi(Sub()
+                 Using frm As New frmHogo
+                     frm.Show()
+                     Enter(frm, "G6", "8")
+                     frm.cboMethod.SelectedIndex = 1
+                     frm.cboHinge.SelectedIndex = 0
+                     frm.cboSteelMat0.SelectedIndex = 4
+                     frm.mnuWrite.PerformClick()
+                     Assert.Equal("1.10", Exported(frm).GetElementsByTagName("応力割増率")(0).InnerText.Trim())
+                 End Using
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData("", 0, 0, "スパン長")>
     <InlineData("8", 0, -1, "部材を指定")>
@@ -426,6 +497,34 @@ Public Class HogoTests
                      End Using
                      Assert.True(drawn >= 1)
                      Assert.Equal(0, pr_data_count)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SelectedCasesFillingThePageGiveNoBlankPage()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim pages As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.mnuPrint.PerformClick()
+                     End Using
+                     ' a page holds pr_xn columns of pr_yn cases: fill one, then one case more
+                     Dim per As Integer = pr_xn * pr_yn
+                     For k As Integer = 2 To per + 1
+                         Enter(frm, "B" & k, "8")
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     pages = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmPrnData).lstTitle.SetItemChecked(per, False)
+                                                           CType(f, frmPrnData).btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, pages)
                  End Using
              End Sub)
     End Sub
