@@ -529,7 +529,12 @@ Partial Public Class frmPhc0
         If frm_act = 1 Then Exit Sub
         ' The text already shows the picked title, so the one kept at DropDown is stored.
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         Dim n As Integer = cboTitle.SelectedIndex + 1
         If do_read(n) > 0 Then
             current = n
