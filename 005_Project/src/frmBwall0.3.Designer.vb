@@ -1450,7 +1450,7 @@ Partial Class frmBwall0
         '
         Me.txtDati2.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.txtDati2.Location = New System.Drawing.Point(88, 68)
-        Me.txtDati2.Maximum = New Decimal(New Integer() {9, 0, 0, 0})
+        Me.txtDati2.Maximum = New Decimal(New Integer() {99, 0, 0, 0})
         Me.txtDati2.Name = "txtDati2"
         Me.txtDati2.Size = New System.Drawing.Size(36, 20)
         Me.txtDati2.TabIndex = 7
