@@ -214,6 +214,31 @@ Public Class BeamGenTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Picking another case while the one on screen cannot be written (stirrup spacing 0) keeps that case
+    ''' and its edit on screen.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateWindowKeepsACaseThatCannotBeWritten()
+        OnUi(Sub()
+                 Dim frm = WithCases(2)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(u.cboTitle, {EventArgs.Empty})
+                     u.txtDati5.Value = 0
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         u.cboTitle.SelectedIndex = 0
+                         Assert.Contains("スタラップ間隔", answers.Texts.Single())
+                     End Using
+                     Assert.Equal("C2", u.cboTitle.Text)
+                     Assert.Equal(0D, u.txtDati5.Value)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub UpdateWindowSortsBrowsesEditsAndErases()
         OnUi(Sub()
@@ -372,6 +397,35 @@ Public Class BeamGenTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The cover is written as an attribute of スタラップ筋材料 and read back from it: a case with
+    ''' cover 50 comes back with 50, not the default 40.
+    ''' </summary>
+    <Fact>
+    Public Sub XmlImportKeepsTheCover()
+        OnUi(Sub()
+                 Dim xml = TempFile("cover.xml"), htm = TempFile("cover.htm")
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "cover")
+                     frm.txtDatf5.Text = "50"
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(ExportTo(xml, htm))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         frm.mnuNew.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Assert.Equal("50", Update0().txtDatf5.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub XmlImportOfBrokenFileKeepsCases()
         OnUi(Sub()
@@ -427,6 +481,41 @@ Public Class BeamGenTests
                      End Using
                      Assert.True(drawn >= 1)
                      Assert.Equal(0, pr_data_count)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 選択印刷 of all but the last case, where the selected cases fill exactly one page: one page,
+    ''' not a second one with only the header.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectedPrintEndsWithTheLastSelectedCase()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     Dim pages As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         PressTool(frm.ToolBar1, 2)                    ' sets pr_xn and pr_yn for the page
+                     End Using
+                     Dim full As Integer = pr_xn * pr_yn
+                     For i As Integer = 2 To full + 1
+                         Enter(frm, "C" & i)
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     pages = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, pages)
                  Finally
                      Shut(frm)
                  End Try

@@ -258,6 +258,31 @@ Public Class PhcTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Picking another case while the one on screen cannot be written (Fc emptied) keeps that case
+    ''' and its edit on screen.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateWindowKeepsACaseThatCannotBeWritten()
+        OnUi(Sub()
+                 Dim frm = WithCases(2)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(u.cboTitle, {EventArgs.Empty})
+                     u.txtDatf0.Text = ""
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         u.cboTitle.SelectedIndex = 0
+                         Assert.Contains("Fc", answers.Texts.Single())
+                     End Using
+                     Assert.Equal("C2", u.cboTitle.Text)
+                     Assert.Equal("", u.txtDatf0.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub UpdateWindowSortsBrowsesEditsAndErases()
         OnUi(Sub()
@@ -465,6 +490,41 @@ Public Class PhcTests
                      End Using
                      Assert.True(pages >= 1)
                      Assert.Equal(0, pr_data_count)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 選択印刷 of all but the last case, where the selected cases fill exactly one page: one page,
+    ''' not a second one with only the header.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectedPrintEndsWithTheLastSelectedCase()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     Dim pages As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         PressTool(frm.ToolBar1, 2)                    ' sets pr_xn and pr_yn for the page
+                     End Using
+                     Dim full As Integer = pr_xn * pr_yn
+                     For i As Integer = 2 To full + 1
+                         Enter(frm, "C" & i)
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     pages = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, pages)
                  Finally
                      Shut(frm)
                  End Try

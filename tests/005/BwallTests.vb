@@ -122,6 +122,26 @@ Public Class BwallTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 12 bottom bars (the top layer allows up to 99) stay 12: the case is stored and copied back
+    ''' with 12, not cut to 9.
+    ''' </summary>
+    <Fact>
+    Public Sub TwelveBottomBarsAreKept()
+        OnUi(Sub()
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "twelve")
+                     frm.txtDati2.Value = 12
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuCopy1.PerformClick()
+                     Assert.Equal(12D, frm.txtDati2.Value)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- cases -------------------------------------------------------------------------
 
     <Fact>
@@ -209,6 +229,31 @@ Public Class BwallTests
                      u.mnuAdd.PerformClick()
                      u.mnuClose.PerformClick()
                      Assert.False(u.Visible)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Picking another case while the one on screen cannot be written (wall 90 thick) keeps that case
+    ''' and its edit on screen.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateWindowKeepsACaseThatCannotBeWritten()
+        OnUi(Sub()
+                 Dim frm = WithCases(2)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(u.cboTitle, {EventArgs.Empty})
+                     u.txtDatf4.Text = "90"
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         u.cboTitle.SelectedIndex = 0
+                         Assert.Contains("壁厚が100mm以下", answers.Texts.Single())
+                     End Using
+                     Assert.Equal("C2", u.cboTitle.Text)
+                     Assert.Equal("90", u.txtDatf4.Text)
                  Finally
                      Shut(frm)
                  End Try
@@ -377,7 +422,120 @@ Public Class BwallTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Single wall bars go out as "1-D10@200" and come back single; a 高強度 stirrup goes out by its
+    ''' name, "2-KH785@200".
+    ''' </summary>
+    <Fact>
+    Public Sub XmlKeepsSingleWallBarsAndTheHighStrengthStirrup()
+        OnUi(Sub()
+                 Dim xml = TempFile("single.xml")
+                 Dim frm = WithCases(0)
+                 Try
+                     Using answers As New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                                Dim m = CType(f, frmMat3)
+                                                                                m.txtBarName.Text = "KH785"
+                                                                                m.txtBar0.Text = "13" : m.txtBar1.Text = "1.27" : m.txtBar2.Text = "295"
+                                                                                m.txtBar3.Text = "785" : m.txtBar4.Text = "0.002" : m.txtBar5.Text = "1.2"
+                                                                                m.chkHiBar.Checked = True
+                                                                            End Sub))
+                         frm.mnuHiBar.PerformClick()
+                     End Using
+                     Enter(frm, "single")
+                     frm.chkDati13.Checked = True                      ' single wall bars
+                     frm.mnuWrite.PerformClick()
+                     Enter(frm, "hi")
+                     frm.cboBar21.SelectedIndex = 11                   ' 高強度 stirrups
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim x = CType(f, frmExpXml)
+                                                           x.txtXmlPath.Text = xml
+                                                           x.BtnOK.PerformClick()
+                                                       End Sub)
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim doc As New Xml.XmlDocument
+                     doc.Load(xml)
+                     Assert.Equal("1-D10@200", doc.GetElementsByTagName("壁縦筋")(0).InnerText)
+                     Assert.Equal("2-KH785@200", doc.GetElementsByTagName("ST")(1).InnerText)
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         frm.mnuNew.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     Assert.Equal("single", u.cboTitle.Text)
+                     Assert.True(u.chkDati13.Checked)
+                 Finally
+                     hi_bar = 0
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- print -------------------------------------------------------------------------
+
+    ''' <summary>
+    ''' ML = -37 kN·m puts the long-term check on the bottom bars (3-D25): its line reads
+    ''' "σc = .., σt = .., Ma = .. > 37kN･m" as the top-tension line does for a positive ML.
+    ''' </summary>
+    <Fact>
+    Public Sub PdfPrintsTheLongTermCheckForBottomTension()
+        OnUi(Sub()
+                 Dim pdf = TempFile("bottom.pdf")
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "bottom")
+                     frm.txtDatf6.Text = "-37"
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                         frm.mnuPdf.PerformClick()
+                     End Using
+                 Finally
+                     Shut(frm)
+                 End Try
+                 Dim text = PdfText(pdf).Replace(" ", "").Replace(vbLf, "")
+                 Assert.Contains(">37kN･m", text)
+                 Assert.Equal(3, text.Split({"σc="}, StringSplitOptions.None).Length - 1)   ' long term and both short terms
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 選択印刷 of all but the last case, where the selected cases fill exactly one page: one page,
+    ''' not a second one with only the header.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectedPrintEndsWithTheLastSelectedCase()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     Dim pages As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         PressTool(frm.ToolBar1, 2)                    ' sets pr_xn and pr_yn for the page
+                     End Using
+                     Dim full As Integer = pr_xn * pr_yn
+                     For i As Integer = 2 To full + 1
+                         Enter(frm, "C" & i)
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     pages = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, pages)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
 
     <Fact>
     Public Sub PdfIsARealFileWithTheCase()

@@ -97,6 +97,55 @@ Public Class YohTests
              End Sub)
     End Sub
 
+    ' Trial wedge (試行くさび法) with the ground rising at β 15° to H0 1.0 m (ro = 1.0/3.5 = 0.2857, the
+    ' break at c1 = atan(1.2857·tan15°/0.2857) = 50.3°): the seismic stem coefficient takes θ = atan 0.2
+    ' = 11.31° and δ = φ/2 = 15°. The largest trial is ω = 41°: (cot41°·(1 + 2ro) + (cot41° - cot15°)·ro²)
+    ' ·sin(41° + 11.31° - 30°)/cos(41° - 30° - 15°) = 1.5970·0.3805 = 0.6077 (with the normal θ 0, δ 20°
+    ' it would be 0.3707). M = 0.6077·1.8·3.1³/6·cos15° + 2.4·3.1²·(0.4 + 2·0.3)·0.2/6 = 5.246 + 0.769
+    ' = 6.02 t·m, 60.2 kN·m (0.3707 would give 39.7).
+    <Fact>
+    Public Sub SeismicTrialWedgeUsesTheSeismicAngles()
+        OnUi(Sub()
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "wedge")
+                     frm.cboKa.SelectedIndex = 3
+                     frm.txtDatf16.Text = "15"
+                     frm.txtDatf25.Text = "1.0"
+                     frm.btnCalc.PerformClick()
+                     frm.cboResult.SelectedIndex = 1                 ' 地震時の計算
+                     Assert.StartsWith("60.2", Shown(frm, 17)(0))
+                 Finally
+                     frm.cboResult.SelectedIndex = 0
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ' W1 = 2.4·(3.0 + 0.5 - 0.4)·(0.4 + 0.3)/2 = 2.604 t, 26.0 kN, plus 追加重量 10 kN: 36.0. A refused
+    ' calculation (T1 empty) leaves the results of the last one, without adding the 10 kN again.
+    <Fact>
+    Public Sub RefusedCalculationAddsNoExtraWeight()
+        OnUi(Sub()
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "extra")
+                     frm.txtDatf26.Text = "10"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("36.0", Shown(frm, 0)(0))
+                     frm.txtDatf8.Text = ""
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.btnCalc.PerformClick()
+                     End Using
+                     frm.cboResult.SelectedIndex = 1
+                     frm.cboResult.SelectedIndex = 0
+                     Assert.Equal("36.0", Shown(frm, 0)(0))
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData("txtDatf1", "", " 摩擦係数を入力して下さい ")>
     <InlineData("txtDatf19", "0.8", " 地盤の傾斜角が地震時土圧公式の適用外です ")>
@@ -281,6 +330,31 @@ Public Class YohTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Picking another case while the one on screen cannot be written (T1 emptied) keeps that case
+    ''' and its edit on screen.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateWindowKeepsACaseThatCannotBeWritten()
+        OnUi(Sub()
+                 Dim frm = WithCases(2)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(u.cboTitle, {EventArgs.Empty})
+                     u.txtDatf8.Text = ""
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         u.cboTitle.SelectedIndex = 0
+                         Assert.Contains("T1", answers.Texts.Single())
+                     End Using
+                     Assert.Equal("C2", u.cboTitle.Text)
+                     Assert.Equal("", u.txtDatf8.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -401,6 +475,42 @@ Public Class YohTests
                      End Using
                      Assert.Equal(2, counter)
                      Assert.Equal("C2", u.cboTitle.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 前面土の重量 goes out with the case that uses it (and its 地震時 record) and comes back to that
+    ''' case only.
+    ''' </summary>
+    <Fact>
+    Public Sub XmlImportKeepsTheFrontSoilWeight()
+        OnUi(Sub()
+                 Dim xml = TempFile("front.xml"), htm = TempFile("front.htm")
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "front")
+                     frm.chkOpt2.Checked = True                      ' 前面土の重量
+                     frm.mnuWrite.PerformClick()
+                     Enter(frm, "plain")
+                     frm.chkOpt2.Checked = False
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(ExportTo(xml, htm))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         frm.mnuNew.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+                         frm.mnuImpXML.PerformClick()
+                     End Using
+                     Dim u = Update0()
+                     Assert.Equal("plain", u.cboTitle.Text)
+                     Assert.False(u.chkOpt2.Checked)
+                     u.cboTitle.SelectedIndex = 0
+                     Assert.True(u.chkOpt2.Checked)
                  Finally
                      Shut(frm)
                  End Try
