@@ -156,7 +156,7 @@ Module XmlMod
         If (strVal = "") Then
             buf &= " />"
         Else
-            buf = buf & ">" & Trim$(strVal) & "</" & strTag & ">"
+            buf = buf & ">" & Replace(Replace(Replace(Trim$(strVal), "&", "&amp;"), "<", "&lt;"), ">", "&gt;") & "</" & strTag & ">"
         End If
 
         For i = 1 To nIndent + 1
