@@ -977,9 +977,9 @@ Public Module BeamF
                 If resi(Dn) = 0 Then Continue For
                 Call beam_181(g, datf, dati, resf, resi, title, kei_mat)
                 pr_row = pr_row + 1
-                ' No break is taken at record counter, so filling the last row there returns 0
+                ' No break is taken at record j, so filling the last row there returns 0
                 ' rather than starting an empty page.
-                If i < counter Then
+                If i < j Then
                     If pr_row = pr_yn Then
                         pr_row = 0
                         If pr_xn = 1 Or pr_col = 1 Then
@@ -1312,6 +1312,8 @@ Public Module BeamF
         Call pr_line(g, 58 * chrx, 9 * line_h, pr_xw * chrx, 9 * line_h, 0, 1)
         Call pr_line(g, 58 * chrx, 11 * line_h, pr_xw * chrx, 11 * line_h, 0, 1)
         Call pr_line(g, 58 * chrx, 13 * line_h, pr_xw * chrx, 13 * line_h, 0, 1)
+        font_h1.Dispose()
+        font_h2.Dispose()
 
     End Sub
 
