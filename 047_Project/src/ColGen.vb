@@ -817,7 +817,7 @@ Public Module ColGen
 
                     ' A page holds at most two columns of pr_yn records. The last record never
                     ' starts a new page.
-                    If kt2 < counter And kp2 = pr_yn Then
+                    If kt2 < kt1 And kp2 = pr_yn Then
 
                         kp2 = 0
 
@@ -1029,6 +1029,7 @@ Public Module ColGen
         pr_line(g, 49 * chrx, 5 * line_h, 49 * chrx, 8 * line_h, 0, 1)
         pr_line(g, 56 * chrx, 5 * line_h, 56 * chrx, 8 * line_h, 0, 1)
         pr_line(g, 63 * chrx, 5 * line_h, 63 * chrx, 8 * line_h, 0, 1)
+        fontStd1.Dispose()
 
     End Sub
 
