@@ -1173,8 +1173,8 @@ Module Col_n
                 If col_n_ref(datf1, datf2, dati, opt, resf, resi, title, i) > 0 Then
                     col_n_181(g, datf1, datf2, dati, opt, resf, resi, title)
                     count = count + 1
-                    ' No further page is requested after the last record in the file.
-                    If i < counter And count = pr_yn Then
+                    ' No further page is requested after the last record to print.
+                    If i < count2 And count = pr_yn Then
                         count = 0
                         If pr_xn = 1 Or group = 1 Then
                             Return (i + 1)
@@ -1483,6 +1483,7 @@ Module Col_n
         pr_line(g, line * chrx, line_h, line * chrx, (pr_yw - 1) * line_h, 0, 1)
         pr_line(g, 15 * chrx, line_h, 15 * chrx, (pr_yw - 1) * line_h, 0, 1)
         pr_line(g, 31 * chrx, 2 * line_h, 31 * chrx, (pr_yw - 1) * line_h, 0, 1)
+        prn_font.Dispose()
     End Sub
 
     ''' <summary>
