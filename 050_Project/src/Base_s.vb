@@ -1453,7 +1453,7 @@ Public Module Base_s
 
                     ' pr_yn records fill a column; pr_xn = 1 means one column per page, any other
                     ' value two. A break happens only when records remain.
-                    If si < counter And n3 = pr_yn Then
+                    If si < ifile And n3 = pr_yn Then
                         n3 = 0
                         If pr_xn = 1 Or n1 = 1 Then Return si + 1
                         n1 = 1
