@@ -727,7 +727,7 @@ Module Deck
                     '***********************************************************
                     '改頁印刷を基本とする最終データでない場合
                     '改頁処理（f<maxの場合）
-                    If k < counter And k2 = pr_yn Then
+                    If k < max_data And k2 = pr_yn Then
                         k2 = 0
                         If pr_xn = 1 Or k1 = 1 Then
                             Return k + 1
