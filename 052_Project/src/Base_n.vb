@@ -760,9 +760,9 @@ Public Module Base_n
                     Call base_n_181(g, datf, dati, resf, title)
                     next_line = next_line + 1
                     ' With pr_xn = 1 a page holds pr_yn records; otherwise next_page marks a
-                    ' second block and a page holds 2*pr_yn. Record counter never forces a page
+                    ' second block and a page holds 2*pr_yn. Record last_data never forces a page
                     ' break.
-                    If ii < counter And next_line = pr_yn Then
+                    If ii < last_data And next_line = pr_yn Then
                         next_line = 0
                         If pr_xn = 1 Or next_page = 1 Then
                             Return ii + 1
@@ -914,6 +914,7 @@ Public Module Base_n
             text_row = text_row + 1
             pr_print1(g, f1, text_row, 2, "ベースプレート下面のせん断力  " & w_nd(0) & w_nd(1) & w_nd(2))
         End If
+        f1.Dispose()
 
     End Sub
 
