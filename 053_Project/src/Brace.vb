@@ -453,7 +453,7 @@ Module Brace
                     brace_181(g, datf, dati, resf, title)
                     c_page = c_page + 1
 
-                    If i < counter And c_page = pr_yn Then
+                    If i < cur And c_page = pr_yn Then
                         c_page = 0
                         ' j is 0 on entry. With more than one column, the first full column
                         ' continues on the same page and the second ends it.
@@ -563,6 +563,7 @@ Module Brace
         s = s & " ( le = " & Format(resf(15), "######0")
         s = s & ", A5 = " & Format(resf(16), "######0") & " )"
         pr_print2(g, g_font, pp(pp_c), 2, "5.溶接部", s1, s)
+        g_font.Dispose()
     End Sub
 
     ''' <summary>
