@@ -626,9 +626,9 @@ Public Module Beam_n
                     pcount = pcount + 1
                     ' When pcount reaches pr_yn and records remain, the page ends if pr_xn is 1 or
                     ' sp_line is already 1. Otherwise sp_line becomes 1 and printing continues on
-                    ' the same page. The cd < counter test keeps an exact fit from starting an
+                    ' the same page. The cd < p3 test keeps an exact fit from starting an
                     ' empty page.
-                    If cd < counter And pcount = pr_yn Then
+                    If cd < p3 And pcount = pr_yn Then
                         pcount = 0
                         If pr_xn = 1 Or sp_line = 1 Then
                             Return cd + 1
@@ -718,6 +718,8 @@ Public Module Beam_n
             Else
                 pt(2) = pt(2) & " > 1.0"
             End If
+        Else
+            pt(2) = ""
         End If
         pt(3) = " → 区分 " & KUBUN1(dati(2))
         If resi(0) = 1 Then
@@ -784,6 +786,7 @@ Public Module Beam_n
             y1 = y1 + 1
             pr_print1(g, fnt, y1, 2, pt(0) & pt(1))
         End If
+        fnt.Dispose()
     End Sub
 
     Public Sub beam_n_190(ByVal datf1() As Single, ByVal datf2() As Single, ByVal dati() As Integer, _
