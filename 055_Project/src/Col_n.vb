@@ -1113,7 +1113,7 @@ Public Module Col_n
                 If col_n_ref(datf1, datf2, dati, resf, resi, title, lcnt) > 0 Then
                     col_n_181(g, datf1, datf2, dati, resf, resi, title)
                     l4 = l4 + 1
-                    If lcnt < counter And l4 = pr_yn Then
+                    If lcnt < scnt And l4 = pr_yn Then
                         l4 = 0
                         If pr_xn = 1 Or l6 = 1 Then
                             col_n_180 = lcnt + 1 : Exit Function
@@ -1367,6 +1367,7 @@ Public Module Col_n
             csy = csy + 1
             pr_print1(g, myFont, csy, 2, s(0) + s(1))
         End If
+        myFont.Dispose()
 
 
     End Sub
