@@ -676,9 +676,9 @@ Public Module Panel_s
                 If panel_s_ref(datf1, datf2, dati, opt, resf, resi, title, ic) > 0 Then
                     panel_s_181(g, datf1, datf2, dati, opt, resf, resi, title)
                     pd = pd + 1
-                    ' No break is returned after record counter, so the last record never starts
+                    ' No break is returned after record j, so the last record never starts
                     ' an empty page.
-                    If ic < counter And pd = pr_yn Then
+                    If ic < j And pd = pr_yn Then
                         pd = 0
                         If pr_xn = 1 Or pn = 1 Then
                             panel_s_180 = ic + 1
@@ -835,6 +835,7 @@ Public Module Panel_s
             End If
         End If
         Call pr_print1(g, font, 5, 2, s & a(1) & a(2))
+        font.Dispose()
 
     End Sub
     '
@@ -1100,6 +1101,7 @@ Public Module Panel_s
                             If GetIntAttr(reader, "Status") = 0 Then el = -1
                         Case "下の柱"
                             el = 2
+                            If GetIntAttr(reader, "Status") = 0 Then el = -1
                         Case "上の柱"
                             el = 3
                             If GetIntAttr(reader, "Status") = 0 Then el = -1
