@@ -387,4 +387,33 @@ Public Class BeamFTests
                  End Using
              End Sub)
     End Sub
+
+    ' A data print whose selection fills its page exactly, with the case after it left out: one page
+    ' (beam_180 breaks at the last selected case, not at counter), no blank page after it.
+    <Fact>
+    Public Sub DataPrintOfAFullPageAddsNoBlankPage()
+        OnUi(Sub()
+                 Dim perPage As Integer
+                 Using frm = Opened("B1")
+                     frm.PrintDocument1.PrintController = New PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.mnuPrint.PerformClick()
+                     End Using
+                     perPage = pr_xn * pr_yn
+                 End Using
+                 Using frm = Opened(Enumerable.Range(1, perPage + 1).Select(Function(i) "B" & i).ToArray())
+                     Dim pages As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                     frm.PrintDocument1.PrintController = New PreviewPrintController
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(perPage, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         Gui.Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, pages)
+                 End Using
+             End Sub)
+    End Sub
 End Class
