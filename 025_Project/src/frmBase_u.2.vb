@@ -230,6 +230,7 @@ Partial Public Class frmBase_u
             n = inf_100(9)
             If n = 0 Then
                 mnuSave_Click(eventSender, eventArgs)
+                If cur_name = "" Then eventArgs.Cancel = True
             ElseIf n = -1 Then
                 eventArgs.Cancel = True
             End If
@@ -349,6 +350,7 @@ Partial Public Class frmBase_u
         If Dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        Dlg.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
