@@ -338,6 +338,7 @@ Partial Public Class frmBase_u0
         PrintDocument1.DocumentName = cur_name
         frmPrev.PrintPreviewControl1.Document = PrintDocument1
         If frmPrev.ShowDialog = Windows.Forms.DialogResult.OK Then mnuPrint_Click(eventSender, eventArgs)
+        frmPrev.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
@@ -458,6 +459,9 @@ Partial Public Class frmBase_u0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf eventArgs Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(eventArgs, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
@@ -465,7 +469,12 @@ Partial Public Class frmBase_u0
         Dim tmp As Integer
         If frm_act = 1 Then Exit Sub
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         tmp = cboTitle.SelectedIndex + 1
         If do_read(tmp) > 0 Then
             current = tmp
