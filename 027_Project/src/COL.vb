@@ -1385,7 +1385,7 @@ Skip1:
                 Call col_181(g, datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat)
                 k = k + 1
 
-                If t < counter Then
+                If t < last Then
                     If k = pr_yn Then
                         k = 0
                         If pr_xn = 1 Or j = 1 Then
@@ -1746,6 +1746,7 @@ Skip1:
         Call pr_line(g, 17 * chrx, line_h, 17 * chrx, 24 * line_h, 0, 1)
         Call pr_line(g, 33 * chrx, line_h, 33 * chrx, 24 * line_h, 0, 1)
         Call pr_line(g, dsp_up * chrx, line_h, dsp_up * chrx, (pr_yw - 1) * line_h, 0, 1)
+        f1.Dispose()
     End Sub
 
     Private Function col_182(ByVal s As Single) As String
