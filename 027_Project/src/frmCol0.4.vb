@@ -367,7 +367,10 @@ Partial Public Class frmCol0
                 If dati2(i) <> 3 Then
                     ' This is the inverse of get_val: index = stored number - shp_num(shape) + 1.
                     ' Changing one without the other shifts the selected member by one.
-                    cboMem(i).SelectedIndex = dati2(2 + i) - shp_num(dati2(i)) + 1
+                    ' A member that get_val stored as 0 for its type keeps the leading entry.
+                    If Not ((opt(4) = 4 And i = 0) Or (opt(4) = 3 And i = 1)) Then
+                        cboMem(i).SelectedIndex = dati2(2 + i) - shp_num(dati2(i)) + 1
+                    End If
                 Else
                     For j = 0 To 3
                         txtDatf2(i, j).Text = float_to_str(datf2(i, j), 0)
@@ -923,6 +926,7 @@ Partial Public Class frmCol0
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frm.Dispose()
 
     End Sub
 
