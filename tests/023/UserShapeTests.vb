@@ -185,4 +185,15 @@ Public Class UserShapeTests
                  frm.Close()
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub UnequalAngleListsBothLegs()
+        OnUi(Sub()
+                 Dim frm = Opened()
+                 ' L-100×75×7: A 100, B 75, t 7; the list shows A x B x t
+                 Add(frm, 3, "100", "75", "7", Nothing, "11.75", "118", "56.75", "17.25", "10.25", "1.5")
+                 Assert.Equal({"L- 100 x 75 x 7"}, Items(frm, 3))
+                 frm.Close()
+             End Sub)
+    End Sub
 End Class

@@ -101,6 +101,35 @@ Public Class BeamTests
     End Sub
 
     <Fact>
+    Public Sub AngleUnderCompressionTakesTheBendingRatioAtTheLegTip()
+        OnUi(Sub()
+                 Using frm As New frmBeam_s
+                     frm.Show()
+                     Active(frm)
+                     Enter(frm, "L", "5", 6)                   ' L (kind 12): the list opens
+                     frm.chkStress.Checked = True               ' M 0.5 kN·m, Q 1 kN given, no own weight
+                     frm.txtDatf13.Text = "0.5"
+                     frm.txtDatf14.Text = "1"
+                     frm.chkJiju.Checked = False
+                     frm.txtDatf15.Text = "10"                  ' N 10 kN compression
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmBeam_s2)
+                                                           d.lvMembList.Items.Cast(Of ListViewItem).First(Function(it) it.Text.Trim() = "L- 65 x 65 x 6").Selected = True
+                                                           d.btnOK.PerformClick()
+                                                       End Sub)
+                         frm.btnCalc.PerformClick()
+                     End Using
+                     ' L-65×65×6: Iu 46.6, Iv 12.2 cm⁴, e 1.81 cm; M 5 t·cm on the 45° axes (×0.7071):
+                     ' qa = 6.5/√2 = 4.596 cm, tip va = 4.596 − 1.81·√2 = 2.037 cm:
+                     ' 3.5355/(46.6/4.596) + 3.5355/(12.2/2.037) = 0.3487 + 0.5902 = 0.9389 t/cm²,
+                     ' / ft 1.5667 = 0.60, as without N (with the heel 2.560 it would be 0.70)
+                     Assert.Equal("L - 65 x 65 x 6", frm.lblSection.Text)
+                     Assert.Equal("0.60", Res(frm, 6))
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LateralBraceCheckOfTheGirder()
         OnUi(Sub()
                  Using frm As New frmBeam_s
@@ -405,6 +434,44 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub XmlImportLeavesNoLoadOfTheRecordBefore()
+        OnUi(Sub()
+                 Dim xml = TempFile("loads.xml")
+                 Using frm As New frmBeam_s
+                     frm.Show()
+                     Active(frm)
+                     Enter(frm, "B1", "1")
+                     frm.cboCmqNum1.SelectedIndex = 5            ' B1 also 分布荷重-1 A 2 m × 3 kN/m² in pane 2
+                     frm.txtDatf1_0.Text = "2"
+                     frm.txtDatf1_1.Text = "3"
+                     frm.mnuWrite.PerformClick()
+                     Enter(frm, "B2", "2")
+                     frm.cboCmqNum1.SelectedIndex = 0
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim x = CType(f, frmExpXml)
+                                                           x.txtXmlPath.Text = xml
+                                                           x.BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Assert.Equal(2, counter)
+                     ' B2 has one load: its second row is empty, not B1's 2 m × 3
+                     Dim datf1(17), datf2(2, 4), datf3(15), resf(39) As Single
+                     Dim dati1(2), dati2(2), dati3(20), opt(4) As Integer
+                     Dim names(2) As String, title As String = ""
+                     Assert.Equal(1, beam_s_ref(datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, names, title, 2))
+                     Assert.Equal("B2", title.Trim())
+                     Assert.Equal(0, dati1(1))
+                     Assert.Equal({0.0F, 0.0F, 0.0F, 0.0F, 0.0F}, Enumerable.Range(0, 5).Select(Function(j) datf2(1, j)).ToArray())
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- print -------------------------------------------------------------------------
 
     <Fact>
@@ -458,6 +525,31 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TwoColumnPagesEndWhenTheSecondColumnIsFull()
+        OnUi(Sub()
+                 Using frm = WithCases(5), bmp As New Bitmap(400, 400), g = Graphics.FromImage(bmp)
+                     Dim style = Registry.CurrentUser.CreateSubKey(KEY_PRINTER)
+                     Try
+                         style.SetValue("SectionStyle", 1)       ' two columns where they fit
+                         pr_init(g, 2000, 2000)
+                         Assert.Equal(2, pr_xn)
+                         ' a column takes two records of 16 lines: the third would reach the 4-line foot
+                         origin_height = origin_y + 2 * 16 * line_h + 4 * chry + 1
+                         ' (a page after the first: no caption above the records)
+                         pr_page_count = 2 : pr_data_count = 1 : pr_some_data = 0
+                         Assert.Equal(5, beam_s_180(g))          ' 1, 2 left, 3, 4 right; the next page starts with 5
+                         Assert.Equal(section_x, cur_x)          ' 4 went under 3, not over 2
+                         pr_page_count = 3 : pr_data_count = 5
+                         Assert.Equal(0, beam_s_180(g))
+                     Finally
+                         style.DeleteValue("SectionStyle", False)
+                         style.Close()
+                     End Try
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- start, help and end -------------------------------------------------------------
 
     <Fact>
@@ -481,6 +573,21 @@ Public Class BeamTests
                          Assert.Contains("保存を行わずに終了", answers.Texts.Single())
                      End Using
                      Assert.True(frm.Visible)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EndThatSavesButCancelsTheNameKeepsTheWindow()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     ' 保存を行わずに終了? No: save first; the name dialog is cancelled: nothing saved, the window stays
+                     Using answers As New ModalAnswers(ModalAnswers.No, ModalAnswers.Cancel)
+                         frm.mnuEnd.PerformClick()
+                         Assert.Equal(2, answers.Texts.Count)
+                     End Using
+                     Assert.True(frm.Visible)
+                     Assert.Equal(1, counter)
                  End Using
              End Sub)
     End Sub

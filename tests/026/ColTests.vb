@@ -186,6 +186,16 @@ Public Class ColTests
     End Sub
 
     <Fact>
+    Public Sub CoverDeeperThanHalfTheColumnStopsTheCalculation()
+        OnUi(Sub()
+                 Enter("B1")
+                 frm.txtKaburi.Text = "300"                              ' dt = 30 + 0.1·(hoop + bar/2) cm > D/2 = 30 cm
+                 Assert.Contains("柱の有効せいが確保できません", Run(Sub() Click(frm.mnuCalc)).Single())
+                 Assert.Equal("", frm.lblResf0.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub WriteConfirmsCaseAndClearsInputs()
         OnUi(Sub()
                  WriteCases(1)
@@ -322,6 +332,30 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub XmlImportKeepsATeeInItsDirection()
+        OnUi(Sub()
+                 Enter("T1")
+                 frm.cboSteelType.SelectedIndex = 2                      ' T in X, typed: BH-400x200x8x13 less a flange
+                 frm.cboShape0.SelectedIndex = 3
+                 frm.txtDatf20.Text = "400" : frm.txtDatf21.Text = "200" : frm.txtDatf22.Text = "8" : frm.txtDatf23.Text = "13"
+                 Press(frm.ToolBar2, 0)
+                 Dim xml = Path("t.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Assert.Contains("<鉄骨 ID='5'>BT-400x200x8x13</鉄骨>", IO.File.ReadAllText(xml))
+                 Run(Sub() Click(frm.mnuNew), ModalAnswers.Yes)
+                 Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml))
+                 Assert.Equal(1, counter)
+                 Dim u = Update0()
+                 ' the exported T (ID 5) comes back as the X member typed by its sizes
+                 Assert.Equal(2, u.cboSteelType.SelectedIndex)
+                 Assert.Equal(3, u.cboShape0.SelectedIndex)
+                 Assert.Equal({"400", "200", "8", "13"}, {u.txtDatf20.Text, u.txtDatf21.Text, u.txtDatf22.Text, u.txtDatf23.Text})
+                 Assert.Empty(Run(Sub() u.btnCalc.PerformClick()))
+                 Assert.Equal("1500", u.lblResf0.Text)
+             End Sub)
+    End Sub
+
     ' ---- print ---------------------------------------------------------------------------------
 
     <Fact>
@@ -400,6 +434,22 @@ Public Class ColTests
                  Assert.Equal(14, frm.cboMem1.SelectedIndex)
                  Run(Sub() Click(frm.mnuCopy2), Ok(Sub(f) CType(f, frmTitle).lstTitle.SelectedIndex = 0))
                  Assert.Equal("B1", frm.txtTitle.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CopyBackOfACaseWithoutTheXMember()
+        OnUi(Sub()
+                 Enter("B1")
+                 frm.cboShape0.SelectedIndex = 1                         ' X on another shape, then type 4: no X member
+                 frm.cboSteelType.SelectedIndex = 4
+                 Press(frm.ToolBar2, 0)
+                 Assert.Equal(1, counter)
+                 Press(frm.ToolBar1, 4)
+                 Assert.Equal("B1", frm.txtTitle.Text)
+                 Assert.Equal(4, frm.cboSteelType.SelectedIndex)
+                 Assert.Equal(0, frm.cboMem0.SelectedIndex)
+                 Assert.Equal(14, frm.cboMem1.SelectedIndex)
              End Sub)
     End Sub
 

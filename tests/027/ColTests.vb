@@ -380,6 +380,22 @@ Public Class ColTests
     End Sub
 
     <Fact>
+    Public Sub CopyBackOfACaseWithoutTheXMember()
+        OnUi(Sub()
+                 Enter("B1")
+                 frm.cboShape0.SelectedIndex = 1                         ' X on another shape, then type 4: no X member
+                 frm.cboSteelType.SelectedIndex = 4
+                 Press(frm.ToolBar2, 0)
+                 Assert.Equal(1, counter)
+                 Press(frm.ToolBar1, 4)
+                 Assert.Equal("B1", frm.txtTitle.Text)
+                 Assert.Equal(4, frm.cboSteelType.SelectedIndex)
+                 Assert.Equal(0, frm.cboMem0.SelectedIndex)
+                 Assert.Equal(14, frm.cboMem1.SelectedIndex)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SortAndDeleteCases()
         OnUi(Sub()
                  WriteCases(3)

@@ -99,6 +99,26 @@ Public Class BaseTests
     End Sub
 
     <Fact>
+    Public Sub DroppedShortTermCaseKeepsNoEdgePressure()
+        OnUi(Sub()
+                 Using frm As New frmBase
+                     frm.Show()
+                     Enter(frm, "F1")
+                     frm.txtDatf1.Text = "300"                   ' NE 300: a short-term case, σ (1276.8 + 300) / 4
+                     frm.btnCalc.PerformClick()
+                     frm.txtDatf1.Text = ""                      ' then none: its row is stored empty
+                     frm.btnCalc.PerformClick()
+                     frm.mnuWrite.PerformClick()
+                     Dim datf(18), resf(1, 25) As Single, dati1(1), dati2(13), resi(1, 1), ls(1), kei_mat(10) As Integer
+                     Dim title As String = ""
+                     Assert.Equal(1, base_a_ref(datf, dati1, dati2, resf, resi, ls, title, kei_mat, 1))
+                     Assert.Equal(0, ls(1))
+                     Assert.Equal(0.0F, resf(1, 25))
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EmptyPlanSizeIsRefused()
         OnUi(Sub()
                  Using frm As New frmBase
@@ -483,6 +503,24 @@ Public Class BaseTests
                      End Using
                      Assert.True(drawn >= 1)
                      Assert.Equal(0, pr_data_count)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SelectedPrintEndsWithTheLastChosenFooting()
+        OnUi(Sub()
+                 Using frm = WithCases(2), bmp As New Bitmap(400, 400), g = Graphics.FromImage(bmp)
+                     pr_init(g, 2000, 2000)
+                     pr_xn = 1 : pr_yn = 1                       ' one footing a page
+                     ReDim onoff(3)
+                     onoff(1) = 1 : onoff(2) = 0                 ' only F1 chosen: it fills page 1, and nothing follows
+                     pr_some_data = 1 : pr_page_count = 1 : pr_data_count = 1
+                     Try
+                         Assert.Equal(0, base_a_180(g))
+                     Finally
+                         pr_some_data = 0
+                     End Try
                  End Using
              End Sub)
     End Sub
