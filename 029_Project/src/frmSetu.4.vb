@@ -468,6 +468,7 @@ Partial Public Class frmSetu
 			ret = inf_100(9)
 			If ret = 0 Then
 				mnuSave_Click(sender, e)
+				If cur_name = "" Then e.Cancel = True
 			ElseIf ret = -1 Then
 				e.Cancel = True
 				Exit Sub
@@ -632,7 +633,10 @@ Partial Public Class frmSetu
 		PrintDocument1.DocumentName = cur_name
 		frm.PrintPreviewControl1.Document = PrintDocument1
 		If frm.ShowDialog() = DialogResult.OK Then
+			frm.Dispose()
 			mnuPrint_Click(sender, e)
+		Else
+			frm.Dispose()
 		End If
 	End Sub
 	Private Sub mnuDataPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
