@@ -600,7 +600,7 @@ Public Module Swall
                     ' not 1 and the second half of the page is still free. A page therefore holds
                     ' pr_yn or 2*pr_yn records. The last record never forces a break, so the final
                     ' call returns 0.
-                    If i < counter And tmp_pr_yn = pr_yn Then
+                    If i < page_end And tmp_pr_yn = pr_yn Then
                         tmp_pr_yn = 0
                         If pr_xn = 1 Or page_flag = 1 Then
                             swall_180 = i + 1 : Exit Function
@@ -725,6 +725,7 @@ Public Module Swall
 
             End If
         End If
+        font1.Dispose()
     End Sub
 
     '//-----------------------------------------------------------
