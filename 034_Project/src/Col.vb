@@ -2254,7 +2254,7 @@ End Function
                         Call col_181(g, wf, datf2, dati1, dati2, resf, opt, ud, title, kei_mat)
                         nd = nd + 1
 
-                        If i < SRC6Mod.counter And nd = pr_yn Then
+                        If i < np And nd = pr_yn Then
                             nd = 0
                             ' pr_xn = 1 gives one column per page; otherwise nc marks the second
                             ' column.
