@@ -149,6 +149,7 @@ Partial Public Class frmCol0
         If fpr.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        fpr.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
@@ -306,6 +307,9 @@ Partial Public Class frmCol0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
@@ -320,7 +324,12 @@ Partial Public Class frmCol0
         ' The current record's edits are written back before another record is read, or they would
         ' be lost.
         Call get_val(1)
-        Call do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         ' The list index starts at 0 and record numbers start at 1; for example, index 2 is record
         ' 3.
         num = cboTitle.SelectedIndex + 1
