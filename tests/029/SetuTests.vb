@@ -124,6 +124,25 @@ Public Class SetuTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' One web bolt sits on the web centre (y = 0, Σ2y = 0): the base web keeps its whole plastic
+    ''' moment, 0.8·37.4²/4·40 = 11190 → 112 (a full-pitch arm would take 0.8·2.2·40·14 off: 102),
+    ''' and the web bolts carry no moment: Mu = min(461 + 0, 314 + 112) = 426 (with the arm 416).
+    ''' </summary>
+    <Fact>
+    Public Sub SingleWebBoltHasNoLeverArm()
+        OnUi(Sub()
+                 Using frm As New frmSetu
+                     frm.Show()
+                     Enter(frm, "one bolt")
+                     frm.txtDati6.Value = 1
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("112", Res(frm, 5))
+                     Assert.Equal("426", Res(frm, 13))
+                 End Using
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData("txtDatf10", 0, "スパン長")>
     <InlineData("txtDatf11", 0, "継手長")>
@@ -536,6 +555,39 @@ Public Class SetuTests
                      End Using
                      Assert.True(drawn0 >= 1)
                      Assert.Equal(0, pr_data_count)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Selected cases that exactly fill a page, the last selected one before the last case: one
+    ''' page, with no empty page after it.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectionFillingThePageEndsWithoutAnEmptyPage()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim drawn As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) drawn += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         PressTool(frm.ToolBar1, 2)
+                     End Using
+                     Dim full As Integer = pr_yn * pr_xn
+                     For i As Integer = 2 To full + 1
+                         Enter(frm, "J" & i)
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     drawn = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, onoff(full))
+                     Assert.Equal(1, drawn)
                  End Using
              End Sub)
     End Sub

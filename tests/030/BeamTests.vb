@@ -194,6 +194,48 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' QL 120 / 80 kN with a right joint 1 m from the right end: the shear there is 80 − 1·200/6 =
+    ''' 46.7 kN, 4.667 / (0.9045·29.92) = 0.17 (taken 5 m from the right end it would be 86.7: 0.32).
+    ''' </summary>
+    <Fact>
+    Public Sub RightJointShearIsTakenFromTheRightEnd()
+        OnUi(Sub()
+                 Using frm As New frmBeam_n
+                     frm.Show()
+                     Enter(frm, "joint")
+                     frm.txtDatf12.Text = "1"
+                     frm.txtDatf111.Text = "120"
+                     frm.txtDatf112.Text = "80"
+                     frm.txtSvf13.Text = "1"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("0.17", Res(frm, 14))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' N −500 kN with a right joint and its bolt holes (M20 + 2 mm, two per flange of 200): both
+    ''' flanges lose 2·44·13 mm² = 11.44 cm², so the net joint area is 83.37 − 11.44 = 71.93 and
+    ''' 50 / 71.93 / 1.5667 = 0.44 (a tenth of the holes, 82.23 cm², would give 0.39).
+    ''' </summary>
+    <Fact>
+    Public Sub JointHolesComeOffTheAxialArea()
+        OnUi(Sub()
+                 Using frm As New frmBeam_n
+                     frm.Show()
+                     Enter(frm, "holes")
+                     frm.txtDatf12.Text = "1"
+                     frm.chkJoint.Checked = True
+                     frm.cboBolt.SelectedIndex = 2
+                     frm.txtSvf10.Text = "2"
+                     frm.txtSvf14.Text = "-500"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("0.44", Res(frm, 25))
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub MissingMemberIsRefused()
         OnUi(Sub()
@@ -547,6 +589,37 @@ Public Class BeamTests
                      Assert.Equal("B2", u.cboTitle.Text)
                      Assert.Equal("90", u.txtDatf16.Text)
                      Assert.Equal("H- 400 x 200 x 8 x 13", u.cboMem0.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>The axial forces NL −100 and NS −150 (NL + extra −50) come back from the XML.</summary>
+    <Fact>
+    Public Sub XmlKeepsTheAxialForces()
+        OnUi(Sub()
+                 Dim xml = TempFile("axial.xml")
+                 Using frm As New frmBeam_n
+                     frm.Show()
+                     Active(frm)
+                     Enter(frm, "N")
+                     frm.txtSvf14.Text = "-100"
+                     frm.txtSvf15.Text = "-50"
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim x = CType(f, frmExpXml)
+                                                           x.txtXmlPath.Text = xml
+                                                           x.chkHtm.Checked = False
+                                                           x.BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Dim u = Update0()
+                     Assert.Equal("N", u.cboTitle.Text)
+                     Assert.Equal("-100", Box(u, "txtSvf14").Text)
+                     Assert.Equal("-50", Box(u, "txtSvf15").Text)
                  End Using
              End Sub)
     End Sub

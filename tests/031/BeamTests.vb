@@ -147,6 +147,96 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' QL 120 / 80 kN with a right joint 1 m from the right end: 80 − 1·200/6 = 46.7 kN there,
+    ''' 4.667 / (0.9045·29.92) = 0.17 (taken 5 m from the right end it would be 86.7 kN: 0.32).
+    ''' </summary>
+    <Fact>
+    Public Sub RightJointShearIsTakenFromTheRightEnd()
+        OnUi(Sub()
+                 Using frm As New frmBeam_g
+                     frm.Show()
+                     Enter(frm, "joint")
+                     frm.txtDatf12.Text = "1"
+                     frm.txtDatf111.Text = "120"
+                     frm.txtDatf112.Text = "80"
+                     frm.txtSvf13.Text = "1"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("0.17", Res(frm, 11))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' ML 200 kN·m at the ends, a left joint 0.5 m in (M 123.6 kN·m, hogging), no holes, joint web
+    ''' efficiency 0.8: the web loses 0.16 × 37.4 cm: A 83.37 − 5.98 = 77.39 cm², I 23500 − 697.5 =
+    ''' 22802 cm⁴; with the bars y = 23.665 cm, I = 30177 cm⁴, Zs 1275.2 cm³:
+    ''' 1236.1 / (1275.2·1.5667) = 0.62 (cut a hundredth as much it would be 0.60).
+    ''' </summary>
+    <Fact>
+    Public Sub JointWebEfficiencyReducesTheJointSection()
+        OnUi(Sub()
+                 Using frm As New frmBeam_g
+                     frm.Show()
+                     Enter(frm, "web", "200")
+                     frm.txtDatf11.Text = "0.5"
+                     frm.chkJoint.Checked = False
+                     frm.txtSvf13.Text = "0.8"
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.btnCalc.PerformClick()
+                         Assert.Empty(answers.Texts)
+                     End Using
+                     Assert.Equal("0.62", Res(frm, 1))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Scallops with a smaller centre member (H-200×100×5.5×8): the end shear still uses the end web,
+    ''' 0.3695 / (304/374) = 0.45 (with the centre's 184 mm web: 0.3695 / (114/184) = 0.60).
+    ''' </summary>
+    <Fact>
+    Public Sub ScallopUsesTheEndWebHeight()
+        OnUi(Sub()
+                 Using frm As New frmBeam_g
+                     frm.Show()
+                     Enter(frm, "scallop")
+                     frm.cboInpSize.SelectedIndex = 1           ' 中央のみ異なる
+                     frm.cboMem1.SelectedIndex = 6
+                     Assert.Equal("H- 200 x 100 x 5.5 x 8", frm.cboMem1.Text)
+                     frm.chkScallop.Checked = True
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.btnCalc.PerformClick()
+                         Assert.Empty(answers.Texts)
+                     End Using
+                     Assert.Equal("0.45", Res(frm, 9))
+                     Assert.Equal("0.45", Res(frm, 12))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A stored case whose left end is a user shape past the table (shape 4, index h_pat + 1): only
+    ''' that end is reset; the centre and right end keep their H-400×200×8×13 (row 14).
+    ''' </summary>
+    <Fact>
+    Public Sub ShapeCheckResetsOnlyTheMemberAtFault()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim b = IO.File.ReadAllBytes(FilWrk)
+                     BitConverter.GetBytes(4S).CopyTo(b, 439)
+                     BitConverter.GetBytes(CShort(h_pat + 1)).CopyTo(b, 445)
+                     IO.File.WriteAllBytes(FilWrk, b)
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         shape_check()
+                     End Using
+                     Dim datf1(17) As Single, datf2(2, 7) As Single, dati(17) As Integer, opt(6) As Integer, resf(Rn) As Single, title As String = ""
+                     beam_g_ref(datf1, datf2, dati, opt, resf, title, 1)
+                     Assert.Equal({0, 0, 14, 14}, {dati(1), dati(2), dati(4), dati(5)})
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- cases -------------------------------------------------------------------------
 
     <Fact>

@@ -461,6 +461,34 @@ Public Class CmqTests
              End Sub)
     End Sub
 
+    ''' <summary>A record of span 0 in the XML is refused and leaves no slot: the other two follow on.</summary>
+    <Fact>
+    Public Sub XmlImportSkipsARecordItCannotCalculate()
+        OnUi(Sub()
+                 Dim xml = TempFile("span0.xml")
+                 Using frm = WithCases(3)
+                     Using answers As New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                                 Dim x = CType(f, frmExpXml)
+                                                                                 x.txtXmlPath.Text = xml
+                                                                                 x.chkHtm.Checked = False
+                                                                             End Sub))
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim doc As New Xml.XmlDocument
+                     doc.Load(xml)
+                     doc.GetElementsByTagName("スパン長")(1).InnerText = "0"
+                     doc.Save(xml)
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml), ModalAnswers.Ok)
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Assert.Equal(2, counter)
+                     Dim u = Update0()
+                     Assert.Equal("B3", u.cboTitle.Text)
+                     Assert.Equal("30", u.txtDatf0_0.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub XmlImportOfBrokenFileKeepsCases()
         OnUi(Sub()
@@ -599,6 +627,39 @@ Public Class CmqTests
                      End Using
                      Assert.True(drawn >= 1)
                      Assert.Equal(0, pr_data_count)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Selected cases that exactly fill a page, the last selected one before the last case: one
+    ''' page, with no empty page after it.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectionFillingThePageEndsWithoutAnEmptyPage()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim drawn As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) drawn += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         PressTool(frm.ToolBar1, 2)
+                     End Using
+                     Dim full As Integer = pr_yn * pr_xn
+                     For i As Integer = 2 To full + 1
+                         Enter(frm, "B" & i, "10")
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     drawn = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, onoff(full))
+                     Assert.Equal(1, drawn)
                  End Using
              End Sub)
     End Sub

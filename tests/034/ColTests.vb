@@ -513,6 +513,21 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ''' <summary>A steel tube typed in the update form, not yet calculated, still stops 旧版の形式で保存.</summary>
+    <Fact>
+    Public Sub UpdateFormOldFormatRefusesATubeJustTyped()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Click(frm.mnuUpdate)
+                 Dim u = Update0()
+                 u.cboSteelType.SelectedIndex = 5                        ' □ 400 x 400 x 19
+                 u.txtDatf30.Text = "400" : u.txtDatf31.Text = "400" : u.txtDatf32.Text = "19"
+                 Dim file = Path("u_tube.P02")
+                 Assert.Contains("鋼管コンクリートのデータがあるため旧版に変換できません", Run(Sub() Click(u.mnuNameOld)).Single())
+                 Assert.False(IO.File.Exists(file))
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub UpdateFormFileJobs()
         OnUi(Sub()
