@@ -236,6 +236,9 @@ Public Class PBase_b
             se(0) = 0.8 * se(0) : se(1) = 0.8 * se(1)
         End If
         For i = 0 To 1
+            For m = 0 To 22
+                ss(m) = ""
+            Next m
             If ls(i) > 0 Then
                 For m = 0 To 2
                     Call num_out_60(t_to_kn(resf(i, m)), s)
