@@ -762,7 +762,7 @@ Public Module Panel
                     count_y = count_y + 1
                     ' At most two columns per page. Example: with pr_xn = 2 and pr_yn = 3, the
                     ' sixth record returns 7.
-                    If i < counter And count_y = pr_yn Then   '最後のデータ以外
+                    If i < ns And count_y = pr_yn Then   '最後のデータ以外
                         '行かわり
                         count_y = 0
                         If pr_xn = 1 Or flag = 1 Then   '１列２行、または同じＸ列
@@ -942,6 +942,7 @@ Public Module Panel
         End If
 
         Call pr_line(g, 0, 8 * line_h, pr_xw * chrx, 8 * line_h, 0, 1)    '２段目の下
+        ftm.Dispose()
 
     End Sub
     ''' <summary>
