@@ -805,8 +805,8 @@ Public Module Wall
             If swall_ref(datf, dati, resf, title, kei_mat, n) > 0 Then
                 swall_181(g, datf, dati, resf, title, kei_mat)
                 row += 1
-                ' Record number counter never starts a new page, even when it fills the last row.
-                If n < counter And row = pr_yn Then
+                ' Record number n1 never starts a new page, even when it fills the last row.
+                If n < n1 And row = pr_yn Then
                     row = 0
                     If (pr_xn = 1) Or (side = 1) Then
                         swall_180 = n + 1
@@ -1052,6 +1052,7 @@ Public Module Wall
                 "横筋 T =" & s_dat2(3) & ", 必要at =" & s_dat2(4) & s_dat2(5))
         End If
 
+        wfont.Dispose()
         Exit Sub
     End Sub
 
