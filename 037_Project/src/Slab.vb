@@ -981,7 +981,7 @@ Module Slab
 
                     ' After pr_yn rows, the page ends if pr_xn is 1 or next_page is already set;
                     ' otherwise next_page is set and printing continues on this page.
-                    If i < SRC6Mod.counter And line_count = pr_yn Then
+                    If i < counter And line_count = pr_yn Then
                         line_count = 0
                         If SRC6Mod.pr_xn = 1 Or next_page = 1 Then
                             Return i + 1
@@ -1086,6 +1086,7 @@ Module Slab
             str_out = str_out + " が確保されていない"
         End If
         pr_print2(g, printFont, 7, MARGIN_TEXT, "性能検証", y_ofs, str_out)
+        printFont.Dispose()
 
         cur_x = cur_x + 20 * chrx
         cur_y = cur_y + 12 * line_h
@@ -1287,6 +1288,8 @@ Module Slab
         pr_print0(g, font1, OriginX - 14 * dot, y1 - doty, "速度 (cm/s)")
         y1 = OriginY - 127.2#
         pr_print0(g, font1, OriginX + 212 + 5 * dot, y1 - doty, "変位 (μm)")
+        font1.Dispose()
+        font2.Dispose()
 
         slab_183(g, resf(2), resf(5))
 
