@@ -791,7 +791,7 @@ Module Beam
             ' After pr_yn records a column is full. When pr_xn is not 1, a second column is filled
             ' before the page breaks. The last record never breaks, so a full final page still
             ' returns 0.
-            If cnt < SRC6Mod.counter And y_cnt = SRC6Mod.pr_yn Then
+            If cnt < p_n And y_cnt = SRC6Mod.pr_yn Then
                 y_cnt = 0
                 If SRC6Mod.pr_xn = 1 Or x_flg = 1 Then
                     beam_180 = cnt + 1
@@ -994,6 +994,7 @@ nextdata:
 
         str = "上記の設計せん断力から求められる必要ウェブ厚 " & Format(resf(34), "##0.00") & "mm"
         Call SRC6Mod.pr_print1(g, my_font, 14, 2, str)
+        my_font.Dispose()
 
     End Sub
 
