@@ -1374,7 +1374,7 @@ Module Slab
 
                     ' pr_yn records fill one column. The page ends when pr_xn = 1 or the second
                     ' column is also full.
-                    If cou < counter And pr_ls = pr_yn Then
+                    If cou < ls_print And pr_ls = pr_yn Then
 
                         pr_ls = 0
                         If pr_xn = 1 Or pr_cou = 1 Then
@@ -1517,6 +1517,7 @@ Module Slab
             ax(25) = ",  t/lx = " & ax(25)
             pr_print1(g, fnt_2, dfoffset + 11, 2, ax(MAX_RESF) & ax(25))
         End If
+        fnt_2.Dispose()
 
 
         ''-------
