@@ -1865,7 +1865,7 @@ Module Beam
 
                     xn += 1
 
-                    If i < counter And xn = pr_yn Then
+                    If i < dlg And xn = pr_yn Then
                         xn = 0
                         If pr_xn = 1 Or pr_flg = 1 Then
                             beam_180 = i + 1
@@ -2223,6 +2223,7 @@ Module Beam
         Call pr_line(g, 25 * chrx, line_h, 25 * chrx, (pr_yw - 1) * line_h, 0, 1)
         Call pr_line(g, 38 * chrx, line_h, 38 * chrx, (pr_yw - 1) * line_h, 0, 1)
         Call pr_line(g, 51 * chrx, line_h, 51 * chrx, (pr_yw - 1) * line_h, 0, 1)
+        font_a.Dispose()
     End Sub
 
     Private Function beam_182(ByVal v1 As Single, ByVal v2 As Single, ByVal id As Integer) As String
