@@ -1579,7 +1579,7 @@ Module Col
                     dt1 = dt1 + 1
                     ' A full column on the last column of the page returns dt + 1, so the next
                     ' call starts there.
-                    If dt < counter And dt1 = pr_yn Then
+                    If dt < dt2 And dt1 = pr_yn Then
                         dt1 = 0
                         If pr_xn = 1 Or n = 1 Then
                             Return dt + 1
@@ -1989,6 +1989,7 @@ Module Col
         Call pr_line(g, 12 * chrx, line_h, 12 * chrx, (pr_yw - 1) * line_h, 0, 1)
         Call pr_line(g, 25 * chrx, line_h, 25 * chrx, (pr_yw - 1) * line_h, 0, 1)
         Call pr_line(g, 38 * chrx, line_h, 38 * chrx, (pr_yw - 1) * line_h, 0, 1)
+        fontx.Dispose()
     End Sub
 
     ''' <summary>
