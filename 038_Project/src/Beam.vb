@@ -719,7 +719,7 @@ EXIT_150:
 
         Nprint0(g, myFont, LeftBorder, TopBorder, "（μm）", 2)
 
-        If dati(0) = 0 Then
+        If dati(2) = 0 Then
             For i = 0 To 3
                 ' Extends each RC curve to 1 Hz along its slope −1 segment, so LimitVal1(i, 1, 0)
                 ' = 2 × LimitVal1(i, 1, 1). beam_150 does not read this entry.
@@ -881,7 +881,7 @@ EXIT_150:
                     ' Records fill a column of pr_yn. A full first column moves printing to the
                     ' second column. A full second column, or a full single column when pr_xn = 1,
                     ' ends the page. No page break follows the last record.
-                    If n < counter And current = pr_yn Then
+                    If n < end_data And current = pr_yn Then
                         current = 0
                         If pr_xn = 1 Or ss_flag = 1 Then
                             beam_180 = n + 1
@@ -999,6 +999,7 @@ EXIT_150:
             tempStr = tempStr & " が確保されていない"
         End If
         pr_print2(g, myFont, 8, 2, "性能検証", pr_font_size_a, tempStr)
+        myFont.Dispose()
 
         ' Moves the drawing position past the text block before the chart is drawn.
         cur_x = cur_x + 20 * chrx
@@ -1177,7 +1178,7 @@ EXIT_150:
 
         pr_line_style = 4
 
-        If dati(0) = 0 Then
+        If dati(2) = 0 Then
             For i = 0 To 3
                 logt = Log10(1000 * LimitVal1(i, 1, 1)) + Log10(LimitVal1(i, 0, 1))
                 ' Same extension to 1 Hz as in beam_draw.
@@ -1227,6 +1228,8 @@ EXIT_150:
 
         y1 = OriginY - 106 * 1.2
         pr_print0(g, myFont, OriginX + 212 + 5 * deta, y1 - hatui, "変位 (μm)")
+        myFont.Dispose()
+        myFont_B.Dispose()
 
         beam_183(g, resf(0), resf(3))
     End Sub
