@@ -1752,7 +1752,7 @@ Public Module Base
                 onn = onn + 1
                 ' After pr_yn records a column is full. With one column per page, or once the
                 ' second column fills, the page ends.
-                If cou < counter Then
+                If cou < nnn Then
                     If onn = pr_yn Then
                         onn = 0
                         If pr_xn = 1 Or col = 1 Then
@@ -1872,6 +1872,9 @@ Public Module Base
             dpa(1) = 0.8 * dpa(1)
         End If
         For il = 0 To 1
+            For ix = 0 To 22
+                dsp(ix) = ""
+            Next ix
             If ls(il) > 0 Then
                 For ix = 0 To 2
                     Call num_out_60(t_to_kn(resf(il, ix)), lty)
@@ -1956,10 +1959,11 @@ Public Module Base
             End If
         Next il
         Call pr_print2(g, m10, 22, 17, dsp(21), 32, dsp(22))
+        m10.Dispose() : m9.Dispose() : mf.Dispose()
 
         ' フレーム
         Call pr_line(g, 0, line_h, 0, (pr_yw - 1) * line_h, 0, 1)
-        For ix = 0 To 7
+        For ix = 0 To 8
             Call pr_line(g, 0, clm(ix) * line_h, (pr_xw - bbb) * chrx, clm(ix) * line_h, 0, 1)
         Next ix
         Call pr_line(g, 11 * chrx, 3 * line_h, 11 * chrx, 11 * line_h, 0, 1)
@@ -2028,6 +2032,7 @@ Public Module Base
         End Select
         If a < 0.001 Or b < 0.001 Then
             Call err_100(1, 0)
+            mf.Dispose()
             Exit Sub
         End If
         If a > b Then
@@ -2256,6 +2261,7 @@ Public Module Base
         For iy = 1 To yn - 1
             Call pr_line(g, x0 - 10, y(iy), x0 + fh + 10, y(iy), 2, 0)
         Next iy
+        mf.Dispose()
     End Sub
 
 
