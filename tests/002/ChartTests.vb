@@ -63,6 +63,27 @@ Public Class ChartTests
         Return frm.ListView2.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & ":" & i.Text).ToArray()
     End Function
 
+    ''' <summary>Puts data/file.rec back under its own name and lists the folder again: a result file that
+    ''' a program wrote, kept under a name that the folder list does not show (so the list above stays).</summary>
+    Private Sub Restore(file As String)
+        IO.File.Copy(IO.Path.Combine(dir, file & ".rec"), IO.Path.Combine(dir, file))
+        Reenter()
+    End Sub
+
+    ''' <summary>Adds the one file of the folder of that name and kind and returns the text of its PDF.</summary>
+    Private Function PdfOf(name As String, kind As String) As String
+        For Each it As ListViewItem In frm.ListView1.Items
+            it.Selected = it.SubItems.Count > 1 AndAlso it.Text.Trim() = kind AndAlso it.SubItems(1).Text = name
+        Next
+        Gui.ClickLink(frm.LinkAdd)
+        Assert.Equal(1, frm.ListView2.Items.Count)
+        Dim pdf As String = IO.Path.Combine(RcFamily.Work, name & ".pdf")
+        Using New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+            frm.btnPdf.PerformClick()
+        End Using
+        Return Gui.PdfText(pdf)
+    End Function
+
     <Fact>
     Public Sub PdfOfTheListHasEveryFamilysFiles()
         OnUi(Sub()
@@ -280,6 +301,65 @@ Public Class ChartTests
                      frm.btnPdf.PerformClick()
                  End Using
                  Assert.Contains("0.27 + 0.23 = 0.50", Gui.PdfText(pdf))
+             End Sub)
+    End Sub
+
+    ' a.P01 (020's save): G1 and G2 have no joint (Lj左 = Lj右 = 0, so ud(1) = ud(3) = -1): no 継手長 is
+    ' printed, on neither side (the left end, ud(0), is always there).
+    <Fact>
+    Public Sub ASrcBeamWithoutJointsPrintsNoJointLength()
+        OnUi(Sub()
+                 Dim text As String = PdfOf("a", "梁の設計(SRC)")
+                 Assert.Contains("H-600x200x11x17", text)
+                 Assert.DoesNotContain("継手長", text)
+             End Sub)
+    End Sub
+
+    ' fail.S18: 055's known column (tests/055) on lc 12 m under N = 900 + 300 = 1200 kN: Ne = π²·205000·
+    ' 23500E4/12000² = 3302 kN, fλc = √(1959.2/3302) = 0.770, ny = 1200/1959.2 = 0.612, ny·fλc² = 0.363:
+    ' above 0.25, so C-Ⅰ fails and the sheet says so.
+    <Fact>
+    Public Sub AFailedAxialCheckOfAColumnPrintsAbove()
+        OnUi(Sub()
+                 Restore("fail.S18")
+                 Assert.Contains("ny･fλc･fλc = 0.363 > 0.25", PdfOf("fail", "柱の構造区分"))
+             End Sub)
+    End Sub
+
+    ' v.P08: 038's known concrete beam (tests/038) judged by the guideline (居住性能評価指針) at V-30: its
+    ' chart draws the guideline's curves V-10 .. V-90 (V-90 is only a curve's label), not the RC
+    ' standard's environment factors 1, 2, 4, 8.
+    <Fact>
+    Public Sub TheVibrationChartFollowsTheBeamsGuideline()
+        OnUi(Sub()
+                 Restore("v.P08")
+                 Dim text As String = PdfOf("v", "梁の振動")
+                 Assert.Contains("レベル V-30 が確保されている", text)
+                 Assert.Contains("V-90", text)
+             End Sub)
+    End Sub
+
+    ' three.S01: 024's beams B1..B3 (tests/024), on a 1200 x 500 (1/100 in) sheet with two sections
+    ' across: 8 pt gives chrx 6 and line_h 15; 2·84·6 + 39 (10 mm) + 59 (15 mm) = 1106 < 1200, so
+    ' pr_xn = 2, and (500 - 2·59 - 4·12)/(22·15) = 1.0, so pr_yn = 1. Page 1 holds the caption,
+    ' page 2 B1 and B2 side by side, page 3 B3 (not B3 over B2).
+    <Fact>
+    Public Sub TwoSectionsAcrossGoOnToANewPage()
+        OnUi(Sub()
+                 Restore("three.S01")
+                 For Each it As ListViewItem In frm.ListView1.Items
+                     it.Selected = it.SubItems.Count > 1 AndAlso it.SubItems(1).Text = "three"
+                 Next
+                 Gui.ClickLink(frm.LinkAdd)
+                 GetType(Mainform).GetField("section_style", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, 1)
+                 frm.PrintDocument1.DefaultPageSettings.PaperSize = New PaperSize("wide", 1200, 500)
+                 Dim pages As Integer = 0
+                 AddHandler frm.PrintDocument1.PrintPage, Sub(o, e) pages += 1
+                 Using New ModalAnswers(ModalAnswers.Previewed)
+                     frm.mnuPreview.PerformClick()
+                 End Using
+                 Assert.Equal({2, 1}, {pr_xn, pr_yn})
+                 Assert.Equal(3, pages)
              End Sub)
     End Sub
 End Class

@@ -333,6 +333,24 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 選択印刷 that ends on a full page: a page holds pr_yn = 5 cases (one column), the first 5 of 6 are
+    ''' ticked, so the print is that one page and no blank page follows the last ticked one.
+    ''' </summary>
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoBlankPage()
+        OnUi(Sub()
+                 WriteCases(6)
+                 Dim n = Pages(frm.PrintDocument1, Sub() Click(frm.mnuDataPrint),
+                               Sub(f)
+                                   CType(f, frmPrnData).lstTitle.SetItemChecked(5, False)
+                                   CType(f, frmPrnData).btnPrint.PerformClick()
+                               End Sub, ModalAnswers.Ok)
+                 Assert.Equal({5, 1}, {pr_yn, pr_xn})
+                 Assert.Equal(1, n)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub PrintStyleIsKept()
         OnUi(Sub()

@@ -332,6 +332,24 @@ Public Class SWallTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 選択印刷 that ends on a full page: a page holds pr_yn = 3 walls (one column), the first 3 of 4 are
+    ''' ticked, so the print is that one page and no blank page follows the last ticked one.
+    ''' </summary>
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoBlankPage()
+        OnUi(Sub()
+                 WriteCases(4)
+                 Dim n = Pages(frm.PrintDocument1, Sub() Click(frm.mnuDataPrint),
+                               Sub(f)
+                                   CType(f, frmPrnData).lstTitle.SetItemChecked(3, False)
+                                   CType(f, frmPrnData).btnPrint.PerformClick()
+                               End Sub, ModalAnswers.Ok)
+                 Assert.Equal({3, 1}, {pr_yn, pr_xn})
+                 Assert.Equal(1, n)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub PrintStyleIsKept()
         OnUi(Sub()

@@ -343,6 +343,24 @@ Public Class SlabExTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 選択印刷 that ends on a full page: a page holds pr_yn = 1 floor (one column), the first 1 of 2 are
+    ''' ticked, so the print is that one page and no blank page follows the last ticked one.
+    ''' </summary>
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoBlankPage()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim n = Pages(frm.PrintDocument1, Sub() Click(frm.mnuDataPrint),
+                               Sub(f)
+                                   CType(f, frmPrnData).lstTitle.SetItemChecked(1, False)
+                                   CType(f, frmPrnData).btnPrint.PerformClick()
+                               End Sub, ModalAnswers.Ok)
+                 Assert.Equal({1, 1}, {pr_yn, pr_xn})
+                 Assert.Equal(1, n)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub PrintStyleIsKept()
         OnUi(Sub()

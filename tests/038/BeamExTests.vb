@@ -369,6 +369,24 @@ Public Class BeamExTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 選択印刷 that ends on a full page: a page holds pr_yn = 1 beam (one column), the first 1 of 2 are
+    ''' ticked, so the print is that one page and no blank page follows the last ticked one.
+    ''' </summary>
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoBlankPage()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim n = Pages(frm.PrintDocument1, Sub() Click(frm.mnuDataPrint),
+                               Sub(f)
+                                   CType(f, frmPrnData).lstTitle.SetItemChecked(1, False)
+                                   CType(f, frmPrnData).btnPrint.PerformClick()
+                               End Sub, ModalAnswers.Ok)
+                 Assert.Equal({1, 1}, {pr_yn, pr_xn})
+                 Assert.Equal(1, n)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub PrintStyleIsKept()
         OnUi(Sub()
@@ -390,6 +408,25 @@ Public Class BeamExTests
                  Assert.Contains("体験版ではこの機能は使用できません", Run(Sub() Click(frm.mnuPdf)).Single())
                  Run(Sub() Click(frm.mnuName), ModalAnswers.FileName(Path("t.P08")), ModalAnswers.Ok)
                  Assert.False(IO.File.Exists(Path("t.P08")))
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The concrete beam judged by the guideline (居住性能評価指針) at V-30: the chart draws the
+    ''' guideline's curves V-10, V-30 .. V-90 (V-90 is only a curve's label), not the RC standard's
+    ''' environment factors.
+    ''' </summary>
+    <Fact>
+    Public Sub PdfChartFollowsTheGuideline()
+        OnUi(Sub()
+                 Enter("S1")
+                 frm.cboGuide.SelectedIndex = 1 : frm.cboLevel2.SelectedIndex = 1
+                 PressTool(frm.ToolBar2, 0)
+                 Dim pdf = Path("v.pdf")
+                 Run(Sub() Click(frm.mnuPdf), ModalAnswers.FileName(pdf), ModalAnswers.No)
+                 Dim text = PdfText(pdf)
+                 Assert.Contains("レベル V-30 が確保されている", text)
+                 Assert.Contains("V-90", text)
              End Sub)
     End Sub
 

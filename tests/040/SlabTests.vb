@@ -466,6 +466,31 @@ Public Class SlabTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 選択印刷 that ends on a full page: a page holds pr_yn = 4 slabs (one column), the first 4 of 5 are
+    ''' ticked, so the preview is that one page and no blank page follows the last ticked one.
+    ''' </summary>
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoBlankPage()
+        OnUi(Sub()
+                 Dim frm = WithCases(5)
+                 Try
+                     Dim pages As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                     Using New ModalAnswers(Sub(f)
+                                                CType(f, frmPrnData).lstTitle.SetItemChecked(4, False)
+                                                CType(f, frmPrnData).btnPreview.PerformClick()
+                                            End Sub, ModalAnswers.Previewed)
+                         frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal({4, 1}, {pr_yn, pr_xn})
+                     Assert.Equal(1, pages)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- tools, help, end --------------------------------------------------------------
 
     ' 許容応力度の定義 with ft 295 N/mm² for SD295: 100·1.212/(2.95·7/8·11) = 4.27 cm²/m.

@@ -374,6 +374,27 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 選択印刷 that ends on a full page: a page holds pr_yn = 3 beams (one column), the first 3 of 4 are
+    ''' ticked, so the preview is that one page and no blank page follows the last ticked beam.
+    ''' </summary>
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoBlankPage()
+        OnUi(Sub()
+                 WriteCases(4)
+                 Dim pages As Integer = 0
+                 AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                 Using New ModalAnswers(Sub(f)
+                                            CType(f, frmPrnData).lstTitle.SetItemChecked(3, False)
+                                            CType(f, frmPrnData).btnPreview.PerformClick()
+                                        End Sub, ModalAnswers.Previewed)
+                     frm.mnuDataPrint.PerformClick()
+                 End Using
+                 Assert.Equal({3, 1}, {pr_yn, pr_xn})
+                 Assert.Equal(1, pages)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub HighStrengthBarIsStoredInTheUserTable()
         OnUi(Sub()

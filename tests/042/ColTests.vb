@@ -487,6 +487,28 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 選択印刷 that ends on a full page: a page holds pr_yn = 3 cases (one column), the first 3 of 4 are
+    ''' ticked, so the preview is that one page and no blank page follows the last ticked case.
+    ''' </summary>
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoBlankPage()
+        OnUi(Sub()
+                 Using frm = WithCases(4)
+                     Dim pages As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) pages += 1
+                     Using New ModalAnswers(Sub(f)
+                                                CType(f, frmPrnData).lstTitle.SetItemChecked(3, False)
+                                                CType(f, frmPrnData).btnPreview.PerformClick()
+                                            End Sub, ModalAnswers.Previewed)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal({3, 1}, {pr_yn, pr_xn})
+                     Assert.Equal(1, pages)
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub PrintDrawsEveryCase()
         OnUi(Sub()
