@@ -71,7 +71,12 @@ Partial Public Class frmHogo0
 		
 		'2001/05/27
 		Call get_val(1)
-		Call do_write(current)
+		If do_write(current) <= 0 Then
+			frm_act = 1
+			cboTitle.SelectedIndex = current - 1
+			frm_act = 0
+			Exit Sub
+		End If
 		
 		' Case numbers start at 1 while the combo index starts at 0.
 		dst = cboTitle.SelectedIndex + 1
