@@ -1005,7 +1005,12 @@ Partial Public Class frmBeamF0
 
         '現データ退避（現データのタイトルは廃棄、データのチェックは行わない）
         get_val(1)
-        Call do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         ' Combo items are 0-based and records 1-based, so item 0 is record 1.
         xx = cboTitle.SelectedIndex + 1       'アイテムのintex順が０から
