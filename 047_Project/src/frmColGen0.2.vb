@@ -975,7 +975,12 @@ Partial Public Class frmColGen0
         ' get_val(1) takes the title saved in cboTitle_DropDown, because by now cboTitle.Text
         ' already shows the newly picked item and would be written onto the record being left.
         get_val(1)                       '設計データの取得
-        do_write(current)                'データ無条件書き込み
+        If do_write(current) <= 0 Then   'データ無条件書き込み
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         ' SelectedIndex is 0-based and records are 1-based, so the third item in the list is
         ' record 3.
         wNo = cboTitle.SelectedIndex + 1 '選択番号
