@@ -67,7 +67,12 @@ Partial Public Class frmCol_n0
         ' The edits must be written under the old current before it is reassigned below. Otherwise
         ' they would be stored with the newly selected case.
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         ' Cases are numbered from 1 and list items from 0, so item 0 is case 1.
         idx = cboTitle.SelectedIndex + 1
         If do_read(idx) > 0 Then
