@@ -784,7 +784,12 @@ Partial Public Class frmBase_s0
         '***前データを書き込み***
         get_val(1)
         ' The case being left is stored under its old title before the picked case is read.
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Return
+        End If
 
         '***選択データを読み込み***
         If do_read(cboTitle.SelectedIndex + 1) <= 0 Then
