@@ -757,7 +757,12 @@ Partial Public Class frmDeck0
         get_val(1)
         Dim nCur As Integer
 
-        Call do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         ' The combo is 0-based, while case numbers are 1-based.
         nCur = cboTitle.SelectedIndex + 1
         If do_read(nCur) > 0 Then
