@@ -671,7 +671,12 @@ Partial Public Class frmBase_n0
         If frm_act = 1 Then Exit Sub
 
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         n = cboTitle.SelectedIndex + 1
         ' If the chosen case cannot be read, the selection goes back to the case still on screen.
