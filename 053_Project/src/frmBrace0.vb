@@ -476,7 +476,12 @@ Partial Public Class frmBrace0
         Dim tmp As Integer
         If frm_act = 1 Then Exit Sub
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         tmp = cboTitle.SelectedIndex + 1
         If do_read(tmp) > 0 Then
             current = tmp
