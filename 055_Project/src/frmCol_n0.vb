@@ -825,7 +825,12 @@ Partial Public Class frmCol_n0
         ' Writes the record being left under the title it had before the drop-down opened, then
         ' loads the picked record.
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         i = cboTitle.SelectedIndex + 1
         If do_read(i) > 0 Then
