@@ -417,6 +417,7 @@ R_800:
         ans = inf_100(9)
         If ans = 0 Then
             Call mnuSave_Click(sender, e)
+            If cur_name = "" Then e.Cancel = True
         ElseIf ans = -1 Then
             e.Cancel = True
             Exit Sub
@@ -621,6 +622,7 @@ R_800:
         If frmPreview.ShowDialog() = DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
+        frmPreview.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
