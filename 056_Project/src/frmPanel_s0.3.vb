@@ -854,6 +854,7 @@ Partial Public Class frmPanel_s0
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -1068,6 +1069,9 @@ Partial Public Class frmPanel_s0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf eventArgs Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(eventArgs, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
@@ -1078,7 +1082,12 @@ Partial Public Class frmPanel_s0
         ' Passes 1 so the outgoing case keeps the title captured at DropDown, not the newly
         ' selected one.
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         Dim k As Integer
 
