@@ -260,6 +260,28 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Picking another case while the one on screen cannot be written (lower column size emptied)
+    ''' keeps that case and its edit on screen.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateWindowKeepsACaseThatCannotBeWritten()
+        OnUi(Sub()
+                 Using frm = WithCases(2)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(u.cboTitle, {EventArgs.Empty})
+                     u.txtDatf210.Text = ""
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         u.cboTitle.SelectedIndex = 0
+                         Assert.Contains("柱の部材サイズ", answers.Texts.Single())
+                     End Using
+                     Assert.Equal("J2", u.cboTitle.Text)
+                     Assert.Equal("", u.txtDatf210.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -350,6 +372,37 @@ Public Class PanelTests
                      Assert.Equal("J2", u.cboTitle.Text)
                      Assert.Equal("600", u.txtDatf10.Text)
                      Assert.Equal("12", u.txtDatf212.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A record whose 下の柱 carries Status 0 but still holds its member and loads comes in without the
+    ''' lower column: its size and NL/NE stay empty, as for the other three members.
+    ''' </summary>
+    <Fact>
+    Public Sub XmlImportSkipsALowerColumnWithStatus0()
+        OnUi(Sub()
+                 Dim xml = TempFile("off.xml")
+                 Using frm = WithCases(1)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim x = CType(f, frmExpXml)
+                                                           x.txtXmlPath.Text = xml
+                                                           x.BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim doc As New Xml.XmlDocument
+                     doc.Load(xml)
+                     CType(doc.GetElementsByTagName("下の柱")(0), Xml.XmlElement).SetAttribute("Status", "0")
+                     doc.Save(xml)
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Assert.Equal(1, counter)
+                     Dim u = Update0()
+                     Assert.Equal("", u.txtDatf210.Text)
+                     Assert.Equal("", u.txtDatf10.Text)
                  End Using
              End Sub)
     End Sub
