@@ -690,6 +690,9 @@ Partial Public Class frmYoh0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         RC6Mod.err_100(98, 0)
 
     End Sub

@@ -556,6 +556,9 @@ Public Class frmSlabCr0
     End Sub
 
     Private Sub cboTitle_MouseWheel(sender As Object, e As MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0) : Exit Sub
     End Sub
 

@@ -766,6 +766,9 @@ Partial Public Class frmBase_s0
                                     ByVal e As System.Windows.Forms.MouseEventArgs) _
                             Handles cboTitle.MouseWheel
 
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
 
     End Sub

@@ -469,6 +469,9 @@ Partial Public Class frmBrace0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf eventArgs Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(eventArgs, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
