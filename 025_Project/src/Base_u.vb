@@ -338,7 +338,7 @@ Public Module Base_u
                 If base_u_ref(datf1, datf2, dati1, dati2, resf, title, k) > 0 Then
                     Call base_u_181(g, datf1, datf2, dati1, dati2, resf, title)
                     pr_cnt2 = pr_cnt2 + 1
-                    If k < counter And pr_cnt2 = pr_yn Then
+                    If k < i And pr_cnt2 = pr_yn Then
                         pr_cnt2 = 0
                         If pr_xn = 1 Or pr_cnt1 = 1 Then
                             Return k + 1
@@ -392,6 +392,7 @@ Public Module Base_u
         Call pr_print1(g, fp, pp(wf), 2, "埋込み長さの判定 bh = " & Format(datf1(10), "######0") & "mm" & base_u_182(datf1(10), 10.0 * resf(12), 0) & "sQd/(be･fB) = " + Format(10.0 * resf(12), "######0"))
         Call pr_print1(g, fp, pp(wf), 2, "ベースプレート下面の許容曲げ耐力 " & Format(resf(7), "#####0") & base_u_182(resf(7), resf(9), 0) & "設計曲げ応力 " & Format(resf(9), "#####0"))
         Call pr_print1(g, fp, pp(wf), 2, "ベースプレート下面の許容せん断耐力 " & Format(resf(8), "#####0") & base_u_182(resf(8), resf(11), 0) & "設計せん断力 " & Format(resf(11), "#####0"))
+        fp.Dispose()
     End Sub
     Private Function pp(ByRef k As Single) As Single
         k = k + 1
