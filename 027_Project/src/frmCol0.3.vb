@@ -206,6 +206,9 @@ Partial Public Class frmCol0
 	End Sub
 
 	Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+		If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+			DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+		End If
 		err_100(98, 0)
 	End Sub
 
@@ -218,7 +221,12 @@ Partial Public Class frmCol0
 		' The record being left is gathered and written back before the new one is read, or its
 		' edits would be lost.
 		Call get_val(1)
-		Call do_write(current)
+		If do_write(current) <= 0 Then
+			frm_act = 1
+			cboTitle.SelectedIndex = current - 1
+			frm_act = 0
+			Exit Sub
+		End If
 
 		' The list index is zero-based while record numbers start at 1.
 		i = cboTitle.SelectedIndex + 1
