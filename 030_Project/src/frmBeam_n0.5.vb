@@ -141,6 +141,9 @@ Partial Public Class frmBeam_n0
 	
 	Private Sub cboTitle_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
 		
+		If TypeOf eventArgs Is System.Windows.Forms.HandledMouseEventArgs Then
+			DirectCast(eventArgs, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+		End If
 		Call err_100(98, 0)
 		
 	End Sub
@@ -157,7 +160,12 @@ Partial Public Class frmBeam_n0
 		' current moves to the newly selected case.
 		Call get_val(1) 'データ取得(タイトルは取得しない)
 		
-        Call do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 		
 		'表示
 		tmp = cboTitle.SelectedIndex + 1
