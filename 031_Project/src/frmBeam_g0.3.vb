@@ -39,6 +39,9 @@ Partial Public Class frmBeam_g0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
@@ -60,7 +63,12 @@ Partial Public Class frmBeam_g0
         ' Save the record being left before switching. This must run while current still holds its
         ' number, because current is only changed after a successful read.
         Call get_val(1)
-        Call do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         Dim id As Integer
         ' SelectedIndex is 0-based and record numbers are 1-based, so item 0 reads record 1.
         id = cboTitle.SelectedIndex + 1
