@@ -44,6 +44,9 @@ Partial Public Class frmCmq00
         cur_title = cboTitle.Text  '一つ前の名称のレベルチェックに使う
     End Sub
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         Call err_100(&H62, 0)
     End Sub
     Private Sub cboTitle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTitle.SelectedIndexChanged
@@ -56,7 +59,12 @@ Partial Public Class frmCmq00
 
         ' Save the case being left before reading the new one, or unsaved edits would be lost.
         Call get_val(1)
-        call do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         ' Cases are numbered from 1, while the combo index starts at 0.
         ct = cboTitle.SelectedIndex + 1
