@@ -944,6 +944,7 @@ Partial Public Class frmCol
             ret = inf_100(9)
             If ret = 0 Then
                 Call mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf ret = -1 Then
                 e.Cancel = True
                 Exit Sub
