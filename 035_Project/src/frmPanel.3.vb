@@ -571,6 +571,7 @@ Partial Public Class frmPanel
             If rc = 0 Then
                 '保存
                 mnuSave_Click(eventSender, eventArgs)
+                If cur_name = "" Then eventArgs.Cancel = True
             ElseIf rc = -1 Then
                 eventArgs.Cancel = True
                 Exit Sub
@@ -829,6 +830,7 @@ Partial Public Class frmPanel
             ' to 0. It also repeats the trial check.
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        frmPreview.Dispose()
     End Sub
 
     '一覧表印刷 2005/05/06
