@@ -863,6 +863,7 @@ Partial Public Class frmPanel0
             ' and runs do_calc again.
             mnuPrint_Click(sender, e)
         End If
+        fr.Dispose()
 
     End Sub
 
@@ -1057,6 +1058,9 @@ Partial Public Class frmPanel0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         Call err_100(98, 0)
     End Sub
 
@@ -1074,7 +1078,12 @@ Partial Public Class frmPanel0
         Call get_val(1)
 
         '現在データの設定
-        Call do_write(CURRENT)
+        If do_write(CURRENT) <= 0 Then
+            FRM_ACT = 1
+            cboTitle.SelectedIndex = CURRENT - 1
+            FRM_ACT = 0
+            Exit Sub
+        End If
 
         'ターゲットデータの読込み
         Target = cboTitle.SelectedIndex + 1 'コンボのインデックスは0から始まることに注意
