@@ -543,6 +543,7 @@ Partial Public Class frmSWall
             Select Case inf_100(9)
                 Case 0
                     mnuSave_Click(sender, e)
+                    If cur_name = "" Then e.Cancel = True
                 Case -1
                     e.Cancel = True
                     Return
@@ -845,6 +846,7 @@ Partial Public Class frmSWall
             ' 印刷を選択
             mnuPrint_Click(sender, e)
         End If
+        FrmPreview1.Dispose()
     End Sub
 
 
