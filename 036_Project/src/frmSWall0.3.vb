@@ -707,6 +707,7 @@ Partial Public Class frmSWall0
         If dlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             Call mnuPrint_Click(eventSender, eventArgs)
         End If
+        dlg.Dispose()
     End Sub
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
         '必要な条件を得る
@@ -856,6 +857,9 @@ Partial Public Class frmSWall0
         cur_title = cboTitle.Text
     End Sub
     Private Sub cboTitle_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf eventArgs Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(eventArgs, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
@@ -863,7 +867,12 @@ Partial Public Class frmSWall0
         ' frm_act = 1 means the change came from code, not the user.
         If frm_act = 1 Then Exit Sub
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         Dim new_cur As Integer
         ' List index is 0-based, while records are 1-based.
         new_cur = cboTitle.SelectedIndex + 1
