@@ -321,6 +321,7 @@ Public Class frmBeamEx
         Dim n As Integer = inf_100(9)
         If n = 0 Then
             mnuSave_Click(sender, e)
+            If cur_name = "" Then e.Cancel = True
         ElseIf n = -1 Then
             e.Cancel = True
             Exit Sub
@@ -517,6 +518,7 @@ Public Class frmBeamEx
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frm.Dispose()
     End Sub
 
     ''' <summary>
