@@ -796,6 +796,7 @@ Public Class frmBeamEx0
         If msg.ShowDialog() = DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
+        msg.Dispose()
     End Sub
 
     '----------------------------------------------------------------------
@@ -1046,6 +1047,9 @@ Public Class frmBeamEx0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         SRC6Mod.err_100(98, 0)
     End Sub
 
@@ -1063,7 +1067,12 @@ Public Class frmBeamEx0
         ' By now cboTitle.Text already shows the newly picked item, so the title of the record
         ' being left is taken from cur_title, captured when the list dropped down.
         Get_Val(1)              '現在のデータを保存（名称を変更しようとしている）
-        do_write(SRC6Mod.current)
+        If do_write(SRC6Mod.current) <= 0 Then
+            SRC6Mod.frm_act = 1
+            cboTitle.SelectedIndex = SRC6Mod.current - 1
+            SRC6Mod.frm_act = 0
+            Exit Sub
+        End If
 
         i = cboTitle.SelectedIndex + 1
         ' If the chosen record cannot be read, the selection goes back to the record still on
