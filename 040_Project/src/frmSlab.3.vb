@@ -432,6 +432,7 @@ Partial Public Class frmSlab
 			nAns = inf_100(9)
 			If nAns = 0 Then
 				mnuSave_Click(eventSender, eventArgs)
+				If RC6Mod.cur_name = "" Then eventArgs.Cancel = True
 			ElseIf nAns = -1 Then
 				eventArgs.Cancel = True
 				Exit Sub
@@ -640,6 +641,7 @@ Partial Public Class frmSlab
 		' OK in the preview goes through mnuPrint_Click, so the trial check and the printer dialog
 		' still apply.
 		If frmPreview.ShowDialog() = Windows.Forms.DialogResult.OK Then mnuPrint_Click(eventSender, eventArgs)
+		frmPreview.Dispose()
 	End Sub
 
 	Private Sub mnuPrnset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPrnset.Click
