@@ -608,6 +608,7 @@ Partial Public Class frmSlab0
             ' and recalculates again.
             mnuPrint_Click(sender, e)
         End If
+        fmprv.Dispose()
 
     End Sub
 
@@ -897,6 +898,9 @@ Partial Public Class frmSlab0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         Call err_100(98, 0)
     End Sub
 
@@ -907,7 +911,12 @@ Partial Public Class frmSlab0
         End If
         get_val(1)
         ' The case being left is saved under its old title before the picked one is read.
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            Me.cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         Dim i2 As Integer = Me.cboTitle.SelectedIndex + 1
         If (do_read(i2) > 0) Then
             current = i2
