@@ -616,6 +616,7 @@ Partial Public Class frmBeam
             ks = inf_100(9)
             If ks = 0 Then
                 mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf ks = -1 Then
                 e.Cancel = True
                 Exit Sub
@@ -911,6 +912,7 @@ Partial Public Class frmBeam
         If ResultOK = System.Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        PreviewDlg.Dispose()
 
     End Sub
 
