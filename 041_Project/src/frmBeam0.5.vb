@@ -143,6 +143,9 @@ Partial Public Class frmBeam0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98)
     End Sub
 
@@ -154,7 +157,12 @@ Partial Public Class frmBeam0
         Dim data_no As Integer
         If frm_act = 1 Then Exit Sub
         Call get_val(1)
-        Call do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
         ' The combo index is zero-based and data numbers start at 1, so index 0 loads case 1.
         data_no = cboTitle.SelectedIndex + 1
         If do_read(data_no) > 0 Then
