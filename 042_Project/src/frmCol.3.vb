@@ -674,6 +674,7 @@ Partial Public Class frmCol
             Select Case inf_100(9)   '保存してから終了しますか?
                 Case 0
                     mnuSave_Click(sender, e)
+                    If cur_name = "" Then e.Cancel = True
                 Case -1
                     e.Cancel = True
             End Select
@@ -941,6 +942,7 @@ Partial Public Class frmCol
         If FrmDataPrePrv.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        FrmDataPrePrv.Dispose()
 
     End Sub
 
