@@ -1044,6 +1044,7 @@ Partial Public Class frmCol0
         If Frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
+        Frm.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
