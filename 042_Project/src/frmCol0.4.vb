@@ -119,6 +119,9 @@ Partial Public Class frmCol0
 	End Sub
 
 	Private Sub cboTitle_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+		If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+			DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+		End If
 		err_100(98, 0)
 	End Sub
 
@@ -128,7 +131,12 @@ Partial Public Class frmCol0
 		' The values on screen are written to record current before the newly selected record is
 		' read, so edits are not lost on switching.
 		get_val(1)
-		do_write(current)
+		If do_write(current) <= 0 Then
+			frm_act = 1
+			cboTitle.SelectedIndex = current - 1
+			frm_act = 0
+			Exit Sub
+		End If
 		' SelectedIndex starts at 0 and record numbers start at 1, so the first entry is record 1.
 		Dim i As Integer = cboTitle.SelectedIndex + 1
 		If do_read(i) > 0 Then
