@@ -496,6 +496,7 @@ Partial Public Class frmBase
             w = inf_100(9)
             If w = 0 Then
                 mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf w = -1 Then
                 e.Cancel = True
             End If
@@ -727,6 +728,7 @@ Partial Public Class frmBase
         If work.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        work.Dispose()
     End Sub
 
     '/* 一部印刷 */
