@@ -611,6 +611,9 @@ Partial Public Class frmBase0
 
     Private Sub cboTitle_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
  
+        If TypeOf eventArgs Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(eventArgs, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
@@ -625,7 +628,12 @@ Partial Public Class frmBase0
 		
 		' The case being left is saved first, under the title captured in DropDown.
 		get_val(1)
-		Call do_write(current)
+		If do_write(current) <= 0 Then
+			frm_act = 1
+			cboTitle.SelectedIndex = current - 1
+			frm_act = 0
+			Exit Sub
+		End If
 		
 		' List positions start at 0 and case numbers at 1.
 		n = cboTitle.SelectedIndex + 1
@@ -926,6 +934,7 @@ Partial Public Class frmBase0
             ' calculation again.
             Call mnuPrint_Click(eventSender, eventArgs)
         End If
+        frmPreviewDlg.Dispose()
 
     End Sub
 	
