@@ -765,6 +765,7 @@ Partial Public Class frmBeam_r
             Select Case inf_100(9)
                 Case 0
                     mnuSave_Click(sender, e)
+                    If cur_name = "" Then e.Cancel = True
                 Case -1
                     e.Cancel = True
                     Exit Sub
