@@ -100,6 +100,7 @@ Partial Public Class frmBeam_r
 		If frmPreview.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 			mnuPrint_Click(sender, e)
 		End If
+		frmPreview.Dispose()
 
 	End Sub
 
