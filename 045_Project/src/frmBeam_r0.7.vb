@@ -53,6 +53,7 @@ Partial Class frmBeam_r0
             ' it applies the trial check that preview does not.
             Call mnuPrint_Click(sender, e)
         End If
+        dlg.Dispose()
 
     End Sub
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
@@ -202,13 +203,21 @@ Partial Class frmBeam_r0
         cur_title = cboTitle.Text
     End Sub
     Private Sub cboTitle_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
     Private Sub cboTitle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTitle.SelectedIndexChanged
         If frm_act = 1 Then Exit Sub
 
         ' The current case is calculated before another case is read in.
-        Call do_calc(2)
+        If do_calc(2) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         ' Combo indices are zero-based and cases are one-based.
         Dim n As Integer = cboTitle.SelectedIndex + 1
