@@ -584,6 +584,7 @@ Partial Public Class frmBase_s
             flg = inf_100(9)
             If flg = 0 Then
                 mnuSave_Click(eventSender, eventArgs)
+                If cur_name = "" Then eventArgs.Cancel = True
             ElseIf flg = -1 Then
                 eventArgs.Cancel = True
                 Exit Sub
@@ -865,6 +866,7 @@ Partial Public Class frmBase_s
         If frmP.ShowDialog = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        frmP.Dispose()
 
     End Sub
 
