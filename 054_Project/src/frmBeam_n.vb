@@ -372,6 +372,7 @@ Public Class frmBeam_n
             ret = S6Mod.inf_100(9)
             If ret = 0 Then
                 mnuSave_Click(sender, e)
+                If S6Mod.cur_name = "" Then e.Cancel = True
             ElseIf ret = -1 Then
                 e.Cancel = True
                 Exit Sub
@@ -559,6 +560,7 @@ Public Class frmBeam_n
             '印刷系処理
             mnuPrint_Click(sender, e)
         End If
+        dlgp.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
