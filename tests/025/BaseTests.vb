@@ -264,6 +264,33 @@ Public Class BaseTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A title picked while the shown base cannot be written (Fc cleared, MS edited to 250): the message
+    ''' is shown, the list stays on C2 and the edits stay on the form; C1 is not loaded over them.
+    ''' </summary>
+    <Fact>
+    Public Sub TitlePickKeepsABaseThatCannotBeWritten()
+        OnUi(Sub()
+                 Using frm = WithCases(2)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     Assert.Equal("C2", u.cboTitle.Text)
+                     u.txtDatf14.Text = "250"
+                     u.txtFc.Text = ""
+                     GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(u.cboTitle, {EventArgs.Empty})
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         u.cboTitle.SelectedIndex = 0
+                         Assert.Contains("Fcを入力して下さい", answers.Texts.Single())
+                     End Using
+                     Assert.Equal(1, u.cboTitle.SelectedIndex)
+                     Assert.Equal("C2", u.cboTitle.Text)
+                     Assert.Equal("250", u.txtDatf14.Text)
+                     Assert.Equal("", u.txtFc.Text)
+                     Assert.Equal(2, current)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -402,6 +429,40 @@ Public Class BaseTests
                      End Using
                      Assert.True(drawn >= 1)
                      Assert.Equal(0, pr_data_count)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Selected bases that exactly fill a page, the last selected one before the last base: one
+    ''' page, with no empty page after it.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectionFillingThePageEndsWithoutAnEmptyPage()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim drawn As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) drawn += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         PressTool(frm.ToolBar1, 2)
+                     End Using
+                     Dim full As Integer = pr_yn * pr_xn
+                     For i As Integer = 2 To full + 1
+                         Enter(frm, "C" & i)
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     Assert.Equal(full + 1, counter)
+                     drawn = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, onoff(full))
+                     Assert.Equal(1, drawn)
                  End Using
              End Sub)
     End Sub

@@ -484,6 +484,33 @@ Public Class SetuTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A stored case whose end member names a user H shape past the registered ones (kind 4, number
+    ''' h_pat + 1; dati(1) and dati(14) at bytes 277 and 303 of the record): the check rewrites that
+    ''' member only, and the centre member keeps its kind and number (row 14).
+    ''' </summary>
+    <Fact>
+    Public Sub ShapeCheckRewritesOnlyTheMemberAtFault()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim b = IO.File.ReadAllBytes(FilWrk)
+                     Dim kind1 = BitConverter.ToInt16(b, 279), num1 = BitConverter.ToInt16(b, 305)
+                     Assert.Equal(14S, num1)
+                     BitConverter.GetBytes(4S).CopyTo(b, 277)
+                     BitConverter.GetBytes(CShort(h_pat + 1)).CopyTo(b, 303)
+                     IO.File.WriteAllBytes(FilWrk, b)
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         Setu.shape_check()
+                         Assert.Contains("ユーザー登録部材が検出できません", answers.Texts.Single())
+                     End Using
+                     b = IO.File.ReadAllBytes(FilWrk)
+                     Assert.Equal(kind1, BitConverter.ToInt16(b, 279))
+                     Assert.Equal(14S, BitConverter.ToInt16(b, 305))
+                     Assert.True(BitConverter.ToInt16(b, 277) <> 4 Or BitConverter.ToInt16(b, 303) <= h_pat)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- print -------------------------------------------------------------------------
 
     <Fact>

@@ -469,4 +469,75 @@ Public Class BeamTests
                  Assert.True(frm.Visible)
              End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Picking another beam in the update window while the one shown cannot be written (B empty) keeps
+    ''' that beam and its edit on screen instead of loading the picked one.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateWindowKeepsABeamThatCannotBeWritten()
+        OnUi(Sub()
+                 WriteCases(2)
+                 frm.mnuUpdate.PerformClick()
+                 Dim upd = Me.Upd
+                 Gui.Active(upd)
+                 Assert.Equal("大梁2", upd.cboTitle.Text)
+                 GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(upd.cboTitle, {EventArgs.Empty})
+                 upd.txtDatf0.Text = ""
+                 Using answers As New ModalAnswers(ModalAnswers.Ok)
+                     upd.cboTitle.SelectedIndex = 0
+                     Assert.Contains("梁の断面寸法を100mm以下にすることはできません", answers.Texts.Single())
+                 End Using
+                 Assert.Equal("大梁2", upd.cboTitle.Text)
+                 Assert.Equal("", upd.txtDatf0.Text)
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 終了 with unsaved beams, answered "save first" (No) and then cancelling the Save As dialog: the
+    ''' program stays open with its beam.
+    ''' </summary>
+    <Fact>
+    Public Sub EndWhoseSaveAsIsCancelledStaysOpen()
+        OnUi(Sub()
+                 WriteCases(1)
+                 cur_name = "" : cur_path = ""
+                 Using answers As New ModalAnswers(ModalAnswers.No, ModalAnswers.Cancel)
+                     frm.mnuEnd.PerformClick()
+                     Assert.Equal(2, answers.Texts.Count)
+                 End Using
+                 Assert.False(frm.IsDisposed)
+                 Assert.True(frm.Visible)
+                 Assert.Equal(1, counter)
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A title with XML markup characters, "A&B <1>", is exported to XML and imported back unchanged.
+    ''' </summary>
+    <Fact>
+    Public Sub XmlKeepsATitleWithMarkupCharacters()
+        OnUi(Sub()
+                 EnterBeam("A&B <1>")
+                 frm.mnuWrite.PerformClick()
+                 Dim xml As String = Path("markup.xml")
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                 Dim d = CType(f, frmExpXml)
+                                                                 d.txtXmlPath.Text = xml
+                                                                 d.chkHtm.Checked = False
+                                                             End Sub))
+                     frm.mnuExpXml.PerformClick()
+                 End Using
+                 Using New ModalAnswers(ModalAnswers.Yes)
+                     frm.mnuNew.PerformClick()
+                 End Using
+                 Assert.Equal(0, counter)
+                 Using New ModalAnswers(ModalAnswers.FileName(xml))
+                     frm.mnuImpXml.PerformClick()
+                 End Using
+                 Assert.Equal(1, counter)
+                 frm.mnuCopy1.PerformClick()
+                 Assert.Equal("A&B <1>", frm.txtTitle.Text)
+             End Sub)
+    End Sub
 End Class
