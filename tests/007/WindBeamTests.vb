@@ -463,6 +463,36 @@ Public Class WindBeamTests
              End Sub)
     End Sub
 
+    ' The selection ends with the case that fills the first page; the unselected one after it
+    ' must not start a second, empty page.
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoEmptyPage()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim drawn As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) drawn += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.mnuPrint.PerformClick()
+                     End Using
+                     Dim full = pr_xn * pr_yn                           ' cases on one page
+                     For k As Integer = 1 To full
+                         Enter(frm, "K" & k, "1")
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     drawn = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, drawn)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- start, help and end -------------------------------------------------------------
 
     <Fact>

@@ -330,6 +330,25 @@ Public Class YukoTests
              End Sub)
     End Sub
 
+    ' The selection ends with the beam that fills the first page; the unselected one after it
+    ' must not start a second, empty page.
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoEmptyPage()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Pages(frm.PrintDocument1, Sub() Press(frm.ToolBar1, 2), ModalAnswers.Ok)
+                 Dim full = pr_xn * pr_yn                               ' beams on one page
+                 WriteCases(full)
+                 Dim n = Pages(frm.PrintDocument1, Sub() Click(frm.mnuDataPrint),
+                               Sub(f)
+                                   Dim d = CType(f, frmPrnData)
+                                   d.lstTitle.SetItemChecked(full, False)
+                                   d.btnPrint.PerformClick()
+                               End Sub, ModalAnswers.Ok)
+                 Assert.Equal(1, n)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub PrintStyleIsKept()
         OnUi(Sub()

@@ -432,6 +432,60 @@ Public Class KaiTests
              End Sub)
     End Sub
 
+    ' Imported cases are stored uncalculated (dati(2) = -1): exported again, their places carry
+    ' Status 0 and no values.
+    <Fact>
+    Public Sub ImportedCasesExportAgain()
+        OnUi(Sub()
+                 Dim xml = TempFile("imp.xml"), xml2 = TempFile("imp2.xml"), htm = TempFile("imp.htm")
+                 Dim frm = WithCases(2)
+                 Try
+                     Using answers As New ModalAnswers(ExportTo(xml, htm))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         frm.mnuNew.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+                         frm.mnuImpXML.PerformClick()
+                     End Using
+                     Active(frm)
+                     Using answers As New ModalAnswers(ExportTo(xml2, htm))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim doc As New Xml.XmlDocument
+                     doc.Load(xml2)
+                     Assert.Equal(2, doc.GetElementsByTagName("Record").Count)
+                     Assert.Equal("0", doc.GetElementsByTagName("Place")(4).Attributes("Status").Value)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ' Kind 1: a cantilever step (ID 0) and a four-edge landing (四辺固定, ID 1).
+    <Fact>
+    Public Sub LandingKindIsExportedWithItsOwnId()
+        OnUi(Sub()
+                 Dim xml = TempFile("kind1.xml")
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "K1", 1)
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(ExportTo(xml, TempFile("kind1.htm")))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim doc As New Xml.XmlDocument
+                     doc.Load(xml)
+                     Assert.Equal("0", doc.GetElementsByTagName("段床の計算")(0).Attributes("ID").Value)
+                     Assert.Equal("四辺固定", doc.GetElementsByTagName("踊場の計算")(0).InnerText)
+                     Assert.Equal("1", doc.GetElementsByTagName("踊場の計算")(0).Attributes("ID").Value)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- print -------------------------------------------------------------------------
 
     <Fact>
@@ -492,6 +546,95 @@ Public Class KaiTests
                          u.mnuPreview.PerformClick()
                      End Using
                      Assert.True(drawn0 >= 1)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ' Imported cases (dati(2) = -1, no results) print without bar rows.
+    <Fact>
+    Public Sub ImportedCasesPrintToPdf()
+        OnUi(Sub()
+                 Dim xml = TempFile("imppdf.xml"), pdf = TempFile("imp.pdf")
+                 Dim frm = WithCases(2)
+                 Try
+                     Using answers As New ModalAnswers(ExportTo(xml, TempFile("imppdf.htm")))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         frm.mnuNew.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+                         frm.mnuImpXML.PerformClick()
+                     End Using
+                     Active(frm)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                         frm.mnuPdf.PerformClick()
+                     End Using
+                 Finally
+                     Shut(frm)
+                 End Try
+                 Assert.Contains("C2", PdfText(pdf))
+             End Sub)
+    End Sub
+
+    ' D10, D13 and D16 set to SD345 (D19 and up are SD345 already): the printed bar grade is
+    ' SD345, not the first grade SD295.
+    <Fact>
+    Public Sub PrintedBarGradeIsTheBarsOwn()
+        OnUi(Sub()
+                 Dim pdf = TempFile("grade.pdf")
+                 Dim frm = WithCases(0)
+                 Try
+                     Using answers As New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                                For i = 0 To 2
+                                                                                    ModalAnswers.AllControls(f).OfType(Of ComboBox)().ElementAt(i).SelectedIndex = 1
+                                                                                Next
+                                                                            End Sub))
+                         ClickLink(frm.LinkBarMat)
+                     End Using
+                     Enter(frm, "grade")
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                         frm.mnuPdf.PerformClick()
+                     End Using
+                 Finally
+                     Shut(frm)
+                 End Try
+                 Dim text = PdfText(pdf)
+                 Assert.Contains("Fc21 SD345", text)
+                 Assert.DoesNotContain("SD295", text)
+             End Sub)
+    End Sub
+
+    ' The selection ends with the case that fills the first page; the unselected one after it
+    ' must not start a second, empty page.
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoEmptyPage()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     Dim drawn As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) drawn += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.mnuPrint.PerformClick()
+                     End Using
+                     Dim full = pr_xn * pr_yn                           ' cases on one page
+                     For i As Integer = 1 To full
+                         Enter(frm, "K" & i)
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     drawn = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, drawn)
                  Finally
                      Shut(frm)
                  End Try

@@ -138,6 +138,25 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ' N −100 kN (tension) with the load about the weak axis: BH-346×174×6×9 without fillets,
+    ' Zy = 790.8/8.7 = 90.90, A 51.0; M = 6 kN·m = 60 t·cm: 60/90.90/1.5667 = 0.42 (Zx 616.1
+    ' would give 0.06); N 10 t/51.0/1.5667 = 0.13, sum 0.55.
+    <Fact>
+    Public Sub TensionWithWeakAxisBendingUsesZy()
+        OnUi(Sub()
+                 Using frm As New frmCol_s
+                     frm.Show()
+                     Enter(frm, "tension", "1")
+                     frm.txtDatf15.Text = "-100"
+                     frm.cboSupport.SelectedIndex = 1             ' 弱軸
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("6.0", Res(frm, 0))
+                     Assert.Equal("0.42", Res(frm, 5))
+                     Assert.Equal("0.55", Res(frm, 6))
+                 End Using
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData(3, "", 0, "346", "部材長")>
     <InlineData(3, "4", 6, "346", "角形鋼管にしか")>
@@ -465,6 +484,55 @@ Public Class ColTests
                      End Using
                      Assert.True(drawn >= 1)
                      Assert.Equal(0, pr_data_count)
+                 End Using
+             End Sub)
+    End Sub
+
+    ' 応力は直接入力 with a load still set in pane 1: the sheet says the stresses were typed in.
+    <Fact>
+    Public Sub PrintNotesStressesGivenDirectly()
+        OnUi(Sub()
+                 Dim pdf = TempFile("direct.pdf")
+                 Using frm = WithCases(0)
+                     Enter(frm, "D1", "1")
+                     frm.chkStress.Checked = True
+                     frm.txtDatf13.Text = "25"
+                     frm.txtDatf14.Text = "15"
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                         frm.mnuPdf.PerformClick()
+                     End Using
+                 End Using
+                 Assert.Contains("応力は直接入力による", PdfText(pdf))
+             End Sub)
+    End Sub
+
+    ' The selection ends with the case that fills the first page; the unselected one after it
+    ' must not start a second, empty page.
+    <Fact>
+    Public Sub DataPrintEndingOnAFullPageAddsNoEmptyPage()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim drawn As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) drawn += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         frm.mnuPrint.PerformClick()
+                     End Using
+                     Dim full = pr_xn * pr_yn                           ' cases on one page
+                     For k As Integer = 1 To full
+                         Enter(frm, "K" & k, "1")
+                         frm.mnuWrite.PerformClick()
+                     Next
+                     drawn = 0
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim d = CType(f, frmPrnData)
+                                                           d.lstTitle.SetItemChecked(full, False)
+                                                           d.btnPrint.PerformClick()
+                                                       End Sub, ModalAnswers.Ok)
+                         Active(frm) : frm.mnuDataPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, drawn)
                  End Using
              End Sub)
     End Sub
