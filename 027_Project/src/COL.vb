@@ -1472,7 +1472,7 @@ Skip1:
                        dsp_up + u_sp, dsp(1))
 
         For d_sp = 0 To 1
-            dsp(d_sp) = CStr(dati1(d_sp * 6)) & "-" & bar_d_c(opt(6))
+            If ud(d_sp) <> -1 Then dsp(d_sp) = CStr(dati1(d_sp * 6)) & "-" & bar_d_c(opt(6)) Else dsp(d_sp) = ""
         Next d_sp
         Call pr_print2(g, f1, pp(cpos), dsp_up, dsp(0), _
                        dsp_up + u_sp, dsp(1))
