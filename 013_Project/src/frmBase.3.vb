@@ -164,6 +164,7 @@ Partial Public Class frmBase
         Dim objGr As System.Drawing.Graphics
         objGr = picShape.CreateGraphics
         objGr.Clear(System.Drawing.Color.White)
+        objGr.Dispose()
     End Sub
 
     '<=======================================================================>

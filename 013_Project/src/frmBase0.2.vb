@@ -226,6 +226,7 @@ Partial Public Class frmBase0
     Private Sub pic_clear()
         Dim g As Graphics = picShape.CreateGraphics()
         g.Clear(System.Drawing.Color.White)
+        g.Dispose()
     End Sub
 
     Private Sub update_draw()

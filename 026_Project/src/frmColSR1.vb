@@ -60,6 +60,7 @@ Public Class frmColSR1
 		Dim fnt As New System.Drawing.Font("MS UI Gothic", 9)
 		Dim x_scale As Single = fnt.Height / PicScale
 		Dim scale As Single = x_scale / 2
+		fnt.Dispose()
 		Dim y0 As Integer = 80
 		Dim x0 As Integer
 
@@ -161,6 +162,7 @@ Public Class frmColSR1
 		g.Clear(Color.White)
 
 		Me.col_n_draw(g)
+		g.Dispose()
 
 		Dim dao As New DataObject
 		dao.SetData(bmp)

@@ -478,6 +478,7 @@ Module modCmq
         x0 = 70 : y = 40
         pp_font = New Font("MS UI Gothic", 8)
         chryg = pp_font.Height / PicScale : chrxg = chryg / 2
+        pp_font.Dispose()
         Select Case nLoad
             Case 5, 13, 15
                 wm = parf(1)

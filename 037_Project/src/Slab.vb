@@ -673,11 +673,11 @@ Module Slab
         Dim x3, x4, y3, y4 As Single
         Dim Val_n As Integer
 
-        font1 = New Font("MS UI Gothic", 8)
-        font2 = New Font("MS UI Gothic", 8, FontStyle.Bold)
-
         ' resf(0) is the total mass. Below 0.1 nothing has been calculated, so no chart is drawn.
         If resf(0) < 0.1 Then Exit Sub
+
+        font1 = New Font("MS UI Gothic", 8)
+        font2 = New Font("MS UI Gothic", 8, FontStyle.Bold)
 
         OriginX = MARGIN_X
         ' OriginY is 436 − 80 = 356, and the chart box top is 356 − 318 = 38.
@@ -884,6 +884,8 @@ Module Slab
 
         ' Plots the effective displacement resf(5), the same value slab_150 judged.
         DrawPoint(g, resf(2), resf(5))
+        font1.Dispose()
+        font2.Dispose()
 
     End Sub
 

@@ -207,6 +207,7 @@ Public Class frmSlabEx
     Private Sub pic_clear()
         Dim objGraphics As Graphics = picGraph.CreateGraphics()
         objGraphics.Clear(Color.White)
+        objGraphics.Dispose()
     End Sub
 
 #End Region

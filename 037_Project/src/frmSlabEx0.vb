@@ -332,6 +332,7 @@ Public Class frmSlabEx0
 
         g = picGraph.CreateGraphics()
         g.Clear(Color.White)
+        g.Dispose()
     End Sub
     '----------------------------------------------------------------------
     '　機能：ロード時イベント処理

@@ -532,12 +532,12 @@ EXIT_150:
         Dim TopBorder As Single
         Dim log10_(9) As Single
 
-        myFont = New System.Drawing.Font("MS UI Gothic", 8)
-        myFont_B = New System.Drawing.Font("MS UI Gothic", 8, FontStyle.Bold)
         ' Nothing is drawn for a case without a frequency, which also keeps Log10 away from zero.
         If resf(0) < 0.1 Then
             Exit Sub
         End If
+        myFont = New System.Drawing.Font("MS UI Gothic", 8)
+        myFont_B = New System.Drawing.Font("MS UI Gothic", 8, FontStyle.Bold)
 
         ' GetX and GetY read OriginX and OriginY, which beam_182 also changes. They are therefore
         ' set here before any point is mapped.
@@ -801,6 +801,8 @@ EXIT_150:
             NcircleFill(g, (x_ + x0) / 2, y0, 3, 12)
         End If
         DrawPoint(g, resf(0), resf(3))
+        myFont.Dispose()
+        myFont_B.Dispose()
     End Sub
 
     ''' <summary>

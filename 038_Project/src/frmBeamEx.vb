@@ -206,6 +206,7 @@ Public Class frmBeamEx
     Private Sub pic_clear()
         Dim objGraphics As Graphics = picGraph.CreateGraphics()
         objGraphics.Clear(Color.White)
+        objGraphics.Dispose()
     End Sub
 
 #End Region

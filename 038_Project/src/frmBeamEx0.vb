@@ -336,6 +336,7 @@ Public Class frmBeamEx0
 
         g = picGraph.CreateGraphics()
         g.Clear(Color.White)
+        g.Dispose()
     End Sub
     '----------------------------------------------------------------------
     '　機能：ロード時イベント処理

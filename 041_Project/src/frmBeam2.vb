@@ -65,6 +65,7 @@ Public Class frmBeam2
 
         lcnt1 = f8.Height / PicScale
         lcnt2 = lcnt1 / 2
+        f8.Dispose()
 
         bx = num + 1
 
@@ -492,6 +493,7 @@ Public Class frmBeam2
 
         g = picGraph.CreateGraphics
         g.Clear(Color.White)
+        g.Dispose()
         ' Refresh raises Paint, which redraws the chart with the new section and load case.
         picGraph.Refresh()
 
@@ -508,6 +510,7 @@ Public Class frmBeam2
         g.Clear(Color.White)
 
         show_graph(g)
+        g.Dispose()
         obj = New DataObject
         obj.SetData(CType(bmp, Bitmap))
         ' True keeps the bitmap on the clipboard after the program exits.

@@ -52,6 +52,7 @@ Public Class frmCol2
 
         pt = dr_font.Height / PicScale
         scale = pt / 2
+        dr_font.Dispose()
 
         d = svf2(section, 0)
         dw = svf2(section, 1)
@@ -415,6 +416,7 @@ Public Class frmCol2
 
         pt = dr_font.Height / PicScale
         scale = pt / 2
+        dr_font.Dispose()
 
         d = svf2(section, 1)
         C = svf2(section, 2)
@@ -1051,6 +1053,7 @@ Public Class frmCol2
 
         g = picGraph.CreateGraphics
         g.Clear(Color.White)
+        g.Dispose()
         ' Refresh repaints right away through picGraph_Paint with the new settings.
         picGraph.Refresh()
     End Sub
@@ -1069,6 +1072,7 @@ Public Class frmCol2
         Else
             Call show_graph1(g)
         End If
+        g.Dispose()
 
         bc = New System.Windows.Forms.DataObject()
         bc.SetData(b)

@@ -1412,6 +1412,7 @@ Public Module Base
         '  印刷用フォントの設定
         Dim ch As Single = fn.Height / PicScale
         Dim cy As Single = ch / 2
+        fn.Dispose()
 
         ' This local copy takes the same 0.1 scaling as base_c_150, and labels multiply by 10
         ' again.

@@ -312,6 +312,7 @@ Partial Public Class frmBase
     Private Sub pic_clear()
         Dim grp As Graphics = picShape.CreateGraphics
         grp.Clear(Color.White)
+        grp.Dispose()
     End Sub
 
     '/* 初期化 */

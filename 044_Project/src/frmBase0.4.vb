@@ -377,6 +377,7 @@ Partial Public Class frmBase0
 		
         g = picShape.CreateGraphics
 		g.Clear(System.Drawing.Color.White)
+		g.Dispose()
 		
 	End Sub
 	

@@ -744,6 +744,7 @@ Partial Public Class frmBeam_r
 
         Dim g As System.Drawing.Graphics = picCmq(nTarget).CreateGraphics()
         g.Clear(System.Drawing.Color.White)
+        g.Dispose()
 
     End Sub
 

@@ -864,6 +864,7 @@ Partial Public Class frmBeam_r0
         Dim g As System.Drawing.Graphics
         g = picCmq(nTarget).CreateGraphics
         g.Clear(System.Drawing.Color.White)
+        g.Dispose()
     End Sub
 
     '機能：荷重図形の表示

@@ -70,6 +70,7 @@ Public Class frmCol_n1
 
         '文字ピッチ
         pos_l = f.Height / PicScale
+        f.Dispose()
         ' Half a text line height serves as the character width for right-aligning labels: a
         ' four-character value starts 5 * x0 left of xc.
         x0 = pos_l / 2
@@ -257,6 +258,7 @@ Public Class frmCol_n1
         g.Clear(System.Drawing.Color.White)
 
         col_n_draw(g)
+        g.Dispose()
 
         d = New DataObject()
         d.SetData(bmp)

@@ -505,6 +505,7 @@ Partial Public Class frmBase_s0
         g = picShape.CreateGraphics
 
         g.Clear(Color.White)
+        g.Dispose()
 
     End Sub
 

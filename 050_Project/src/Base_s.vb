@@ -1252,6 +1252,7 @@ Public Module Base_s
         Dim co As Single
 
         fhgt = f_font.Height / PicScale : fwid = fhgt / 2
+        f_font.Dispose()
 
         ' dati(1) and dati(2) are filled only by base_s_150, so before the first calculation this
         ' message appears instead of a drawing.

@@ -397,6 +397,7 @@ Partial Public Class frmBase_s
 
         g = picShape.CreateGraphics
         g.Clear(System.Drawing.Color.White)
+        g.Dispose()
 
     End Sub
 

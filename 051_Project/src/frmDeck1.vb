@@ -42,6 +42,7 @@ Partial Public Class frmDeck1
         dim_font = New Font("MS UI Gothic", 9)
         ' Converts the font height to drawing units so that text offsets match line coordinates.
         s_height = dim_font.Height / PicScale   'height of the string
+        dim_font.Dispose()
         s_wid = s_height / 2
         ' Scales so that datf(1) always draws as 50 units and the full width as 100. For example,
         ' datf(1) = 600 gives wTotal = 12 and hwB = 50. With datf(1) = 0 every scaled value
