@@ -5181,6 +5181,7 @@ Module SRC6Mod
         pPen.Width = nWidth
         ' All drawing coordinates are multiplied by PicScale, which must be set before drawing.
         g.DrawLine(pPen, PicScale * x1, PicScale * y1, PicScale * x2, PicScale * y2)
+        pPen.Dispose()
     End Sub
     '-----------------------------------------------------------------------
     Public Sub Nbox(ByRef g As System.Drawing.Graphics, ByVal x1 As Single, _
@@ -5196,6 +5197,7 @@ Module SRC6Mod
         w = PicScale * Math.Abs(x2 - x1)
         h = PicScale * Math.Abs(y2 - y1)
         g.DrawRectangle(pPen, PicScale * x1, PicScale * y1, w, h)
+        pPen.Dispose()
     End Sub
     '-----------------------------------------------------------------------
     Public Sub NboxFill(ByRef g As System.Drawing.Graphics, ByVal x1 As Single, _
@@ -5211,6 +5213,7 @@ Module SRC6Mod
         w = PicScale * Math.Abs(x2 - x1)
         h = PicScale * Math.Abs(y2 - y1)
         g.FillRectangle(pBrush, PicScale * x1, PicScale * y1, w, h)
+        pBrush.Dispose()
     End Sub
     '------------------------------------------------------------------------------
     Public Sub Ncircle(ByRef g As System.Drawing.Graphics, ByVal x0 As Single, _
@@ -5228,6 +5231,7 @@ Module SRC6Mod
         h = w
         g.DrawEllipse(pPen, x1, y1, w, h)
         '-----
+        pPen.Dispose()
     End Sub
     '------------------------------------------------------------------------------
     Public Sub NcircleFill(ByRef g As System.Drawing.Graphics, ByVal x0 As Single, _
@@ -5245,6 +5249,7 @@ Module SRC6Mod
         h = w
         g.FillEllipse(pBrush, x1, y1, w, h)
         '-----
+        pBrush.Dispose()
     End Sub
     '---------------------------------------------------------------------------
     Public Sub Narc(ByRef g As System.Drawing.Graphics, ByVal x0 As Single, _
@@ -5266,6 +5271,7 @@ Module SRC6Mod
         ' DrawArc takes angle2 as the sweep from angle1, in degrees measured clockwise on screen.
         g.DrawArc(pPen, PicScale * (x0 - r), PicScale * (y0 - r), w, h, angle1, angle2)
         '-----
+        pPen.Dispose()
     End Sub
     '-----------------------------------------------------------------------
     Public Sub Nprint(ByRef g As System.Drawing.Graphics, ByVal x1 As Single, _
@@ -5279,6 +5285,8 @@ Module SRC6Mod
         theFont = New Font("MS UI Gothic", 9)
         g.DrawString(buf, theFont, pBrush, _
             PicScale * x1, PicScale * y1)
+        pBrush.Dispose()
+        theFont.Dispose()
     End Sub
     Public Sub Nprint0(ByRef g As System.Drawing.Graphics, ByVal theFont As Font, ByVal x1 As Single, _
         ByVal y1 As Single, ByVal buf As String, Optional ByVal nCol As Integer = 0)
@@ -5288,6 +5296,7 @@ Module SRC6Mod
         pBrush = New SolidBrush(ColorTranslator.FromWin32(iColor))
         g.DrawString(buf, theFont, pBrush, _
             PicScale * x1, PicScale * y1)
+        pBrush.Dispose()
     End Sub
 
     '-----------------------------------------------------------------------

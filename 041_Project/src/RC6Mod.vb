@@ -1969,6 +1969,7 @@ Module RC6Mod
         End If
         pen1.Width = nWidth
         g.DrawLine(pen1, PicScale * x1, PicScale * y1, PicScale * x2, PicScale * y2)
+        pen1.Dispose()
     End Sub
     ''' <summary>
     ''' (x1, y1) is taken as the top-left corner; only the size uses the absolute differences.
@@ -1982,6 +1983,7 @@ Module RC6Mod
         width = PicScale * Math.Abs(x2 - x1)
         height = PicScale * Math.Abs(y2 - y1)
         g.DrawRectangle(pen1, PicScale * x1, PicScale * y1, width, height)
+        pen1.Dispose()
     End Sub
     Public Sub NboxFill(ByRef g As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, Optional ByVal nCol As Integer = 15)
         Dim intClr As Integer
@@ -1992,6 +1994,7 @@ Module RC6Mod
         width = PicScale * Math.Abs(x2 - x1)
         height = PicScale * Math.Abs(y2 - y1)
         g.FillRectangle(sbBrush, PicScale * x1, PicScale * y1, width, height)
+        sbBrush.Dispose()
     End Sub
     Public Sub Ncircle(ByRef g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal r As Single, Optional ByVal nCol As Integer = 0)
         Dim intClr As Integer
@@ -2002,6 +2005,7 @@ Module RC6Mod
         Dim width As Single = PicScale * 2.0! * r
         Dim height As Single = width
         g.DrawEllipse(pen1, topLeft_X, topLeft_Y, width, height)
+        pen1.Dispose()
     End Sub
     Public Sub Narc(ByRef g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal r As Single, ByVal angle1 As Single, ByVal angle2 As Single, Optional ByVal nCol As Integer = 0)
         Dim intClr As Integer
@@ -2013,6 +2017,7 @@ Module RC6Mod
         Dim height As Single = PicScale * 2.0! * r
         ' DrawArc takes angles in degrees; angle2 is the sweep from angle1, not an end angle.
         g.DrawArc(pen1, left, top, width, height, angle1, angle2)
+        pen1.Dispose()
     End Sub
     Public Sub Nprint(ByRef g As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal buf As String, Optional ByVal nCol As Integer = 0)
         Dim intClr As Integer
@@ -2020,6 +2025,8 @@ Module RC6Mod
         Dim sb As SolidBrush = New SolidBrush(ColorTranslator.FromWin32(intClr))
         Dim sFont As Font = New Font("MS UI Gothic", 9)
         g.DrawString(buf, sFont, sb, PicScale * x1, PicScale * y1)
+        sb.Dispose()
+        sFont.Dispose()
     End Sub
     ''' <summary>
     ''' A missing KEY_PRINTER key lands in the Catch and gives the same defaults as the registry
