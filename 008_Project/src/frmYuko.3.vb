@@ -464,6 +464,7 @@ Partial Public Class frmYuko
             Select Case inf_100(9)
                 Case 0              '保存する
                     Call mnuSave_Click(sender, e)
+                    If cur_name = "" Then e.Cancel = True
                 Case -1             '終了処理を中止
                     e.Cancel = True
                     Exit Sub
@@ -721,6 +722,7 @@ Partial Public Class frmYuko
             ' printing.
             Call mnuPrint_Click(sender, e)
         End If
+        pr.Dispose()
     End Sub
     ''' <summary>
     ''' データ出力印刷
