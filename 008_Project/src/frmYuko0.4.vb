@@ -715,7 +715,9 @@ Partial Public Class frmYuko0
 		dlg.PrintPreviewControl1.Document = PrintDocument1
 
 		'[印刷プレビュー]画面を表示する
-		If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+		Dim ret As DialogResult = dlg.ShowDialog()
+		dlg.Dispose()
+		If ret <> DialogResult.OK Then Exit Sub
 
 		' An OK from the preview goes through the full print path, which shows the printer dialog
 		' and recalculates again.
@@ -954,6 +956,9 @@ Partial Public Class frmYuko0
 
 		' A wheel would change the selection and so switch records through
 		' cboTitle_SelectedIndexChanged.
+		If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+			DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+		End If
 		err_100(98, 0)						'マウスホイールの使用を禁止する
 
 	End Sub
@@ -970,7 +975,12 @@ Partial Public Class frmYuko0
 		' by now cboTitle.Text already shows the newly picked entry, and saving it would give the
 		' current record the wrong title.
 		get_val(1)						'題名以外の入力値をデータに移す
-		do_write(current)
+		If do_write(current) <= 0 Then
+			frm_act = 1
+			cboTitle.SelectedIndex = current - 1
+			frm_act = 0
+			Exit Sub
+		End If
 
 		' List entries are 0-based and records 1-based: entry 2 is record 3.
 		n = cboTitle.SelectedIndex + 1							'カレントを求める
