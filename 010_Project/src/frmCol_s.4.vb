@@ -407,6 +407,7 @@ Partial Public Class frmCol_s
         Dim grp As Graphics = picCmq(nTarget).CreateGraphics()
 
         grp.Clear(Color.White)
+        grp.Dispose()
 
     End Sub
 
