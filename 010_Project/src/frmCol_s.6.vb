@@ -241,6 +241,7 @@ Partial Public Class frmCol_s
 			yn = inf_100(INF_CLOSE)
 			If yn = 0 Then
 				mnuSave_Click(eventSender, eventArgs)
+				If cur_name = "" Then eventArgs.Cancel = True
 			ElseIf yn = -1 Then 
 				eventArgs.Cancel = True
 				Exit Sub
@@ -456,6 +457,7 @@ Partial Public Class frmCol_s
         If frm.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        frm.Dispose()
 	End Sub
 
 	Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
