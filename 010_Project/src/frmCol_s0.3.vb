@@ -424,6 +424,7 @@ Partial Public Class frmCol_s0
 
 		Dim g As System.Drawing.Graphics = picCmq(nTarget).CreateGraphics
 		g.Clear(System.Drawing.Color.White)
+		g.Dispose()
 
 	End Sub
 
