@@ -476,6 +476,7 @@ Partial Public Class frmCol_s0
         If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -643,6 +644,9 @@ Partial Public Class frmCol_s0
     End Sub
 
     Private Sub cboTitle_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboTitle.MouseWheel
+        If TypeOf e Is System.Windows.Forms.HandledMouseEventArgs Then
+            DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        End If
         err_100(98, 0)
     End Sub
 
@@ -655,7 +659,12 @@ Partial Public Class frmCol_s0
 
         '03/17
         get_val(1)
-        do_write(current)
+        If do_write(current) <= 0 Then
+            frm_act = 1
+            cboTitle.SelectedIndex = current - 1
+            frm_act = 0
+            Exit Sub
+        End If
 
         ' The combo is zero-based and members are one-based, so entry 0 is member 1. The edited
         ' member is written back first so switching does not lose it.
