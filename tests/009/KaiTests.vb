@@ -307,6 +307,31 @@ Public Class KaiTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Picking another case while the one on screen cannot be written (L3 0) keeps that case and its
+    ''' edit on screen.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateWindowKeepsACaseThatCannotBeWritten()
+        OnUi(Sub()
+                 Dim frm = WithCases(2)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(u.cboTitle, {EventArgs.Empty})
+                     u.txtDatf2.Text = "0"
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         u.cboTitle.SelectedIndex = 0
+                         Assert.Contains(" [ L3 ] の値が誤っています ", answers.Texts.Single())
+                     End Using
+                     Assert.Equal("C2", u.cboTitle.Text)
+                     Assert.Equal("0", u.txtDatf2.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>

@@ -563,4 +563,26 @@ Public Class ColTests
                  End Using
              End Sub)
     End Sub
+
+    ''' <summary>
+    ''' 終了 with an unsaved case, answered "save first" (No) and then cancelling the Save As dialog:
+    ''' nothing is saved, so the window stays open with its case.
+    ''' </summary>
+    <Fact>
+    Public Sub EndWhoseSaveAsIsCancelledStaysOpen()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     cur_name = "" : cur_path = ""             ' never saved
+                     Assert.True(t_count > 0)
+                     Using answers As New ModalAnswers(ModalAnswers.No, ModalAnswers.Cancel)
+                         frm.mnuEnd.PerformClick()
+                         Assert.Equal(2, answers.Texts.Count)
+                     End Using
+                     Assert.False(frm.IsDisposed)
+                     Assert.True(frm.Visible)
+                     Assert.Equal(1, counter)
+                     t_count = 0
+                 End Using
+             End Sub)
+    End Sub
 End Class
