@@ -116,9 +116,10 @@ Public Class PBeam_n
                 Next
             ElseIf (sha(0) = 5 And sze(0) > h_pat) Or (sha(1) = 5 And sze(1) > h_pat) Or (sha(2) = 5 And sze(2) > h_pat) Then
                 j = j + 1
-                ' Applies to all three pieces of the record. With h_pat 0, each becomes kind 2,
+                ' Applies only to the pieces at fault. With h_pat 0, each becomes kind 2,
                 ' size 73.
                 For jj = 0 To 2
+                    If sha(jj) <> 5 Or sze(jj) <= h_pat Then Continue For
                     If h_pat = 0 Then
                         sha(jj) = 2 : sze(jj) = 73
                     Else
@@ -469,6 +470,7 @@ Public Class PBeam_n
         For j = 0 To 3
             pr_line(g, (25 + 13 * j) * chrx, 3 * line_h, (25 + 13 * j) * chrx, 12 * line_h, 0, 1)
         Next
+        hh.Dispose()
     End Sub
 
     Private Function beam_n_182(ByVal w As Single) As String
