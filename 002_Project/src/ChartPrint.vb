@@ -60,6 +60,7 @@ Partial Module RC6Mod
         Dim y As Single = origin_height - 10 * MM_TO_INCH - chry
         If strHeader <> "" Then pr_text(g, fnt, strHeader, origin_x, 10 * MM_TO_INCH)
         If strFooter <> "" Then pr_text(g, fnt, strFooter, origin_x, y)
+        fnt.Dispose()
     End Sub
     Private Sub pr_text(ByVal g As Graphics, ByVal fnt As Font, ByVal s As String, ByVal x As Single, ByVal y As Single)
         If _pdf = 0 Then
@@ -105,9 +106,11 @@ Partial Module RC6Mod
             Next i
             cur_y += k * line_h
         Else
+            fnt.Dispose()
             Return
         End If
         cur_y += 2 * line_h
+        fnt.Dispose()
     End Sub
     Public Sub pr_circle_fill(ByRef g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal r As Single)
         Dim w As Single = pr_scale_x * 2 * r

@@ -324,6 +324,8 @@ Public Class PBase_s
         Call base_s_182(g, dati)
 
         cur_y = py1
+        f1.Dispose()
+        f1s.Dispose()
 
     End Sub
 
@@ -463,6 +465,7 @@ Public Class PBase_s
                 Call pr_line(g, 60 - 12, 40 + rs1, 60 - 12, 40 + rs1 + rb1, 0, 0)
             End If
         End If
+        f_font.Dispose()
 
     End Sub
 
@@ -725,6 +728,7 @@ Public Class PBase_s
                 Call pr_print2(g, f1, f_tmp, x2, str2(0), x2 + 13, str2(1))
             End If
         End If
+        f1.Dispose()
     End Sub
 
     Private Sub bolt_dsp(ByRef g As Graphics, _

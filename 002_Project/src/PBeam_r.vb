@@ -501,6 +501,7 @@ Public Class PBeam_r
         Next t
 
         beam_r_1812(g, ws1, ws4, loads1, loads2, data_str, someflg, ws6)
+        MainFont3.Dispose()
 
     End Sub
 
@@ -650,6 +651,7 @@ Public Class PBeam_r
 
         ' cur_y is restored so the caller's layout continues from the same line.
         cur_y = tmp1
+        fn.Dispose()
 
     End Sub
 
@@ -876,6 +878,7 @@ Public Class PBeam_r
                 pr_print1(g, MainFont3, 4 + tmp, 61, tmp1)
             Next tmp
         End If
+        MainFont3.Dispose()
 
     End Sub
 
@@ -1093,6 +1096,7 @@ Public Class PBeam_r
 		If nEnd > nStart Then
 			beam_r_1831(g, MainFont3, dat_i0, dat_i1, dat_i2, dat_f0, dat_f1, dat_f2, dat_f3, dat_add, dat_phi, dat_c0, dat_c1, axis, nEnd - 1, 2)
 		End If
+		MainFont3.Dispose()
 
 	End Sub
 

@@ -381,6 +381,7 @@ Public Class PCol_s
         RC6Mod.pr_line(g, 0, 13 * RC6Mod.line_h, RC6Mod.pr_xw * RC6Mod.chrx, 13 * RC6Mod.line_h, 0, 1)
 
         col_s_182(g, datf1, datf2, dati1, dati2)
+        f1.Dispose()
 
     End Sub
     Private Sub col_s_182(ByVal g As Graphics, ByVal wk0() As System.Single, ByVal wkf(,) As Single, ByVal wki0() As Integer, ByVal wki1() As Integer)
@@ -431,6 +432,7 @@ Public Class PCol_s
             End If
         Next
         RC6Mod.cur_y = save_y
+        f1.Dispose()
 
     End Sub
     Private Function col_s_ref(ByRef datf1() As System.Single, ByRef datf2(,) As System.Single, ByRef datf3() As System.Single, ByRef dati1() As Integer, ByRef dati2() As Integer, ByRef dati3() As Integer, ByRef opt() As Integer, ByRef resf() As System.Single, ByRef title As String, ByVal n As Integer) As Integer

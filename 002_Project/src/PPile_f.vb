@@ -417,6 +417,7 @@ ssk2:           pr_print3(g, dhgc_font, CInt(20 + j), 3, dats(0), 9, dats(12), 1
 
         End If
 
+        dhgc_font.Dispose()
         Return 0
     End Function
 

@@ -421,6 +421,7 @@ Public Class PSetu
         For i = 0 To 6
             pr_line(g, (11 + 7 * i) * chrx, 10 * line_h, (11 + 7 * i) * chrx, (pr_yw - 1) * line_h, 0, 1)
         Next i
+        fn.Dispose()
 
     End Sub
 

@@ -1116,6 +1116,8 @@ zzzz1:
             p_ymax = p_ymax + 1.2 * dky
             Call RC6Mod.pr_print0(g, rc_font0, p_xmax, p_ymax, str)
         End If
+        rc_font0.Dispose()
+        rc_font1.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the section of a wall without slabs (opt(14) &lt;&gt; 0): one trapezoid with base
@@ -1328,6 +1330,7 @@ zzzz1:
             str = RC6Mod.float_to_int_to_str(RC6Mod.t_to_kn(res1(15)))
             Call RC6Mod.pr_print0(g, rc_font1, p_n(1, 0) + dkx, p_n(1, 1) + k_l, str)
         End If
+        rc_font1.Dispose()
     End Sub
     ''' <summary>
     ''' Formats a number by width code flg. Codes 0, 5, and 1-2 (negative codes also take the 1-2
@@ -1692,6 +1695,8 @@ zzzz1:
             str(0) = "ΣQ =" + str(0) + " -" + str(1) + " -" + str(2) + " = " + str(3)
             RC6Mod.pr_print1(g, rc_font1, pp(p_v), 7.0, str(0))
         End If
+        rc_font1.Dispose()
+        rc_font2.Dispose()
     End Sub
     '--------------------------------------------------------------------------------------
     '	detail set

@@ -341,6 +341,8 @@ Public Class PBase_b
         pr_scale_x = xs * chrx / 220
         pr_scale_y = pr_scale_x
         Call base_b_182(g, datf)
+        f1.Dispose()
+        f2.Dispose()
     End Sub
     '==============================================================================
     '                                      Rev. 28/8/03  R5.8.28
@@ -364,7 +366,7 @@ Public Class PBase_b
         ' A zero width or depth would make the scale divide by zero, so no sketch is drawn in that
         ' case.
         If datf(3) < 0.001 Or datf(6) < 0.001 Or datf(7) < 0.001 Or _
-            (datf(4) + datf(5)) < 0.001 Then Exit Sub
+            (datf(4) + datf(5)) < 0.001 Then sf.Dispose() : Exit Sub
         xc = chrx * pr_font_size2 / pr_font_size1
         yc = chry * pr_font_size2 / pr_font_size1
         Dim sw1, ss1, sw2, ss2 As Single
@@ -441,6 +443,7 @@ Public Class PBase_b
         Call pr_line(g, xpos + sw1 + 54, ypos + 100, xpos + sw1 + 54, ypos + 100 - sh, 0, 0)
         Call pr_line(g, xpos + sw1 + 46, ypos + 100, xpos + sw1 + 54, ypos + 100, 0, 0)
         Call pr_line(g, xpos + sw1 + 46, ypos + 100 - sh, xpos + sw1 + 54, ypos + 100 - sh, 0, 0)
+        sf.Dispose()
     End Sub
     '==============================================================================
     '                                      Rev. 10-07/03/2005  R5.7.3 

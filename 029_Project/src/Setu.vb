@@ -1501,6 +1501,7 @@ Public Module Setu
         For i = 0 To 6
             Call pr_line(g, (11 + 7 * i) * chrx, 10 * line_h, (11 + 7 * i) * chrx, (pr_yw - 1) * line_h, 0, 1)
         Next
+        hf.Dispose()
 
     End Sub
 

@@ -1489,6 +1489,7 @@ Public Module Beam_n
         For j = 0 To 3
             pr_line(g, (25 + 13 * j) * chrx, 3 * line_h, (25 + 13 * j) * chrx, 12 * line_h, 0, 1)
         Next
+        hh.Dispose()
     End Sub
     Private Function beam_n_182(ByVal w As Single) As String
         Dim ccpt As String

@@ -407,6 +407,7 @@ Module Cmq0
         End If
 
         cmq0_182(g, datf1, datf2, dati1, dati2, dat_name)
+        pFont.Dispose()
 
     End Sub
 
@@ -484,6 +485,7 @@ Module Cmq0
                 End If
             End If
         Next
+        pFont.Dispose()
 
     End Sub
 

@@ -1428,6 +1428,7 @@ Module modCmq
                 pr_scale(g, pp_font, 1, x - h, x0 + wn, x, x0 + wn, str1, nOpt)
         End Select
         pr_line(g, x, x0, x, x0 + wn, 0, 2)
+        pp_font.Dispose()
     End Sub
 
     Private Sub pr_arrow(ByRef g As Graphics, fnt As Font, x As Single, y As Single, st As String, Optional nOpt As Integer = 0)

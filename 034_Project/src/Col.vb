@@ -2657,6 +2657,7 @@ End Function
         Call pr_line(g, 17.0 * chrx, 1.0 * line_h, 17.0 * chrx, 23.0 * line_h, 0, 1)
         Call pr_line(g, 33.0 * chrx, 1.0 * line_h, 33.0 * chrx, 23.0 * line_h, 0, 1)
         Call pr_line(g, w_d_c * chrx, 1.0 * line_h, w_d_c * chrx, (pr_yw - 1) * line_h, 0, 1)
+        w_font.Dispose()
 
     End Sub
     ''' <summary>

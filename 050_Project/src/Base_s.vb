@@ -1654,6 +1654,8 @@ Public Module Base_s
         Call base_s_182(g, dati)
 
         cur_y = py1
+        f1.Dispose()
+        f1s.Dispose()
 
     End Sub
 
@@ -1916,6 +1918,7 @@ Public Module Base_s
                 Call pr_print2(g, f1, f_tmp, x2, str2(0), x2 + 13, str2(1))
             End If
         End If
+        f1.Dispose()
     End Sub
 
     ' -----< ベースプレート表示 >
@@ -2055,6 +2058,7 @@ Public Module Base_s
                 Call pr_line(g, 60 - 12, 40 + rs1, 60 - 12, 40 + rs1 + rb1, 0, 0)
             End If
         End If
+        f_font.Dispose()
 
     End Sub
 

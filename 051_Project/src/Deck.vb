@@ -964,6 +964,7 @@ Module Deck
         cur_y = cur_y + line_h
         Call deck_184(g, datf, dati)
         cur_y = t
+        dt_font.Dispose()
 
     End Sub
     '****************
@@ -1076,6 +1077,7 @@ Module Deck
             Call pr_line(g, yoff - 12.0, h3, yoff - 4.0, h3, 0, 0)
             Call pr_line(g, yoff - 12.0, p(0), yoff - 12.0, h3, 0, 0)
         End If
+        dt_font.Dispose()
 
     End Sub
 
