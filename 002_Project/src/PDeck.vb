@@ -331,6 +331,7 @@ Public Class PDeck
         ' cur_y is restored so the shift made for the sketch does not carry into the position of
         ' the next sheet.
         cur_y = save_cur_y
+        lfont.Dispose()
     End Sub
     Private Function deck_182(ByVal s As Single) As String
         Dim dummy As String
@@ -465,6 +466,7 @@ Public Class PDeck
             Call pr_line(g, ln_x_start - 12, r, ln_x_start - 4, r, 0, 0)
             Call pr_line(g, ln_x_start - 12, resy(0), ln_x_start - 12, r, 0, 0)
         End If
+        lfont.Dispose()
     End Sub
     Private Function deck_ref(ByRef datf() As Single,
                               ByRef dati() As Integer,
