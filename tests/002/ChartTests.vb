@@ -362,4 +362,26 @@ Public Class ChartTests
                  Assert.Equal(3, pages)
              End Sub)
     End Sub
+
+    ' sd345.R13: 009's stair (三辺固定 step slab, four-edge landing) with every bar size set to SD345 in
+    ' 鉄筋材料. The material printed is that of its smallest bar (the D10 distribution bars), SD345.
+    <Fact>
+    Public Sub StairPrintsTheMaterialOfItsBars()
+        OnUi(Sub()
+                 Restore("sd345.R13")
+                 Assert.Contains("使用材料: Fc21 SD345", PdfOf("sd345", "階段の設計"))
+             End Sub)
+    End Sub
+
+    ' q1.R08: 011's known wall (see tests/011) with QA taken as Q1 (Q1の値を採用する). Q2 is still the sum
+    ' of the wall's and the columns' shear, Qw = 1131 and ΣQc = 2·461.8 = 924: 2055, while QA = Q1 = 1134.
+    <Fact>
+    Public Sub ShearWallOfQ1PrintsQ2AsTheSum()
+        OnUi(Sub()
+                 Restore("q1.R08")
+                 Dim text As String = PdfOf("q1", "耐震壁の設計(RC)")
+                 Assert.Contains("Q2 = ΣQw + ΣQc = 1131 + 924 = 2055kN", text)
+                 Assert.Contains("QA = 1134kN ( Q1の値を採用する )", text)
+             End Sub)
+    End Sub
 End Class
