@@ -376,10 +376,7 @@ Function col_150(ByRef datf10() As Single, ByRef datf2(,) As Single, ByRef dati1
     bar_use_s = opt(7)
     con_mat = opt(8)
 
-    col_152(datf12, dati1, opt, resf, ud, kei_mat, r_gegw, b_ct, wk1)
-    For j = 0 To 1
-        If wk1(j, 1) - 2 * wk1(j, 2) < UNT1 Then Exit Function
-    Next
+    If col_152(datf12, dati1, opt, resf, ud, kei_mat, r_gegw, b_ct, wk1) = 0 Then Exit Function
     ' col_152 receives wk1 ByVal, but the array reference is shared, so wk1(k,0..2) now hold B, D
     ' and dt of each direction. Here the X plate width (slot 9) is compared with the X depth, and
     ' the Y plate width (slot 23) with the X width.
@@ -471,8 +468,9 @@ End Sub
 ''' <summary>
 ''' Computes long-term (j=0) and short-term (j=1) capacities in both directions, plus the base plate
 ''' moment ratios. It writes datf1(2), datf1(16) and wk1 through shared array references.
+''' Returns 0, after its message, when a direction has no effective depth; otherwise 1.
 ''' </summary>
-Private Sub col_152(ByVal datf1() As Single, ByVal dati1() As Integer, ByVal opt() As Integer, ByRef resf(,) As Single, ByVal ud() As Integer, ByVal kei_mat() As Integer, ByVal stress(,) As Single, ByVal wk0(,) As Single, ByVal wk1(,) As Single)
+Private Function col_152(ByVal datf1() As Single, ByVal dati1() As Integer, ByVal opt() As Integer, ByRef resf(,) As Single, ByVal ud() As Integer, ByVal kei_mat() As Integer, ByVal stress(,) As Single, ByVal wk0(,) As Single, ByVal wk1(,) As Single) As Integer
     Dim j, k As Integer
     Dim cze(1) As Single
     Dim stf(1) As Single
@@ -491,7 +489,7 @@ Private Sub col_152(ByVal datf1() As Single, ByVal dati1() As Integer, ByVal opt
     For j = 0 To 1
         If wk1(j, 1) - 2 * wk1(j, 2) < UNT1 Then
             err_200("柱の有効せいが確保できません", 0)
-            Exit Sub
+            Exit Function
         End If
     Next
 
@@ -687,7 +685,8 @@ Private Sub col_152(ByVal datf1() As Single, ByVal dati1() As Integer, ByVal opt
         svf0(k, 4) = cze(1)
         svf0(k, 5) = cze(1) * lef(k)
     Next
-End Sub
+    Return 1
+End Function
 
 ''' <summary>
 ''' Allowable moment rm at axial force nd. It is piecewise over ranges of nd built from capacities
