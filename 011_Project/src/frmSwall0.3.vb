@@ -735,8 +735,8 @@ Partial Public Class frmSwall0
         If frm_act = 1 Then Exit Sub
         Dim isel As Integer
         ' By now cboTitle.Text already shows the newly picked title, so the title kept when the
-        ' record was shown or at DropDown (cur_title) is used; otherwise the current record would be saved under the
-        ' other record's name.
+        ' record was shown or at DropDown (cur_title) is used; otherwise the current record would be
+        ' saved under the other record's name.
         get_val(1)
         If do_write(current) <= 0 Then
             frm_act = 1

@@ -764,13 +764,12 @@ Public Module Hogo
             If mem(0) = 4 And hsh(0) > h_pat Or mem(1) = 4 And hsh(1) > h_pat Then
                 count = count + 1
                 For htc = 0 To 1
-                    If mem(htc) = 4 And hsh(htc) > h_pat Then
+                    If mem(htc) <> 4 Or hsh(htc) <= h_pat Then Continue For
                     If h_pat = 0 Then
                         mem(htc) = 2
                         hsh(htc) = 73
                     Else
                         hsh(htc) = h_pat
-                    End If
                     End If
                 Next
                 FilePut(1, mem(0), addr)
