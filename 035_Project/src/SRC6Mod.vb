@@ -990,7 +990,7 @@ Module SRC6Mod
                 FilePut(1, hi_bar_data(i))
             Next
             ' The position -1 writes at the current position, right after the six Singles.
-            FilePut(1, hi_bar_name, -1, False)
+            FilePut(1, hi_bar_name & NAME_END, -1, False)
             '-----
             FileClose(1)
         Catch
@@ -1081,7 +1081,11 @@ Module SRC6Mod
             End Try
         End If
         ' CInt rounds halves to the even neighbour: 2.5 → 2 and 3.5 → 4.
-        nn = CInt(sn)
+        Try
+            nn = CInt(sn)
+        Catch
+            nn = 0
+        End Try
         ' With flag 0, anything outside ±32767 becomes 0 so the result fits a Short; −32768 also
         ' becomes 0.
         If flag = 0 Then
