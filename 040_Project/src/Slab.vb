@@ -387,7 +387,11 @@ Module Slab
             ' Check ratio is required area over provided area. Values above 1 are flagged in
             ' slab_dsp.
             If (bar_pla(j + cp * 4) <> -1) Then
-                resf(16 + j) = resf(4 + j) / atf(bar_pla(8 + j + cp * 4), bar_pla(16 + j + cp * 4))
+                If bar_pla(16 + j + cp * 4) < 11 Then
+                    resf(16 + j) = resf(4 + j) / atf(bar_pla(8 + j + cp * 4), bar_pla(16 + j + cp * 4))
+                Else
+                    resf(16 + j) = resf(4 + j) / (atf(bar_pla(8 + j + cp * 4), 0) * 50 / bar_pla(16 + j + cp * 4))
+                End If
             End If
         Next j
 
@@ -1639,7 +1643,7 @@ Module Slab
             num_out_51(t_to_kn(datf(3)), tmp)
             XmlMod.PutElement("wp", "", tmp, 1, 0)
         End If
-        If (bound = 2) And (datf(4) > 0.001) Then
+        If (bound = 2) And (Math.Abs(datf(4)) > 0.001) Then
             num_out_51(datf(4), tmp)
             XmlMod.PutElement("p", "", tmp, 1, 0)
         End If
@@ -1837,9 +1841,9 @@ Module Slab
                         Case "鉄筋材料"
                             For n = 0 To 10
                                 tmp = XmlMod.GetStrAttr(reader, bar_d_c(n))
-                                ' Only the first three grade names are matched. An unmatched name
+                                ' All four grade names are matched. An unmatched name
                                 ' leaves kei_mat(n) unchanged.
-                                For i = 0 To 2
+                                For i = 0 To 3
                                     If tmp = bar_m_c(i) Then
                                         kei_mat(n) = i
                                         Exit For
@@ -1908,7 +1912,7 @@ Module Slab
                                 j = 7
                             End If
 
-                            bar_pla(j) = 1
+                            If pitch = -1 Then bar_pla(j) = -1 Else bar_pla(j) = 1
                             bar_pla(j + 8) = bar
                             bar_pla(j + 16) = pitch
                         Case "下端配筋"
@@ -1923,7 +1927,7 @@ Module Slab
                             ElseIf g2 = 3 Then
                                 j = 3
                             End If
-                            bar_pla(j) = 1
+                            If pitch = -1 Then bar_pla(j) = -1 Else bar_pla(j) = 1
                             bar_pla(j + 8) = bar
                             bar_pla(j + 16) = pitch
                     End Select
@@ -1941,7 +1945,7 @@ Module Slab
 
         Catch
             err_100(81, 0)
-            Return 0
+            Throw
         End Try
 
         Return 0
@@ -1956,7 +1960,7 @@ Module Slab
         i = strBar.LastIndexOf("@")
         If i > 0 Then
             Dim tmp As String
-            tmp = strBar.Substring(0, i)
+            tmp = Trim(strBar.Substring(0, i))
             For k = 0 To 8
                 If tmp = Trim(kei(k)) Then
                     bar = k
@@ -1964,11 +1968,11 @@ Module Slab
                 End If
             Next k
 
-            ' Fewer than three characters after "@" throws here, and slab_201 reports it as error
-            ' 81.
-            tmp = strBar.Substring(i, 4)
+            ' A pitch not in at_n with fewer than three digits after "@" throws below, and
+            ' slab_201 reports it as error 81 and passes it on, so slab_200 discards the import.
+            tmp = strBar.Substring(i)
             For k = 0 To 10
-                If tmp = Trim(at_n(k)) Then
+                If Trim(tmp) = Trim(at_n(k)) Then
                     pitch = k
                     Exit For
                 End If
