@@ -64,7 +64,7 @@ Partial Public Class frmWriteZip
 		End If
 
 		SetExt()
-		If Strings.Right(strName, 3) <> strExt Then
+		If Not strName.EndsWith("." & strExt, StringComparison.OrdinalIgnoreCase) Then
 			strName = strName & "." & strExt
 		End If
 		strName = IO.Path.GetDirectoryName(FilTmp) & "\" & strName
@@ -91,9 +91,9 @@ Partial Public Class frmWriteZip
 
 		SetExt()
 		strFile = strFilename
-		' strExt is always three characters, so the last three of the name decide whether it is
-		' appended.
-		If Strings.Right(strFilename, 3) <> strExt Then
+		' strExt is appended unless the name already ends with a dot and strExt, in any letter
+		' case.
+		If Not strFilename.EndsWith("." & strExt, StringComparison.OrdinalIgnoreCase) Then
 			strFilename = strFilename & "." & strExt
 		End If
 		strFilename = IO.Path.GetDirectoryName(FilTmp) & "\" & strFilename
