@@ -623,7 +623,8 @@ Module Col
 
                 ' αL = 4 / (M/(Q·d) + 1), clamped to 1.0..1.5, with d = 0.01·(D - dt). Examples
                 ' with Q 10 and D - dt = 54: M 20 gives 0.85, raised to 1.0; M 10 gives 1.40; M 4
-                ' gives 2.30, cut to 1.5. u1 is not reset per direction.
+                ' gives 2.30, cut to 1.5. u1 is reset per direction.
+                u1 = 1.0#
                 If datf(i * Dn + 7) > UNT1 Then
                     u1 = datf(i * Dn + 5) / (datf(i * Dn + 7) * 0.01 * (aw_to - dt))
                     u1 = 4.0# / (u1 + 1.0#)
@@ -674,15 +675,15 @@ Module Col
                 End If
                 dt = b(i, 2)
                 str = 0 : tt = 1.0#
-                ' Method 3 computes αS from MS and QL + QE with the same 1.0..1.5 clamp. sigy is
-                ' reassigned to MS for that ratio. col_rqa uses 0.667·αS when str = 1, and 1.0
+                ' Method 3 computes αS from MS and QL + QE with the same 1.0..1.5 clamp. md
+                ' holds MS for that ratio. col_rqa uses 0.667·αS when str = 1, and 1.0
                 ' otherwise.
                 If dati(6 * i + 3) = 3 Then
                     str = 1
-                    sigy = resf(Rn * i + 2)
+                    md = resf(Rn * i + 2)
                     tt0 = datf(i * Dn + 7) + datf(32 + i)
                     If tt0 > 0.001 Then
-                        tt = sigy / (tt0 * 0.01 * (aw_to - dt))
+                        tt = md / (tt0 * 0.01 * (aw_to - dt))
                         tt = 4.0# / (tt + 1.0#)
                         If tt < 1.0# Then
                             tt = 1.0#
@@ -841,7 +842,11 @@ Module Col
                         pwr = 0.002
                     End If
                     ' Example: pw 0.003, B 60, spacing 100 and area 0.71 give 2.54, so 3 hoops.
-                    d = pwr * dt * 0.1 * dati(i * 6 + 2) / bar_at(bar_use_s)
+                    If bar_use_s > 10 Then
+                        d = pwr * dt * 0.1 * dati(i * 6 + 2) / hi_bar_data(1)
+                    Else
+                        d = pwr * dt * 0.1 * dati(i * 6 + 2) / bar_at(bar_use_s)
+                    End If
                     dati(i * 6 + 1) = Int(d) + 1
                 End If
                 If dati(i * 6 + 1) < 2 Then
@@ -2239,7 +2244,7 @@ Module Col
                         Call PutElement("n", "", Format$(datf(i * Dn + 12), "#0.00"), 3, 0)
                         ' 新規
                         Call PutElement("軸力割増し", "", Format$(datf(i * Dn + 13), "#0.00"), 3, 0)
-                    ElseIf dati(i * 6 + 1) = 2 Then
+                    ElseIf dati(i * 6 + 3) = 2 Then
                         Call PutElement("n", "", Format$(datf(36 + i), "#0.00"), 3, 0)
                     End If
                     Call PutTagClose("短期設計せん断力", 2)
@@ -2308,8 +2313,8 @@ Module Col
     End Function
 
     ''' <summary>
-    ''' Reads one Record from the reader's position. Returns 1 at its end tag, and 0 on an exception
-    ''' or when the stream ends first.
+    ''' Reads one Record from the reader's position. Returns 1 at its end tag, and 0 when the stream
+    ''' ends first. An exception is reported and passed on to col_200.
     ''' </summary>
     Public Function col_201(ByRef datf() As Single, ByRef dati() As Integer, ByRef resf() As Single, _
     ByRef ud() As Integer, ByRef title As String, ByRef kei_mat() As Integer, _
@@ -2458,7 +2463,7 @@ Module Col
             End While
         Catch
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function
@@ -2795,10 +2800,11 @@ Module Col
             datf2(i) = kn_to_t(datf2(i))
         Next
 
-        ' The Y sizes at offsets 14 and 15 are not scaled here. They get scaled values only
-        ' through the mirroring below.
+        ' The Y sizes at offsets 14 and 15 are scaled here as in col_150.
         datf2(0) = 0.1 * datf2(0)
         datf2(1) = 0.1 * datf2(1)
+        datf2(14) = 0.1 * datf2(14)
+        datf2(15) = 0.1 * datf2(15)
         datf2(29) = 0.1 * datf2(29)
         datf2(40) = 0.1 * datf2(40)
         datf2(41) = 0.1 * datf2(41)
