@@ -437,7 +437,7 @@ Public Module Pile_q
             gamma = CSng(Math.Atan(1.0 / lambda))
             Dim gamma1 As Single = CSng(1.0 + bh)
             m0 = 0.0
-            mm = CSng(0.01 * q * h * Math.Sqrt(lambda * lambda + 1.0) * Math.Exp(-gamma))
+            mm = CSng(0.01 * q * h * Math.Sqrt(lambda * lambda + 1.0) * Math.Exp(-gamma) / (2.0 * bh))
             lm = CSng(0.01 * gamma / beta)
             y0 = CSng(q * h * h * h * (gamma1 * gamma1 * gamma1 + 0.5) / (3.0 * e0 * 100.0 * i0 * bh * bh * bh))
         End If
@@ -503,12 +503,13 @@ Public Module Pile_q
 
     '========================================================================
     Public Function pile_q_np() As Integer
-        ' Counts leading rows with a nonzero diameter and stops at the first zero.
+        ' Counts leading rows with a nonzero diameter and pile count and stops at the first row
+        ' lacking either.
         Dim np As Integer
         Dim f As Integer
         np = 0
         For f = 0 To MP
-            If dati(f, 0) = 0 Then
+            If dati(f, 0) = 0 Or dati(f, 2) = 0 Then
                 f = MP
             Else
                 np += 1
@@ -569,7 +570,11 @@ Public Module Pile_q
         End If
         pr_print1(g, font1, 12.0, 3.0, "杭の種類 ： " & a(8))
 
-        If np = 0 Then Return
+        If np = 0 Then
+            font1.Dispose()
+            font2.Dispose()
+            Return
+        End If
         a(0) = "負担せん断力"
         If opt(1) = 1 Then a(0) &= " ( 直接入力による )"
         pr_print1(g, font1, 14.0, 3.0, a(0))
@@ -738,6 +743,8 @@ Public Module Pile_q
             pr_print1(g, font2, CSng(np + 24.3), 49.75, "d")
             pr_print1(g, font2, CSng(np + 25.0), 59.75, "2")
         End If
+        font1.Dispose()
+        font2.Dispose()
     End Sub
 
     '========================================================================
@@ -822,7 +829,8 @@ Public Module Pile_q
         ' "20500". pile_q_200 multiplies by 0.0001 to recover 2.05, so only two decimals of E
         ' survive a save and load.
         head = Format(100.0 * hp, "####") & "00"
-        PutElement("E", "", head, 1, 0)
+        prop = MakeStrProp("Method", opt(6))
+        PutElement("E", prop, head, 1, 0)
 
         prop = MakeStrProp("Method", opt(5))
 
@@ -875,7 +883,7 @@ Public Module Pile_q
             Else
                 head = float_to_int_to_str(res2(i, 5))
             End If
-            PutElement("Q", "", head, 2, 0)
+            PutElement("Q", MakeStrProp("Method", opt(1)), head, 2, 0)
             PutTagClose("Result1", 1)
         Next
 
@@ -940,6 +948,12 @@ Public Module Pile_q
 
                             Case "杭の種類"
                                 opt(2) = GetIntAttr(reader, "ID")
+                            Case "E"
+                                If reader.GetAttribute("Method") IsNot Nothing Then
+                                    opt(6) = GetIntAttr(reader, "Method")
+                                End If
+                            Case "Q"
+                                opt(1) = GetIntAttr(reader, "Method")
                             Case "E0"
                                 opt(5) = GetIntAttr(reader, "Method")
                                 If opt(5) = 1 Then
@@ -977,6 +991,8 @@ Public Module Pile_q
                                 datq(4) = str_to_float(myValue)
                             Case "建物の高さ"
                                 datq(5) = str_to_float(myValue)
+                            Case "α"
+                                If opt(0) = 2 Then datq(10) = str_to_float(myValue)
                             Case "E"
                                 datq(9) = CSng(0.0001 * str_to_float(myValue))
                             Case "E0"
@@ -991,9 +1007,11 @@ Public Module Pile_q
                                 ' kh is accepted only if opt(5) is already 2. This depends on the
                                 ' E0 element being written before the Result1 elements, as
                                 ' pile_q_191 does.
-                                If nd <> -1 And opt(5) = 2 Then datf(nd, 1) = CSng(0.0001 * str_to_float(myValue))
+                                If nd <> -1 And opt(5) = 2 Then datf(nd, 1) = str_to_float(myValue)
                             Case "n"
                                 If nd <> -1 Then dati(nd, 2) = str_to_int(myValue, 0)
+                            Case "Q"
+                                If nd <> -1 And opt(1) = 1 Then res2(nd, 5) = str_to_float(myValue)
                         End Select
                 End Select
             Loop
