@@ -20,6 +20,7 @@ Partial Public Class frmPile_q
 		' Fields are read back in the same order and with the same types that do_write puts them.
 		' Changing a loop bound or a type here shifts every field that follows.
 		FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Read)
+		Try
 		For i = 0 To 11
 			FileGet(1, datq(i))
 		Next i
@@ -65,7 +66,9 @@ Partial Public Class frmPile_q
 		End Try
 		If (data_add > 80.001) Or (data_add < 0.1) Then data_add = 80
 		
-		FileClose(1)
+		Finally
+			FileClose(1)
+		End Try
 		do_read = 0
 	End Function
 	
@@ -73,6 +76,7 @@ Partial Public Class frmPile_q
 		Dim i, j As Integer
 		Dim dum As Short
 		FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Write)
+		Try
 		For i = 0 To 11
 			FilePut(1, datq(i))
 		Next i
@@ -111,7 +115,9 @@ Partial Public Class frmPile_q
 			Next j
 		Next i
 		FilePut(1, data_add)
-		FileClose(1)
+		Finally
+			FileClose(1)
+		End Try
 		do_write = 0
 	End Function
 	
