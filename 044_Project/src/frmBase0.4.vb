@@ -102,9 +102,10 @@ Partial Public Class frmBase0
 		dati2(4) = get_base_style(cboPile.SelectedIndex)
 		
 		' nStat = 1 comes from cboTitle_SelectedIndexChanged. By then the box already shows the
-		' newly picked title, so the title saved in DropDown is written to the case being left.
+		' newly picked title, so cur_title, the shown case's title, is written to the case left.
 		If nStat = 0 Then
 			title = cboTitle.Text
+			cur_title = title
 		Else
 			title = cur_title
 		End If
@@ -327,6 +328,7 @@ Partial Public Class frmBase0
 		End If
 		
 		cboTitle.Text = title
+		cur_title = title
 		
 		frm_act = 0
 		
@@ -627,7 +629,7 @@ Partial Public Class frmBase0
 		' as a user pick.
 		If frm_act = 1 Then Exit Sub
 		
-		' The case being left is saved first, under the title captured in DropDown.
+		' The case being left is saved first, under its title kept in cur_title.
 		get_val(1)
 		If do_write(current) <= 0 Then
 			frm_act = 1
@@ -1009,6 +1011,7 @@ Partial Public Class frmBase0
 			' Erasing the only case empties the project and hides the form.
 			If inf_100(3) = 1 Then
 				counter = 0
+				current = 0
 				Me.Close()
 			End If
 		Else
