@@ -319,6 +319,7 @@ Partial Public Class frmBeamF
             ans = inf_100(9)
             If ans = 0 Then
                 mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf ans = -1 Then
                 e.Cancel = True
                 Exit Sub
@@ -514,6 +515,7 @@ Partial Public Class frmBeamF
         If frmPre.ShowDialog() = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frmPre.Dispose()
     End Sub
     Private Sub mnuDataPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
         ' job_flg = -1 is the value left when the dialog makes no choice; the dialog sets it to 1
