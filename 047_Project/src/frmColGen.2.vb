@@ -397,6 +397,9 @@ Partial Public Class frmColGen
                     Exit Sub
                 Case 0
                     Call mnuSave_Click(sender, e)
+                    If cur_name = "" Then
+                        e.Cancel = True
+                    End If
                 Case Else
             End Select
 
@@ -684,6 +687,8 @@ Partial Public Class frmColGen
         If frmPreview.ShowDialog() = DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
+
+        frmPreview.Dispose()
 
     End Sub
 
