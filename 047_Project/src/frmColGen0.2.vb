@@ -116,6 +116,7 @@ Partial Public Class frmColGen0
         ' nStat 0 reads the title from the screen; any other value uses cur_title.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -277,6 +278,7 @@ Partial Public Class frmColGen0
         ChkMethod.Checked = int_to_bool(dati(10))       'Mju0 の計算方法
         ChkShinrai.Checked = int_to_bool(dati(11))      '第2種機構線上応力状態
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
     End Sub
@@ -723,6 +725,7 @@ Partial Public Class frmColGen0
         If wPreview.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        wPreview.Dispose()
     End Sub
     ' --------------------------------------------------------
     '   機能　　：　データ印刷
@@ -802,6 +805,7 @@ Partial Public Class frmColGen0
         If counter = 1 Then                         'これが最後の一つなら全消去のことか
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Close()
             End If
         Else
@@ -975,7 +979,7 @@ Partial Public Class frmColGen0
         ' frm_act is 1 while code itself fills or rewrites the title list, so only a selection
         ' made by the user gets past here to save and switch records.
         If frm_act = 1 Then Exit Sub     'プロシージャ実行による影響は無視する
-        ' get_val(1) takes the title saved in cboTitle_DropDown, because by now cboTitle.Text
+        ' get_val(1) takes the title saved in cur_title, because by now cboTitle.Text
         ' already shows the newly picked item and would be written onto the record being left.
         get_val(1)                       '設計データの取得
         If do_write(current) <= 0 Then   'データ無条件書き込み
