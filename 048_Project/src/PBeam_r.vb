@@ -237,12 +237,18 @@ Public Class PBeam_r
                     Next
                 Next
             Else
-                ' A record without the block gets flag 1, so beam_r_170 writes the block for it
-                ' from whatever dat_f3 already holds.
+                ' A record without the block gets flag 1 and a zeroed block for its spans, so
+                ' beam_r_170 writes zeros for it.
+                For i = 0 To dat_i0(0) - 1
+                    For j = 0 To 3
+                        dat_f3(i, j) = 0
+                    Next
+                Next
                 dat_i0(17) = 1
             End If
         Catch ex As Exception
-            Exit Try
+            FileClose(3)
+            Throw
         End Try
         FileClose(3)
 
