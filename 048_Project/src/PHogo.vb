@@ -79,8 +79,7 @@ Public Class PHogo
 
         ' Only the first 11 entries of dati are written as shorts.
         For j = 0 To SnOld
-            wi = dati(j)
-            FilePut(2, wi)
+            FilePut(2, CShort(dati(j)))
         Next j
 
         dati(2) = wi
