@@ -104,6 +104,7 @@ Partial Public Class frmCol_n0
 
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -439,6 +440,7 @@ Partial Public Class frmCol_n0
 
         frm_act = 1
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
 
     End Sub
@@ -904,7 +906,9 @@ TXT_EXIT:
         pr_data_count = 1
         PrintDocument1.DocumentName = cur_name
         newprevdlg.PrintPreviewControl1.Document = PrintDocument1
-        If newprevdlg.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        Dim prevResult As Windows.Forms.DialogResult = newprevdlg.ShowDialog
+        newprevdlg.Dispose()
+        If prevResult <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         ' OK in the preview goes on to the print dialog, which calculates again.
         mnuPrint_Click(sender, e)
@@ -1011,6 +1015,7 @@ TXT_EXIT:
             If i = 1 Then
                 ' Deleting the only record empties the list and hides the form.
                 counter = 0
+                current = 0
                 Me.Close()
             End If
         Else
