@@ -561,6 +561,7 @@ Partial Public Class frmCol_n
         res = inf_100(9)
         If res = 0 Then
             Call mnuSave_Click(eventSender, eventArgs)
+            If cur_name = "" Then eventArgs.Cancel = True '終了しない
         ElseIf res = -1 Then
             eventArgs.Cancel = True  '終了しない
             Exit Sub
@@ -835,6 +836,7 @@ Partial Public Class frmCol_n
         If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        f.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click
