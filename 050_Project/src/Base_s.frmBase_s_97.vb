@@ -137,6 +137,7 @@ Partial Public Class frmBase_s0
 
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             '旧タイトルに戻す
             title = cur_title
@@ -412,6 +413,7 @@ Partial Public Class frmBase_s0
         txtFc.Text = float_to_str(datf(2), 0)
 
         cboTitle.Text = title
+        cur_title = title
 
 
         frm_act = 0
@@ -505,6 +507,7 @@ Partial Public Class frmBase_s0
         g = picShape.CreateGraphics
 
         g.Clear(Color.White)
+
         g.Dispose()
 
     End Sub
@@ -1274,6 +1277,8 @@ Partial Public Class frmBase_s0
         If Pre2.ShowDialog = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+
+        Pre2.Dispose()
 
     End Sub
 
