@@ -62,10 +62,11 @@ Partial Public Class frmDeck0
         datf(11) = str_to_float(txtFc.Text)
         datf(12) = str_to_float(txtGamma.Text)
 
-        ' nStat = 0 takes the title from the combo text. Any other value uses cur_title, the text
-        ' captured before the drop-down opened.
+        ' nStat = 0 takes the title from the combo text. Any other value uses cur_title, the title
+        ' of the case shown (or the text captured before the drop-down opened).
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -174,6 +175,7 @@ Partial Public Class frmDeck0
         txtFc.Text = float_to_str(datf(11), 0)
         txtGamma.Text = float_to_str(datf(12), 0)
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 
@@ -592,6 +594,7 @@ Partial Public Class frmDeck0
         ' the print dialog and recalculates again.
         If f.ShowDialog = System.Windows.Forms.DialogResult.OK Then _
         mnuPrint_Click(sender, e)
+        f.Dispose()
 
     End Sub
 
@@ -643,6 +646,7 @@ Partial Public Class frmDeck0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
         Else
@@ -752,8 +756,8 @@ Partial Public Class frmDeck0
 
     Private Sub cboTitle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTitle.SelectedIndexChanged
         If frm_act = 1 Then Exit Sub
-        ' By now cboTitle.Text already shows the newly picked item, so the title captured in
-        ' cboTitle_DropDown is used to save the case being left.
+        ' By now cboTitle.Text already shows the newly picked item, so the title kept in cur_title
+        ' is used to save the case being left.
         get_val(1)
         Dim nCur As Integer
 
