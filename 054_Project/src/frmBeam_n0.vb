@@ -104,6 +104,7 @@ Partial Public Class frmBeam_n0
 
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -237,6 +238,7 @@ Partial Public Class frmBeam_n0
 
         frm_act = 1
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
 
@@ -625,6 +627,7 @@ Partial Public Class frmBeam_n0
             ' Choosing OK in the preview goes on to print, which recalculates again.
             mnuPrint_Click(sender, e)
         End If
+        fm.Dispose()
 
     End Sub
 
@@ -688,6 +691,7 @@ Partial Public Class frmBeam_n0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
         ElseIf inf_100(6) = 1 AndAlso delete_data(current) > 0 Then
@@ -807,8 +811,8 @@ Partial Public Class frmBeam_n0
 
         If frm_act = 1 Then Exit Sub
 
-        ' Writes the record being left under the title it had before the drop-down opened, then
-        ' loads the picked record.
+        ' Writes the record being left under the title it had when shown or saved, or before the
+        ' drop-down opened, then loads the picked record.
         get_val(1)
         If do_write(current) <= 0 Then
             frm_act = 1
