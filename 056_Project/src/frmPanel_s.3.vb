@@ -192,18 +192,17 @@ R_800:
             For i = 15 To 19
                 txtDatf2(i).Enabled = False
             Next
-        Else
-            ' Only the boxes past the dimensions the labels name are disabled. BOX has four
-            ' dimensions, so 14 and 19 are off. CP has two, so 12-14 and 17-19 are off.
-            If j = 1 Then
-                txtDatf2(14).Enabled = False
-                txtDatf2(19).Enabled = False
-            ElseIf j = 2 Then
-                For i = 0 To 2
-                    txtDatf2(12 + i).Enabled = False
-                    txtDatf2(17 + i).Enabled = False
-                Next
-            End If
+        End If
+        ' Only the boxes past the dimensions the labels name are disabled. BOX has four
+        ' dimensions, so 14 and 19 are off. CP has two, so 12-14 and 17-19 are off.
+        If j = 1 Then
+            txtDatf2(14).Enabled = False
+            txtDatf2(19).Enabled = False
+        ElseIf j = 2 Then
+            For i = 0 To 2
+                txtDatf2(12 + i).Enabled = False
+                txtDatf2(17 + i).Enabled = False
+            Next
         End If
 
         ' Disabled boxes are blanked so that a hidden field never shows a value left from an
