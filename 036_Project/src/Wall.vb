@@ -699,7 +699,7 @@ Public Module Wall
         End If
 
         Dim nk As Integer = 0
-        If datf(4) > 0.001 Or datf(5) > 0.001 Then
+        If datf(4) > 0.001 And datf(5) > 0.001 Then
             nk = 1
             For i = 0 To 3
                 num_out_22(resf(i), s)
@@ -725,7 +725,7 @@ Public Module Wall
         m_dsp(9) = float_to_int_to_str(resf(17))
         m_dsp(10) = float_to_int_to_str(resf(7))
         m_dsp(11) = float_to_int_to_str(System.Math.Abs(datf(10)) * datf(11))
-        If resf(7) > datf(10) * datf(11) Then
+        If resf(7) > System.Math.Abs(datf(10)) * datf(11) Then
             m_dsp(18) = ">"
         Else
             m_dsp(18) = "<"
@@ -1380,7 +1380,7 @@ Public Module Wall
         Dim bar_data(7) As Single
 
         ' Reads one Record after swall_200 has found its start tag and returns 1 at its end tag.
-        ' It returns 0 if the document ends first or parsing throws. htatsu (column 0/1), kanaban
+        ' It returns 0 if the document ends first and passes errors on. htatsu (column 0/1), kanaban
         ' (beam 0/1) and kei_ID (brace, plate, vertical and horizontal opening bars, 0-3) tell
         ' which group the next text belongs to, and they are reset at each group's end tag. Result
         ' elements are ignored. dati(22) and dati(25)-dati(27) are not exported, so they keep
@@ -1507,7 +1507,7 @@ Public Module Wall
             Loop
         Catch
             err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function
