@@ -407,9 +407,9 @@ Module Beam
 
             ' 1.4142 is √2 for the 45° bars.
             resf(14) = resf(MAX_RESF) * 1.4142 / (resf(9) * datf(0))
-            resf(25) = 0.1 * bar_ft(kei_mat(dati(14)), 1)
+            resf(23) = 0.1 * bar_ft(kei_mat(dati(14)), 1)
 
-            resf(15) = resf(14) * resf(25)
+            resf(15) = resf(14) * resf(23)
         End If
 
 
@@ -893,7 +893,7 @@ nextdata:
         If dati(12) = 1 Then
             str = str & CStr(dati(MAX_RESF)) & "-" & bar_d_c(dati(14))
             str = str & " ( ps = " & Format(resf(14), "0.0000")
-            str = str & ", σy = " & Format(resf(25), "####0") & "N/mm2 )"
+            str = str & ", σy = " & Format(resf(23), "####0") & "N/mm2 )"
         Else
             str = str & ("なし")
         End If
@@ -1210,15 +1210,16 @@ nextdata:
     '-----XML Readerから実データ読み込み
     Private Function beam_201(ByRef datf() As Single, ByRef dati() As Integer, ByRef resf() As Double, ByRef title As String, ByRef reader As XmlTextReader) As Integer
         Dim val, name, str, s1, s2 As String
-        Dim k, ng, ng2 As Integer
+        Dim k, ng, ng2, sid As Integer
 
         Try
             ' Reading continues from inside a Record, and each text node is dispatched by the last
             ' element name seen. Returns 1 at the closing Record tag. Returns 0 if input ends
-            ' first or on an exception, after message 81.
+            ' first. An exception is reported as message 81 and passed on to the caller.
             While (reader.Read())
                 If reader.NodeType = XmlNodeType.Element Then
                     name = reader.Name
+                    If name = "鉄骨材料-端部" Or name = "鉄骨材料-中央" Then sid = XmlMod.GetIntAttr(reader, "ID")
                 ElseIf reader.NodeType = XmlNodeType.Text Then
                     val = reader.Value
                     Select Case name
@@ -1297,9 +1298,9 @@ nextdata:
                                 Next
                             End If
                         Case "鉄骨材料-端部"
-                            dati(19) = XmlMod.GetIntAttr(reader, "ID")
+                            dati(19) = sid
                         Case "鉄骨材料-中央"
-                            dati(20) = XmlMod.GetIntAttr(reader, "ID")
+                            dati(20) = sid
                     End Select
 
                 ElseIf (reader.NodeType = XmlNodeType.EndElement) Then
@@ -1311,7 +1312,7 @@ nextdata:
             End While
         Catch
             Call SRC6Mod.err_100(81, 0)
-            beam_201 = 0
+            Throw
         End Try
 
         beam_201 = 0
