@@ -86,6 +86,7 @@ Partial Public Class frmYuko0
 		'題名
 		If nStat = 0 Then
 			title = cboTitle.Text
+			cur_title = title
 		Else
 			title = cur_title
 		End If
@@ -253,6 +254,7 @@ Partial Public Class frmYuko0
 		cboSteelMat0.SelectedIndex = dati(19)
 		cboSteelMat1.SelectedIndex = dati(20)
 		cboTitle.Text = title
+		cur_title = title
 		frm_act = 0
 
 	End Sub
@@ -634,11 +636,12 @@ Partial Public Class frmYuko0
 				current = counter								'最後のデータを表示する
 
 				'データを読み込む
-                If do_read(current) = 0 Then Return
+                If do_read(current) > 0 Then
                 show_dat()
                 set_ctr()             '入力できるコントロールを設定する
                 show_res()            '結果を表示する
                 set_stat()            'タイトルなど場所を設定
+                End If
 
 			End If
 
@@ -868,6 +871,7 @@ Partial Public Class frmYuko0
 				' With only one record, deleting it leaves no data, so counter is zeroed and the
 				' form closes.
 				counter = 0				'データを記録しない
+				current = 0
 				Me.Close()				'フォームを閉じる
 			End If
 			Exit Sub
@@ -1038,7 +1042,7 @@ Partial Public Class frmYuko0
 		'値を設定中の場合
 		If frm_act = 1 Then Exit Sub
 
-		' Passing 1 keeps the title from cur_title, captured when the list dropped down, because
+		' Passing 1 keeps the title from cur_title, which follows the shown case, because
 		' by now cboTitle.Text already shows the newly picked entry, and saving it would give the
 		' current record the wrong title.
 		get_val(1)						'題名以外の入力値をデータに移す
