@@ -51,9 +51,10 @@ Partial Public Class frmSlab0
             datf(11) = str_to_float(.cboGamma.Text)
             If nStat = 0 Then
                 title = .cboTitle.Text
+                cur_title = title
             Else
                 ' With nStat = 1 the combo text already shows the newly picked title. cur_title,
-                ' saved on DropDown, is the title of the case being left.
+                ' which follows the shown case, is the title of the case being left.
                 title = cur_title
             End If
             ' frm_act = 1 keeps cboTitle_SelectedIndexChanged from reacting to the item rename
@@ -168,6 +169,7 @@ Partial Public Class frmSlab0
             End If
             .cboLoad.SelectedIndex = opt(14)
             .cboTitle.Text = title
+            cur_title = title
             frm_act = 0
         End With
     End Sub
@@ -204,7 +206,7 @@ Partial Public Class frmSlab0
                     cboBarPitch(i).SelectedIndex = 11
                 Else
                     cboBarKei(i).SelectedIndex = bar_pla(8 + i + nStat * 4)
-                    cboBarPitch(i).SelectedIndex = bar_pla(16 + i + nStat * 4)
+                    cboBarPitch(i).SelectedIndex = Math.Min(bar_pla(16 + i + nStat * 4), 11)
                 End If
             Next i
         End With
@@ -681,6 +683,7 @@ Partial Public Class frmSlab0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
             Exit Sub
@@ -829,7 +832,7 @@ Partial Public Class frmSlab0
                     .cboBarPitch(i).SelectedIndex = 11
                 Else
                     .cboBarKei(i).SelectedIndex = bar_pla(8 + i + nStat * 4)
-                    .cboBarPitch(i).SelectedIndex = bar_pla(16 + i + nStat * 4)
+                    .cboBarPitch(i).SelectedIndex = Math.Min(bar_pla(16 + i + nStat * 4), 11)
                 End If
             Next i
         End With
@@ -838,9 +841,9 @@ Partial Public Class frmSlab0
     Private Sub LinkBar1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkBar1.LinkClicked
         Dim nStat As Integer, i As Integer, j As Integer
 
-        ' This picks the bar set with a different test from show_res, which uses datf(2) < 0. Keep
+        ' This picks the bar set with the same test as show_res, which uses datf(2) < 0. Keep
         ' both tests in mind when changing either one.
-        If datf(2) > 0.001F Then
+        If datf(2) >= 0 Then
             nStat = 0
         Else
             nStat = 1
