@@ -379,20 +379,20 @@ Module Beam
         ' twice datf(35)), and v2 is D minus twice the last d1 or d2 from beam_dtf. So resf(63) is
         ' the bar angle in radians, and rm keeps v1 for the required pw at the end.
         If dati(20) > 0 Then
+            If datf(34) < 0.001 Then
+                v1 = 100 * datf(8) + 2 * datf(35)
+            Else
+                v1 = 100 * datf(34) + 2 * datf(35)
+            End If
+            rm = v1
             If b_act = 0 Then
                 card = dati(20) * bar_at(bar_use)
-                If datf(34) < 0.001 Then
-                    v1 = 100 * datf(8) + 2 * datf(35)
-                Else
-                    v1 = 100 * datf(34) + 2 * datf(35)
-                End If
                 If dati(21) = 0 Then
                     v2 = datf(1) - 2 * d1
                 Else
                     v2 = datf(1) - 2 * d2
                 End If
                 resf(63) = System.Math.Abs(System.Math.Atan(v2 / v1))
-                rm = v1
             End If
         End If
 
@@ -2584,8 +2584,8 @@ Module Beam
     End Function
 
     ''' <summary>
-    ''' Reads one Record up to its end tag and returns 1. It returns 0 on a read error or if the
-    ''' file ends first.
+    ''' Reads one Record up to its end tag and returns 1. It returns 0 if the file ends first. A
+    ''' read error is reported and passed on to beam_200.
     ''' </summary>
     Function beam_201(ByRef datf() As Single, ByRef dati() As Integer, ByRef resf() As Single, ByRef opt() As Integer, ByRef ud() As Integer, ByRef title As String, ByRef l_name As String, ByRef r_name As String, ByRef kei_mat() As Integer, ByRef reader As XmlTextReader) As Integer
         Dim pos As Integer
@@ -2716,8 +2716,7 @@ Module Beam
             Loop
         Catch
             Call err_100(81, 0)
-            beam_201 = 0
-            Exit Function
+            Throw
         End Try
 
         Return 0
@@ -3065,7 +3064,7 @@ Module Beam
         End If
 
         For j = 0 To 2
-            For i = 0 To 2
+            For i = 0 To 1
                 datg(j * Dn + i) = 0.1 * datg(j * Dn + i)
             Next
         Next
@@ -3139,7 +3138,7 @@ Module Beam
         d2 = Math.Abs(datg(3))
         If d2 < Math.Abs(datg(23)) Then d2 = Math.Abs(datg(23))
 
-        d3 = datg(15)
+        d3 = datg(5)
         If d3 < datg(25) Then d3 = datg(25)
         If d3 > 0.001 Then
 
