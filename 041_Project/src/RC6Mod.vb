@@ -955,7 +955,7 @@ Module RC6Mod
                 FilePut(1, hi_bar_data(i))
             Next i
             '   Ver. 6.2
-            FilePut(1, hi_bar_name)
+            FilePut(1, Trim(hi_bar_name) + NAME_END)
             FileClose(1)
         Catch
             err_100(83)
@@ -2349,6 +2349,7 @@ Module RC6Mod
             _c1pdf.DrawRectangle(pen1, cur_x + pr_scale_x * x1, cur_y + pr_scale_y * y1, width, height)
 
         End If
+        pen1.Dispose()
     End Sub
     Public Sub pr_line(ByRef g As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, Optional ByVal nStyle As Integer = 0, Optional ByVal nWidth As Integer = 1)
         Dim pen1 As Pen = New Pen(Color.Black)
@@ -2365,6 +2366,7 @@ Module RC6Mod
             _c1pdf.DrawLine(pen1, cur_x + pr_scale_x * x1, cur_y + pr_scale_y * y1, _
                         cur_x + pr_scale_x * x2, cur_y + pr_scale_y * y2)
         End If
+        pen1.Dispose()
     End Sub
     Public Sub pr_circle(ByRef g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal r As Single, Optional ByVal nWidth As Integer = 1)
         Dim width As Single
@@ -2381,6 +2383,7 @@ Module RC6Mod
         Else
             _c1pdf.DrawEllipse(pen1, cur_x + topLeft_X, cur_y + topLeft_Y, width, height)
         End If
+        pen1.Dispose()
     End Sub
     ''' <summary>
     ''' Prints "(n)" with n = pr_page_num + page_num - 1. Position 0 is top right, 1 bottom right, 2
