@@ -166,7 +166,7 @@ Public Class frmBeam2
         Next k
 
         '梁に発生している応力値の描画
-        If mo > 0.001 And mo < mru * 300 * bx Then
+        If mo > 0.001 And mo < mru * 300 Then
             py = mo / mru
             Call Nline(g, px1, py1 - py, px1 + 270, py1 - py, 12, 0, 1)
         End If
