@@ -1935,7 +1935,11 @@ Public Module Base
                         If dsp(15 + 2 * ix) = "" Then
                             dsp(15 + 2 * ix) = "  0.00"
                         End If
-                        Call num_out_32(0.1 * dpa(il), dsp(16 + 2 * ix))
+                        If unit_si = 0 Then
+                            Call num_out_32(dpa(il), dsp(16 + 2 * ix))
+                        Else
+                            Call num_out_32(0.1 * dpa(il), dsp(16 + 2 * ix))
+                        End If
                         If resf(il, 9 + 2 * ix) < dpa(il) Then
                             dsp(16 + 2 * ix) = " < " & Trim(dsp(16 + 2 * ix))
                         Else
@@ -2579,8 +2583,7 @@ Public Module Base
             Loop
         Catch
             err_100(81, 0)
-            base_c_201 = 0
-            Exit Function
+            Throw
         End Try
         base_c_201 = 0
     End Function
