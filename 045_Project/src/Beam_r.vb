@@ -2535,6 +2535,8 @@ Partial Public Module Beam_r
 
         End Try
 
+        dpen.Dispose()
+
 
     End Sub
 
@@ -2859,7 +2861,8 @@ Partial Public Module Beam_r
                 If t = dat_i0(0) And dat_i0(MAX_RESF) >= 2 Then
                     st = 1
                 End If
-            ElseIf dat_i1(t - 1, 0) = 1 Then
+            End If
+            If st = 0 And dat_i1(t - 1, 0) = 1 Then
                 st = 2
             End If
 
@@ -3194,6 +3197,11 @@ Partial Public Module Beam_r
 				ElseIf reader.NodeType = Xml.XmlNodeType.EndElement Then
 					'</～>の文字列
 					If reader.Name = "Record" Then
+						' The writer leaves out the section part when design is off.
+						If t4 = 0 Then
+							dat_i0(2) = 1
+							t4 = 1
+						End If
 						If t1 + t2 + t3 + t4 = 4 Then
 							Return 1
 						Else
