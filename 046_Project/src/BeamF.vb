@@ -1467,7 +1467,11 @@ Public Module BeamF
             End If
             st(3 * i + 1) = st(3 * i + 1) + "-" + str1
             st(3 * i + 2) = CStr(dati(6 * i + 4))
-            st(3 * i + 2) = st(3 * i + 2) + "-" + bar_d_c(dati(17)) + "@" + CStr(dati(6 * i + 5))
+            If dati(17) > 10 Then
+                st(3 * i + 2) = st(3 * i + 2) + "-" + hi_bar_name + "@" + CStr(dati(6 * i + 5))
+            Else
+                st(3 * i + 2) = st(3 * i + 2) + "-" + bar_d_c(dati(17)) + "@" + CStr(dati(6 * i + 5))
+            End If
         Next
 
         Call PutElement("端部上端主筋", "", st(0), 1, 0)
@@ -1491,9 +1495,15 @@ Public Module BeamF
         prop = MakeStrProp("ID", CStr(kei_mat(dati(16))))
         Call PutElement("主筋材料", prop, bar_m_c(kei_mat(dati(16))), 1, 0)
 
-        prop = MakeStrProp("ID", CStr(kei_mat(dati(17))))
+        If dati(17) > 10 Then
+            prop = ""
+            str1 = "高強度筋"
+        Else
+            prop = MakeStrProp("ID", CStr(kei_mat(dati(17))))
+            str1 = bar_m_c(kei_mat(dati(17)))
+        End If
         prop = prop + MakeStrProp("かぶり厚", float_to_int_to_str(datf(9)))
-        Call PutElement("スタラップ筋材料", prop, bar_m_c(kei_mat(dati(17))), 1, 0)
+        Call PutElement("スタラップ筋材料", prop, str1, 1, 0)
 
         ' Records without computed results end after their inputs.
         If resi(Dn) = 0 Then Return
@@ -1528,9 +1538,10 @@ Public Module BeamF
                 st(Dn) = float_to_int_to_str(resf(20))
                 st(15) = float_to_int_to_str(resf(Rni))
                 st(16) = Format(resf(21), "##0.00")
+                st(17) = Format(resf(22), "##0.00")
             End If
 
-            st(17) = float_to_int_to_str(resf(Dn))
+            st(18) = float_to_int_to_str(resf(Dn))
 
             Call PutTagOpen("損傷制御", "", 1)
 
@@ -1567,7 +1578,7 @@ Public Module BeamF
                 Call PutTagClose(rebar(i), 2)
             Next
 
-            Call PutElement("カットオフ筋が不要になる位置", "", st(17), 2, 0)
+            Call PutElement("カットオフ筋が不要になる位置", "", st(18), 2, 0)
             Call PutTagClose("損傷制御", 1)
         End If
 
@@ -1720,8 +1731,8 @@ Public Module BeamF
     ''' <summary>
     ''' Reads one Record. Each text node is stored under the name of the last element opened, and
     ''' unknown names are ignored. Returns 1 at the closing Record tag, and 0 if the stream ends
-    ''' first or reading throws. dati(16) and dati(17) are set by every bar element, so the last one
-    ''' read wins.
+    ''' first; an error is reported and passed on to beam_200. dati(16) and dati(17) are set by
+    ''' every bar element, so the last one read wins.
     ''' </summary>
     Private Function beam_201(ByRef datf() As Single, _
                   ByRef dati() As Integer, _
@@ -1765,7 +1776,7 @@ Public Module BeamF
             Loop
         Catch
             err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function
