@@ -1394,8 +1394,10 @@ Module Col_n
                     wt(i + 1) = "(FB)"
                 ElseIf resi(i) = 2 Then
                     wt(i + 1) = "(FC)"
-                Else
+                ElseIf resi(i) = 3 Then
                     wt(i + 1) = "(FD)"
+                Else
+                    wt(i + 1) = ""
                 End If
             Next
             wt(0) = "幅厚比 "
@@ -1509,11 +1511,12 @@ Module Col_n
         XmlRoot = XmlMod.XmlRootName    'In VB6, XmlRoot = XmlMod.XmlRootName$
 
         FileOpen(2, XmlName, OpenMode.Output)
+        Dim resindex As Integer
+        Dim par As String
+        Try
         '
         XmlMod.PutDeclare()
         XmlMod.PutTagOpen(XmlRoot, "", -1)
-        Dim resindex As Integer
-        Dim par As String
         For i = 1 To counter
             resindex = col_n_ref(datf1, datf2, dati, opt, resf, resi, title, i)
             If resindex > 0 Then
@@ -1523,7 +1526,9 @@ Module Col_n
             End If
         Next
         XmlMod.PutTagClose(XmlRoot, -1)
-        FileClose(2)
+        Finally
+            FileClose(2)
+        End Try
         If XmlMod.bMakeHtm Then
             HtmFil = XmlMod.HtmFileName
             If XmlMod.bSampleXsl Then
@@ -1664,11 +1669,19 @@ Module Col_n
             typestr = XmlMod.MakeStrProp("Status", "1")
             XmlMod.PutTagOpen("幅厚比", typestr, 1)
             num_out_41(resf(43), ts)
-            typestr = XmlMod.MakeStrProp("Rank", rank(resi(0)))
+            If resi(0) >= 0 Then
+                typestr = XmlMod.MakeStrProp("Rank", rank(resi(0)))
+            Else
+                typestr = ""
+            End If
             XmlMod.PutElement("フランジ", typestr, ts, 3, 0)
             If [type] = 0 Then
                 num_out_41(resf(44), ts)
-                typestr = XmlMod.MakeStrProp("Rank", rank(resi(1)))
+                If resi(1) >= 0 Then
+                    typestr = XmlMod.MakeStrProp("Rank", rank(resi(1)))
+                Else
+                    typestr = ""
+                End If
                 XmlMod.PutElement("ウェブ", typestr, ts, 3, 0)
             End If
             XmlMod.PutTagClose("幅厚比", 1)
@@ -1784,8 +1797,8 @@ Module Col_n
 
     ''' <summary>
     ''' Reads elements up to the closing Record and returns 1; end of input without it returns
-    ''' 0. Text goes to the element most recently opened. Force values count only inside a
-    ''' Place, whose Name gives the axis.
+    ''' 0; an error is reported and passed on to col_n_200. Text goes to the element most
+    ''' recently opened. Force values count only inside a Place, whose Name gives the axis.
     ''' </summary>
     Private Function col_n_201(ByRef datf1() As Single, ByRef datf2() As Single, _
         ByRef dati() As Integer, ByRef opt() As Integer, ByRef resf() As Single, _
@@ -1864,9 +1877,14 @@ Module Col_n
                                 opt(0) = 2
                             End If
                         Case "ウェブの有効率"
-                            datf1(21) = str_to_float(val)
+                            If str_to_float(val) < EPS Then
+                                dati(7) = 1
+                            Else
+                                datf1(21) = str_to_float(val)
+                            End If
                         Case "冷間成形角形鋼管の地震時応力割増率"
                             datf1(22) = str_to_float(val)
+                            dati(9) = 1
                         Case "l1"
                             dati(5) = str_to_int(val, 0)
                         Case "t"
@@ -1912,7 +1930,7 @@ Module Col_n
             Loop
         Catch
             err_100(81, 0)
-            Return (0)
+            Throw
         End Try
 
         Return (0)
