@@ -317,8 +317,8 @@ Public Module Base_n
             Call err_200("ベースプレート形状に誤りがあります", 0)
             Exit Function
         End If
-        ' Plate width is scaled to cm to compare with the pedestal, e.g. 300 mm gives 30.
-        If (datf(0) <= dati(2) / 10) Or (datf(11) <= dati(2) / 10) Then
+        ' Plate width and depth are scaled to cm to compare with the pedestal, e.g. 300 mm gives 30.
+        If (datf(0) <= dati(2) / 10) Or (datf(11) <= dati(13) / 10) Then
             Call err_200("根巻き柱形状に誤りがあります", 0)
             Exit Function
         End If
@@ -359,9 +359,9 @@ Public Module Base_n
         ' 1 = 13, so a 100 cm pedestal has rL = 87 cm.
         k = 3 * bar_n(dati(7)) / 10 + 6
         resf(MAX_BAR) = datf(1) - (Int(k) + 1)
-        ' The single-line If runs both the error and Exit Function only when rL is negative; rL =
-        ' 0 passes.
-        If (resf(MAX_BAR) < 0) Then Call err_200("根巻き柱の有効な高さが確保出来ません", 0) : Exit Function
+        ' The single-line If runs both the error and Exit Function only when rL is zero or
+        ' negative.
+        If (resf(MAX_BAR) <= 0) Then Call err_200("根巻き柱の有効な高さが確保出来ません", 0) : Exit Function
 
         If (datf(5) < EPS) Then
             ' With no given height, L = M/Q in cm. E.g. M = 10 t·m and Q = 5 t give 200 cm.
@@ -1218,9 +1218,10 @@ Public Module Base_n
                 End If
             Loop
         Catch
-            ' On a parse error the record is dropped with message 81 and 0 is returned.
+            ' A parse error is reported with message 81 and passed on, so base_n_200 discards the
+            ' whole import.
             Call err_100(81, 0)
-            state = 0
+            Throw
         End Try
         Return state
 
