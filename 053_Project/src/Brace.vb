@@ -752,8 +752,8 @@ Module Brace
     End Function
 
     ''' <summary>
-    ''' Reads one Record up to its end tag and returns 1. Reaching the end of the document first, or
-    ''' an error, returns 0.
+    ''' Reads one Record up to its end tag and returns 1. Reaching the end of the document first
+    ''' returns 0. An error is reported and passed on to the caller.
     ''' </summary>
     Private Function brace_201(ByRef datf() As Single, ByRef dati() As Integer, ByRef resf() As Single, _
       ByRef title As String, ByRef reader As System.Xml.XmlTextReader) As Integer
@@ -772,6 +772,9 @@ Module Brace
                             dati(14) = XmlMod.GetIntAttr(reader, "せん断面")
                         Case "径"
                             dati(10) = XmlMod.GetIntAttr(reader, "ID")
+                        Case "必要強度"
+                            s = reader.GetAttribute("安全率")
+                            If s <> "" Then datf(0) = str_to_float(s)
                     End Select
                 ElseIf reader.NodeType = System.Xml.XmlNodeType.Text Then
                     s = reader.Value()
@@ -829,7 +832,7 @@ Module Brace
 
         Catch ex As Exception
             err_100(81, 0)
-            Return (0)
+            Throw
         End Try
         Return (0)
     End Function
