@@ -203,8 +203,8 @@ Public Module Beam_n
             ' c is the ratio of the two moments with its sign flipped, folded to at most 1.
             ' Example: c = 0 gives pt 0.6 and aaa 1.75, and c = -1 gives 0.3 and 1.0, the values
             ' the else branch uses. c = 1 would give aaa 3.1, which the cap holds to 2.3.
-            c = -pet / ci
-            If c > 1 Then
+            If ci <> 0 Then c = -pet / ci Else c = 0
+            If Math.Abs(c) > 1 Then
                 c = 1 / c
             End If
             pt = 0.6 + 0.3 * c
@@ -993,7 +993,7 @@ Public Module Beam_n
     End Function
     ''' <summary>
     ''' Reads child nodes until &lt;/Record&gt; and returns 1 there. The end of the document returns
-    ''' 0, and so does an exception, after reporting error 81.
+    ''' 0. An exception is reported as error 81 and passed on to beam_n_200.
     ''' </summary>
     Private Function beam_n_201(ByRef datf1() As Single, ByRef datf2() As Single, ByRef dati() As Integer, _
                     ByRef resf() As Single, ByRef resi() As Integer, ByRef title As String, _
@@ -1073,8 +1073,7 @@ Public Module Beam_n
             Loop
         Catch
             Call err_100(81, 0)
-            beam_n_201 = 0
-            Exit Function
+            Throw
         End Try
         beam_n_201 = 0
 
