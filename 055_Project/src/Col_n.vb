@@ -250,7 +250,7 @@ Public Module Col_n
         ' dati(4) codes 3 and 4 reuse grades 0 and 1, so they get the 235/215 and 325/295
         ' strengths and the same table column in col_151. Code 2 is grade 2, with a fixed 440 and
         ' no deformation capacity.
-        If dati(4) < 2 Then 'JIS材料定義
+        If dati(4) < 3 Then 'JIS材料定義
             htb_stl = dati(4)
         ElseIf dati(4) = 3 Then
             htb_stl = 0
@@ -1782,8 +1782,7 @@ Public Module Col_n
             Loop
         Catch
             Call err_100(81, 0)
-            col_n_201 = 0
-            Exit Function
+            Throw
         End Try
 
         col_n_201 = 0
