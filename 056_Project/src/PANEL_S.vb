@@ -855,18 +855,21 @@ Public Module Panel_s
         fn = XmlFileName
         tag = XmlRootName
         FileOpen(2, fn, OpenMode.Output)
-        Call PutDeclare()
-        Call PutTagOpen(tag, "", -1)
-        '
-        For i = 1 To counter
-            If panel_s_ref(datf1, datf2, dati, opt, resf, resi, title, i) > 0 Then
-                Call PutTagOpen("Record", "", 0)
-                Call panel_s_191(datf1, datf2, dati, opt, resf, resi, title)
-                Call PutTagClose("Record", 0)
-            End If
-        Next i
-        Call PutTagClose(tag, -1)
-        FileClose(2)
+        Try
+            Call PutDeclare()
+            Call PutTagOpen(tag, "", -1)
+            '
+            For i = 1 To counter
+                If panel_s_ref(datf1, datf2, dati, opt, resf, resi, title, i) > 0 Then
+                    Call PutTagOpen("Record", "", 0)
+                    Call panel_s_191(datf1, datf2, dati, opt, resf, resi, title)
+                    Call PutTagClose("Record", 0)
+                End If
+            Next i
+            Call PutTagClose(tag, -1)
+        Finally
+            FileClose(2)
+        End Try
         If bMakeHtm = False Then Exit Sub
         s = HtmFileName
         If bSampleXsl = True Then       ' added 2010.11.22
@@ -1075,7 +1078,7 @@ Public Module Panel_s
 
     ''' <summary>
     ''' Reads one Record's children up to its end tag. Returns 1 only when the Record end tag is
-    ''' reached. Running out of input or an exception gives 0.
+    ''' reached. Running out of input gives 0; an exception is reported and passed on.
     ''' </summary>
     Private Function panel_s_201(ByRef datf1() As Single, ByRef datf2() As Single, _
                                  ByRef dati() As Integer, ByRef opt() As Integer, _
@@ -1177,7 +1180,7 @@ Public Module Panel_s
             Loop
         Catch
             Call err_100(81, 0)
-            ok = 0
+            Throw
         End Try
         Return ok
     End Function
