@@ -64,7 +64,7 @@ Partial Public Class frmPanel_s0
 
             If i <= 4 And opt(0) = 0 Then Continue For
             If 5 <= i And i <= 9 And opt(1) = 0 Then Continue For
-            If 14 <= i And opt(3) = 0 Then Continue For
+            If 15 <= i And opt(3) = 0 Then Continue For
 
             datf2(i) = str_to_float(txtDatf2(i).Text)
 
@@ -90,11 +90,12 @@ Partial Public Class frmPanel_s0
         dati(2) = cboShape.SelectedIndex
         dati(3) = bool_to_int(chkColMy.Checked)
 
-        ' A nonzero nStat takes the title saved by cboTitle_DropDown, because by the time
-        ' SelectedIndexChanged fires the combo text already shows the newly picked case; reading
-        ' cboTitle.Text here would store that title on the case being left.
+        ' A nonzero nStat takes the title kept by show_dat, get_val or cboTitle_DropDown, because
+        ' by the time SelectedIndexChanged fires the combo text already shows the newly picked
+        ' case; reading cboTitle.Text here would store that title on the case being left.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -181,16 +182,15 @@ Partial Public Class frmPanel_s0
             For i = 15 To 19
                 txtDatf2(i).Enabled = False
             Next
-        Else
-            If k = 1 Then
-                txtDatf2(14).Enabled = False
-                txtDatf2(19).Enabled = False
-            ElseIf k = 2 Then
-                For i = 0 To 2
-                    txtDatf2(12 + i).Enabled = False
-                    txtDatf2(17 + i).Enabled = False
-                Next
-            End If
+        End If
+        If k = 1 Then
+            txtDatf2(14).Enabled = False
+            txtDatf2(19).Enabled = False
+        ElseIf k = 2 Then
+            For i = 0 To 2
+                txtDatf2(12 + i).Enabled = False
+                txtDatf2(17 + i).Enabled = False
+            Next
         End If
 
         ' Disabled boxes are blanked so old values are neither shown nor read back by get_val
@@ -297,6 +297,7 @@ Partial Public Class frmPanel_s0
 
         frm_act = 1
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
 
     End Sub
@@ -1079,8 +1080,8 @@ Partial Public Class frmPanel_s0
 
         If frm_act = 1 Then Exit Sub
 
-        ' Passes 1 so the outgoing case keeps the title captured at DropDown, not the newly
-        ' selected one.
+        ' Passes 1 so the outgoing case keeps the title it had when shown or saved, or captured at
+        ' DropDown, not the newly selected one.
         get_val(1)
         If do_write(current) <= 0 Then
             frm_act = 1
