@@ -364,7 +364,7 @@ Public Class frmCol2
                 xln = conv_x(x0, unm, m0)
                 yln = conv_y(y0, pmax, pmin, m4)
 
-                Nline(g, xc, yc, xln, yln, 2, 0, 1)
+                Nline(g, xc, yc, xln, yln, 2, i2, 1)
             End If
 
             lx = lx + 0.0025
@@ -886,7 +886,7 @@ Public Class frmCol2
                 Hoopd = hi_bar_data(3) * 10
             End If
         Else
-            If unit_si = 0 Then
+            If unit_si = 0 Or unit_conv = 0 Then
                 Hoopd = 3000
             Else
                 Hoopd = bar_si(8)
