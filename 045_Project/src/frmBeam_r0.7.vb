@@ -99,6 +99,7 @@ Partial Class frmBeam_r0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
             Exit Sub
