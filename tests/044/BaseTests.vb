@@ -303,6 +303,41 @@ Public Class BaseTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only cap, then writing a new one: the update window opens on the new cap.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCapShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "F9")
+                     frm.txtDatf1.Text = "2850"
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("F9", Update0().cboTitle.Text)
+                     Assert.Equal("2850", Update0().txtDatf1.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the cap it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("F3", u.cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -416,6 +451,28 @@ Public Class BaseTests
              End Sub)
     End Sub
 
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two caps stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = InWork("broken.xml")
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(ExportTo(xml, InWork("broken.htm")))
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("F2", Update0().cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- print -------------------------------------------------------------------------
 
     <Fact>
@@ -482,6 +539,33 @@ Public Class BaseTests
                      Assert.Equal({2, 1}, {pr_yn, pr_xn})
                      Assert.Equal(1, pages)
                  End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A file of the old standard (flag byte 0, so unit_si 0) prints stresses unconverted: beside τa
+    ''' the allowable bond stress is fa = 210 / 10 = 21.00, not a tenth of it.
+    ''' </summary>
+    <Fact>
+    Public Sub OldStandardFilePrintsTheBondAllowableUnscaled()
+        OnUi(Sub()
+                 Dim file = InWork("oldunit.R12"), pdf = InWork("oldunit.pdf")
+                 Using frm = WithCases(1)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(file))
+                         frm.mnuName.PerformClick()
+                     End Using
+                     Dim bytes = IO.File.ReadAllBytes(file)
+                     bytes(4) = 0                                ' user_mat 0, unit_si 0
+                     IO.File.WriteAllBytes(file, bytes)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(file))
+                         PressTool(frm.ToolBar1, 0)
+                     End Using
+                     Assert.Equal(0, unit_si)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                         Active(frm) : frm.mnuPdf.PerformClick()
+                     End Using
+                 End Using
+                 Assert.Contains("< 21.00", PdfText(pdf))
              End Sub)
     End Sub
 

@@ -174,6 +174,39 @@ Public Class BeamRTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     PressTool(frm.ToolBar2, 1)
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "B9")
+                     frm.mnuWrite.PerformClick()
+                     PressTool(frm.ToolBar2, 1)
+                     Assert.Equal("B9", Update0().cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     PressTool(frm.ToolBar2, 1)
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("B3", u.cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -241,6 +274,59 @@ Public Class BeamRTests
                      u.cboTitle.SelectedIndex = 0
                      Assert.Equal("B1", u.cboTitle.Text)
                      Assert.Equal("6", Cell(u.DataGridBase, 0, 1))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>The case exported to XML and imported back; the update window on it.</summary>
+    Private Shared Function XmlRoundTrip(frm As frmBeam_r) As frmBeam_r0
+        frm.mnuWrite.PerformClick()
+        Dim xml = InWork("round.xml")
+        Using answers As New ModalAnswers(ExportTo(xml, InWork("round.htm")))
+            Active(frm) : frm.mnuExpXml.PerformClick()
+        End Using
+        t_count = 0
+        Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+            frm.mnuImpXml.PerformClick()
+        End Using
+        Assert.Equal(1, counter)
+        Return Update0()
+    End Function
+
+    ''' <summary>Three spans, the first a cantilever, the third "same as the previous span": the
+    ''' copy survives the XML round trip.</summary>
+    <Fact>
+    Public Sub XmlKeepsASameAsPreviousSpanBesideACantilever()
+        OnUi(Sub()
+                 Using frm As New frmBeam_r
+                     frm.Show()
+                     Active(frm)
+                     Enter(frm, "canti")
+                     frm.TabStage.SelectedIndex = 0
+                     frm.cboSpan.SelectedIndex = 2
+                     frm.cboCanti.SelectedIndex = 1                ' 左端
+                     frm.TabStage.SelectedIndex = 1
+                     frm.radPos12.Checked = True                   ' span 3
+                     frm.radDati11.Checked = True                  ' 前スパンの梁と同じ
+                     Dim u = XmlRoundTrip(frm)
+                     u.TabStage.SelectedIndex = 1
+                     u.radPos12.Checked = True
+                     Assert.True(u.radDati11.Checked)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A case without section design (断面計算 off) is exported without that part and
+    ''' is imported back, still off.</summary>
+    <Fact>
+    Public Sub XmlImportsACaseWithoutSectionDesign()
+        OnUi(Sub()
+                 Using frm As New frmBeam_r
+                     frm.Show()
+                     Active(frm)
+                     frm.chkSection.Checked = False
+                     Enter(frm, "nosection")
+                     Assert.False(XmlRoundTrip(frm).chkSection.Checked)
                  End Using
              End Sub)
     End Sub
