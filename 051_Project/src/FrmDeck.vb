@@ -437,6 +437,7 @@ Partial Public Class frmDeck
             ' without saving.
             If ynCancel = 0 Then        'はい -> 上書き保存
                 Call mnuSave_Click(sender, e)
+                If cur_name = "" Then e.Cancel = True
             ElseIf ynCancel = -1 Then   'キャンセル　-> 中止
                 e.Cancel = True
             End If
@@ -702,6 +703,7 @@ Partial Public Class frmDeck
             ' resets the page counters before printing.
             Call mnuPrint_Click(sender, e)
         End If
+        frmView.Dispose()
 
     End Sub
 
