@@ -338,6 +338,66 @@ Public Class DeckTests
              End Sub)
     End Sub
 
+    ' Erasing the only case, then writing a new one: the update window opens on the new case.
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "J9")
+                     frm.txtDatf11.Text = "5"
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("J9", Update0().cboTitle.Text)
+                     Assert.Equal("5", Update0().txtDatf11.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ' A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("J3", u.cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ' A file that breaks inside its second Record imports nothing: the two cases stay.
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmExpXml).txtXmlPath.Text = xml
+                                                           CType(f, frmExpXml).BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("J2", Update0().cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub OldFormatIsTheConvertersLayoutAndOpens()
         OnUi(Sub()
@@ -473,6 +533,25 @@ Public Class DeckTests
                          Assert.Contains("保存を行わずに終了", answers.Texts.Single())
                      End Using
                      Assert.True(frm.Visible)
+                 End Using
+             End Sub)
+    End Sub
+
+    ' 終了 with an unsaved case, answered "save first" (No), then the Save As dialog cancelled:
+    ' nothing is saved, so the window stays open with its case.
+    <Fact>
+    Public Sub EndWhoseSaveAsIsCancelledStaysOpen()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     cur_name = "" : cur_path = ""
+                     Using answers As New ModalAnswers(ModalAnswers.No, ModalAnswers.Cancel)
+                         frm.mnuEnd.PerformClick()
+                         Assert.Equal(2, answers.Texts.Count)
+                     End Using
+                     Assert.False(frm.IsDisposed)
+                     Assert.True(frm.Visible)
+                     Assert.Equal(1, counter)
+                     t_count = 0
                  End Using
              End Sub)
     End Sub
