@@ -68,6 +68,40 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 2 X-bars, 2 m + 2·100 mm long, with short-term checks off: top 4-D22 (15.48 cm²) in tension, counted
+    ''' twice for the unloaded right end: 必要pw = 3096·345/(400·295·2200) = 0.00411, shown as 0.41 (%).
+    ''' </summary>
+    <Fact>
+    Public Sub XBarsWithShortTermChecksOffGiveTheRequiredPw()
+        OnUi(Sub()
+                 EnterBeam("大梁1")
+                 frm.txtDati0.Value = 4 : frm.txtDati2.Value = 2
+                 frm.chkTanki.Checked = False
+                 frm.txtXi.Value = 2 : frm.txtXf0.Text = "2" : frm.txtXf1.Text = "100"
+                 frm.btnCalc0.PerformClick()
+                 Assert.Equal("0.41", frm.lblResf31.Text.Trim())
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The 必要配筋の表示 dialog with a given dt of 70 mm keeps dt = 7 cm, and its long-term α at the ends uses
+    ''' the end shear QL 120 (the middle has none): d = 0.63 m, α = 4/(100/(120·0.63) + 1) = 1.722.
+    ''' </summary>
+    <Fact>
+    Public Sub RequiredBarsDialogTakesTheGivenDtAndTheEndShear()
+        OnUi(Sub()
+                 EnterBeam("大梁1")
+                 frm.chkDt.Checked = True
+                 frm.txtDt0.Text = "70"
+                 Using New ModalAnswers(ModalAnswers.Cancel)
+                     Gui.ClickLink(frm.LinkShowDetail)
+                 End Using
+                 Assert.Equal(7.0, Beam.svf2(0, 2), 3)
+                 Assert.Equal(1.722, Beam.svf2(0, 7), 3)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub DesignCalculationFindsBarsThatPass()
         OnUi(Sub()
@@ -166,6 +200,24 @@ Public Class BeamTests
                  End Using
                  Assert.Equal(2, counter)
                  Assert.Equal("beams", cur_name)
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A zip entry name typed as "planR02" (the extension's letters, no dot) is stored as "planR02.R02".
+    ''' </summary>
+    <Fact>
+    Public Sub ZipEntryNameEndingInTheExtensionLettersGetsTheExtension()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Dim zip As String = Path("plan.zip")
+                 Using New ModalAnswers(ModalAnswers.FileName(zip),
+                                        ModalAnswers.Then_Ok(Sub(f) CType(f, frmWriteZip).TextBox1.Text = "planR02"))
+                     frm.mnuSaveZip.PerformClick()
+                 End Using
+                 Using archive = IO.Compression.ZipFile.OpenRead(zip)
+                     Assert.Equal("planR02.R02", archive.Entries.Single().Name)
+                 End Using
              End Sub)
     End Sub
 
@@ -415,6 +467,30 @@ Public Class BeamTests
                      Assert.Equal(1, r.ReadInt32())
                  End Using
                  Assert.Equal("KSS785", hi_bar_name)
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A name shorter than the one stored before ("KSS785A", then "KH785"): the 50-character name field
+    ''' of RC7USR.TBL, read as get_user_info reads it (cut at the first "\"), gives "KH785".
+    ''' </summary>
+    <Fact>
+    Public Sub ShorterHighStrengthBarNameIsStoredWithoutTheOldTail()
+        OnUi(Sub()
+                 For Each name In {"KSS785A", "KH785"}
+                     Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f)
+                                                                     Dim d = CType(f, frmMat3)
+                                                                     d.txtBarName.Text = name
+                                                                     For Each t In {d.txtBar0, d.txtBar1, d.txtBar2, d.txtBar3}
+                                                                         t.Text = "590"
+                                                                     Next
+                                                                     d.txtBar4.Text = "0.002" : d.txtBar5.Text = "1.2"
+                                                                 End Sub))
+                         frm.mnuHiBar.PerformClick()
+                     End Using
+                 Next
+                 Dim field As String = Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(rc_usr), 5862 - 1 + 4 + 6 * 4, 50)
+                 Assert.Equal("KH785", field.Split("\"c)(0))
              End Sub)
     End Sub
 
