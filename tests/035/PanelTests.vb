@@ -280,6 +280,21 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim xml = Path("broken.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 Assert.Contains("読込み可能なデータがありません", Run(Sub() Click(frm.mnuImpXml), ModalAnswers.Yes, ModalAnswers.FileName(xml)).Last())
+                 Assert.Equal(2, counter)
+                 Assert.Equal("J2", get_title(2))
+             End Sub)
+    End Sub
+
     ' ---- print ---------------------------------------------------------------------------------
 
     ''' <summary>Counts the pages the form's document draws (this machine's printer is a
@@ -481,6 +496,35 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 WriteCases(3)
+                 Click(frm.mnuUpdate)
+                 Dim u = Update0()
+                 u.cboTitle.SelectedIndex = 0
+                 u.cboTitle.SelectedIndex = 2
+                 Assert.Equal("J3", u.cboTitle.Text)
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Click(frm.mnuUpdate)
+                 Run(Sub() Click(Update0().mnuErase), ModalAnswers.Yes)
+                 Assert.Equal(0, counter)
+                 Active(frm)
+                 Enter("J9")
+                 PressTool(frm.ToolBar2, 0)
+                 Click(frm.mnuUpdate)
+                 Assert.Equal("J9", Update0().cboTitle.Text)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub UpdateFormFileJobs()
         OnUi(Sub()
@@ -658,6 +702,11 @@ Public Class PanelTests
                  Assert.Equal(8.0F, fs(0), 3)                           ' the user's values, N/mm2 x 10
                  Assert.Equal(12.0F, fs(1), 3)
              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SharedModuleReadsANumberBeyondTheIntegerRangeAsZero()
+        Assert.Equal(0, str_to_int("3000000000"))                       ' beyond ±32767 gives 0
     End Sub
 
     ' ---- the start check -----------------------------------------------------------------------

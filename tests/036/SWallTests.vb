@@ -139,6 +139,24 @@ Public Class SWallTests
              End Sub)
     End Sub
 
+    ' A width without a height is no opening (the calculation takes r = 1): no reduction ratios, no
+    ' opening bars, nothing in red. A QE of -800 kN is the same shear as 800: Qd = 1.5 x 800 = 1200
+    ' above wQa1 1134, so "<" in red.
+    <Fact>
+    Public Sub CalcWithAnOpeningWidthAloneOrANegativeQE()
+        OnUi(Sub()
+                 Enter("W1", "1.2", "")
+                 Click(frm.mnuCalc)
+                 Assert.Equal({"1.00", "", "", "1134"}, Results(0, 12, 20, 4))
+                 Assert.Equal(Color.Black, frm.lblResf2.ForeColor)
+                 frm.cboMethod.SelectedIndex = 1
+                 frm.txtDatf110.Text = "-800"
+                 Click(frm.mnuCalc)
+                 Assert.Equal({"1134", "1200", "<"}, Results(10, 11, 18))
+                 Assert.Equal(Color.Red, frm.lblResf10.ForeColor)
+             End Sub)
+    End Sub
+
     ' Steel H-500 x 200 x 10 x 16 in both columns (the right one the same as the left): the web
     ' takes 0.01 (500 - 2 x 16) 10 x 1000 x 2.35 / √3 = 63497, the concrete 80 x 64.75 (15.75 + 0.5 x
     ' 0.003175 x 2950) = 105843 (below the net-width cap 21 + 9.37); ΣcsQa = 2 x 169340 (3387).
@@ -294,6 +312,21 @@ Public Class SWallTests
                  Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(bad), ModalAnswers.Ok)
                  Assert.Equal(1, counter)
                  Assert.Equal("S1", get_title(1))
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim xml = Path("broken.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 Assert.Contains("読込み可能なデータがありません", Run(Sub() Click(frm.mnuImpXml), ModalAnswers.Yes, ModalAnswers.FileName(xml)).Last())
+                 Assert.Equal(2, counter)
+                 Assert.Equal("S2", get_title(2))
              End Sub)
     End Sub
 
@@ -487,6 +520,35 @@ Public Class SWallTests
                  Run(Sub() Click(u.mnuErase), ModalAnswers.Yes)          ' the last case empties the list
                  Assert.Equal(0, counter)
                  Assert.False(u.Visible)
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 WriteCases(3)
+                 Click(frm.mnuUpdate)
+                 Dim u = Update0()
+                 u.cboTitle.SelectedIndex = 0
+                 u.cboTitle.SelectedIndex = 2
+                 Assert.Equal("S3", u.cboTitle.Text)
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Click(frm.mnuUpdate)
+                 Run(Sub() Click(Update0().mnuErase), ModalAnswers.Yes)
+                 Assert.Equal(0, counter)
+                 Active(frm)
+                 Enter("S9")
+                 PressTool(frm.ToolBar2, 0)
+                 Click(frm.mnuUpdate)
+                 Assert.Equal("S9", Update0().cboTitle.Text)
              End Sub)
     End Sub
 
