@@ -313,6 +313,7 @@ Partial Public Class frmPile_q
         ' OK in the preview goes through mnuPrint_Click, which rechecks trial mode, shows the
         ' print dialog and recalculates.
         If frmPr.ShowDialog() = DialogResult.OK Then mnuPrint_Click(sender, e)
+        frmPr.Dispose()
 
     End Sub
 
