@@ -46,6 +46,11 @@ Public Class ColTests
         Return u
     End Function
 
+    ''' <summary>The form's result array (offsets per direction from i·16, as col_150 fills it).</summary>
+    Private Shared Function Resf(frm As frmCol) As Single()
+        Return CType(GetType(frmCol).GetField("resf", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), Single())
+    End Function
+
 
 
 
@@ -82,6 +87,45 @@ Public Class ColTests
                      Assert.True(frm.txtDati0.Value > 0 AndAlso frm.txtDati0.Value < 999)
                      Assert.True(frm.txtDati1.Value >= 2)
                      Assert.NotEqual("", frm.lblResf8.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' αL is each direction's own: X with ML 20, QL 50 gives 4 / (2 / (5·0.5365) + 1) = 2.29, cut to
+    ''' 1.5; Y without long-term shear keeps 1.0, QL capacity 0.001·60·53.65·0.875·1.0·7.0 = 19.72 t.
+    ''' </summary>
+    <Fact>
+    Public Sub AlphaLOfADirectionWithoutLongTermShearIsOne()
+        OnUi(Sub()
+                 Using frm As New frmCol
+                     frm.Show()
+                     Enter(frm, "αL")
+                     frm.txtDatf8.Text = "20"                ' X ML
+                     frm.txtDatf13.Text = "0"                ' Y QL
+                     frm.btnCalc0.PerformClick()
+                     Dim r = Resf(frm)
+                     Assert.Equal(1.5!, r(14))
+                     Assert.Equal(1.0!, r(16 + 14))
+                     Assert.Equal(19.72, r(16 + 10), 2)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Method 3 (QS = QL + QE = 15 t): αS = 4 / (25 / (15·0.5365) + 1) = 0.97, raised to 1.0, and the
+    ''' hoops keep fy 2950: 0.001·60·53.65·0.875·(0.667·10.5 + 0.5·2950·(0.002367 - 0.002)) = 21.25 t,
+    ''' so the ratio is 15 / 21.25 = 0.71.
+    ''' </summary>
+    <Fact>
+    Public Sub ShearMethodThreeKeepsTheHoopStrength()
+        OnUi(Sub()
+                 Using frm As New frmCol
+                     frm.Show()
+                     Enter(frm, "method 3")
+                     frm.cboXqs.SelectedIndex = 3
+                     frm.btnCalc0.PerformClick()
+                     Assert.Equal("0.71", frm.lblResf16.Text.Trim())
                  End Using
              End Sub)
     End Sub
@@ -141,6 +185,28 @@ Public Class ColTests
                          Assert.Contains("高強度せん断補強筋", answers.Texts.Single())
                      End Using
                      Assert.Equal(0, frm.cboBar2.SelectedIndex)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Automatic hoops of the high-strength bar (area 0.5 cm²): QS 100 kN is under the concrete's
+    ''' share, so pw stays 0.002 and X needs 0.002·60·0.1·100 / 0.5 = 2.4, so 3 hoops.
+    ''' </summary>
+    <Fact>
+    Public Sub AutomaticHoopsOfTheHighStrengthBar()
+        OnUi(Sub()
+                 Using frm As New frmCol
+                     frm.Show()
+                     hi_bar = 1
+                     Dim hb() As Single = {10, 0.5, 0, 785, 0.002, 1.2, 0, 0}
+                     hb.CopyTo(hi_bar_data, 0)
+                     Enter(frm, "hi hoop")
+                     frm.cboBar2.SelectedIndex = 11
+                     frm.txtDatf14.Text = "100"              ' X QS
+                     frm.mnuCalc1.PerformClick()
+                     hi_bar = 0
+                     Assert.Equal(3, frm.txtDati1.Value)
                  End Using
              End Sub)
     End Sub
@@ -244,6 +310,39 @@ Public Class ColTests
                      End Using
                      u.mnuClose.PerformClick()
                      Assert.False(u.Visible)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("C3", u.cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "C9")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("C9", Update0().cboTitle.Text)
                  End Using
              End Sub)
     End Sub
@@ -362,6 +461,32 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ''' <summary>Method 2 with 3 hoops still exports its QE factor n = 1.50.</summary>
+    <Fact>
+    Public Sub XmlExportKeepsTheQeFactorOfMethodTwo()
+        OnUi(Sub()
+                 Dim xml = TempFile("qe.xml")
+                 Using frm As New frmCol
+                     frm.Show()
+                     Active(frm)
+                     Enter(frm, "C1")
+                     frm.txtDati1.Value = 3
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim x = CType(f, frmExpXml)
+                                                           x.txtXmlPath.Text = xml
+                                                           x.chkHtm.Checked = False
+                                                           x.BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim doc As New Xml.XmlDocument
+                     doc.Load(xml)
+                     Assert.Equal("1.50", doc.SelectSingleNode("//Place[@Name='X']/短期設計せん断力/n")?.InnerText)
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub XmlImportOfBrokenFileKeepsCases()
         OnUi(Sub()
@@ -376,6 +501,30 @@ Public Class ColTests
                      Assert.Equal(1, counter)
                      frm.mnuCopy1.PerformClick()
                      Assert.Equal("C1", frm.txtTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmExpXml).txtXmlPath.Text = xml
+                                                           CType(f, frmExpXml).BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("C2", get_title(2))
                  End Using
              End Sub)
     End Sub
@@ -568,6 +717,51 @@ Public Class ColTests
                      End Using
                      Assert.Equal(0, load_case)
                      Assert.IsType(Of Bitmap)(Clipboard.GetDataObject().GetData(GetType(Bitmap)))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A Y-only case hands the chart its own Y section in cm, as X: 600 × 500 mm gives 60 × 50.</summary>
+    <Fact>
+    Public Sub ChartOfAnOwnYSectionGetsItInCm()
+        OnUi(Sub()
+                 Using frm As New frmCol
+                     frm.Show()
+                     Application.DoEvents()
+                     Enter(frm, "Y")
+                     frm.chkHoko0.Checked = False            ' Y only
+                     frm.txtDatf2.Text = "600"
+                     frm.txtDatf3.Text = "500"
+                     Using answers As New ModalAnswers()
+                         Active(frm) : ClickLink(frm.LinkShowDetail)
+                     End Using
+                     Assert.Equal(60.0, svf2(1, 0), 3)
+                     Assert.Equal(50.0, svf2(1, 1), 3)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Without the SI conversion the chart's hoops take 3000, as in col_150: 5-D10@100 gives pw 0.005917
+    ''' and 0.001·60·53.65·0.875·(10.5 + 0.5·3000·0.003917) = 46.12 t = 452 kN.
+    ''' </summary>
+    <Fact>
+    Public Sub ChartHoopsWithoutSiConversionTake3000()
+        OnUi(Sub()
+                 Using frm As New frmCol
+                     frm.Show()
+                     Application.DoEvents()
+                     Enter(frm, "conv")
+                     unit_conv = 0
+                     Dim q As String = Nothing
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           q = CType(f, frmCol2).lblResq3.Text
+                                                           f.Close()
+                                                       End Sub)
+                         Active(frm) : ClickLink(frm.LinkShowDetail)
+                     End Using
+                     unit_conv = 1
+                     Assert.Equal("452", q)
                  End Using
              End Sub)
     End Sub
