@@ -1043,7 +1043,11 @@ Module RC6Mod
             End Try
         End If
         ' Conversion to Integer rounds halves to the even neighbour: 2.5 gives 2 and 3.5 gives 4.
-        i1 = CType(n1, Integer)
+        Try
+            i1 = CType(n1, Integer)
+        Catch
+            i1 = 0
+        End Try
         ' With flag 0, results outside plus or minus 32767 become 0.
         If flag = 0 Then
             If i1 > 32767 Or i1 < -32767 Then

@@ -366,6 +366,39 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 WriteCases(3)
+                 frm.mnuUpdate.PerformClick()
+                 Gui.Active(Upd)
+                 Upd.cboTitle.SelectedIndex = 0
+                 Upd.cboTitle.SelectedIndex = 2
+                 Assert.Equal("大梁3", Upd.cboTitle.Text)
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 frm.mnuUpdate.PerformClick()
+                 Gui.Active(Upd)
+                 Using New ModalAnswers(ModalAnswers.Yes)
+                     Upd.mnuErase.PerformClick()
+                 End Using
+                 Assert.Equal(0, counter)
+                 Gui.Active(frm)
+                 EnterBeam("大梁9")
+                 frm.mnuWrite.PerformClick()
+                 frm.mnuUpdate.PerformClick()
+                 Gui.Active(Upd)
+                 Assert.Equal("大梁9", Upd.cboTitle.Text)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub UserMaterialIsStoredInTheUserTable()
         OnUi(Sub()
@@ -468,6 +501,11 @@ Public Class BeamTests
                  End Using
                  Assert.Equal("KSS785", hi_bar_name)
              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SharedModuleReadsANumberBeyondTheIntegerRangeAsZero()
+        Assert.Equal(0, str_to_int("3000000000"))                       ' beyond ±32767 gives 0
     End Sub
 
     ''' <summary>
@@ -614,6 +652,26 @@ Public Class BeamTests
                  Assert.Equal(1, counter)
                  frm.mnuCopy1.PerformClick()
                  Assert.Equal("A&B <1>", frm.txtTitle.Text)
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim xml As String = Path("broken.xml")
+                 Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                     frm.mnuExpXml.PerformClick()
+                 End Using
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                     frm.mnuImpXml.PerformClick()
+                     Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                 End Using
+                 Assert.Equal(2, counter)
+                 Assert.Equal("大梁2", get_title(2))
              End Sub)
     End Sub
 End Class
