@@ -5623,6 +5623,7 @@ Module SRC6Mod
         Else
             _c1pdf.DrawRectangle(pPen, cur_x + pr_scale_x * x1, cur_y + pr_scale_y * y1, w, h)
         End If
+        pPen.Dispose()
     End Sub
     '-----------------------------------------------------------------------
     Public Sub pr_line(ByRef g As System.Drawing.Graphics, ByVal x1 As Single, ByVal y1 As Single, _
@@ -5645,6 +5646,7 @@ Module SRC6Mod
             _c1pdf.DrawLine(pPen, cur_x + pr_scale_x * x1, cur_y + pr_scale_y * y1, _
                 cur_x + pr_scale_x * x2, cur_y + pr_scale_y * y2)
         End If
+        pPen.Dispose()
     End Sub
     '---------------------------------------------------------------------------
     Public Sub pr_circle(ByRef g As System.Drawing.Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal r As Single, _
@@ -5663,6 +5665,7 @@ Module SRC6Mod
         Else
             _c1pdf.DrawEllipse(pPen, cur_x + x1, cur_y + y1, w, h)
         End If
+        pPen.Dispose()
     End Sub
     '-----------------------------------------------------------------------
     Public Sub pr_circle_fill(ByRef g As System.Drawing.Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal r As Single)
@@ -5679,6 +5682,7 @@ Module SRC6Mod
         Else
             _c1pdf.FillEllipse(pBrush, cur_x + x1, cur_y + y1, w, h)
         End If
+        pBrush.Dispose()
     End Sub
     '-----------------------------------------------------------------------
     Public Sub pr_page(ByRef g As System.Drawing.Graphics, ByVal page_num As Integer)
