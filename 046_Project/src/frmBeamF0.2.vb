@@ -77,6 +77,7 @@ Partial Public Class frmBeamF0
 
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -238,6 +239,7 @@ Partial Public Class frmBeamF0
         chkMethod1.Checked = int_to_bool(dati(19))          '計算方法 2012/11/20
 
         cboTitle.Text = title                           'タイトル（cboTitle）
+        cur_title = title
 
         frm_act = 0
 
@@ -783,6 +785,7 @@ Partial Public Class frmBeamF0
             ' calculates again.
             mnuPrint_Click(eventSender, eventArgs)
         End If
+        frm.Dispose()
 
     End Sub
 
