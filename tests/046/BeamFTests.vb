@@ -201,6 +201,39 @@ Public Class BeamFTests
              End Sub)
     End Sub
 
+    ' A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Using frm = Opened("B1", "B2", "B3")
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0(frm)
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("B3", u.cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ' Erasing the only case, then writing a new one: the update window opens on the new case.
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = Opened("B1")
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0(frm).mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Gui.Active(frm)
+                     Enter(frm, "B9")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("B9", Update0(frm).cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files ---------------------------------------------------------------------------
 
     <Fact>
@@ -303,6 +336,77 @@ Public Class BeamFTests
              End Sub)
     End Sub
 
+    ''' <summary>The cases of frm exported to XML (no HTML).</summary>
+    Private Shared Function Exported(frm As frmBeamF) As Xml.XmlDocument
+        Using answers As New ModalAnswers(Sub(f)
+                                              CType(f, frmExpXml).txtXmlPath.Text = InWork("e.xml")
+                                              CType(f, frmExpXml).chkHtm.Checked = False
+                                              Click("OK")(f)
+                                          End Sub)
+            frm.mnuExpXml.PerformClick()
+        End Using
+        Dim doc As New Xml.XmlDocument
+        doc.Load(InWork("e.xml"))
+        Return doc
+    End Function
+
+    ' A file that breaks inside its second Record imports nothing: the two cases stay.
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Using frm = Opened("B1", "B2")
+                     Exported(frm)
+                     Dim text = File.ReadAllText(InWork("e.xml"))
+                     File.WriteAllText(InWork("e.xml"), text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(InWork("e.xml")))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("B2", Update0(frm).cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ' A high-strength stirrup (index 11, past kei_mat) is exported by its name, as printed.
+    <Fact>
+    Public Sub XmlExportOfAHighStrengthStirrup()
+        OnUi(Sub()
+                 hi_bar = 1 : hi_bar_name = "UB785"
+                 Dim d() As Single = {10, 0.71, 195, 785, 0.002, 1.2}
+                 d.CopyTo(hi_bar_data, 0)
+                 Try
+                     Using frm = Opened()
+                         Enter(frm, "B1")
+                         frm.cboBar2.SelectedIndex = 11
+                         frm.mnuWrite.PerformClick()
+                         Dim doc = Exported(frm)
+                         Assert.Equal("2-UB785@100", doc.GetElementsByTagName("端部ST")(0).InnerText)
+                         Assert.Equal("高強度筋", doc.GetElementsByTagName("スタラップ筋材料")(0).InnerText)
+                     End Using
+                 Finally
+                     hi_bar = 0
+                 End Try
+             End Sub)
+    End Sub
+
+    ' End and middle both keep 2 second-layer top bars (resi(2) = 1): the continuing second-layer
+    ' bars' fa is the short-term fa 2.10 (see BeamShowsBondLimitFromBeamFConUse), not the cut-off
+    ' position.
+    <Fact>
+    Public Sub XmlExportOfTheSecondLayerContinuingBarsGivesFa()
+        OnUi(Sub()
+                 Using frm = Opened()
+                     Enter(frm, "B1")
+                     frm.txtDati7.Value = 2
+                     frm.mnuWrite.PerformClick()
+                     Dim doc = Exported(frm)
+                     Assert.Equal("2.10", doc.SelectSingleNode("//二段通し筋/fa").InnerText)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- print ---------------------------------------------------------------------------
 
     <Fact>
@@ -384,6 +488,22 @@ Public Class BeamFTests
                          Assert.Equal({"確認:  データの保存を行わずに終了してもよろしいですか？"}, answers.Texts)
                      End Using
                      Assert.True(frm.Visible)
+                 End Using
+             End Sub)
+    End Sub
+
+    ' 終了 with unsaved cases and no file yet: saving first, then cancelling 名前を付けて保存, keeps it open.
+    <Fact>
+    Public Sub EndWhoseSaveAsIsCancelledStaysOpen()
+        OnUi(Sub()
+                 Using frm = Opened("B1")
+                     cur_name = "" : cur_path = ""
+                     Using answers As New ModalAnswers(ModalAnswers.No, ModalAnswers.Cancel)
+                         frm.mnuEnd.PerformClick()
+                         Assert.Equal(2, answers.Texts.Count)
+                     End Using
+                     Assert.True(frm.Visible)
+                     t_count = 0
                  End Using
              End Sub)
     End Sub

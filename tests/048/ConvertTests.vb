@@ -141,6 +141,44 @@ Public Class ConvertTests
         Next
     End Sub
 
+    ' 1 スパンの R17 レコード (長さ付き)。slot5 の十の位が 4 Single のブロックの有無、block はその中身、
+    ' cut はレコード末尾から削るバイト数。
+    Private Function R17(slot5 As Short, block As Single(), Optional cut As Integer = 0) As Byte()
+        Dim m As New MemoryStream
+        Using w As New BinaryWriter(m)
+            For i = 0 To 11 : w.Write(If(i = 0, 1S, If(i = 5, slot5, 0S))) : Next
+            w.Write(New Byte(23) {}) : w.Write(Encoding.ASCII.GetBytes("T\".PadRight(21)))
+            For i = 0 To 11 : w.Write(Encoding.ASCII.GetBytes("X\   ")) : Next
+            w.Write(New Byte(54 + 140 + 10 + 100 - 1) {})
+            For Each v In block : w.Write(v) : Next
+        End Using
+        Dim r = m.ToArray()
+        r = r.Take(r.Length - cut).ToArray()
+        Return BitConverter.GetBytes(r.Length).Concat(r).ToArray()
+    End Function
+
+    ' ブロックのない旧レコードに付くブロックは 0: 前のレコードのブロックを引き継がない。
+    <Fact>
+    Public Sub ContinuousBeamBlockOfARecordWithoutOneIsZero()
+        Dim f = OldFile("g.R17", 1520, 0, {}, R17(10, {1, 2, 3, 4}), R17(0, {}))
+        Run(f)
+        Dim b = File.ReadAllBytes(NewOf(f))
+        Assert.Equal({1.0F, 2.0F, 3.0F, 4.0F, 0F, 0F, 0F, 0F},
+                     {463, 467, 471, 475, 946, 950, 954, 958}.Select(Function(p) BitConverter.ToSingle(b, 5 + 4 + p)))
+    End Sub
+
+    ' ブロックがあるはずのレコードが途中で切れていれば、変換は止まり new のファイルは書かれない。
+    <Fact>
+    Public Sub ContinuousBeamShortRecordIsNotConverted()
+        Dim f = OldFile("h.R17", 1520, 0, {}, R17(10, {1, 2, 3, 4}, 8))
+        Try
+            Assert.ThrowsAny(Of Exception)(Sub() Run(f))
+        Finally
+            FileClose()
+        End Try
+        Assert.False(File.Exists(NewOf(f)))
+    End Sub
+
     ' 対象外の拡張子、旧形式 (1520/2520) でない種別は報告だけして、ファイルは書かない。
     <Theory>
     <InlineData("e.R06", 1520)> <InlineData("e.R02", 1510)> <InlineData("e.R02", 1610)> <InlineData("e.S05", 2510)>
