@@ -429,6 +429,7 @@ Partial Public Class frmBase_n
 		If (sFrm.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
 			mnuPrint_Click(sender, e)
 		End If
+		Call sFrm.Dispose()
 	End Sub
 
 	Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click

@@ -57,6 +57,7 @@ Partial Public Class frmBase_n0
 		dati(11) = bool_to_int(radShear1.Checked)
 		If nStat = 0 Then
 			title = cboTitle.Text
+			cur_title = title
 		Else
 			title = cur_title
 		End If
@@ -140,6 +141,7 @@ Partial Public Class frmBase_n0
 		radShear1.Checked = (dati(11) <> 0)
 		frm_act = 1
 		cboTitle.Text = title
+		cur_title = title
 		frm_act = 0
 	End Sub
 	Private Sub show_res()
@@ -499,6 +501,7 @@ Partial Public Class frmBase_n0
         If w.ShowDialog = Windows.Forms.DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        w.Dispose()
     End Sub
     Private Sub mnuDataPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
         Dim n As Integer

@@ -341,6 +341,7 @@ Partial Public Class frmBrace
         PrintDocument1.DocumentName = cur_name
         Dlg.PrintPreviewControl1.Document = PrintDocument1
         If Dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then mnuPrint_Click(eventSender, eventArgs)
+        Dlg.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click

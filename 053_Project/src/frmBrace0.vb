@@ -49,6 +49,7 @@ Partial Public Class frmBrace0
         dati(14) = bool_to_int(chkBolt.Checked)
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -93,6 +94,7 @@ Partial Public Class frmBrace0
         cboHtb.SelectedIndex = dati(13)
         chkBolt.Checked = int_to_bool(dati(14))
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 
@@ -353,6 +355,7 @@ Partial Public Class frmBrace0
         PrintDocument1.DocumentName = cur_name
         frmPrev.PrintPreviewControl1.Document = PrintDocument1
         If frmPrev.ShowDialog = Windows.Forms.DialogResult.OK Then mnuPrint_Click(eventSender, eventArgs)
+        frmPrev.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataPrint.Click

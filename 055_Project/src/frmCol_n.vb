@@ -586,6 +586,7 @@ Public Class frmCol_n
             '印刷系処理
             mnuPrint_Click(sender, e)
         End If
+        dlgp.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click

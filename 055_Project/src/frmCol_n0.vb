@@ -109,6 +109,7 @@ Partial Public Class frmCol_n0
 
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -251,6 +252,7 @@ Partial Public Class frmCol_n0
 
         frm_act = 1
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
 
@@ -643,6 +645,7 @@ Partial Public Class frmCol_n0
             ' Choosing OK in the preview goes on to print, which recalculates again.
             mnuPrint_Click(sender, e)
         End If
+        fm.Dispose()
 
     End Sub
 
@@ -825,8 +828,8 @@ Partial Public Class frmCol_n0
 
         If frm_act = 1 Then Exit Sub
 
-        ' Writes the record being left under the title it had before the drop-down opened, then
-        ' loads the picked record.
+        ' Writes the record being left under the title it had when shown or saved, or before the
+        ' drop-down opened, then loads the picked record.
         get_val(1)
         If do_write(current) <= 0 Then
             frm_act = 1
