@@ -110,6 +110,8 @@ Public Class BaseNTests
     <Theory>
     <InlineData("txtDatf1", "", "柱の高さ")>
     <InlineData("txtDatf0", "350", "根巻き柱形状に誤りがあります")>
+    <InlineData("txtDati13", "720", "根巻き柱形状に誤りがあります")>             ' plate D 720 over pedestal D 700
+    <InlineData("txtDatf1", "130", "根巻き柱の有効な高さが確保出来ません")>       ' rL = 13 − (Int(12.6) + 1) = 0
     <InlineData("txtDati14", "", "アンカーボルトの本数または径に誤りがあります")>
     Public Sub MissingOrWrongInputIsNamed(name As String, value As String, message As String)
         OnUi(Sub()

@@ -245,6 +245,26 @@ Public Class BraceTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "J9", "5")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("J9", Update0().cboTitle.Text)
+                     Assert.Equal("5", Update0().txtDati3.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -335,6 +355,54 @@ Public Class BraceTests
                      Assert.Equal("J2", u.cboTitle.Text)
                      Assert.Equal("4", u.txtDati3.Text)
                      Assert.Equal("65 x 65 x 6", u.cboMem.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    Private Shared Sub ExportXml(frm As frmBrace, xml As String)
+        Using answers As New ModalAnswers(Sub(f)
+                                              Dim x = CType(f, frmExpXml)
+                                              x.txtXmlPath.Text = xml
+                                              x.chkHtm.Checked = False
+                                              x.BtnOK.PerformClick()
+                                          End Sub)
+            Active(frm) : frm.mnuExpXml.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>α goes out as the 安全率 attribute of 必要強度 and comes back from it, not as brace_init's 1.2.</summary>
+    <Fact>
+    Public Sub XmlImportKeepsTheSafetyFactor()
+        OnUi(Sub()
+                 Dim xml = TempFile("alpha.xml")
+                 Using frm = WithCases(0)
+                     Enter(frm, "A1")
+                     frm.txtDatf0.Text = "1.5"
+                     frm.mnuWrite.PerformClick()
+                     ExportXml(frm, xml)
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Assert.Equal("1.5", Update0().txtDatf0.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Using frm = WithCases(2)
+                     ExportXml(frm, xml)
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("J2", get_title(2))
                  End Using
              End Sub)
     End Sub

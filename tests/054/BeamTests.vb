@@ -151,6 +151,22 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>Ends 0 / 0 with 50 at midspan, lb 2 m: M(2) = 44.4 against an end of 0, a ratio of 0 (not
+    ''' −44.4/0): pλb = 0.6, C = 1.75, Me = 1.75·1774.4 = 3105 kN·m, λb = √(308.5/3105) = 0.315.</summary>
+    <Fact>
+    Public Sub NoEndMomentsGiveTheRatioZero()
+        OnUi(Sub()
+                 Using frm As New frmBeam_n
+                     frm.Show()
+                     Enter(frm, "simple", "0")
+                     frm.txtDatf15.Text = "0"
+                     frm.txtDatf11.Text = "2"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal({"0.315", "0.600", "3105"}, {Res(frm, 4), Res(frm, 5), Res(frm, 9)})
+                 End Using
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData(0, "部材を指定して下さい")>
     <InlineData(1, "部材サイズ")>
@@ -266,6 +282,39 @@ Public Class BeamTests
                      End Using
                      u.mnuClose.PerformClick()
                      Assert.False(u.Visible)
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TitlePickedByKeyKeepsTheTitleOfTheCaseLeft()
+        OnUi(Sub()
+                 Using frm = WithCases(2)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0            ' an arrow key: no drop-down
+                     Assert.Equal("B1", u.cboTitle.Text)
+                     Assert.Equal("B2", get_title(2))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "B9", "200")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("B9", Update0().cboTitle.Text)
+                     Assert.Equal("200", Update0().txtDatf13.Text)
                  End Using
              End Sub)
     End Sub

@@ -110,6 +110,20 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ''' <summary>SA440 (code 2) is its own grade, F 440: Ny = 0.1·83.37·440 = 3668 kN; no mηu is given for it.</summary>
+    <Fact>
+    Public Sub Sa440ColumnTakesF440()
+        OnUi(Sub()
+                 Using frm As New frmCol_n
+                     frm.Show()
+                     Enter(frm, "SA440")
+                     frm.cboSteelMat.SelectedIndex = 2
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal({"3668", ""}, {Res(frm, 13), Res(frm, 16)})
+                 End Using
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' □-300×300×12: A = 30² − 27.6² = 138.24 cm², I = (30⁴ − 27.6⁴)/12 = 19143.7 cm⁴, Ny = 3248.6 kN.
     ''' B/t = 25 &lt; 28 (cold-formed P-Ⅰ-2); ny = 1500/3248.6 = 0.462; Ne = π²E·I/400² = 24208 kN,
@@ -317,6 +331,26 @@ Public Class ColTests
                      End Using
                      u.mnuClose.PerformClick()
                      Assert.False(u.Visible)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "C9", "900")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("C9", Update0().cboTitle.Text)
+                     Assert.Equal("900", Update0().txtDatf16.Text)
                  End Using
              End Sub)
     End Sub

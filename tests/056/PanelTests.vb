@@ -282,6 +282,25 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ''' <summary>With no upper column, an H lower column keeps its fifth size (r, slot 14) when saved.</summary>
+    <Fact>
+    Public Sub UpdateWindowKeepsTheLowerColumnsRWithNoUpperColumn()
+        OnUi(Sub()
+                 Using frm = WithCases(2)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.chkUp.Checked = False
+                     u.cboShape.SelectedIndex = 0
+                     For i As Integer = 0 To 4
+                         Box(u, "txtDatf21" & i).Text = {"400", "200", "8", "13", "13"}(i)
+                     Next
+                     PressTool(u.ToolBar2, 1)                ' before: J2 is saved
+                     PressTool(u.ToolBar2, 2)                ' next
+                     Assert.Equal("13", u.txtDatf214.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
