@@ -213,7 +213,7 @@ Partial Public Class frmSlab
 				cboBarPitch(idx).SelectedIndex = 11
 			Else
 				cboBarKei(idx).SelectedIndex = bar_pla(8 + idx + cnt * 4)
-				cboBarPitch(idx).SelectedIndex = bar_pla(16 + idx + cnt * 4)
+				cboBarPitch(idx).SelectedIndex = Math.Min(bar_pla(16 + idx + cnt * 4), 11)
 			End If
 		Next
 
@@ -904,7 +904,7 @@ Partial Public Class frmSlab
 				cboBarPitch(i).SelectedIndex = 11
 			Else
 				cboBarKei(i).SelectedIndex = bar_pla(8 + i + cnt * 4)
-				cboBarPitch(i).SelectedIndex = bar_pla(16 + i + cnt * 4)
+				cboBarPitch(i).SelectedIndex = Math.Min(bar_pla(16 + i + cnt * 4), 11)
 			End If
 		Next i
 	End Sub
@@ -918,7 +918,7 @@ Partial Public Class frmSlab
 		Dim cnt As Integer
 
 		'short slab or long short slab
-		If datf(2) > 0.001 Then
+		If datf(2) >= 0 Then
 			cnt = 0
 		Else
 			cnt = 1
