@@ -174,6 +174,20 @@ Public Class YukoTests
              End Sub)
     End Sub
 
+    ''' <summary>Yield shears with 2 diagonal bars: sMy stays the steel's, F·Zp = 23.5 kN/cm² × 2904 cm³
+    ''' (H-600x200x11x17, r 13) = 682 kN·m, and sQd = 2·682/6 + 0.66·100 = 293 kN.</summary>
+    <Fact>
+    Public Sub DiagonalBarsLeaveTheSteelYieldMoment()
+        OnUi(Sub()
+                 Enter("Y1")
+                 frm.chkQd.Checked = True
+                 frm.chkBar2.Checked = True
+                 frm.txtDati6.Value = 2
+                 frm.btnCalc.PerformClick()
+                 Assert.Equal({"682", "293"}, {frm.lblResf11.Text, frm.lblResf10.Text})
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub WriteConfirmsCaseAndClearsInputs()
         OnUi(Sub()
@@ -288,6 +302,36 @@ Public Class YukoTests
                  Dim u = Update0()
                  Assert.Equal("Y2", u.cboTitle.Text)
                  Assert.Equal("200", u.txtDatf12.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub XmlImportKeepsTheSteelGrade()
+        OnUi(Sub()
+                 Enter("Y1")
+                 frm.cboSteelMat0.SelectedIndex = 2                     ' SM490
+                 Press(frm.ToolBar2, 0)
+                 Dim xml = Path("g.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Run(Sub() Click(frm.mnuNew), ModalAnswers.Yes)
+                 Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml))
+                 Assert.Equal(2, Update0().cboSteelMat0.SelectedIndex)
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two beams stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 t_count = 0
+                 Dim xml = Path("broken.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 Assert.Contains("読込み可能なデータがありません", Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml)).Last())
+                 Assert.Equal(2, counter)
+                 Assert.Equal("Y2", get_title(2))
              End Sub)
     End Sub
 
@@ -455,6 +499,33 @@ Public Class YukoTests
                  Run(Sub() Click(u.mnuErase), ModalAnswers.Yes)          ' the last case empties the list
                  Assert.Equal(0, counter)
                  Assert.False(u.Visible)
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only beam, then writing a new one: the update window opens on the new beam.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Click(frm.mnuUpdate)
+                 Run(Sub() Click(Update0().mnuErase), ModalAnswers.Yes)
+                 Assert.Equal(0, counter)
+                 Active(frm)
+                 Enter("F9") : frm.txtDatf12.Text = "250"
+                 Press(frm.ToolBar2, 0)
+                 Click(frm.mnuUpdate)
+                 Assert.Equal({"F9", "250"}, {Update0().cboTitle.Text, Update0().txtDatf12.Text})
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 WriteCases(3)
+                 Click(frm.mnuUpdate)
+                 Update0().cboTitle.SelectedIndex = 0
+                 Assert.Equal({"Y1", "Y3"}, {Update0().cboTitle.Text, get_title(3)})
              End Sub)
     End Sub
 

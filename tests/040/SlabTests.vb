@@ -142,6 +142,32 @@ Public Class SlabTests
              End Sub)
     End Sub
 
+    ' A cantilever with w 0 and a 10 kN tip load is shown from the first bar set (w is not below 0),
+    ' so the bar list edits that set: D13 @100 (item 24), then D16 @100 (item 46) is the bar shown.
+    <Fact>
+    Public Sub BarListEditsTheSetShownWhenWIsZero()
+        OnUi(Sub()
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "tip", 2)
+                     frm.txtDatf4.Text = "0" : frm.txtDatf5.Text = "10"
+                     frm.btnCalc.PerformClick()
+                     Dim pick = Sub(f As Form, item As Integer, bar As String)
+                                    Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(d) CType(d, frmSlab2).ComboBox1.SelectedIndex = item))
+                                        ClickLink(CType(f.Controls.Find("LinkBar1", True)(0), LinkLabel))
+                                    End Using
+                                    Assert.Equal(bar & vbLf & "@100", Shown(f, 12)(0))
+                                End Sub
+                     pick(frm, 24, "D13")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     pick(Update0(), 46, "D16")
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' 配筋初期値の設定 stores 12 Int16 at 5125 of RC7USR.TBL; D13 from @100 to @125 at the short
     ' ends gives 1.27·1000/125 = 10.16 ≥ 6.46, ratio 0.64.
     <Fact>
@@ -163,6 +189,27 @@ Public Class SlabTests
                      Assert.Equal({"D13" & vbLf & "@125", "0.64"}, Shown(frm, 12, 20))
                  Finally
                      IO.File.Copy(rc_tbl, rc_usr, True)
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ' 端部下端筋 at half the bars (cboTanbu 1) copies the centre bottom bars D10D13 @200 to the short
+    ' ends as D13 at 2·200 = 400 mm. With w turned to -10 that set is checked as placed:
+    ' 1.27·1000/400 = 3.175 cm²/m for 6.46, ratio 2.03.
+    <Fact>
+    Public Sub BarsCopiedAtAMillimetrePitchAreChecked()
+        OnUi(Sub()
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "flip")
+                     frm.cboTanbu.SelectedIndex = 1
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("D13" & vbLf & "@400", Shown(frm, 16)(0))
+                     frm.txtDatf4.Text = "-10"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("2.03", Shown(frm, 20)(0))
+                 Finally
                      Shut(frm)
                  End Try
              End Sub)
@@ -274,6 +321,45 @@ Public Class SlabTests
                      u.mnuAdd.PerformClick()
                      u.mnuClose.PerformClick()
                      Assert.False(u.Visible)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Using New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "F9")
+                     frm.txtDatf1.Text = "7"
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal({"F9", "7"}, {Update0().cboTitle.Text, Update0().txtDatf1.Text})
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Dim frm = WithCases(3)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Update0().mnuBefore.PerformClick()
+                     Update0().cboTitle.SelectedIndex = 0
+                     Assert.Equal({"C1", "C2"}, {Update0().cboTitle.Text, get_title(2)})
                  Finally
                      Shut(frm)
                  End Try
@@ -394,6 +480,84 @@ Public Class SlabTests
                      End Using
                      Assert.Equal(2, counter)
                      Assert.Equal("C2", u.cboTitle.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ' What the export writes comes back: a failed bar (w 20 needs 12.9 cm²/m, D10D13 @100 gives 9.9),
+    ' D13 @50 (1.27·1000/50 = 25.4 for 6.46, ratio 0.25), SD490 (ft 215: 100·1.212/(2.15·7/8·11)
+    ' = 5.86 cm²/m) and a cantilever's upward tip load.
+    <Theory>
+    <InlineData("*")>
+    <InlineData("@50")>
+    <InlineData("SD490")>
+    <InlineData("-5")>
+    Public Sub XmlImportKeepsWhatTheExportWrote(what As String)
+        OnUi(Sub()
+                 Dim xml = TempFile("keep.xml"), htm = TempFile("keep.htm")
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "K", If(what = "-5", 2, 1))
+                     Select Case what
+                         Case "*" : frm.txtDatf4.Text = "20"
+                         Case "-5" : frm.txtDatf5.Text = "-5"
+                         Case "SD490"
+                             Using New ModalAnswers(ModalAnswers.Then_Ok(Sub(f) ModalAnswers.AllControls(f).OfType(Of ComboBox).ToList().ForEach(Sub(c) c.SelectedIndex = 3)))
+                                 ClickLink(frm.LinkBarMat)
+                             End Using
+                         Case "@50"
+                             frm.btnCalc.PerformClick()
+                             For i = 0 To 3
+                                 CType(frm.Controls.Find("cboBarKei" & i, True)(0), ComboBox).SelectedIndex = 2
+                                 CType(frm.Controls.Find("cboBarPitch" & i, True)(0), ComboBox).SelectedIndex = 0
+                             Next
+                             ClickLink(frm.LinkBarOK)
+                     End Select
+                     frm.mnuWrite.PerformClick()
+                     Using New ModalAnswers(ExportTo(xml, htm))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using New ModalAnswers(ModalAnswers.Yes)
+                         frm.mnuNew.PerformClick()
+                     End Using
+                     Using New ModalAnswers(ModalAnswers.FileName(xml), ModalAnswers.Ok, ModalAnswers.Ok)
+                         frm.mnuImpXML.PerformClick()
+                     End Using
+                     Assert.Equal(1, counter)
+                     Dim u = Update0()
+                     Select Case what
+                         Case "*" : Assert.Equal("*", Shown(u, 12)(0))
+                         Case "@50" : Assert.Equal({"D13" & vbLf & "@50", "0.25"}, Shown(u, 12, 20))
+                         Case "SD490" : Assert.Equal("586", Shown(u, 4)(0))
+                         Case "-5" : Assert.Equal("-5", u.txtDatf5.Text)
+                     End Select
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml"), htm = TempFile("broken.htm")
+                 Dim frm = WithCases(2)
+                 Try
+                     Using New ModalAnswers(ExportTo(xml, htm))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     t_count = 0
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+                         frm.mnuImpXML.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("C2", get_title(2))
                  Finally
                      Shut(frm)
                  End Try
