@@ -409,10 +409,15 @@ Public Class PBase_a
                 For k = 0 To 1
                     If resf(j, 12 + k) > 0.001 Then
                         num_out_32(kgcm2_to_nmm2(resf(j, 12 + k)), pos(Dn + 2 * k))
-                        num_out_32(0.1 * qf(j), pos(19 + 2 * k))
+                        If unit_si = 0 Then
+                            num_out_31(qf(j), pos(19 + 2 * k))
+                        Else
+                            num_out_32(0.1 * qf(j), pos(19 + 2 * k))
+                        End If
                         ' The allowable values are compared with resf without conversion and
-                        ' printed with a factor of 0.1. The stresses are printed through
-                        ' kgcm2_to_nmm2, so qf and ft must stay in the same unit as resf.
+                        ' printed with a factor of 0.1, or as they are when unit_si is 0. The
+                        ' stresses are printed through kgcm2_to_nmm2, so qf and ft must stay in
+                        ' the same unit as resf.
                         If resf(j, 12 + k) < qf(j) Then
                             pos(19 + 2 * k) = " < " + Trim(pos(19 + 2 * k))
                         Else
@@ -430,7 +435,11 @@ Public Class PBase_a
                         If pos(Dn + 2 * k) = "" Then
                             pos(Dn + 2 * k) = "  0.00"
                         End If
-                        num_out_32(0.1 * ft(j), pos(19 + 2 * k))
+                        If unit_si = 0 Then
+                            num_out_32(ft(j), pos(19 + 2 * k))
+                        Else
+                            num_out_32(0.1 * ft(j), pos(19 + 2 * k))
+                        End If
                         If resf(j, 9 + 2 * k) < ft(j) Then
                             pos(19 + 2 * k) = " < " + Trim(pos(19 + 2 * k))
                         Else

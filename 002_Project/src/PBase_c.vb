@@ -431,7 +431,11 @@ Public Class PBase_c
                         If (meisho(15 + (2 * l_st)) = "") Then
                             meisho(15 + (2 * l_st)) = "  0.00"
                         End If
-                        num_out_32(0.1 * fa(i_st), meisho(16 + (2 * l_st)))
+                        If unit_si = 0 Then
+                            num_out_32(fa(i_st), meisho(16 + (2 * l_st)))
+                        Else
+                            num_out_32(0.1 * fa(i_st), meisho(16 + (2 * l_st)))
+                        End If
                         If resf(i_st, 9 + (2 * l_st)) < fa(i_st) Then
                             meisho(16 + (2 * l_st)) = " < " & Trim(meisho(16 + (2 * l_st)))
                         Else

@@ -366,8 +366,10 @@ Public Class PBeam_n
                         gcpt = "(FB)"
                     ElseIf resi(j * 2 + i) = 2 Then
                         gcpt = "(FC)"
-                    Else
+                    ElseIf resi(j * 2 + i) = 3 Then
                         gcpt = "(FD)"
+                    Else
+                        gcpt = ""
                     End If
                     ccpt(j) = ccpt(j) & gcpt
                     If i = 0 Then

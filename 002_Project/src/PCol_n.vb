@@ -363,8 +363,9 @@ Public Class PCol_n
 
         If prof <> 3 Then
 
-            ' Any code above 2 prints as (FD). com(1) follows resi(0) for the first row, and
-            ' com(2) follows resi(1) for the web row, which is printed only when prof is 0.
+            ' Code 3 prints as (FD) and -1 (no rank, as in a case imported but not computed)
+            ' prints none. com(1) follows resi(0) for the first row, and com(2) follows resi(1)
+            ' for the web row, which is printed only when prof is 0.
             For i = 0 To 1
                 If resi(i) = 0 Then
                     com(i + 1) = "(FA)"
@@ -372,8 +373,10 @@ Public Class PCol_n
                     com(i + 1) = "(FB)"
                 ElseIf resi(i) = 2 Then
                     com(i + 1) = "(FC)"
-                Else
+                ElseIf resi(i) = 3 Then
                     com(i + 1) = "(FD)"
+                Else
+                    com(i + 1) = ""
                 End If
             Next i
             com(0) = "幅厚比 "

@@ -264,7 +264,7 @@ jmp:
         Dim i As Integer
         nr = 0
         For i = 0 To MP
-            If dati(i, 0) = 0 Then Exit For
+            If dati(i, 0) = 0 Or dati(i, 2) = 0 Then Exit For
             nr = nr + 1
         Next i
         pile_q_np = nr

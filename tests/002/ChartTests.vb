@@ -84,6 +84,17 @@ Public Class ChartTests
         Return Gui.PdfText(pdf)
     End Function
 
+    ''' <summary>Copies data/src to data/dst with the Shorts at byte at (0-based) set to values, and
+    ''' lists the folder again.</summary>
+    Private Sub Patched(src As String, dst As String, at As Integer, ParamArray values() As Short)
+        Dim bytes = IO.File.ReadAllBytes(IO.Path.Combine(dir, src))
+        For i = 0 To values.Length - 1
+            BitConverter.GetBytes(values(i)).CopyTo(bytes, at + 2 * i)
+        Next
+        IO.File.WriteAllBytes(IO.Path.Combine(dir, dst), bytes)
+        Reenter()
+    End Sub
+
     <Fact>
     Public Sub PdfOfTheListHasEveryFamilysFiles()
         OnUi(Sub()
@@ -382,6 +393,56 @@ Public Class ChartTests
                  Dim text As String = PdfOf("q1", "耐震壁の設計(RC)")
                  Assert.Contains("Q2 = ΣQw + ΣQc = 1131 + 924 = 2055kN", text)
                  Assert.Contains("QA = 1134kN ( Q1の値を採用する )", text)
+             End Sub)
+    End Sub
+
+    ' The footings of the old standard (flag byte 0, so unit_si 0): stresses print unconverted, and
+    ' so do the allowables beside them, for Fc21 (con_use 210) fs = min(210/30, 4.9 + 2.1) = 7.0
+    ' and fa = min(210/10, 13.5 + 0.04·210) = 21.00, not a tenth of them.
+    <Fact>
+    Public Sub FootingsOfTheOldStandardPrintTheAllowablesUnscaled()
+        OnUi(Sub()
+                 For Each ext In {".R12", ".R10"}
+                     Dim bytes = IO.File.ReadAllBytes(IO.Path.Combine(dir, "round" & ext))
+                     bytes(4) = 0                                ' user_mat 0, unit_si 0
+                     IO.File.WriteAllBytes(IO.Path.Combine(dir, "si0" & ext), bytes)
+                 Next
+                 Reenter()
+                 Assert.Contains("13.68 < 21.00", PdfOf("si0", "杭基礎の設計"))
+                 Gui.ClickLink(frm.LinkClear)
+                 Dim text As String = PdfOf("si0", "独立基礎の設計")
+                 Assert.Contains("3.33 < 7.0", text)
+                 Assert.Contains("16.67 < 21.00", text)
+             End Sub)
+    End Sub
+
+    ' A case that 049 or 030 imported and stored uncomputed has its ranks -1 (col_n_init,
+    ' beam_n_init): C1's and B1's ranks (bytes 410, 466 of round.S07, round.S05) set to -1 print no
+    ' rank, not (FD), while C2's print as stored.
+    <Fact>
+    Public Sub AnUnrankedSteelCasePrintsNoRank()
+        OnUi(Sub()
+                 Patched("round.S07", "imp.S07", 410, -1, -1)
+                 Dim text As String = PdfOf("imp", "柱の設計(S)")
+                 Assert.DoesNotContain("(FD)", text)
+                 Assert.Contains("46.8(FC)", text)
+                 Gui.ClickLink(frm.LinkClear)
+                 Patched("round.S05", "imp.S05", 466, -1, -1, -1, -1, -1, -1)
+                 text = PdfOf("imp", "大梁の設計(S)")
+                 Assert.Contains("7.7/ 46.8", text)
+                 Assert.DoesNotContain("(FD)", text)
+             End Sub)
+    End Sub
+
+    ' p.R07 (043) with a second row of 1200 mm but no pile count (its D, t, n at byte 963): 043
+    ' computes and prints the rows up to the first one lacking a diameter or a count: 1000 mm only.
+    <Fact>
+    Public Sub APileRowWithoutACountIsNotPrinted()
+        OnUi(Sub()
+                 Patched("p.R07", "q.R07", 963, 1200, 0, 0)
+                 Dim text As String = PdfOf("q", "杭の地震時応力")
+                 Assert.Contains("1000", text)
+                 Assert.DoesNotContain("1200", text)
              End Sub)
     End Sub
 End Class
