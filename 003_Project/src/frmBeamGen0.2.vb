@@ -795,6 +795,7 @@ Partial Public Class frmBeamGen0
         If counter = 1 Then                         'これが最後の一つなら全消去のことか
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Close()
             End If
         Else

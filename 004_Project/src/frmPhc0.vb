@@ -433,6 +433,7 @@ Partial Public Class frmPhc0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Visible = False
             End If
         ElseIf inf_100(6) = 1 Then

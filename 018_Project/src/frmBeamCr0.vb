@@ -479,7 +479,7 @@ Public Class frmBeamCr0
 
         If counter = 1 Then
             ' Erasing the only record, once confirmed, empties the set and hides the form.
-            If inf_100(3) = 1 Then counter = 0 : Me.Close()
+            If inf_100(3) = 1 Then counter = 0 : current = 0 : Me.Close()
             Exit Sub
         End If
         If inf_100(6) <> 1 Then Exit Sub

@@ -847,9 +847,10 @@ Partial Public Class frmCwall0
         '消去
         '
         If counter = 1 Then
-            ' Deleting the only record leaves counter at 0 and hides the form.
+            ' Deleting the only record leaves counter and current at 0 and hides the form.
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
         Else

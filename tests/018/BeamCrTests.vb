@@ -471,6 +471,22 @@ Public Class BeamCrTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update form opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Click(frm.mnuUpdate)
+                 Run(Sub() Click(Update0().mnuErase), ModalAnswers.Yes)
+                 Assert.Equal(0, counter)
+                 Active(frm)
+                 Enter("S9", "150")
+                 PressTool(frm.ToolBar2, 0)
+                 Click(frm.mnuUpdate)
+                 Assert.Equal({"S9", "150"}, {Update0().cboTitle.Text, Update0().txtDatf13.Text})
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub UpdateFormFileJobs()
         OnUi(Sub()

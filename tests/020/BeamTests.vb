@@ -539,6 +539,23 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update form opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Click(frm.mnuUpdate)
+                 Run(Sub() Click(Update0().mnuErase), ModalAnswers.Yes)
+                 Assert.Equal(0, counter)
+                 Active(frm)
+                 Enter("G9")
+                 frm.txtDatf19.Text = "500"
+                 Press(frm.ToolBar2, 0)
+                 Click(frm.mnuUpdate)
+                 Assert.Equal({"G9", "500"}, {Update0().cboTitle.Text, Update0().txtDatf19.Text})
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub UpdateFormFileJobs()
         OnUi(Sub()
