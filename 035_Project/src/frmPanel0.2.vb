@@ -929,6 +929,7 @@ Partial Public Class frmPanel0
             ' empty record.
             If inf_100(3) = 1 Then
                 COUNTER = 0
+                CURRENT = 0
                 Me.Close()
             End If
         Else

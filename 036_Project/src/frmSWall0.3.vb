@@ -753,6 +753,7 @@ Partial Public Class frmSWall0
             '一つデータ
             If inf_100(3) = 1 Then '1/31
                 counter = 0
+                current = 0
                 Call Me.Close()
             End If
         Else

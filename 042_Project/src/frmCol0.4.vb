@@ -17,7 +17,7 @@ Partial Public Class frmCol0
         If counter = 1 Then
             ' With one record left, a confirmed delete sets counter to 0 and closes the form
             ' instead of deleting.
-            If inf_100(3) = 1 Then counter = 0 : Me.Close()
+            If inf_100(3) = 1 Then counter = 0 : current = 0 : Me.Close()
         ElseIf inf_100(6) = 1 Then
             If delete_data(current) > 0 Then
                 counter = counter - 1
