@@ -721,6 +721,7 @@ Partial Public Class frmPile0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
         Else

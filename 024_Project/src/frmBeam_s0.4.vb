@@ -575,6 +575,7 @@ Partial Public Class frmBeam_s0
             'もし部材が１なら
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close() '非表示にするのをやめ,閉じるように変更
             End If
 

@@ -1800,7 +1800,7 @@ Public Module Base
                 For j = 0 To 1
                     If resf(k, 12 + j) > 0.001 Then
                         Call num_out_32(kgcm2_to_nmm2(resf(k, 12 + j)), s(18 + 2 * j))
-                        Call num_out_32(CSng(0.1 * qd(k)), s(19 + 2 * j))
+                        Call num_out_32(kgcm2_to_nmm2(qd(k)), s(19 + 2 * j))
                         If resf(k, 12 + j) < qd(k) Then
                             s(19 + 2 * j) = " < " & Trim(s(19 + 2 * j))
                         Else
@@ -1814,7 +1814,7 @@ Public Module Base
                     For j = 0 To 1
                         Call num_out_32(kgcm2_to_nmm2(resf(k, 9 + 2 * j)), s(18 + 2 * j))
                         If s(18 + 2 * j) = "" Then s(18 + 2 * j) = "  0.00"
-                        Call num_out_32(CSng(0.1 * fb(k)), s(19 + 2 * j))
+                        Call num_out_32(kgcm2_to_nmm2(fb(k)), s(19 + 2 * j))
                         If resf(k, 9 + 2 * j) < fb(k) Then
                             s(19 + 2 * j) = " < " & Trim(s(19 + 2 * j))
                         Else

@@ -878,11 +878,12 @@ mnuDataPrint_Click_exit:
 
 
     Private Sub mnuErase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuErase.Click
-        ' Erasing the only case asks through inf_100(3), sets counter to 0 and closes, which only
-        ' hides the form.
+        ' Erasing the only case asks through inf_100(3), sets counter and current to 0 and closes,
+        ' which only hides the form.
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Close()
             End If
         Else

@@ -208,6 +208,27 @@ Public Class PileTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only pile, then writing a new one: the update window opens on the new pile.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyPileShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "P9")
+                     frm.txtDatf1.Text = "2850"
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("P9", Update0().cboTitle.Text)
+                     Assert.Equal("2850", Update0().txtDatf1.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>

@@ -264,6 +264,26 @@ Public Class BaseTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only base, then writing a new one: the update window opens on the new base.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyBaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "C9", "250")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("C9", Update0().cboTitle.Text)
+                     Assert.Equal("250", Update0().txtDatf14.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' A title picked while the shown base cannot be written (Fc cleared, MS edited to 250): the message
     ''' is shown, the list stays on C2 and the edits stay on the form; C1 is not loaded over them.

@@ -306,6 +306,27 @@ Public Class BaseTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only footing, then writing a new one: the update window opens on the new footing.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyFootingShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "F9")
+                     frm.txtDatf0.Text = "2400"
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("F9", Update0().cboTitle.Text)
+                     Assert.Equal("2400", Update0().txtDatf0.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -457,6 +478,36 @@ Public Class BaseTests
                  Assert.Contains("F2", text)
                  Assert.Contains("独立基礎の設計", text)
                  Assert.Contains("700", text)                    ' the sketch's cantilever dimension
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A file of the old standard (flag byte 0, so unit_si 0) prints stresses unconverted: beside τ
+    ''' the allowable fs = 210 / 30 = 7.00 and beside τa the bond allowable fa = 210 / 10 = 21.00, not
+    ''' a tenth of them.
+    ''' </summary>
+    <Fact>
+    Public Sub OldStandardFilePrintsTheAllowablesUnscaled()
+        OnUi(Sub()
+                 Dim file = TempFile("oldunit.R10"), pdf = TempFile("oldunit.pdf")
+                 Using frm = WithCases(1)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(file))
+                         frm.mnuName.PerformClick()
+                     End Using
+                     Dim bytes = IO.File.ReadAllBytes(file)
+                     bytes(4) = 0                                ' user_mat 0, unit_si 0
+                     IO.File.WriteAllBytes(file, bytes)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(file))
+                         PressTool(frm.ToolBar1, 0)
+                     End Using
+                     Assert.Equal(0, unit_si)
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                         Active(frm) : frm.mnuPdf.PerformClick()
+                     End Using
+                 End Using
+                 Dim text = PdfText(pdf)
+                 Assert.Contains("< 7.00", text)
+                 Assert.Contains("< 21.00", text)
              End Sub)
     End Sub
 
