@@ -71,6 +71,7 @@ Partial Public Class frmBwall0
         ' handler; see the note there.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -181,6 +182,7 @@ Partial Public Class frmBwall0
         chkGamma.Checked = int_to_bool(dati(18))
 
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 
@@ -774,7 +776,7 @@ Partial Public Class frmBwall0
 
     ''' <summary>
     ''' Runs when the user picks another title. Edits are saved to the record still shown before the
-    ''' picked record is loaded. The title comes from cur_title, captured at DropDown, because by
+    ''' picked record is loaded. The title comes from cur_title, kept as shown or at DropDown, because by
     ''' now the combo text already shows the picked title. Writing that into the current record
     ''' would rename it.
     ''' </summary>

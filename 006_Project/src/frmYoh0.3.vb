@@ -59,7 +59,7 @@ Partial Public Class frmYoh0
     ''' Copies the form into datf, opt and title for do_write. From 19 on, the datf index runs ahead
     ''' of the text box number: datf(19) and datf(20) come from cboFc and cboGamma, so txtDatf19
     ''' goes to datf(21). show_dat must keep the same mapping. With nStat 1 the title is cur_title,
-    ''' taken at DropDown, because during SelectedIndexChanged the combo text already shows the
+    ''' kept as shown or at DropDown, because during SelectedIndexChanged the combo text already shows the
     ''' newly picked case.
     ''' </summary>
     Private Sub get_val(Optional ByVal nStat As Integer = 0)
@@ -109,6 +109,7 @@ Partial Public Class frmYoh0
         If nStat = 0 Then
             '追加・編集
             title = cboTitle.Text
+            cur_title = title
         Else
             'データ移動
             title = cur_title
@@ -353,6 +354,7 @@ Partial Public Class frmYoh0
         chkOpt3.Checked = RC6Mod.int_to_bool(opt(17))
         chkOpt4.Checked = RC6Mod.int_to_bool(opt(18))
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
 

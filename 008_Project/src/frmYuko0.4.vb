@@ -65,6 +65,7 @@ Partial Public Class frmYuko0
 		'題名
 		If nStat = 0 Then
 			title = cboTitle.Text
+			cur_title = title
 		Else
 			title = cur_title
 		End If
@@ -212,6 +213,7 @@ Partial Public Class frmYuko0
 		txtDatf(10).Text = float_to_str(datf(11), 0)
 		chkQd.Checked = int_to_bool(dati(17))
 		cboTitle.Text = title
+		cur_title = title
 		frm_act = 0
 
 	End Sub
@@ -971,7 +973,7 @@ Partial Public Class frmYuko0
 		'値を設定中の場合
 		If frm_act = 1 Then Exit Sub
 
-		' Passing 1 keeps the title from cur_title, captured when the list dropped down, because
+		' Passing 1 keeps the title from cur_title, kept as shown or when the list dropped down, because
 		' by now cboTitle.Text already shows the newly picked entry, and saving it would give the
 		' current record the wrong title.
 		get_val(1)						'題名以外の入力値をデータに移す

@@ -45,7 +45,7 @@ Partial Public Class frmKai0
 	End Function
 	
 	''' <summary>
-	''' nStat = 1 takes the title from cur_title, saved when the list dropped down. By
+	''' nStat = 1 takes the title from cur_title, kept as shown or when the list dropped down. By
 	''' SelectedIndexChanged the combo text already shows the newly picked title, and that title
 	''' must not be written over the old record.
 	''' </summary>
@@ -77,6 +77,7 @@ Partial Public Class frmKai0
 		
 		If nStat = 0 Then
 			title = cboTitle.Text
+			cur_title = title
 		Else
 			title = cur_title
 		End If
@@ -230,6 +231,7 @@ Partial Public Class frmKai0
 		chkOpt.Checked = int_to_bool(opt1(3))
 		chkGamma.Checked = int_to_bool(opt1(4)) '2013.10.22
 		cboTitle.Text = title
+		cur_title = title
 		
 		frm_act = 0
 		

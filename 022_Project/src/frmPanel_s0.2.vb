@@ -32,7 +32,7 @@ Partial Public Class frmPanel_s0
 	''' <summary>
 	''' Copies the controls into datf1, datf2, dati, opt and title. Pass nStat = 1 from the title
 	''' drop-down handler: by then cboTitle.Text already shows the newly picked title, so the title
-	''' captured in cur_title when the list opened is used instead.
+	''' kept in cur_title as shown or when the list opened is used instead.
 	''' </summary>
 	Private Sub get_val(Optional ByVal nStat As Integer = 0)
 		Dim i As Integer
@@ -73,6 +73,7 @@ Partial Public Class frmPanel_s0
 		dati(1) = cboSteelMat1.SelectedIndex
 		If nStat = 0 Then
 			title = cboTitle.Text
+			cur_title = title
 		Else
 			title = cur_title
 		End If
@@ -182,6 +183,7 @@ Partial Public Class frmPanel_s0
 
 		frm_act = 1
 		cboTitle.Text = title
+		cur_title = title
 		frm_act = 0
 	End Sub
     ''' <summary>

@@ -121,10 +121,11 @@ Partial Public Class frmSetu0
 		opt(2) = cboBoltMat.SelectedIndex
 		
 		' nStat 1 comes from the title combo's selection change, when cboTitle.Text already shows
-		' the newly picked title; cur_title, taken at DropDown, keeps the old title for the record
+		' the newly picked title; cur_title, kept as shown or at DropDown, keeps the old title for the record
 		' being saved.
 		If nStat = 0 Then
 			title = cboTitle.Text
+			cur_title = title
 		Else
 			title = cur_title
 		End If
@@ -337,6 +338,7 @@ Partial Public Class frmSetu0
 		cboBoltMat.SelectedIndex = opt(2)
 		frm_act = 1
 		cboTitle.Text = title
+		cur_title = title
 		frm_act = 0
 		
 	End Sub

@@ -330,6 +330,23 @@ Public Class YohTests
              End Sub)
     End Sub
 
+    ' A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Dim frm = WithCases(3)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("C3", u.cboTitle.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' Picking another case while the one on screen cannot be written (T1 emptied) keeps that case
     ''' and its edit on screen.

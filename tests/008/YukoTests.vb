@@ -443,6 +443,19 @@ Public Class YukoTests
              End Sub)
     End Sub
 
+    ' A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 WriteCases(3)
+                 Press(frm.ToolBar2, 1)
+                 Dim u = Update0()
+                 u.cboTitle.SelectedIndex = 0
+                 u.cboTitle.SelectedIndex = 2
+                 Assert.Equal("Y3", u.cboTitle.Text)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub UpdateFormErasesAddsAndCloses()
         OnUi(Sub()
