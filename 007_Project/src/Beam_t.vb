@@ -1644,7 +1644,7 @@ Public Module Beam_t
             Loop
         Catch ex As Exception
             '梁の入力データ中に不具合発見
-            err_100(81, 0) : jdg = 0 : Return jdg
+            err_100(81, 0) : Throw
         End Try
 
         Return jdg

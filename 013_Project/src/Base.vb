@@ -1108,7 +1108,7 @@ Public Module Base
             Loop
         Catch
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function

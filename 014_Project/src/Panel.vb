@@ -1010,7 +1010,7 @@ Public Module Panel
             Loop
         Catch
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function

@@ -946,7 +946,7 @@ Public Module [Slab]
             Return 0
         Catch
             Call Src6Mod.err_100(81, 0)
-            Return 0
+            Throw
         End Try
 
     End Function

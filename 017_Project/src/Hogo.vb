@@ -1485,8 +1485,7 @@ Public Module Hogo
         Catch
             'エラーの場合
             err_100(81, 0)
-            hogo_201 = 0
-            Exit Function
+            Throw
         End Try
         Return 0
     End Function

@@ -395,6 +395,30 @@ Public Class SwallTests
              End Sub)
     End Sub
 
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Dim frm = WithCases(2)
+                 Try
+                     Using answers As New ModalAnswers(ExportTo(xml, TempFile("broken.htm")))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("C2", get_title(2))
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- print -------------------------------------------------------------------------
 
     <Fact>

@@ -264,6 +264,26 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two joints stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Using frm = Opened("X1", "X2")
+                     Using answers As New ModalAnswers(ExportTo(InWork("b.xml"), InWork("b.htm")))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(InWork("b.xml"))
+                     IO.File.WriteAllText(InWork("b.xml"), text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(InWork("b.xml")))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("X2", get_title(2))
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- print ---------------------------------------------------------------------------
 
     <Fact>

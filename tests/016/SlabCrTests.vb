@@ -323,6 +323,22 @@ Public Class SlabCrTests
              End Sub)
     End Sub
 
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two slabs stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim xml = Path("broken.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 Dim said = Run(Sub() Click(frm.mnuImpXml), ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                 Assert.Contains("読込み可能なデータがありません", said.Last())
+                 Assert.Equal(2, counter)
+                 Assert.Equal("S2", get_title(2))
+             End Sub)
+    End Sub
+
     ' ---- print ---------------------------------------------------------------------------------
 
     ''' <summary>Counts the pages the form's document draws (into a preview controller).</summary>

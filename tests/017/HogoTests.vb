@@ -448,6 +448,24 @@ Public Class HogoTests
              End Sub)
     End Sub
 
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Using frm = WithCases(2)
+                     Exported(frm)
+                     Dim xml = TempFile("one.xml"), text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("B2", get_title(2))
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- print -------------------------------------------------------------------------
 
     <Fact>
