@@ -1552,10 +1552,9 @@ Module Beam_s
 				End If
 			End While
 		Catch
-
+			' An error is reported and passed on, so col_s_200 discards the whole import.
 			err_100(81, 0)
-			col_s_201 = 0
-			Exit Function
+			Throw
 		End Try
 
 		col_s_201 = 0

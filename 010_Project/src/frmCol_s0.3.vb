@@ -102,6 +102,7 @@ Partial Public Class frmCol_s0
 
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -328,6 +329,7 @@ Partial Public Class frmCol_s0
         Next
 
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
 
     End Sub

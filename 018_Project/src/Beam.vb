@@ -786,9 +786,9 @@ Public Module Beam
                 End If
             End While
         Catch
+            ' An error is reported and passed on, so beam_200 discards the whole import.
             Call err_100(81, 0)
-            beam_201 = 0
-            Exit Function
+            Throw
         End Try
         beam_201 = 0
     End Function

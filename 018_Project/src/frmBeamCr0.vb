@@ -47,8 +47,9 @@ Public Class frmBeamCr0
         dati(6) = bool_to_int(chkTension.Checked)
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
-            ' The title is taken from the value saved when the drop-down opened. By the time the
+            ' The title is taken from cur_title, the shown record's title. By the time the
             ' selection changes, the box already shows the newly chosen record's title, and that
             ' title must not be written over the record being left.
             title = cur_title
@@ -118,6 +119,7 @@ Public Class frmBeamCr0
         Next
         chkTension.Checked = int_to_bool(dati(6))
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
 
     End Sub
@@ -569,7 +571,7 @@ Public Class frmBeamCr0
         ' switch records.
         If frm_act = 1 Then Exit Sub                        ' フォーム連動中
         ' Saves the record being left before loading the chosen one. get_val(1) takes the title
-        ' captured at DropDown, not the newly selected text.
+        ' kept in cur_title, not the newly selected text.
         get_val(1)
         If do_write(current) <= 0 Then
             frm_act = 1

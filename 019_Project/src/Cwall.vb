@@ -881,7 +881,7 @@ Module Cwall
         Return n
     End Function
 
-    ''' <summary>Reads one record up to &lt;/Record&gt; (1), or 0 when the input ends first or fails.</summary>
+    ''' <summary>Reads one record up to &lt;/Record&gt; (1), or 0 when the input ends first; an error is passed on.</summary>
     Private Function cwall_201(ByRef datf() As Single, ByRef dati() As Integer, ByRef resf() As Single, ByRef title As String,
                                ByRef kei_mat As Integer(), ByRef reader As System.Xml.XmlTextReader) As Integer
         Dim k As Integer
@@ -941,7 +941,7 @@ Module Cwall
             Loop
         Catch
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function

@@ -116,6 +116,7 @@ Partial Public Class frmCwall0
         '
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -276,6 +277,7 @@ Partial Public Class frmCwall0
 
         '
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
 
     End Sub

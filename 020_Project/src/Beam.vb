@@ -2887,8 +2887,9 @@ NEXT_I_3:
             End While
 
         Catch e As Exception
+            ' An error is reported and passed on, so beam_200 discards the whole import.
             Call err_100(81, 0)
-            beam_201 = 0
+            Throw
         End Try
         beam_201 = 0
 

@@ -147,6 +147,7 @@ Partial Public Class frmBeam0
         ' A nonzero nStat takes the title from cur_title instead of the combo text.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -425,6 +426,7 @@ Partial Public Class frmBeam0
 
         '断面名称のコンボボックスに表示は左詰めで表示
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
 

@@ -332,6 +332,24 @@ Public Class CwallTests
              End Sub)
     End Sub
 
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Dim frm = WithCases(3)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("C3", u.cboTitle.Text)
+                     Assert.Equal("C3", get_title(3))
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -452,6 +470,30 @@ Public Class CwallTests
                      Assert.Equal(1, counter)
                      frm.mnuCopy1.PerformClick()
                      Assert.Equal("C1", frm.txtTitle.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Dim frm = WithCases(2)
+                 Try
+                     Using answers As New ModalAnswers(ExportTo(xml, TempFile("broken.htm")))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("C2", get_title(2))
                  Finally
                      Shut(frm)
                  End Try

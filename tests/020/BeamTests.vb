@@ -319,6 +319,22 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim xml = Path("broken.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 Dim said = Run(Sub() Click(frm.mnuImpXml), ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                 Assert.Contains("読込み可能なデータがありません", said.Last())
+                 Assert.Equal(2, counter)
+                 Assert.Equal("G2", get_title(2))
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub StressesFromText()
         OnUi(Sub()
@@ -553,6 +569,19 @@ Public Class BeamTests
                  Press(frm.ToolBar2, 0)
                  Click(frm.mnuUpdate)
                  Assert.Equal({"G9", "500"}, {Update0().cboTitle.Text, Update0().txtDatf19.Text})
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 WriteCases(3)
+                 Click(frm.mnuUpdate)
+                 Dim u = Update0()
+                 u.cboTitle.SelectedIndex = 0
+                 u.cboTitle.SelectedIndex = 2
+                 Assert.Equal({"G3", "G3"}, {u.cboTitle.Text, get_title(3)})
              End Sub)
     End Sub
 
