@@ -734,6 +734,7 @@ err_exit:
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
             Exit Sub

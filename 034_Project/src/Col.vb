@@ -3121,7 +3121,12 @@ End Function
                         Case "コンクリート材料"
                             SRC6Mod.get_concrete_data(w_str, opt(8), datf1(28))
                         Case "ウェブの有効率"
-                            datf1(31) = SRC6Mod.str_to_float(w_str)
+                            ' col_191 writes "0" for a web whose bending is ignored (opt(9) = 0).
+                            If w_str = "0" Then
+                                opt(9) = 0
+                            Else
+                                datf1(31) = SRC6Mod.str_to_float(w_str)
+                            End If
                     End Select
                 ElseIf reader.NodeType = System.Xml.XmlNodeType.EndElement Then
                     w_str2 = reader.Name

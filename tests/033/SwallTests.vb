@@ -250,6 +250,30 @@ Public Class SwallTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "C9")
+                     frm.txtDatf3.Text = "3000"
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("C9", Update0().cboTitle.Text)
+                     Assert.Equal("3000", Update0().txtDatf3.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub UpdateWindowSortsAndDeletes()
         OnUi(Sub()

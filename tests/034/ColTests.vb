@@ -322,6 +322,26 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ''' <summary>A column with the web's bending ignored is exported with web efficiency "0" and
+    ''' imported back still ignored, its web shear area whole: X sQa = (500 − 2·16)·10·235/√3 = 635 kN,
+    ''' sQd 141, ratio 0.22 (not 99.99 from an efficiency of 0).</summary>
+    <Fact>
+    Public Sub XmlRoundTripKeepsTheWebIgnored()
+        OnUi(Sub()
+                 Enter("W")
+                 frm.chkWeb.Checked = False
+                 Press(frm.ToolBar2, 0)
+                 Dim xml = Path("web.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Run(Sub() Click(frm.mnuNew), ModalAnswers.Yes)
+                 Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml))
+                 Dim u = Update0()
+                 Assert.False(u.chkWeb.Checked)
+                 u.btnCalc.PerformClick()
+                 Assert.Equal("0.22", u.lblResf16.Text)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub StressesFromText()
         OnUi(Sub()
@@ -510,6 +530,24 @@ Public Class ColTests
                  Run(Sub() Click(u.mnuErase), ModalAnswers.Yes)          ' the last case empties the list
                  Assert.Equal(0, counter)
                  Assert.False(u.Visible)
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only case, then writing a new one: the update form opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Click(frm.mnuUpdate)
+                 Run(Sub() Click(Update0().mnuErase), ModalAnswers.Yes)
+                 Assert.Equal(0, counter)
+                 Active(frm)
+                 Enter("C9")
+                 frm.txtDatf110.Text = "350"
+                 Press(frm.ToolBar2, 0)
+                 Click(frm.mnuUpdate)
+                 Assert.Equal("C9", Update0().cboTitle.Text)
+                 Assert.Equal("350", Update0().txtDatf110.Text)
              End Sub)
     End Sub
 
