@@ -1421,7 +1421,7 @@ Module Bwall
     ''' <summary>
     ''' Reads from after &lt;Record&gt; up to &lt;/Record&gt;. Each text node goes to the most
     ''' recent element name, and unknown names are ignored. Returns 1 at &lt;/Record&gt;, or 0 when
-    ''' the input ends first or a read fails.
+    ''' the input ends first. A read error is reported and passed on to the caller.
     ''' </summary>
     Public Function bwall_201(ByRef datf() As Single, ByRef dati() As Integer, _
         ByRef resf() As Single, ByRef title As String, ByRef kei_mat As Integer(), _
@@ -1495,7 +1495,7 @@ Module Bwall
             Loop
         Catch
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function

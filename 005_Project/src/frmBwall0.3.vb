@@ -657,12 +657,13 @@ Partial Public Class frmBwall0
 
     Private Sub mnuErase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuErase.Click
         Dim r As Integer
-        ' The last remaining record is not deleted from the file. counter becomes 0 and the form
-        ' is hidden.
+        ' The last remaining record is not deleted from the file. counter and current become 0 and
+        ' the form is hidden.
         If counter = 1 Then
             r = inf_100(3)
             If r = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
             Exit Sub

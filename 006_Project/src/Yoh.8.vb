@@ -545,7 +545,7 @@ Partial Public Module Yoh
             End While
         Catch
             err_100(81)
-            Return 0
+            Throw
         End Try
 
         Return 0

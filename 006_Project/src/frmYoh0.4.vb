@@ -19,6 +19,7 @@ Partial Public Class frmYoh0
                 Exit Sub
             End If
             counter = 0
+            current = 0
             Me.Close()
         Else
             If Not (inf_100(6) = 1) Then

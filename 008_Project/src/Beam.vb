@@ -855,7 +855,7 @@ Module Beam
             Loop
         Catch ex As Exception
             SRC6Mod.err_100(81, 0)
-            Return 0
+            Throw
         End Try
 
         Return 0

@@ -571,11 +571,12 @@ Partial Public Class frmYuko0
 				current = counter								'最後のデータを表示する
 
 				'データを読み込む
-                If do_read(current) = 0 Then Return
+                If do_read(current) > 0 Then
                 show_dat()
                 set_ctr()             '入力できるコントロールを設定する
                 show_res()            '結果を表示する
                 set_stat()            'タイトルなど場所を設定
+                End If
 
 			End If
 
@@ -800,9 +801,10 @@ Partial Public Class frmYuko0
 
 			'終了してよいかどうかの警告を表示する
 			If inf_100(3) = 1 Then
-				' With only one record, deleting it leaves no data, so counter is zeroed and the
-				' form closes.
+				' With only one record, deleting it leaves no data, so counter and current are zeroed
+				' and the form closes.
 				counter = 0				'データを記録しない
+				current = 0
 				Me.Close()				'フォームを閉じる
 			End If
 			Exit Sub

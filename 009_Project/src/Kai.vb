@@ -2141,7 +2141,7 @@ Public Module Kai
             End While
         Catch
             err_100(81, 0)
-            Return 0
+            Throw
         End Try
         ' Reaching the end of the document without a closing Record stores nothing.
         Return 0

@@ -918,6 +918,7 @@ Partial Public Class frmKai0
 		If counter = 1 Then
 			If inf_100(3) <> 1 Then Exit Sub
 			counter = 0
+			current = 0
 			Me.Close()
 		Else
 			

@@ -1017,10 +1017,9 @@ Module Panel_s
                 End If
             Loop
         Catch ex As Exception
-            ' Errors are handled here, so panel_s_200 skips this record instead of seeing an
-            ' exception.
+            ' An error is reported and passed on, so panel_s_200 discards the whole import.
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function

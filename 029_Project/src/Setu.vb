@@ -1907,7 +1907,7 @@ Public Module Setu
     '
     Private Function setu_201(ByRef datf1() As Single, ByRef datf2(,) As Single, ByRef dati() As Integer, ByRef opt() As Integer, ByRef keisu() As Single, ByRef resf() As Single, ByRef title As String, ByRef reader As Xml.XmlTextReader) As Integer
         ' Continues on a reader positioned at <Record>. It returns 1 at </Record>, and 0 at end of
-        ' input or on a read error.
+        ' input. A read error is reported and passed on to setu_200.
         Dim i0 As Integer, tagname As String
         Dim part_no As Integer, stl_no As Integer, shape_no As Integer
         Dim s0(7) As Single
@@ -2033,8 +2033,7 @@ Public Module Setu
             ' 読めない場合
             ' error81
             Call err_100(81, 0)
-            setu_201 = 0
-            Exit Function
+            Throw
         End Try
 
         ' Record の終了タグがない場合

@@ -941,6 +941,7 @@ Partial Public Class frmSetu0
 			ans = Inf_100(3)
 			If ans = 1 Then
 				counter = 0
+				current = 0
 				Call Close()
 			End If
 		Else

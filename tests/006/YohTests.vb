@@ -347,6 +347,30 @@ Public Class YohTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "C9")
+                     frm.txtDatf4.Text = "3200"
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("C9", Update0().cboTitle.Text)
+                     Assert.Equal("3200", Update0().txtDatf4.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' Picking another case while the one on screen cannot be written (T1 emptied) keeps that case
     ''' and its edit on screen.
@@ -492,6 +516,32 @@ Public Class YohTests
                      End Using
                      Assert.Equal(2, counter)
                      Assert.Equal("C2", u.cboTitle.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside a record of its second case imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Dim frm = WithCases(2)
+                 Try
+                     Using answers As New ModalAnswers(ExportTo(xml, TempFile("broken.htm")))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     ' each case is two Records (常時, 地震時): cut after the first case
+                     Dim text = IO.File.ReadAllText(xml), cut = text.IndexOf("</Record>", text.IndexOf("</Record>") + 9) + 9
+                     IO.File.WriteAllText(xml, text.Substring(0, cut) & "<Record><Name>x</Nam>")
+                     t_count = 0
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+                         frm.mnuImpXML.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("C2", get_title(2))
                  Finally
                      Shut(frm)
                  End Try

@@ -296,6 +296,22 @@ Public Class YukoTests
              End Sub)
     End Sub
 
+    ' A file that breaks inside its second Record imports nothing: the two cases stay.
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim xml = Path("broken.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 t_count = 0
+                 Assert.Contains("読込み可能なデータがありません", Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml)).Last())
+                 Assert.Equal(2, counter)
+                 Assert.Equal("Y2", get_title(2))
+             End Sub)
+    End Sub
+
     ' ---- print ---------------------------------------------------------------------------------
 
     <Fact>
@@ -474,6 +490,25 @@ Public Class YukoTests
                  Run(Sub() Click(u.mnuErase), ModalAnswers.Yes)          ' the last case empties the list
                  Assert.Equal(0, counter)
                  Assert.False(u.Visible)
+             End Sub)
+    End Sub
+
+    ' Erasing the only case, then writing a new one: the update form opens on the new case.
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Click(frm.mnuUpdate)
+                 Run(Sub() Click(Update0().mnuErase), ModalAnswers.Yes)
+                 Assert.Equal(0, counter)
+                 Active(frm)
+                 Enter("Y9")
+                 frm.txtDatf12.Text = "150"
+                 Press(frm.ToolBar2, 0)
+                 Click(frm.mnuUpdate)
+                 Dim u = Update0()
+                 Assert.Equal("Y9", u.cboTitle.Text)
+                 Assert.Equal("150", u.txtDatf12.Text)
              End Sub)
     End Sub
 

@@ -324,6 +324,30 @@ Public Class KaiTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "C9")
+                     frm.txtDatf1.Text = "1500"
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("C9", Update0().cboTitle.Text)
+                     Assert.Equal("1500", Update0().txtDatf1.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' Picking another case while the one on screen cannot be written (L3 0) keeps that case and its
     ''' edit on screen.
@@ -468,6 +492,31 @@ Public Class KaiTests
                      End Using
                      Assert.Equal(2, counter)
                      Assert.Equal("C2", u.cboTitle.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Dim frm = WithCases(2)
+                 Try
+                     Using answers As New ModalAnswers(ExportTo(xml, TempFile("broken.htm")))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     t_count = 0
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+                         frm.mnuImpXML.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("C2", get_title(2))
                  Finally
                      Shut(frm)
                  End Try

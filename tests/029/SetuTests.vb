@@ -365,6 +365,26 @@ Public Class SetuTests
              End Sub)
     End Sub
 
+    ' Erasing the only case, then writing a new one: the update window opens on the new case.
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "J9", "1.5")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("J9", Update0().cboTitle.Text)
+                     Assert.Equal("1.5", Update0().txtDatf11.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -521,6 +541,31 @@ Public Class SetuTests
                      Assert.Equal(kind1, BitConverter.ToInt16(b, 279))
                      Assert.Equal(14S, BitConverter.ToInt16(b, 305))
                      Assert.True(BitConverter.ToInt16(b, 277) <> 4 Or BitConverter.ToInt16(b, 303) <= h_pat)
+                 End Using
+             End Sub)
+    End Sub
+
+    ' A file that breaks inside its second Record imports nothing: the two cases stay.
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmExpXml).txtXmlPath.Text = xml
+                                                           CType(f, frmExpXml).chkHtm.Checked = False
+                                                           CType(f, frmExpXml).BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("J2", get_title(2))
                  End Using
              End Sub)
     End Sub
