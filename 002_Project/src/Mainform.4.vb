@@ -95,6 +95,7 @@ Partial Public Class Mainform
 			If pre_mfname.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 				PrintOne()
 			End If
+			pre_mfname.Dispose()
 		End If
 	End Sub
 
@@ -116,6 +117,7 @@ Partial Public Class Mainform
 			If pre_mfname.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 				PrintAll()
 			End If
+			pre_mfname.Dispose()
 		End If
 	End Sub
 

@@ -1293,8 +1293,13 @@ Public Class PBeam_r
                     Next
                 Next
             Else
-                ' A record without the block gets flag 1, so beam_r_170 writes the block for it
-                ' from whatever dat_f3 already holds.
+                ' A record without the block gets flag 1 and a zeroed block for its spans, so it
+                ' prints no deflection rather than the previous record's.
+                For i = 0 To dat_i0(0) - 1
+                    For j = 0 To 3
+                        dat_f3(i, j) = 0
+                    Next
+                Next
                 dat_i0(17) = 1
             End If
             ' the block after it that 045's beam_r_170 writes: dat_i0(18), dat_add(1), then each
@@ -1311,7 +1316,8 @@ Public Class PBeam_r
                 Next
             End If
         Catch ex As Exception
-            Exit Try
+            FileClose(3)
+            Return 0
         End Try
         FileClose(3)
 

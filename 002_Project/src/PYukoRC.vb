@@ -594,7 +594,7 @@ Public Class PYukoSRC
             sheet = sheet & dati(13) & "-" & RC6Mod.bar_d_c(dati(14))
 
             sheet = sheet & " ( ps = " & Format(resf(14), "0.0000")
-            sheet = sheet & ", σy = " & Format(resf(25), "####0") & "N/mm2 )"
+            sheet = sheet & ", σy = " & Format(resf(23), "####0") & "N/mm2 )"
         Else
             sheet = sheet & "なし"
         End If
