@@ -1294,8 +1294,9 @@ Module BeamGen
 
         '一つのレコードを読む
         Try
-            ' Reads up to the closing Record tag and returns 1 there. The end of the stream or an
-            ' exception returns 0. Text nodes are matched against the most recent element name.
+            ' Reads up to the closing Record tag and returns 1 there. The end of the stream returns 0;
+            ' an exception is reported and passed on to beam_200. Text nodes are matched against the
+            ' most recent element name.
             Do While reader.Read
                 If reader.NodeType = Xml.XmlNodeType.Element Then
                     tag = reader.Name
@@ -1365,7 +1366,7 @@ Module BeamGen
 
         Catch
             Call err_100(81, 0)       'エラー！！ファイルが読めない
-            Return 0
+            Throw
 
         End Try
 

@@ -382,6 +382,7 @@ Partial Public Class frmBeamGen
                     Exit Sub
                 Case 0
                     Call mnuSave_Click(sender, e)
+                    If cur_name = "" Then e.Cancel = True
                 Case Else
             End Select
 
@@ -669,6 +670,7 @@ Partial Public Class frmBeamGen
         If frmPreview.ShowDialog() = DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
+        frmPreview.Dispose()
 
     End Sub
 

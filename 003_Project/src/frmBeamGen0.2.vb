@@ -113,6 +113,7 @@ Partial Public Class frmBeamGen0
         ' nStat 0 reads the title from the screen; any other value uses cur_title.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -272,6 +273,7 @@ Partial Public Class frmBeamGen0
         ChkMethod.Checked = int_to_bool(dati(11))       '付着破壊を考慮したせん断強度
         ChkShinrai.Checked = int_to_bool(dati(12))      '鉄筋の信頼強度 1.1σy
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
     End Sub
@@ -716,6 +718,7 @@ Partial Public Class frmBeamGen0
         If wPreview.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        wPreview.Dispose()
     End Sub
     ' --------------------------------------------------------
     '   機能　　：　データ印刷
@@ -969,7 +972,7 @@ Partial Public Class frmBeamGen0
         ' frm_act is 1 while code itself fills or rewrites the title list, so only a selection
         ' made by the user gets past here to save and switch records.
         If frm_act = 1 Then Exit Sub     'プロシージャ実行による影響は無視する
-        ' get_val(1) takes the title saved in cboTitle_DropDown, because by now cboTitle.Text
+        ' get_val(1) takes the title saved in cur_title, because by now cboTitle.Text
         ' already shows the newly picked item and would be written onto the record being left.
         get_val(1)                       '設計データの取得
         If do_write(current) <= 0 Then   'データ無条件書き込み

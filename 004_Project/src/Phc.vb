@@ -889,9 +889,9 @@ Public Module Phc
             End While
 
         Catch
+            ' A parse error is reported and passed on, so phc_200 discards the whole import.
             Call err_100(81, 0)
-            phc_201 = 0
-            Exit Function
+            Throw
         End Try
 
         ' Input ended before </Record>, so this record is dropped.

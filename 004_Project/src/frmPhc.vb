@@ -222,6 +222,7 @@ Partial Public Class frmPhc
                     e.Cancel = True
                 Case 0
                     mnuSave_Click(mnuSave, e)
+                    If cur_name = "" Then e.Cancel = True
             End Select
         End If
     End Sub
@@ -399,6 +400,7 @@ Partial Public Class frmPhc
         If frm.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click

@@ -5,7 +5,7 @@ Partial Public Class frmPhc0
     Private datf(Dn), resf(Rn) As Single
     Private dati(1) As Integer
     Private title As String
-    ''' <summary>The title shown when the list dropped down, kept for the record being left.</summary>
+    ''' <summary>The title of the case shown, kept for the record being left.</summary>
     Private cur_title As String
     Private lblResf(MAX_RESF) As Label
     Private pileRow As New List(Of Integer)
@@ -43,6 +43,7 @@ Partial Public Class frmPhc0
         dati(0) = cboGrade.SelectedIndex
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -91,6 +92,7 @@ Partial Public Class frmPhc0
         cboGrade.SelectedIndex = dati(0)
         cboPile.SelectedIndex = -1
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 
@@ -386,6 +388,7 @@ Partial Public Class frmPhc0
         If frm.ShowDialog() = DialogResult.OK Then
             mnuPrint_Click(sender, e)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub mnuDataPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataPrint.Click
@@ -531,7 +534,7 @@ Partial Public Class frmPhc0
     Private Sub cboTitle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTitle.SelectedIndexChanged
         ' Changes made from code (frm_act 1) are no pick of another case.
         If frm_act = 1 Then Exit Sub
-        ' The text already shows the picked title, so the one kept at DropDown is stored.
+        ' The text already shows the picked title, so the one kept in cur_title is stored.
         get_val(1)
         If do_write(current) <= 0 Then
             frm_act = 1

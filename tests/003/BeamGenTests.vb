@@ -294,6 +294,23 @@ Public Class BeamGenTests
              End Sub)
     End Sub
 
+    ' A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Dim frm = WithCases(3)
+                 Try
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("C3", u.cboTitle.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
     <Fact>
     Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
@@ -465,6 +482,30 @@ Public Class BeamGenTests
                      Assert.Equal(1, counter)
                      frm.mnuCopy1.PerformClick()
                      Assert.Equal("C1", frm.txtTitle.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml"), htm = TempFile("broken.htm")
+                 Dim frm = WithCases(2)
+                 Try
+                     Using answers As New ModalAnswers(ExportTo(xml, htm))
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("C2", get_title(2))
                  Finally
                      Shut(frm)
                  End Try
@@ -643,6 +684,24 @@ Public Class BeamGenTests
                      Using answers As New ModalAnswers(ModalAnswers.Cancel)
                          frm.mnuEnd.PerformClick()
                          Assert.Contains("保存を行わずに終了", answers.Texts.Single())
+                     End Using
+                     Assert.True(frm.Visible)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
+    ' 終了 with unsaved cases and no file yet: saving first, then cancelling 名前を付けて保存, keeps it open.
+    <Fact>
+    Public Sub EndWhoseSaveAsIsCancelledStaysOpen()
+        OnUi(Sub()
+                 Dim frm = WithCases(1)
+                 Try
+                     cur_name = "" : cur_path = ""
+                     Using answers As New ModalAnswers(ModalAnswers.No, ModalAnswers.Cancel)
+                         frm.mnuEnd.PerformClick()
+                         Assert.Equal(2, answers.Texts.Count)
                      End Using
                      Assert.True(frm.Visible)
                  Finally
