@@ -445,4 +445,37 @@ Public Class ChartTests
                  Assert.DoesNotContain("1200", text)
              End Sub)
     End Sub
+
+    ' a.P12 (039's save) with 2-D13 diagonal bars as 039 stores them: their σy (SD295) in resf(23) at
+    ' byte 420 (dati(12), dati(13) at 200), the steel's sMy = 682 kN·m kept in resf(25).
+    <Fact>
+    Public Sub TheDiagonalBarsOfASrcBeamWithAHolePrintTheirStrength()
+        OnUi(Sub()
+                 Dim bytes = IO.File.ReadAllBytes(IO.Path.Combine(dir, "a.P12"))
+                 BitConverter.GetBytes(295.0).CopyTo(bytes, 420)
+                 IO.File.WriteAllBytes(IO.Path.Combine(dir, "a.P12"), bytes)
+                 Patched("a.P12", "d.P12", 200, 1, 2)
+                 Assert.Contains("2-D13 ( ps = 0.0000, σy = 295N/mm2 )", PdfOf("d", "有孔梁の設計(SRC)"))
+             End Sub)
+    End Sub
+
+    ' beams.R17 (045's save) with its second beam as a version before the deflection block stored it
+    ' (dat_i0(5) 80 -> 0; the block's 2 × 16 bytes before the record's last 2 + 4 + 2 × 109 taken out)
+    ' and its two spans in one row, so that its 合計 shares page 2 with the first beam's section: it
+    ' prints no deflection, not the first beam's δ/L = 1/906 of its second span.
+    <Fact>
+    Public Sub AContinuousBeamWithoutDeflectionsPrintsNoneOfTheBeamBefore()
+        OnUi(Sub()
+                 Dim bytes = IO.File.ReadAllBytes(IO.Path.Combine(dir, "beams.R17"))
+                 Dim r2 As Integer = 5 + 4 + 1028                ' the second record: length, then its data
+                 bytes = bytes.Take(r2 + 4 + 1028 - 224 - 32).Concat(bytes.Skip(r2 + 4 + 1028 - 224)).ToArray()
+                 BitConverter.GetBytes(996).CopyTo(bytes, r2)
+                 BitConverter.GetBytes(0S).CopyTo(bytes, r2 + 4 + 10)
+                 BitConverter.GetBytes(1S).CopyTo(bytes, r2 + 4 + 468)      ' dat_i1(1, 0): span 2 as span 1
+                 IO.File.WriteAllBytes(IO.Path.Combine(dir, "old.R17"), bytes)
+                 Reenter()
+                 Dim text As String = PdfOf("old", "連続梁の一連計算")
+                 Assert.Equal(1, text.Split({"1/906"}, StringSplitOptions.None).Length - 1)
+             End Sub)
+    End Sub
 End Class
