@@ -2020,7 +2020,7 @@ End Function
 ''' Reads elements up to the end of one Record. prs keeps the last start tag, so each text node
 ''' belongs to it. direct comes from the Place name. alc_flag is 1 inside アンカーボルト and 2 inside
 ''' せん断補強用縦筋, which decides whether 径 and the 本数 tags go to the bolts or the bars. Returns 1 only on
-''' reaching the Record end tag.
+''' reaching the Record end tag. An error is reported and passed on to the caller.
 ''' </summary>
 Private Function col_201(ByRef datf1() As Single, ByRef datf2(,) As Single, ByRef dati1() As Integer, ByRef dati2() As Integer, ByRef resf(,) As Single, ByRef opt() As Integer, ByRef ud() As Integer, ByRef title As String, _
                                  ByRef kei_mat() As Integer, ByRef reader As System.Xml.XmlTextReader) As Integer
@@ -2192,7 +2192,7 @@ Private Function col_201(ByRef datf1() As Single, ByRef datf2(,) As Single, ByRe
 
     Catch
         Call err_100(81, 0)
-        col_201 = 0
+        Throw
     End Try
 
 End Function

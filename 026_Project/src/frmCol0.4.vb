@@ -130,9 +130,10 @@ Partial Public Class frmCol0
 
         End If
 
-        ' A nonzero nStat keeps cur_title, the title shown before the list was opened, instead of
-        ' the text now in the title box; the list item of the shown case takes the title.
+        ' A nonzero nStat keeps cur_title, the title of the shown case, instead of the text now in
+        ' the title box; the list item of the shown case takes the title.
         If nStat = 0 Then title = cboTitle.Text Else title = cur_title
+        cur_title = title
         frm_act = 1
         Try
             cboTitle.Items(current - 1) = title
@@ -384,6 +385,7 @@ Partial Public Class frmCol0
         End If
 
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
 

@@ -2072,7 +2072,7 @@ Skip1:
 
     ''' <summary>
     ''' Reads up to the end of the Record element. Returns 1 at the Record end tag, or 0 at the end
-    ''' of the stream or after a read error.
+    ''' of the stream. A read error is reported and passed on to the caller.
     ''' </summary>
     Private Function col_201(ByRef datf1() As Single, _
                              ByRef datf2(,) As Single, _
@@ -2238,8 +2238,8 @@ Skip1:
                 End If
             Loop
         Catch
-            Call err_100(81, 0) : cnt = 0
-            GoTo Skip_1
+            Call err_100(81, 0)
+            Throw
         End Try
         Return 0
 Skip_1: Return cnt

@@ -64,6 +64,7 @@ Partial Public Class frmCol0
 		If counter = 1 Then
 			If inf_100(3) = 1 Then
 				counter = 0
+				current = 0
 				Me.Close()
 			End If
 		Else

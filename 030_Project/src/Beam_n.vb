@@ -1385,8 +1385,10 @@ Public Module Beam_n
                         gcpt = "(FB)"
                     ElseIf resi(j * 2 + i) = 2 Then
                         gcpt = "(FC)"
-                    Else
+                    ElseIf resi(j * 2 + i) = 3 Then
                         gcpt = "(FD)"
+                    Else
+                        gcpt = ""
                     End If
                     ccpt(j) = ccpt(j) & gcpt
                     If i = 0 Then
@@ -1591,8 +1593,10 @@ Public Module Beam_n
                         gcpt = "FB"
                     ElseIf resi(i * 2 + j) = 2 Then
                         gcpt = "FC"
-                    Else
+                    ElseIf resi(i * 2 + j) = 3 Then
                         gcpt = "FD"
+                    Else
+                        gcpt = ""
                     End If
                     ncpt(i, 2 + j) = gcpt
                 Next
@@ -1901,8 +1905,8 @@ Public Module Beam_n
                 End If
             End While
         Catch
-            Call err_100(81, 0) : beam_n_201 = 0
-            Exit Function
+            Call err_100(81, 0)
+            Throw
         End Try
         beam_n_201 = 0
     End Function

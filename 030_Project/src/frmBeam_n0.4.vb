@@ -165,6 +165,7 @@ Partial Public Class frmBeam_n0
         Next i
         If (nStat = 0) Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -412,6 +413,7 @@ Partial Public Class frmBeam_n0
 
         frm_act = 1
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
 
     End Sub

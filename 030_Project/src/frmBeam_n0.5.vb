@@ -16,6 +16,7 @@ Partial Public Class frmBeam_n0
 		If counter = 1 Then
 			If inf_100(3) = 1 Then
 				counter = 0
+				current = 0
 				Close()
 			End If
 		Else

@@ -1489,7 +1489,7 @@ l4:     '2005/04/26 : end
             End While
         Catch
             err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return nn
     End Function

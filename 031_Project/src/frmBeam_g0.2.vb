@@ -108,6 +108,7 @@ Partial Public Class frmBeam_g0
 
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -274,6 +275,7 @@ Partial Public Class frmBeam_g0
 
         frm_act = 1
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
 
     End Sub
@@ -804,6 +806,7 @@ Partial Public Class frmBeam_g0
         If counter = 1 Then
             If inf_100(3) <> 1 Then Exit Sub
             counter = 0
+            current = 0
             Me.Close()
             Exit Sub
         End If

@@ -298,6 +298,21 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ' A file broken inside its second Record imports nothing: the two cases stay.
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim xml = Path("broken.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 Assert.Contains("読込み可能なデータがありません", Run(Sub() Click(frm.mnuImpXml), ModalAnswers.Yes, ModalAnswers.FileName(xml)).Last())
+                 Assert.Equal(2, counter)
+                 Assert.Equal("B2", get_title(2))
+             End Sub)
+    End Sub
+
     ' ---- print ---------------------------------------------------------------------------------
 
     <Fact>
@@ -460,6 +475,35 @@ Public Class ColTests
                  Run(Sub() Click(u.mnuErase), ModalAnswers.Yes)          ' the last case empties the list
                  Assert.Equal(0, counter)
                  Assert.False(u.Visible)
+             End Sub)
+    End Sub
+
+    ' Erasing the only case, then writing a new one: the update form opens on the new case.
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Click(frm.mnuUpdate)
+                 Run(Sub() Click(Update0().mnuErase), ModalAnswers.Yes)
+                 Assert.Equal(0, counter)
+                 Active(frm)
+                 Enter("N1")
+                 Press(frm.ToolBar2, 0)
+                 Click(frm.mnuUpdate)
+                 Assert.Equal("N1", Update0().cboTitle.Text)
+             End Sub)
+    End Sub
+
+    ' A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 WriteCases(3)
+                 Click(frm.mnuUpdate)
+                 Dim u = Update0()
+                 u.cboTitle.SelectedIndex = 0
+                 u.cboTitle.SelectedIndex = 2
+                 Assert.Equal("B3", u.cboTitle.Text)
              End Sub)
     End Sub
 

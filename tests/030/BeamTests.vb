@@ -406,6 +406,39 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "N1")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("N1", Update0().cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("B3", u.cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -674,6 +707,61 @@ Public Class BeamTests
                      Assert.Equal("105", frm.txtDatf112.Text)
                      Assert.Equal("260", frm.txtDatf19.Text)
                  End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>The cases of frm exported to XML (no HTML).</summary>
+    Private Shared Sub ExportXml(frm As frmBeam_n, xml As String)
+        Using answers As New ModalAnswers(Sub(f)
+                                              CType(f, frmExpXml).txtXmlPath.Text = xml
+                                              CType(f, frmExpXml).chkHtm.Checked = False
+                                              CType(f, frmExpXml).BtnOK.PerformClick()
+                                          End Sub)
+            Active(frm) : frm.mnuExpXml.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>A file broken inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Using frm = WithCases(2)
+                     ExportXml(frm, xml)
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("B2", get_title(2))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A case read from a stress file is stored uncomputed, its ranks -1 (beam_n_init):
+    ''' the XML and the printout give it no rank instead of FD.</summary>
+    <Fact>
+    Public Sub UncomputedImportedCaseHasNoRank()
+        OnUi(Sub()
+                 Dim txt = TempFile("plain.txt"), xml = TempFile("plain.xml"), pdf = TempFile("plain.pdf")
+                 IO.File.WriteAllLines(txt, {"G1", "120 60 -110 95 90 7.2", "200 0 -180"})
+                 Using frm As New frmBeam_n
+                     frm.Show()
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(txt))
+                         frm.mnuByText.PerformClick()
+                     End Using
+                     ExportXml(frm, xml)
+                     Assert.Contains("<幅厚比 Status='1'>", IO.File.ReadAllText(xml))
+                     Assert.DoesNotContain("Rank='FD'", IO.File.ReadAllText(xml))
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                         Active(frm) : frm.mnuPdf.PerformClick()
+                     End Using
+                 End Using
+                 Dim text = PdfText(pdf)
+                 Assert.Contains("幅厚比", text)
+                 Assert.DoesNotContain("(FD)", text)
              End Sub)
     End Sub
 
