@@ -12,8 +12,8 @@ Partial Public Class frmBeam_r0
 
         Dim i As Integer
 
-        ' nFlag is passed on as nStat. It is never 2 here, so the title always comes from
-        ' cboTitle.
+        ' nFlag is passed on as nStat. 2, from a pick in the title list, takes the title from
+        ' cur_title.
         If get_val(-1, nFlag) = 0 Then Exit Function
 
         ' Any value other than 1 runs the whole-beam calculation.
@@ -335,8 +335,9 @@ Partial Public Class frmBeam_r0
         '---------------------------------------------------------
         If nStat <> 2 Then
             dat_c0 = cboTitle.Text
+            cur_title = dat_c0
         Else
-            ' A recalculation keeps the saved title instead of the text in the box.
+            ' A pick in the title list keeps the shown case's title, not the picked text in the box.
             dat_c0 = cur_title
         End If
 
@@ -806,6 +807,7 @@ Partial Public Class frmBeam_r0
         End If
 
         cboTitle.Text = dat_c0
+        cur_title = dat_c0
         frm_act = 0
 
     End Sub

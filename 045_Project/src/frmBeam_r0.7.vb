@@ -227,7 +227,7 @@ Partial Class frmBeam_r0
             init_view()
             set_stat()
         Else
-            ' If the read fails, the title captured at DropDown is put back.
+            ' If the read fails, the shown case's title (cur_title) is put back.
             cboTitle.Text = cur_title
         End If
     End Sub

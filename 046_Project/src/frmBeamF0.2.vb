@@ -855,6 +855,7 @@ Partial Public Class frmBeamF0
 
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
 

@@ -1378,7 +1378,8 @@ Public Module ColGen
     End Function
     ''' <summary>
     ''' Reads fields up to the matching end of Record and returns 1. Returns 0 if the stream ends
-    ''' first or reading fails. Text is assigned to the last element name seen, held in wtmp.
+    ''' first; an error is reported and passed on to col_200. Text is assigned to the last element
+    ''' name seen, held in wtmp.
     ''' </summary>
     Private Function col_201(ByRef datf() As Single, ByRef dati() As Integer, ByRef resf() As Single, ByRef title As String, ByRef kei_mat() As Integer, ByRef reader As XmlTextReader) As Integer
 
@@ -1475,7 +1476,7 @@ Public Module ColGen
             Loop
         Catch
             err_100(81, 0)
-            col_201 = 0
+            Throw
         End Try
 
     End Function
