@@ -93,6 +93,7 @@ Partial Public Class frmBeam_t0
         ' A nonzero nStat takes the title from cur_title instead of the combo box.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -289,6 +290,7 @@ Partial Public Class frmBeam_t0
         Next
         frm_act = 1
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
     Private Sub show_res()

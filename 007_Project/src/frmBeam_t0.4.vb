@@ -82,6 +82,7 @@ Partial Public Class frmBeam_t0
             r = inf_100(3)
             If r = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
         Else
