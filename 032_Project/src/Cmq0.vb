@@ -658,7 +658,7 @@ Module Cmq0
         Try
             index = 0
             ' Reads until the closing Record tag, which gives 1. Reaching the end of the document
-            ' first gives 0.
+            ' first gives 0. An error is reported and passed on to the caller.
             Do While reader.Read
                 n0 = reader.NodeType
                 If n0 = XmlNodeType.Element Then
@@ -699,8 +699,7 @@ Module Cmq0
             cmq0_201 = 0
         Catch
             Call err_100(81, 0)
-            cmq0_201 = 0
-            Exit Function
+            Throw
 
         End Try
 

@@ -113,6 +113,7 @@ Partial Public Class frmCmq00
         ' nStat 0 takes the title from the combo text; any other value keeps cur_title.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -296,6 +297,7 @@ Partial Public Class frmCmq00
         Next m
         '表題の設定 
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
     End Sub

@@ -1038,7 +1038,7 @@ Public Module Swall
         Catch
             '//xmlファイル異常
             err_100(81, 0)
-            Return 0
+            Throw
         End Try
 
         Return 0

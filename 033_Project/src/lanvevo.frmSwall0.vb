@@ -105,6 +105,7 @@ err_exit:
         ' nStat 1 comes only from the title selection handler.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -229,6 +230,7 @@ err_exit:
         ChkShinrai.Checked = int_to_bool(dati(7))
 
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
     '---------------------------------------------------------------------
@@ -884,7 +886,7 @@ err_exit:
         ' changes from saving and loading records.
         If frm_act = 1 Then Exit Sub
 
-        ' Passing 1 makes get_val use the title captured at DropDown. By now cboTitle.Text already
+        ' Passing 1 makes get_val use the title kept in cur_title. By now cboTitle.Text already
         ' shows the newly picked record's title, which would otherwise overwrite the current
         ' record's title.
         get_val(1)

@@ -3003,7 +3003,7 @@ End Function
     End Function
 
     ''' <summary>
-    ''' Returns 1 at the end of a Record. A read error shows message 81 and returns 0. Text is
+    ''' Returns 1 at the end of a Record. A read error shows message 81 and is passed on. Text is
     ''' assigned by the last element name seen.
     ''' </summary>
     Private Function col_201(ByRef datf1 As Single(), ByRef datf2 As Single(,), ByRef dati1 As Integer(), ByRef dati2 As Integer(), ByRef resf As Single(,),
@@ -3160,7 +3160,7 @@ End Function
 
         Catch
             Call SRC6Mod.err_100(81, 0)        ' データーの読込みに失敗しました
-            Return 0
+            Throw
         End Try
         Return 0
     End Function

@@ -130,6 +130,7 @@ Partial Public Class frmCol0
         End If
         ' A nonzero nStat keeps cur_title instead of the text typed in the title box.
         If nStat = 0 Then title = cboTitle.Text Else title = cur_title
+        cur_title = title
         frm_act = 1
         ' If the title list has no entry at current - 1, the error is ignored and only the title
         ' variable changes.
@@ -391,6 +392,7 @@ Partial Public Class frmCol0
             End If
         End If
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 #End Region

@@ -342,6 +342,22 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 Dim xml = Path("broken.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 Assert.Contains("読込み可能なデータがありません", Run(Sub() Click(frm.mnuImpXml), ModalAnswers.Yes, ModalAnswers.FileName(xml)).Last())
+                 Assert.Equal(2, counter)
+                 Click(frm.mnuUpdate)
+                 Assert.Equal("C2", Update0().cboTitle.Text)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub StressesFromText()
         OnUi(Sub()
@@ -548,6 +564,19 @@ Public Class ColTests
                  Click(frm.mnuUpdate)
                  Assert.Equal("C9", Update0().cboTitle.Text)
                  Assert.Equal("350", Update0().txtDatf110.Text)
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 WriteCases(3)
+                 Click(frm.mnuUpdate)
+                 Dim u = Update0()
+                 u.cboTitle.SelectedIndex = 0
+                 u.cboTitle.SelectedIndex = 2
+                 Assert.Equal("C3", u.cboTitle.Text)
              End Sub)
     End Sub
 
