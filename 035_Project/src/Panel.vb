@@ -1224,7 +1224,8 @@ Public Module Panel
     End Function
     ''' <summary>
     ''' Reads from just after a Record start tag up to its end tag. Steel and hoop material IDs, tw
-    ''' and result elements are not read back, so opt(3) stays at 0 from panel_init.
+    ''' and result elements are not read back, so opt(3) stays at 0 from panel_init. A read error
+    ''' is reported and passed on to panel_200.
     ''' </summary>
     Private Function panel_201(ByRef datf1() As Single, ByRef datf2(,) As Single, ByRef dati1() As Integer, ByRef dati2() As Integer, ByRef resf() As Single, ByRef opt() As Integer, ByRef title As String, ByRef kei_mat() As Integer, ByRef reader As XmlTextReader) As Integer
 
@@ -1374,7 +1375,7 @@ Public Module Panel
             End While
         Catch
             Call err_100(81, 0)  '入力エラー
-            g_from_201 = 0
+            Throw
         End Try
 
         panel_201 = g_from_201

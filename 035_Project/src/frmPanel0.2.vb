@@ -113,9 +113,10 @@ Partial Public Class frmPanel0
         'タイトル文字列
         If nStat = 0 Then
             ' With nStat 1, called from cboTitle_SelectedIndexChanged, cboTitle.Text already shows
-            ' the newly chosen entry. The title typed before the drop-down was kept in cur_title,
-            ' and that is the one saved.
+            ' the newly chosen entry. The title kept in cur_title as shown or at the drop-down is
+            ' the one saved.
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -321,6 +322,7 @@ Partial Public Class frmPanel0
 
         'タイトル文字列
         cboTitle.Text = title
+        cur_title = title
         FRM_ACT = 0
     End Sub
 

@@ -41,8 +41,8 @@ Partial Public Class frmSWall0
 
     ''' <summary>
     ''' nStat = 1 takes the title from cur_title instead of cboTitle.Text. When the title list's
-    ''' selection changes, the box already shows the newly picked title, so the title captured on
-    ''' DropDown is the one that belongs to the record being saved.
+    ''' selection changes, the box already shows the newly picked title, so the title kept as shown
+    ''' or on DropDown is the one that belongs to the record being saved.
     ''' </summary>
     Private Sub get_val(Optional ByVal nStat As Integer = 0)
         'データの読み込み
@@ -87,6 +87,7 @@ Partial Public Class frmSWall0
         dati(24) = cboSteelMat1.SelectedIndex
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -226,6 +227,7 @@ Partial Public Class frmSWall0
         cboSteelMat0.SelectedIndex = dati(23)
         cboSteelMat1.SelectedIndex = dati(24)
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 

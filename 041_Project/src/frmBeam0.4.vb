@@ -124,6 +124,7 @@ Partial Public Class frmBeam0
         ' A nonzero nStat takes the title from cur_title instead of the combo text.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -378,6 +379,7 @@ Partial Public Class frmBeam0
         cboXpos.SelectedIndex = dati(21)
 
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
     End Sub

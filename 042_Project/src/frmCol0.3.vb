@@ -317,6 +317,7 @@ Partial Public Class frmCol0
         ' Any nonzero nStat takes the title from cur_title instead of the combo text.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -589,6 +590,7 @@ Partial Public Class frmCol0
         txtXi1.Value = dati(18)
 
         cboTitle.Text = title
+        cur_title = title
 
         frm_act = 0
     End Sub
