@@ -1554,7 +1554,7 @@ Module Slab
             Loop
         Catch
             err_100(81, 0)
-            ret = 0
+            Throw
         End Try
 
         Return ret

@@ -23,7 +23,7 @@ Public Class frmSlabEx0
     ''' </summary>
     Dim txtDatf(7) As TextBox               'テキストボックス用配列
     ''' <summary>
-    ''' Filled on DropDown, before the selection replaces the title text.
+    ''' The title of the shown case, taken again on DropDown before a pick replaces the text.
     ''' </summary>
     Dim cur_title As String                 'タイトル変更用
 
@@ -111,6 +111,7 @@ Public Class frmSlabEx0
         ' nStat = 1 is used only while the title combo is switching records.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -261,6 +262,7 @@ Public Class frmSlabEx0
         chkDirect.Checked = SRC6Mod.int_to_bool(dati(5))
 
         cboTitle.Text = title
+        cur_title = title
         SRC6Mod.frm_act = 0
     End Sub
     '----------------------------------------------------------------------
@@ -899,6 +901,7 @@ Public Class frmSlabEx0
             s = SRC6Mod.inf_100(3)
             If s = 1 Then   '全データの削除
                 SRC6Mod.counter = 0
+                SRC6Mod.current = 0
                 Me.Close()
             End If
             Exit Sub
@@ -1059,7 +1062,7 @@ Public Class frmSlabEx0
         If SRC6Mod.frm_act = 1 Then Exit Sub
 
         ' By now cboTitle.Text already shows the newly picked item, so the title of the record
-        ' being left is taken from cur_title, captured when the list dropped down.
+        ' being left is taken from cur_title, which follows the shown case.
         Get_Val(1)              '現在のデータを保存（名称を変更しようとしている）
         If do_write(SRC6Mod.current) <= 0 Then
             SRC6Mod.frm_act = 1

@@ -1434,7 +1434,7 @@ EXIT_150:
 
     ''' <summary>
     ''' Reads one Record element into the arrays. Returns 1 at the Record end tag, and 0 if the
-    ''' document ends first or an error occurs.
+    ''' document ends first. An error is reported and passed on to the caller.
     ''' </summary>
     Private Function beam_201(ByRef datf() As Single, ByRef dati() As Integer, ByRef resf() As Double, ByRef title As String, ByRef reader As XmlTextReader) As Integer
         'xmlをレコード単位で読み込み
@@ -1506,8 +1506,7 @@ EXIT_150:
             beam_201 = 0
         Catch
             err_100(81, 0)
-            beam_201 = 0
-            Exit Function
+            Throw
         End Try
     End Function
 

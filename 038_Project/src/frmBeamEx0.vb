@@ -21,7 +21,7 @@ Public Class frmBeamEx0
     ''' </summary>
     Dim txtDatf(14) As TextBox               'テキストボックス用配列
     ''' <summary>
-    ''' Filled on DropDown, before the selection replaces the title text.
+    ''' The title of the shown case, taken again on DropDown before a pick replaces the text.
     ''' </summary>
     Dim cur_title As String                 'タイトル変更用
 
@@ -109,6 +109,7 @@ Public Class frmBeamEx0
         ' nStat = 1 is used only while the title combo is switching records.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -265,6 +266,7 @@ Public Class frmBeamEx0
         chkTeigen.Checked = SRC6Mod.int_to_bool(dati(5))
 
         cboTitle.Text = title
+        cur_title = title
         SRC6Mod.frm_act = 0
     End Sub
     '----------------------------------------------------------------------
@@ -906,6 +908,7 @@ Public Class frmBeamEx0
             s = SRC6Mod.inf_100(3)
             If s = 1 Then   '全データの削除
                 SRC6Mod.counter = 0
+                SRC6Mod.current = 0
                 Me.Close()
             End If
             Exit Sub
@@ -1066,7 +1069,7 @@ Public Class frmBeamEx0
         If SRC6Mod.frm_act = 1 Then Exit Sub
 
         ' By now cboTitle.Text already shows the newly picked item, so the title of the record
-        ' being left is taken from cur_title, captured when the list dropped down.
+        ' being left is taken from cur_title, which follows the shown case.
         Get_Val(1)              '現在のデータを保存（名称を変更しようとしている）
         If do_write(SRC6Mod.current) <= 0 Then
             SRC6Mod.frm_act = 1

@@ -333,6 +333,22 @@ Public Class BeamExTests
              End Sub)
     End Sub
 
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two beams stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 WriteCases(2)
+                 t_count = 0
+                 Dim xml = Path("broken.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Dim text = IO.File.ReadAllText(xml)
+                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 Assert.Contains("読込み可能なデータがありません", Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml)).Last())
+                 Assert.Equal(2, counter)
+                 Assert.Equal("S2", get_title(2))
+             End Sub)
+    End Sub
+
     ' ---- print ---------------------------------------------------------------------------------
 
     ''' <summary>Counts the pages the form's document draws (into a preview controller).</summary>
@@ -509,6 +525,33 @@ Public Class BeamExTests
                  Run(Sub() Click(u.mnuErase), ModalAnswers.Yes)          ' the last case empties the list
                  Assert.Equal(0, counter)
                  Assert.False(u.Visible)
+             End Sub)
+    End Sub
+
+    ''' <summary>Erasing the only beam, then writing a new one: the update window opens on the new beam.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 WriteCases(1)
+                 Click(frm.mnuUpdate)
+                 Run(Sub() Click(Update0().mnuErase), ModalAnswers.Yes)
+                 Assert.Equal(0, counter)
+                 Active(frm)
+                 Enter("F9") : frm.txtDatf11.Text = "900"
+                 PressTool(frm.ToolBar2, 0)
+                 Click(frm.mnuUpdate)
+                 Assert.Equal({"F9", "900"}, {Update0().cboTitle.Text, Update0().txtDatf11.Text})
+             End Sub)
+    End Sub
+
+    ''' <summary>A pick in the title list without opening it (arrow keys) keeps the title of the case it leaves.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 WriteCases(3)
+                 Click(frm.mnuUpdate)
+                 Update0().cboTitle.SelectedIndex = 0
+                 Assert.Equal({"S1", "S3"}, {Update0().cboTitle.Text, get_title(3)})
              End Sub)
     End Sub
 
