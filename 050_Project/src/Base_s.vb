@@ -2364,7 +2364,7 @@ Public Module Base_s
                                  ByRef datf2() As Single, ByVal resf2() As Single, _
                                  ByRef title As String, ByRef reader As Xml.XmlTextReader) As Integer
         ' Reads one Record up to its end tag and returns 1. It returns 0 if the document ends
-        ' first or an exception occurs, after showing a message. Text is assigned by the last
+        ' first; an exception is shown and passed on to base_s_200. Text is assigned by the last
         ' start element elm, and si tracks the enclosing section, so F, t, D and B go to different
         ' fields.
         Dim ikai As Integer, ikai2 As Integer, elm As String, s As String, si As Integer, i As Integer
@@ -2497,7 +2497,7 @@ Public Module Base_s
             End While
         Catch
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
 

@@ -12,6 +12,7 @@ Partial Public Class frmBase_s0
 		If counter = 1 Then
 			If inf_100(3) = 1 Then
 				counter = 0
+				current = 0
 				'当初条件をクリアしてメイン画面へ
 				Me.Close()
 			End If

@@ -1429,10 +1429,9 @@ Module Deck
                 End If
             End While
         Catch
-            ' The exception is handled here, so deck_200 keeps reading and this Record is not
-            ' stored.
+            ' The exception is reported here and passed on, so deck_200 discards the whole import.
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function

@@ -401,6 +401,7 @@ Partial Public Class frmBrace0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Close()
             End If
         ElseIf inf_100(6) = 1 Then

@@ -709,6 +709,7 @@ Partial Public Class frmCol_n0
         If counter = 1 Then
             If inf_100(3) = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
         ElseIf inf_100(6) = 1 AndAlso delete_data(current) > 0 Then
