@@ -558,6 +558,7 @@ Partial Public Class frmBase_n0
             Yes = inf_100(3)
             If Yes = 1 Then
                 counter = 0
+                current = 0
                 Me.Close()
             End If
             Exit Sub

@@ -934,6 +934,7 @@ Partial Public Class frmPanel_s0
             If inf_100(3) <> 1 Then Exit Sub
 
             counter = 0
+            current = 0
             Me.Close()
 
         Else

@@ -302,6 +302,26 @@ Public Class BaseNTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "J9", "900")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("J9", Update0().cboTitle.Text)
+                     Assert.Equal("900", Update0().txtDatf2.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub OldFormatIsTheConvertersLayoutAndOpens()
         OnUi(Sub()

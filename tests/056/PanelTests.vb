@@ -260,6 +260,26 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ''' <summary>Erasing the only case, then writing a new one: the update window opens on the new case.</summary>
+    <Fact>
+    Public Sub UpdateAfterErasingTheOnlyCaseShowsTheNewOne()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     frm.mnuUpdate.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         Update0().mnuErase.PerformClick()
+                     End Using
+                     Assert.Equal(0, counter)
+                     Active(frm)
+                     Enter(frm, "J9", "900")
+                     frm.mnuWrite.PerformClick()
+                     frm.mnuUpdate.PerformClick()
+                     Assert.Equal("J9", Update0().cboTitle.Text)
+                     Assert.Equal("900", Update0().txtDatf10.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' Picking another case while the one on screen cannot be written (lower column size emptied)
     ''' keeps that case and its edit on screen.
