@@ -1368,8 +1368,8 @@ Quit190:
                     If reader.Name = "Place" Then
                         place = -1
                     ElseIf reader.Name = "Record" Then
-                        ' Returns 1 at the end of a Record, and 0 when input ends first or reading
-                        ' fails.
+                        ' Returns 1 at the end of a Record, and 0 when input ends first. A reading
+                        ' error is reported and passed on.
                         pile_201 = 1
                         Exit Function
                     End If
@@ -1377,8 +1377,7 @@ Quit190:
             Loop
         Catch
             err_100(81, 0)
-            pile_201 = 0
-            Exit Function
+            Throw
         End Try
 
         pile_201 = 0

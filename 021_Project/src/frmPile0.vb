@@ -121,6 +121,7 @@ Partial Public Class frmPile0
 
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -220,6 +221,7 @@ Partial Public Class frmPile0
         chkWater.Checked = int_to_bool(dati(8))
         chkHoop.Checked = int_to_bool(dati(9))
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
 
     End Sub

@@ -2132,8 +2132,8 @@ Module Beam_s
 
     ''' <summary>
     ''' Text goes to the most recently opened element name. Returns 1 at the end of Record, 0 at end
-    ''' of input or on error (message 81). Only the first three Load elements are read into
-    ''' patterns.
+    ''' of input. An error is reported (message 81) and passed on. Only the first three Load elements
+    ''' are read into patterns.
     ''' </summary>
     Private Function beam_s_201(ByRef datf1() As Single, ByRef datf2(,) As Single, _
         ByRef datf3() As Single, ByRef dati1() As Integer, ByRef dati2() As Integer, _
@@ -2246,6 +2246,7 @@ Module Beam_s
 
         Catch
             err_100(81, 0)
+            Throw
         End Try
 
         Return (0)

@@ -202,6 +202,7 @@ Partial Public Class frmBeam_s0
 
 		If nStat = 0 Then
 			title = cboTitle.Text
+			cur_title = title
 		Else
 			title = cur_title
 		End If
@@ -632,6 +633,7 @@ Partial Public Class frmBeam_s0
 		' set.
 		frm_act = 1
 		cboTitle.Text = title
+		cur_title = title
 		frm_act = 0
 
 	End Sub

@@ -596,7 +596,7 @@ Public Module Base_u
             End While
         Catch
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
     End Function

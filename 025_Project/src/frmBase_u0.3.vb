@@ -19,7 +19,7 @@ Partial Public Class frmBase_u0
         Return base_u_170(datf1, datf2, dati1, dati2, resf, title, n, 0)
     End Function
 
-    ''' <summary>nStat 1 keeps the title from before the list was dropped down.</summary>
+    ''' <summary>nStat 1 keeps cur_title, the title of the case shown before the pick.</summary>
     Private Sub get_val(Optional ByVal nStat As Integer = 0)
         Dim i As Integer
         For i = 0 To 10
@@ -42,6 +42,7 @@ Partial Public Class frmBase_u0
         If dati2(0) < 3 Then dati2(3) = shp_num(dati2(0)) + cboMem.SelectedIndex - 1 Else dati2(3) = 0
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -115,6 +116,7 @@ Partial Public Class frmBase_u0
             If txtDatf2(i).Enabled Then txtDatf2(i).Text = float_to_str(datf2(i), 0)
         Next i
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 

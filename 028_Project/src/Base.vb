@@ -2267,7 +2267,7 @@ Public Module Base
 
     ''' <summary>
     ''' Reads one Record from the current reader position up to its end tag and returns 1. Reaching
-    ''' the end of the document first, or an exception, returns 0.
+    ''' the end of the document first returns 0. An exception is reported and passed on.
     ''' </summary>
     Public Function base_a_201(ByRef datf() As Single, ByRef dati1() As Integer, _
             ByRef dati2() As Integer, ByRef resf(,) As Single, _
@@ -2355,7 +2355,7 @@ Public Module Base
             Loop
         Catch
             Call err_100(81, 0)
-            Return 0
+            Throw
         End Try
         Return 0
 

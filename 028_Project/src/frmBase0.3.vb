@@ -87,9 +87,10 @@ Partial Public Class frmBase0
 
         ' nStat = 1 is used by cboTitle_SelectedIndexChanged. By then cboTitle.Text already shows
         ' the newly picked title, so the title typed for the current case is taken from cur_title,
-        ' which was captured on DropDown.
+        ' which follows the case shown and is captured again on DropDown.
         If nStat = 0 Then
             title = cboTitle.Text
+            cur_title = title
         Else
             title = cur_title
         End If
@@ -219,6 +220,7 @@ Partial Public Class frmBase0
         cboXY.SelectedIndex = dati2(10)
 
         cboTitle.Text = title
+        cur_title = title
         frm_act = 0
     End Sub
 

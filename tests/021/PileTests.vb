@@ -229,6 +229,20 @@ Public Class PileTests
              End Sub)
     End Sub
 
+    ''' <summary>P3 shown, P1 then P3 picked with the keys (no list opened): P3 keeps its title.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("P3", u.cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -309,6 +323,27 @@ Public Class PileTests
                      Assert.Equal("1000", u.txtDatf0.Text)
                      u.btnCalc0.PerformClick()
                      Assert.Equal("2500", u.lblResf0.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two piles stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsThePiles()
+        OnUi(Sub()
+                 Dim xml = InWork("broken.xml"), htm = InWork("broken.htm")
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(ExportTo(xml, htm))
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("P2", get_title(2))
                  End Using
              End Sub)
     End Sub

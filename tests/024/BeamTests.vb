@@ -344,6 +344,20 @@ Public Class BeamTests
              End Sub)
     End Sub
 
+    ''' <summary>B3 shown, B1 then B3 picked with the keys (no list opened): B3 keeps its title.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("B3", u.cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -488,6 +502,31 @@ Public Class BeamTests
                      Assert.Equal("B2", title.Trim())
                      Assert.Equal(0, dati1(1))
                      Assert.Equal({0.0F, 0.0F, 0.0F, 0.0F, 0.0F}, Enumerable.Range(0, 5).Select(Function(j) datf2(1, j)).ToArray())
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two cases stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim x = CType(f, frmExpXml)
+                                                           x.txtXmlPath.Text = xml
+                                                           x.BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("B2", get_title(2))
                  End Using
              End Sub)
     End Sub

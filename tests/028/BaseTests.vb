@@ -327,6 +327,20 @@ Public Class BaseTests
              End Sub)
     End Sub
 
+    ''' <summary>F3 shown, F1 then F3 picked with the keys (no list opened): F3 keeps its title.</summary>
+    <Fact>
+    Public Sub TitlePickedWithoutTheListKeepsTheLeftCaseTitle()
+        OnUi(Sub()
+                 Using frm = WithCases(3)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     u.cboTitle.SelectedIndex = 0
+                     u.cboTitle.SelectedIndex = 2
+                     Assert.Equal("F3", u.cboTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- files -------------------------------------------------------------------------
 
     <Fact>
@@ -457,6 +471,31 @@ Public Class BaseTests
                      Assert.Equal(1, counter)
                      frm.mnuCopy1.PerformClick()
                      Assert.Equal("F1", frm.txtTitle.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A file that breaks inside its second Record imports nothing: the two footings stay.</summary>
+    <Fact>
+    Public Sub XmlImportBrokenAfterARecordKeepsTheFootings()
+        OnUi(Sub()
+                 Dim xml = TempFile("broken.xml")
+                 Using frm = WithCases(2)
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           Dim x = CType(f, frmExpXml)
+                                                           x.txtXmlPath.Text = xml
+                                                           x.BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Dim text = IO.File.ReadAllText(xml)
+                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                         Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())
+                     End Using
+                     Assert.Equal(2, counter)
+                     Assert.Equal("F2", get_title(2))
                  End Using
              End Sub)
     End Sub
