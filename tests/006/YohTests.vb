@@ -533,8 +533,7 @@ Public Class YohTests
                          frm.mnuExpXml.PerformClick()
                      End Using
                      ' each case is two Records (常時, 地震時): cut after the first case
-                     Dim text = IO.File.ReadAllText(xml), cut = text.IndexOf("</Record>", text.IndexOf("</Record>") + 9) + 9
-                     IO.File.WriteAllText(xml, text.Substring(0, cut) & "<Record><Name>x</Nam>")
+                     BreakAfterRecords(xml, 2)
                      t_count = 0
                      Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
                          frm.mnuImpXML.PerformClick()

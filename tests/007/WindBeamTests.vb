@@ -457,8 +457,7 @@ Public Class WindBeamTests
                                                        End Sub)
                          Active(frm) : frm.mnuExpXml.PerformClick()
                      End Using
-                     Dim text = IO.File.ReadAllText(xml)
-                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     BreakAfterRecords(xml)
                      Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
                          frm.mnuImpXml.PerformClick()
                          Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())

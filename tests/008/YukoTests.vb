@@ -303,8 +303,7 @@ Public Class YukoTests
                  WriteCases(2)
                  Dim xml = Path("broken.xml")
                  Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
-                 Dim text = IO.File.ReadAllText(xml)
-                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 BreakAfterRecords(xml)
                  t_count = 0
                  Assert.Contains("読込み可能なデータがありません", Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml)).Last())
                  Assert.Equal(2, counter)

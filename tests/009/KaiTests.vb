@@ -508,8 +508,7 @@ Public Class KaiTests
                      Using answers As New ModalAnswers(ExportTo(xml, TempFile("broken.htm")))
                          frm.mnuExpXml.PerformClick()
                      End Using
-                     Dim text = IO.File.ReadAllText(xml)
-                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     BreakAfterRecords(xml)
                      t_count = 0
                      Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
                          frm.mnuImpXML.PerformClick()

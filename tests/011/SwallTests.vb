@@ -405,8 +405,7 @@ Public Class SwallTests
                      Using answers As New ModalAnswers(ExportTo(xml, TempFile("broken.htm")))
                          frm.mnuExpXml.PerformClick()
                      End Using
-                     Dim text = IO.File.ReadAllText(xml)
-                     IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     BreakAfterRecords(xml)
                      Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
                          frm.mnuImpXml.PerformClick()
                          Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())

@@ -272,8 +272,7 @@ Public Class PanelTests
                      Using answers As New ModalAnswers(ExportTo(InWork("b.xml"), InWork("b.htm")))
                          frm.mnuExpXml.PerformClick()
                      End Using
-                     Dim text = IO.File.ReadAllText(InWork("b.xml"))
-                     IO.File.WriteAllText(InWork("b.xml"), text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                     BreakAfterRecords(InWork("b.xml"))
                      Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(InWork("b.xml")))
                          frm.mnuImpXml.PerformClick()
                          Assert.Contains("読込み可能なデータがありません", answers.Texts.Last())

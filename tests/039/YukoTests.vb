@@ -327,8 +327,7 @@ Public Class YukoTests
                  t_count = 0
                  Dim xml = Path("broken.xml")
                  Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
-                 Dim text = IO.File.ReadAllText(xml)
-                 IO.File.WriteAllText(xml, text.Substring(0, text.IndexOf("</Record>") + 9) & "<Record><Name>x</Nam>")
+                 BreakAfterRecords(xml)
                  Assert.Contains("読込み可能なデータがありません", Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml)).Last())
                  Assert.Equal(2, counter)
                  Assert.Equal("Y2", get_title(2))

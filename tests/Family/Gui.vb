@@ -1,7 +1,7 @@
 ''' <summary>
 ''' What a person's mouse and window manager do, which Xvfb alone does not: give a window the
 ''' input focus (the jobs place their dialogs at Form.ActiveForm), press a toolbar button, click a
-''' link.
+''' link; and a file that breaks partway, for the XML imports.
 ''' </summary>
 Public Module Gui
     <Runtime.InteropServices.DllImport("libX11")>
@@ -31,4 +31,16 @@ Public Module Gui
         p.WaitForExit()
         Return shown
     End Function
+
+    ''' <summary>
+    ''' Cuts an exported XML file after its first n Records and starts a Record that breaks inside,
+    ''' for the imports that must discard a file broken partway.
+    ''' </summary>
+    Public Sub BreakAfterRecords(xml As String, Optional n As Integer = 1)
+        Dim text = File.ReadAllText(xml), cut = 0
+        For i = 1 To n
+            cut = text.IndexOf("</Record>", cut) + 9
+        Next
+        File.WriteAllText(xml, text.Substring(0, cut) & "<Record><Name>x</Nam>")
+    End Sub
 End Module
