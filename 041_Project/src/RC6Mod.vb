@@ -2153,7 +2153,7 @@ Module RC6Mod
         Dim pr_tmarg As Integer
         Dim pr_bmarg As Integer
         Dim sFont As Font
-        Dim code As Single
+        Dim margin As Single
         Dim k1 As Integer
         Dim k2 As Integer
         k1 = 0
@@ -2199,25 +2199,25 @@ Module RC6Mod
         origin_width = page_width
         origin_height = page_height
         ' Gap between two side-by-side sections, from millimetres to page units.
-        code = pr_sec_space * MM_TO_INCH
+        margin = pr_sec_space * MM_TO_INCH
         If pr_centering = 1 Then
             If origin_width < pr_xw * chrx Then
                 err_200("印刷領域が確保できません。文字サイズ・左の余白等を小さくして下さい。")
                 Return
             End If
-            If origin_width < 2 * pr_xw * chrx + code Then
+            If origin_width < 2 * pr_xw * chrx + margin Then
                 k1 = 1
                 origin_x = (origin_width - pr_xw * chrx) / 2.0!
             Else
                 k1 = 2
-                origin_x = (origin_width - (2 * pr_xw * chrx + code)) / 2.0!
+                origin_x = (origin_width - (2 * pr_xw * chrx + margin)) / 2.0!
             End If
         Else
             origin_x = MM_TO_INCH * pr_lmarg
             If origin_width < pr_xw * chrx + origin_x Then
                 err_200("印刷領域が確保できません。文字サイズまたは左余白を小さくして下さい。")
             Else
-                If origin_width < (2 * pr_xw * chrx + code + origin_x) Then
+                If origin_width < (2 * pr_xw * chrx + margin + origin_x) Then
                     k1 = 1
                 Else
                     k1 = 2
@@ -2231,20 +2231,20 @@ Module RC6Mod
 
         End If
         If k1 = 2 Then
-            section_x = origin_x + pr_xw * chrx + code
+            section_x = origin_x + pr_xw * chrx + margin
         End If
         origin_y = MM_TO_INCH * pr_tmarg
         cur_x = origin_x
         cur_y = origin_y
-        code = MM_TO_INCH * pr_bmarg
-        If origin_height < (pr_yw * line_h + code) Then
+        margin = MM_TO_INCH * pr_bmarg
+        If origin_height < (pr_yw * line_h + margin) Then
             err_200("印刷領域が確保できません。文字サイズ・行間・上の余白等を小さくして下さい。")
             Return
         End If
         ' Number of blocks down the page, keeping 4 character heights spare. Example: height 1169,
         ' top and bottom margins 59.06 each, chry 17, line_h 21.25 and pr_yw 10 give (1169 -
         ' 118.12 - 68) / 212.5 = 4.6, so 4.
-        k2 = CType(Int((origin_height - origin_y - code - 4.0! * chry) / (pr_yw * line_h)), Integer)
+        k2 = CType(Int((origin_height - origin_y - margin - 4.0! * chry) / (pr_yw * line_h)), Integer)
         If Int(origin_height) - k2 * pr_yw * line_h < 2.0! Then
             k2 = k2 - 1
         End If
@@ -2398,7 +2398,7 @@ Module RC6Mod
         Dim x1 As Single
         Dim sFont As Font
         Dim pr_margin As Integer = 10
-        Dim pr_deflt As Integer = JOB_BEAM_GEN
+        Dim margin_x As Integer = 20
         Dim str_page As String
         Dim spc As Integer
 
@@ -2428,14 +2428,14 @@ Module RC6Mod
             Dim sf As StringFormat
             ' In PDF output the constant values 20 and 10 serve as the page-number margin and row
             ' height.
-            r.X = pr_deflt
-            r.Width = origin_width - 2 * pr_deflt
-            r.Height = CONV_SI10
+            r.X = margin_x
+            r.Width = origin_width - 2 * margin_x
+            r.Height = 10
             sf = New StringFormat()
             If pr_page_pos = 0 Or pr_page_pos = 2 Then
-                r.Y = pr_deflt
+                r.Y = margin_x
             Else
-                r.Y = origin_height - pr_deflt - CONV_SI10
+                r.Y = origin_height - margin_x - 10
             End If
             If pr_page_pos = 0 Or pr_page_pos = 1 Then
                 sf.Alignment = StringAlignment.Far
@@ -2491,7 +2491,7 @@ Module RC6Mod
         Dim pr_bmarg As Integer
         Dim ftrect As RectangleF
         Dim sFont As Font
-        Dim code As Single
+        Dim margin As Single
         Dim k1 As Integer
         Dim k2 As Integer
         k1 = 0
@@ -2553,9 +2553,9 @@ Module RC6Mod
         cur_x = origin_x
         cur_y = origin_y
 
-        code = CType(50 * pr_bmarg / 15.0#, Single)
-        k2 = CType(Int((origin_height - origin_y - code - 4.0! * chry) / (pr_yw * line_h)), Integer)
-        If origin_height < (pr_yw * line_h + code) Then
+        margin = CType(50 * pr_bmarg / 15.0#, Single)
+        k2 = CType(Int((origin_height - origin_y - margin - 4.0! * chry) / (pr_yw * line_h)), Integer)
+        If origin_height < (pr_yw * line_h + margin) Then
             err_200("印刷領域が確保できません。文字サイズ・行間・上の余白等を小さくして下さい。")
             Return
 
