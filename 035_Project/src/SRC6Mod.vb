@@ -1692,7 +1692,7 @@ Module SRC6Mod
         Dim i, p As Integer
         Dim n1 As Short
         Dim ver_id As Short
-        Dim char_kind As Byte
+        Dim data As Byte
         ' Data file layout: a Short record count, a Short version word and one flags byte (5 bytes
         ' so far, counted in p). Then come the optional user block, the optional high-strength bar
         ' block, and finally the record bytes, which are copied to FilWrk.
@@ -1751,8 +1751,8 @@ Module SRC6Mod
         ' get_file_name.
         FileOpen(2, FilWrk, OpenMode.Binary, OpenAccess.Write)
         Do Until EOF(1)
-            FileGet(1, char_kind)
-            FilePut(2, char_kind)
+            FileGet(1, data)
+            FilePut(2, data)
         Loop
         FileClose(1)
         FileClose(2)
@@ -1762,7 +1762,7 @@ Module SRC6Mod
     Public Sub write_data(ByVal data_name As String, Optional ByVal flag As Integer = 0)
         '   データ書き込み
         Dim i As Integer
-        Dim char_kind As Byte
+        Dim data As Byte
         Dim n1, version As Short
         Dim p As Integer
         ' In trial mode nothing is written; only the message and the t_count reset happen.
@@ -1782,7 +1782,7 @@ Module SRC6Mod
             version = VERSION_ID
         End If
         '----- Ver5.04.00 高強度せん断補強筋 -----
-        char_kind = CByte(user_mat + 10 * unit_si + 100 * hi_bar)
+        data = CByte(user_mat + 10 * unit_si + 100 * hi_bar)
         '-----
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Read)
         FileOpen(2, data_name, OpenMode.Binary, OpenAccess.Write)
@@ -1790,7 +1790,7 @@ Module SRC6Mod
         n1 = CShort(counter)
         FilePut(2, n1)
         FilePut(2, version)
-        FilePut(2, char_kind)
+        FilePut(2, data)
         p = 5
         ' The blocks are written in the same order and with the same sizes that read_data expects.
         If user_mat = 1 Then
@@ -1816,8 +1816,8 @@ Module SRC6Mod
         End If
         '-----
         Do Until EOF(1)
-            FileGet(1, char_kind)
-            FilePut(2, char_kind)
+            FileGet(1, data)
+            FilePut(2, data)
         Loop
         FileClose(1)
         FileClose(2)
@@ -1857,25 +1857,25 @@ Module SRC6Mod
         ' Removes record n (1-based) from FilWrk by moving every later record up by datsize bytes.
         ' Example: with datsize 100 and n 2, bytes from 201 on are copied to FilTmp, then written
         ' back starting at byte 101.
-        Dim char_kind As Byte
+        Dim data As Byte
         ' For the last record nothing is moved, and the file keeps all its bytes.
         If n = counter Then Return 1
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.ReadWrite)
         FileOpen(2, FilTmp, OpenMode.Binary, OpenAccess.ReadWrite)
         '--- 指定データの後方をコピー ---
-        FileGet(1, char_kind, n * datsize + 1)
-        FilePut(2, char_kind)
+        FileGet(1, data, n * datsize + 1)
+        FilePut(2, data)
         Do Until EOF(1)
-            FileGet(1, char_kind)
-            FilePut(2, char_kind)
+            FileGet(1, data)
+            FilePut(2, data)
         Loop
         '--- FilWrk に FilTmpの内容を書き込み ---
-        FileGet(2, char_kind, 1)
+        FileGet(2, data, 1)
         ' The file is not shortened, so the old last record's bytes remain after the shifted data.
-        FilePut(1, char_kind, (n - 1) * datsize + 1)
+        FilePut(1, data, (n - 1) * datsize + 1)
         Do Until EOF(2)
-            FileGet(2, char_kind)
-            FilePut(1, char_kind)
+            FileGet(2, data)
+            FilePut(1, data)
         Loop
         FileClose(1)
         FileClose(2)
