@@ -338,7 +338,7 @@ Public Class PBeamEx
             For k = 0 To 1
 
                 'V[284]
-                xb = k * pr_unit1 + 106 * datf(i - 1)
+                xb = k * pr_unit1 + pr_unit1 * datf(i - 1)
 
                 'V[282]
                 RC6Mod.pr_line(g, xb, 318, xb, 0, 0, pr_grid_type)
@@ -357,7 +357,7 @@ Public Class PBeamEx
             For k = 0 To 2
 
                 'V[350]
-                yb = 318 - k * pr_unit1 - 106 * datf(i - 1)
+                yb = 318 - k * pr_unit1 - pr_unit1 * datf(i - 1)
 
                 'V[353]
                 RC6Mod.pr_line(g, 0, yb, 212, yb, 0, pr_grid_type)
@@ -392,8 +392,8 @@ Public Class PBeamEx
         For k = 0 To 3
             For i = 2 To 10
                 'V[340]
-                xt = xb - k * pr_unit1 - 106 * datf(i - 1)
-                yt = yb - k * pr_unit1 - 106 * datf(i - 1)
+                xt = xb - k * pr_unit1 - pr_unit1 * datf(i - 1)
+                yt = yb - k * pr_unit1 - pr_unit1 * datf(i - 1)
                 x0 = xt
                 y1 = yt
 
@@ -436,8 +436,8 @@ Public Class PBeamEx
         For i = 10 To 2 Step -1
 
             'V[347]
-            x0 = xb + 106 - 106 * datf(i - 1)
-            y1 = yb + 106 - 106 * datf(i - 1)
+            x0 = xb + pr_unit1 - pr_unit1 * datf(i - 1)
+            y1 = yb + pr_unit1 - pr_unit1 * datf(i - 1)
             If x0 > OriginX + 212 Then Exit For
             RC6Mod.pr_line(g, x0, y0, x1, y1, 0, pr_grid_type)
         Next
@@ -452,8 +452,8 @@ Public Class PBeamEx
 
         For k = 0 To 3
             For i = 2 To 10
-                xt = xb + k * pr_unit1 + 106 * datf(i - 1)
-                yt = yb - k * pr_unit1 - 106 * datf(i - 1)
+                xt = xb + k * pr_unit1 + pr_unit1 * datf(i - 1)
+                yt = yb - k * pr_unit1 - pr_unit1 * datf(i - 1)
                 x0 = xt
                 y1 = yt
 
@@ -491,8 +491,8 @@ Public Class PBeamEx
         x1 = OriginX
         y0 = OriginY
         For i = 10 To 2 Step -1
-            x0 = xb - 106 * (1 - datf(i - 1))
-            y1 = yb + 106 * (1 - datf(i - 1))
+            x0 = xb - pr_unit1 * (1 - datf(i - 1))
+            y1 = yb + pr_unit1 * (1 - datf(i - 1))
 
             'V[388]
             If x0 < OriginX Then Exit For
@@ -574,8 +574,8 @@ Public Class PBeamEx
         RC6Mod.pr_line(g, 0, 318, 212, 318, 0, pr_grid_type)
         RC6Mod.pr_line(g, 0, 0, 0, 318, 0, pr_grid_type)
 
-        RC6Mod.pr_print0(g, pr_font1, OriginX + 106 - 4 * pr_chrx, OriginY + 2 * pr_chry, "振動数 (Hz)")
-        RC6Mod.pr_print0(g, pr_font1, OriginX + 106 - 4 * pr_chrx, OriginY - 318 - 3 * pr_chry, "加速度 (cm/s/s)")
+        RC6Mod.pr_print0(g, pr_font1, OriginX + pr_unit1 - 4 * pr_chrx, OriginY + 2 * pr_chry, "振動数 (Hz)")
+        RC6Mod.pr_print0(g, pr_font1, OriginX + pr_unit1 - 4 * pr_chrx, OriginY - 318 - 3 * pr_chry, "加速度 (cm/s/s)")
 
         yb = OriginY - 148.4
         RC6Mod.pr_print0(g, pr_font1, OriginX - 14 * pr_chrx, yb - pr_chry, "速度 (cm/s)")
@@ -601,31 +601,26 @@ Public Class PBeamEx
 
     Private Function Log10(ByVal x As Double) As Double
         'V[246]
-        Dim y As Double
-        y = (Math.Log(x)) / Math.Log(10)
-        Return y
+        Return (Math.Log(x)) / Math.Log(10)
     End Function
 
     'V[126]
     Private Function GetV(ByVal h As Double, ByVal d As Double) As Double
         ' Maps frequency and displacement to a value on the chart's vertical axis. For example, h
         ' = 20 and d = 5 give 0.0625, which GetY places about 128 units above the bottom.
-        Dim y As Double = 0.000625 * h * d
-        Return y
+        Return 0.000625 * h * d
     End Function
 
     Private Function GetX(ByVal hz As Double) As Single
         ' One decade of frequency is 106 units, so 1 Hz is at 0, 10 Hz at 106 and 100 Hz at 212.
         ' The argument must be above zero, or Math.Log gives -Infinity or NaN.
-        Dim x As Single = CSng(OriginX + 106 * Log10(hz))
-        Return x
+        Return CSng(OriginX + pr_unit1 * Log10(hz))
     End Function
 
     Private Function GetY(ByVal v As Double) As Single
         ' One decade of value is 106 units and rises upward from OriginY. For example, 0.001 gives
         ' 318 (the bottom edge) and 1 gives 0 (the top), so the axis spans three decades.
-        Dim y As Single = CSng(OriginY - 106 * Log10(1000 * v))
-        Return y
+        Return CSng(OriginY - pr_unit1 * Log10(1000 * v))
     End Function
 
 

@@ -267,11 +267,8 @@ Public Class PBrace
     ''' Adds one to k in place and returns the new value.
     ''' </summary>
     Private Function pp(ByRef k As Single) As Single
-        Dim buff As Single
-
         k = k + 1.0
-        buff = k
-        Return buff
+        Return k
     End Function
     ''' <summary>
     ''' The file position is (n - 1) * datsize + 1, 1-based. With datsize 231, record 3 starts at

@@ -200,7 +200,6 @@ sk1:
 	End Function
 
 	Private Function slab_ref(ByRef datf() As Single, ByRef dati() As Integer, ByRef resf() As Double, ByRef title As String, ByVal n As Integer) As Integer
-		Dim iret As Integer
 		Dim ii As Integer
 
 		FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Read)
@@ -220,8 +219,7 @@ sk1:
 			FileGet(1, resf(ii))
 		Next
 		FileClose(1)
-		iret = 1
-		Return iret
+		Return 1
 	End Function
 	Public Sub slab_pdf()
 		pr_page_count = 1
