@@ -203,7 +203,7 @@ Public Class PBase_a
         '
         '   許容応力度面外方向のチェック
         '
-        Dim peas(7) As Integer
+        Dim ph(7) As Integer
         Dim pos(27) As String
         Dim qf(1), ft(1) As Single
         Dim font_b As System.Drawing.Font
@@ -218,14 +218,14 @@ Public Class PBase_a
         font_s = New System.Drawing.Font(pr_font_name, 0.7 * pr_font_size1)
         font_g = New System.Drawing.Font("ＭＳ ゴシック", pr_font_size1)
         '
-        peas(0) = 3
-        peas(1) = 6
-        peas(2) = 11
-        peas(3) = 12
-        peas(4) = 14
-        peas(5) = 17
-        peas(6) = 22
-        peas(7) = 23
+        ph(0) = 3
+        ph(1) = 6
+        ph(2) = 11
+        ph(3) = 12
+        ph(4) = 14
+        ph(5) = 17
+        ph(6) = 22
+        ph(7) = 23
         pr_scale_x = 1
         pr_scale_y = 1
         pr_title_print(g, title, 0)
@@ -479,7 +479,7 @@ Public Class PBase_a
         '
         Call pr_line(g, 0, line_h, 0, (pr_yw - 1) * line_h, 0, 1)
         For j = 0 To 7
-            Call pr_line(g, 0, peas(j) * line_h, (pr_xw - ey) * chrx, peas(j) * line_h, 0, 1)
+            Call pr_line(g, 0, ph(j) * line_h, (pr_xw - ey) * chrx, ph(j) * line_h, 0, 1)
         Next j
         Call pr_line(g, 11 * chrx, 3 * line_h, 11 * chrx, 12 * line_h, 0, 1)
         Call pr_line(g, 26 * chrx, 3 * line_h, 26 * chrx, 12 * line_h, 0, 1)

@@ -97,7 +97,7 @@ Public Class PBase_c
         Dim resi(1, 1) As Integer
         Dim ls(1) As Integer
 
-        Dim kind As Integer        'LIB_INT32
+        Dim onff As Integer        'LIB_INT32
 
         Dim title As String       'LIB_CHAR*
         Dim p_page_count As Integer  'LIB_INT32
@@ -164,12 +164,12 @@ Public Class PBase_c
 
 
         For DI1 = pdt_count To _DI1_max
-            kind = 1
+            onff = 1
             If (pr_some_data = 1) Then
-                kind = onoff(DI1)
+                onff = onoff(DI1)
             End If
 
-            If (kind <> 0) Then
+            If (onff <> 0) Then
                 If (base_c_ref(datf, dati1, dati2, resf, resi, ls, title, kei_mat, DI1) > 0) Then
                     ' Checked before drawing, so the returned DI1 has not been printed yet and is
                     ' printed first on the next page.

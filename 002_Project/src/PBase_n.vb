@@ -82,19 +82,19 @@ Public Class PBase_n
         pr_page(g, ipg)
 
 
-        Dim seek As Integer = 0
+        Dim next_page As Integer = 0
         Dim pcount As Integer = 0
         If ipg = 1 Then
             pr_caption_print((g))
             write_detail((g), 1, "S13")
             write_detail((g), 2, "S13")
             If pr_query_page() Then
-                If pr_xn = 1 Or seek = 1 Then
+                If pr_xn = 1 Or next_page = 1 Then
                     '/* cntrl-B */
                     base_n_180 = 1
                     Exit Function
                 Else
-                    seek = 1
+                    next_page = 1
                 End If
             End If
         End If
@@ -122,11 +122,11 @@ Public Class PBase_n
                 If base_n_ref(datf, dati, resf, title, rcn_data) > 0 Then
                     If ipg = 1 And pr_query_page() Then
                         pcount = 0
-                        If pr_xn = 1 Or seek = 1 Then
+                        If pr_xn = 1 Or next_page = 1 Then
                             base_n_180 = rcn_data
                             Exit Function
                         Else
-                            seek = 1
+                            next_page = 1
                         End If
                     End If
                     base_n_181((g), datf, dati, resf, title)
@@ -135,14 +135,14 @@ Public Class PBase_n
                     ' The return value is the record that starts the next page.
                     If rcn_data < counter And pcount = pr_yn Then
                         pcount = 0
-                        If pr_xn = 1 Or seek = 1 Then
+                        If pr_xn = 1 Or next_page = 1 Then
                             base_n_180 = rcn_data + 1
                             Exit Function
                         Else
-                            seek = 1
+                            next_page = 1
                         End If
                     End If
-                    pr_set_info(seek, pcount)
+                    pr_set_info(next_page, pcount)
                 Else
                     base_n_180 = 0
                     Exit Function

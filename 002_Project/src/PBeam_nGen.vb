@@ -38,7 +38,7 @@ Public Class PBeam_nGen
         Dim resf(24) As Single
         Dim resi(4) As Integer
 
-        Dim kind, sel As Integer
+        Dim page_num, sel As Integer
         Dim i As Integer
         Dim j, n As Integer, k As Integer
         Dim title As String
@@ -46,14 +46,14 @@ Public Class PBeam_nGen
         Dim pageup As Integer = 0
 
 
-        kind = pr_page_count
+        page_num = pr_page_count
         sel = pr_data_count
 
         cur_x = origin_x
         cur_y = origin_y
-        Call pr_page(g, kind)
+        Call pr_page(g, page_num)
 
-        If kind = 1 Then
+        If page_num = 1 Then
             Call pr_caption_print(g)
             Call write_detail(g, 1, "S17")
             Call write_detail(g, 2, "S17")
@@ -92,7 +92,7 @@ Public Class PBeam_nGen
             End If
             If i Then
                 If beam_n_ref(datf1, datf2, dati, resf, resi, title, k) > 0 Then
-                    If kind = 1 And pr_query_page() = True Then
+                    If page_num = 1 And pr_query_page() = True Then
                         n = 0
                         If pr_xn = 1 Or page_end = 1 Then
                             ' The page is full before record k is printed, so the next page starts
@@ -307,7 +307,7 @@ Public Class PBeam_nGen
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.ReadWrite)
 
         For i As Integer = 1 To counter
-            Dim waist As Integer = 0
+            Dim cnt As Integer = 0
             Dim n As Integer = (i - 1) * datsize + 1
 
             ' 92 is datf1 (15 Singles, 60 bytes) plus datf2 (8 Singles, 32 bytes) as beam_n_ref
@@ -322,7 +322,7 @@ Public Class PBeam_nGen
             ' Shape code 4 whose index exceeds h_pat is pulled back to h_pat, or to code 2 with
             ' index 73 when h_pat is 0. The record is rewritten only if it changed.
             If s = 4 And w > h_pat Then
-                waist = waist + 1
+                cnt = cnt + 1
                 For k As Integer = 0 To 2
                     If h_pat = 0 Then
                         s = 2
@@ -332,12 +332,12 @@ Public Class PBeam_nGen
                     End If
                 Next k
             End If
-            If waist > 0 Then
+            If cnt > 0 Then
                 FilePut(1, s, p)
                 FilePut(1, w, -1)
 
             End If
-            result = result + waist
+            result = result + cnt
         Next i
         FileClose(1)
 

@@ -82,7 +82,7 @@ Public Class PCol
         Dim ud(2) As Integer
         Dim title As String
 
-        Dim i As Integer, j As Integer, count As Integer, count_out As Integer
+        Dim i As Integer, j As Integer, sel As Integer, count_out As Integer
 
         Dim ii, ist, iend, nc As Integer
 
@@ -123,7 +123,7 @@ Public Class PCol
         End If
 
         ' When records are selected, iend is the last one with onoff = 1. Unselected records
-        ' before it are skipped because count is 0.
+        ' before it are skipped because sel is 0.
         If pr_some_data = 0 Then
             iend = counter
         Else
@@ -135,10 +135,10 @@ Public Class PCol
 
         For j = ist To iend
 
-            count = 1
-            If pr_some_data = 1 Then count = onoff(j)
+            sel = 1
+            If pr_some_data = 1 Then sel = onoff(j)
 
-            If count <> 0 Then
+            If sel <> 0 Then
 
                 If col_ref(datf, dati, resf, ud, title, kei_mat, j) > 0 Then
 
@@ -283,7 +283,7 @@ Public Class PCol
                 If ud(i) <> -1 Then
                     num_out_60(10 * datf(2), d_str(i))
                     ' Gross area of the circular section, π d²/4.
-                    s = 3.1415927F * datf(i * Dn + 1) * datf(i * Dn + 1) / 4
+                    s = PI * datf(i * Dn + 1) * datf(i * Dn + 1) / 4
                     If s > UNT1 Then
                         num_out_22(10000.0 * dati(i * Sn) * bar_at(dati(12)) / s, str)
                         d_str(i) = d_str(i) + "," + str
@@ -417,7 +417,7 @@ Public Class PCol
                 If ud(i) = 0 And dati(17 + i) > 0 Then
                     d_str(i) = CStr(dati(17 + i)) + "-" + bar_d_c(dati(12))
                     col_183("999999", d_str(i))
-                    num_out_22(resf(32 + i) * 180.0 / 3.1415927F, str)
+                    num_out_22(resf(32 + i) * 180.0 / PI, str)
                     d_str(i) = d_str(i) + "(" + str + ")"
                 Else
                     d_str(i) = ""

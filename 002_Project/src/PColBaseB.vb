@@ -150,7 +150,7 @@ Public Class PColBaseB
         Dim st, kstr, kstr1() As String
         Dim fn As System.Drawing.Font
         Dim keif(7) As Single, kstrf(6) As Single
-        Dim point As Integer
+        Dim u_sp As Integer
 
         ReDim kstr1(3)
         fn = New System.Drawing.Font(pr_font_name, pr_font_size1)
@@ -159,7 +159,7 @@ Public Class PColBaseB
         pr_title_print(g, title, 0)
         pr_box(g, 0, line_h, pr_xw * chrx, (pr_yw - 1) * line_h, 1)
 
-        point = 16
+        u_sp = 16
         Dim kei_ofs As Single, mo_ofs As Single
         mo_ofs = 4
         kei_ofs = 22
@@ -200,14 +200,14 @@ Public Class PColBaseB
             ' + 4 is 4 for X and 18 for Y. ud(k) = -1 marks an absent direction, left blank.
             If ud(k) <> -1 Then kstr1(k) = Format(datf1(k * Dn1), "#####0") + " x " + Format(datf1(k * Dn1 + 1), "#####0") Else kstr1(k) = ""
         Next k
-        pr_print2(g, fn, pp(rline), mo_ofs, kstr1(0), mo_ofs + point, kstr1(1))
+        pr_print2(g, fn, pp(rline), mo_ofs, kstr1(0), mo_ofs + u_sp, kstr1(1))
 
         For k = 0 To 1
             ' dati1 holds six entries per direction (X 0 to 5, Y 6 to 11); index k * 6 is the main
             ' bar count.
             If ud(k) <> -1 Then kstr1(k) = dati1(k * 6) & "-" + bar_d_c(opt(6)) Else kstr1(k) = ""
         Next k
-        pr_print2(g, fn, pp(rline), mo_ofs, kstr1(0), mo_ofs + point, kstr1(1))
+        pr_print2(g, fn, pp(rline), mo_ofs, kstr1(0), mo_ofs + u_sp, kstr1(1))
 
         For k = 0 To 1
             If ud(k) <> -1 Then
@@ -217,7 +217,7 @@ Public Class PColBaseB
                 kstr1(k) = ""
             End If
         Next k
-        pr_print2(g, fn, pp(rline), mo_ofs, kstr1(0), mo_ofs + point, kstr1(1))
+        pr_print2(g, fn, pp(rline), mo_ofs, kstr1(0), mo_ofs + u_sp, kstr1(1))
 
         ' Slots are cleared first so a direction skipped below prints as blank.
         For k = 0 To 3
@@ -265,8 +265,8 @@ Public Class PColBaseB
                 kstr1(2 * k + 1) = "x" + float_to_str(keif(2), 0) + "x" + float_to_str(keif(3), 0)
 Label_1:
             Next k
-            pr_print2(g, fn, pp(rline), mo_ofs, kstr1(0), mo_ofs + point, kstr1(2))
-            pr_print2(g, fn, pp(rline), mo_ofs, kstr1(1), mo_ofs + point, kstr1(3))
+            pr_print2(g, fn, pp(rline), mo_ofs, kstr1(0), mo_ofs + u_sp, kstr1(2))
+            pr_print2(g, fn, pp(rline), mo_ofs, kstr1(1), mo_ofs + u_sp, kstr1(3))
         Else
             If opt(4) = 5 Then
                 kstr1(0) = "□-" + float_to_str(datf2(0, 0), 0) + "x" + float_to_str(datf2(0, 1), 0) + "x" + float_to_str(datf2(0, 2), 0)
@@ -284,7 +284,7 @@ Label_1:
         For k = 0 To 1
             If ud(k) <> -1 Then
                 kstr1(k) = col_182(resf(k, 0)) + "," + col_182(resf(k, 5))
-                pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
             End If
         Next k
 
@@ -292,7 +292,7 @@ Label_1:
         For k = 0 To 1
             If ud(k) <> -1 Then
                 kstr1(k) = col_182(resf(k, 3))
-                pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
             End If
         Next k
 
@@ -300,7 +300,7 @@ Label_1:
         For k = 0 To 1
             If ud(k) <> -1 Then
                 kstr1(k) = col_182(resf(k, 13)) + "," + col_182(resf(k, 14))
-                pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
             End If
         Next k
 
@@ -308,7 +308,7 @@ Label_1:
         For k = 0 To 1
             If ud(k) <> -1 Then
                 kstr1(k) = col_182(resf(k, 15)) + col_183(resf(k, 31))
-                pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
             End If
         Next k
 
@@ -318,7 +318,7 @@ Label_1:
             ' blank.
             If ud(k) <> -1 And resf(k, 34) > 0.01 Then
                 kstr1(k) = col_182(resf(k, 14)) + col_183(resf(k, 34))
-                pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
             End If
         Next k
 
@@ -326,7 +326,7 @@ Label_1:
         For k = 0 To 1
             If ud(k) <> -1 Then
                 kstr1(k) = col_182(datf1(k * Dn1 + 4)) + "," + col_182(datf1(k * Dn1 + 8))
-                pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
             End If
         Next k
 
@@ -334,7 +334,7 @@ Label_1:
         For k = 0 To 1
             If ud(k) <> -1 Then
                 kstr1(k) = col_182(datf1(k * Dn1 + 6))
-                pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
             End If
         Next k
 
@@ -342,7 +342,7 @@ Label_1:
         For k = 0 To 1
             If ud(k) <> -1 Then
                 kstr1(k) = col_182(resf(k, 1)) + "," + col_182(resf(k, 2))
-                pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
             End If
         Next k
 
@@ -350,7 +350,7 @@ Label_1:
         For k = 0 To 1
             If ud(k) <> -1 Then
                 kstr1(k) = col_182(resf(k, 4)) + "," + col_182(resf(k, 6))
-                pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
             End If
         Next k
 
@@ -361,7 +361,7 @@ Label_1:
             For k = 0 To 1
                 If ud(k) <> -1 Then
                     kstr1(k) = col_182(resf(k, n)) + "," + col_182(resf(k, n + 1))
-                    pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                    pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
                 End If
             Next k
 
@@ -369,7 +369,7 @@ Label_1:
             For k = 0 To 1
                 If ud(k) <> -1 Then
                     kstr1(k) = col_182(resf(k, n + 3))
-                    pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                    pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
                 End If
             Next k
 
@@ -377,7 +377,7 @@ Label_1:
             For k = 0 To 1
                 If ud(k) <> -1 Then
                     kstr1(k) = col_182(resf(k, n + 2)) + col_183(resf(k, 32 + kk))
-                    pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                    pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
                 End If
             Next k
         Next kk
@@ -390,7 +390,7 @@ Label_1:
                 ' exceed 0.01.
                 If ud(k) <> -1 And resf(k, 35 + kk) > 0.01 Then
                     kstr1(k) = col_182(resf(k, n + 1)) + col_183(resf(k, 35 + kk))
-                    pr_print1(g, fn, rline, mo_ofs + point * k, kstr1(k))
+                    pr_print1(g, fn, rline, mo_ofs + u_sp * k, kstr1(k))
                 End If
             Next k
         Next kk

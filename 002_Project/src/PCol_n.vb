@@ -547,7 +547,7 @@ Public Class PCol_n
 
         Dim i As Integer = 0, cnt As Integer
         Dim s, d As Short
-        Dim code As Integer
+        Dim at_limit As Integer
         Dim p As Integer
         Dim max_shape_num As Integer = 114 + c_pat
 
@@ -555,7 +555,7 @@ Public Class PCol_n
 
 
         For cnt = 1 To counter
-            code = 0
+            at_limit = 0
             p = (cnt - 1) * datsize + 1
 
             ' 51 + 336 skips the 51 bytes ahead of the singles and the 84 singles themselves (22 +
@@ -570,16 +570,16 @@ Public Class PCol_n
             FileGet(1, d)    'opt(0)
             FileGet(1, d)    'opt(1)
 
-            code = 0
+            at_limit = 0
 
             ' A type 6 shape number above 114 + c_pat is clamped to 114. A type 7 number above
             ' h_pat is clamped to h_pat, or, when h_pat is 0, the member becomes type 2 with shape
             ' 73.
             If s = 6 And d > max_shape_num Then
-                code = code + 1
+                at_limit = at_limit + 1
                 d = 114
             ElseIf s = 7 And d > h_pat Then
-                code = code + 1
+                at_limit = at_limit + 1
                 If h_pat = 0 Then
                     s = 2
                     d = 73
@@ -590,14 +590,14 @@ Public Class PCol_n
             End If
 
             ' Only corrected records are written back, both the type and the shape number.
-            If code > 0 Then
+            If at_limit > 0 Then
 
 
                 FilePut(1, s, p)
                 FilePut(1, d, p + 6)
             End If
 
-            i = i + code
+            i = i + at_limit
 
         Next
 

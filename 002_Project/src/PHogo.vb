@@ -55,7 +55,7 @@ Public Class PHogo
         Dim f As Integer
         Dim pro() As Single
         Dim m, c As Integer
-        Dim rest(55) As Single
+        Dim resf(55) As Single
         Dim resi() As Integer
         Dim npage As Integer
         Dim ndata As Integer
@@ -104,7 +104,7 @@ Public Class PHogo
                 f = onoff(ir)            ' 選られたデータを出力  // 97.5.22
             End If
             If (f) Then
-                If (hogo_ref(ds, dtf, dti, pro, rest, resi, s, ir) > 0) Then '//26.1.10
+                If (hogo_ref(ds, dtf, dti, pro, resf, resi, s, ir) > 0) Then '//26.1.10
 
                     If (npage = 1 And pr_query_page()) Then ' 継続頁　//105.10.17 //107.6.12 '//'101.7.7
                         onf = 0
@@ -113,7 +113,7 @@ Public Class PHogo
                         End If
                         oc = 1
                     End If
-                    hogo_181(g, ds, dtf, dti, pro, rest, resi, s)
+                    hogo_181(g, ds, dtf, dti, pro, resf, resi, s)
                     onf = onf + 1
                     ' Once pr_yn records fill a page and more remain, the next record number is
                     ' returned so the caller starts a new page with it.

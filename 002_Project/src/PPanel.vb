@@ -281,17 +281,17 @@ Public Class PPanel
         '記述的なデータの印字============================================================================
         pr_box(g, 0.0, line_h, pr_xw * chrx, (pr_yw - 1) * line_h, 1)
 
-        Dim sym As Integer
-        Dim seg As Integer
+        Dim k As Integer
+        Dim ind As Integer
         Dim st As String
         Dim ist As Single = 0.0#
 
-        ' Uses the same remainder as panel_180, so seg always indexes a type_ind row 0..8.
-        seg = dati(0) Mod MAX_TYPE
+        ' Uses the same remainder as panel_180, so ind always indexes a type_ind row 0..8.
+        ind = dati(0) Mod MAX_TYPE
 
         m_st(0) = "接合部の形式： "
 
-        Select Case seg
+        Select Case ind
             Case 0
                 m_st(1) = "┼"
             Case 1
@@ -317,7 +317,7 @@ Public Class PPanel
 
         m_st(0) = "左側の梁： "
         m_st(2) = ""
-        If type_ind(seg, BEAM_L) = 0 Then
+        If type_ind(ind, BEAM_L) = 0 Then
             m_st(1) = "なし"
         Else
             m_st(1) = float_to_str(datf(0), 0) + " x " + float_to_str(datf(1), 0)
@@ -337,7 +337,7 @@ Public Class PPanel
         '右側の梁データ
         m_st(0) = "右側の梁： "
         m_st(2) = ""
-        If type_ind(seg, BEAM_R) = 0 Then
+        If type_ind(ind, BEAM_R) = 0 Then
             m_st(1) = "なし"
 
         Else
@@ -356,42 +356,42 @@ Public Class PPanel
         pr_print1(g, font_m, pp(ist), 2.0, m_st(0) + m_st(1) + m_st(2))
 
         m_st(0) = "下側の柱： "
-        If type_ind(seg, COL_B) = 0 Then
+        If type_ind(ind, COL_B) = 0 Then
             m_st(1) = "なし"
         Else
             m_st(1) = float_to_str(datf(6), 0) + " x " + float_to_str(datf(7), 0)
         End If
 
         m_st(2) = ", 上側の柱： "
-        If type_ind(seg, COL_T) = 0 Then
+        If type_ind(ind, COL_T) = 0 Then
             m_st(3) = "なし"
         Else
             m_st(3) = float_to_str(datf(9), 0) + " x " + float_to_str(datf(10), 0)
         End If
         pr_print1(g, font_m, pp(ist), 2.0, m_st(0) + m_st(1) + m_st(2) + m_st(3))
-        For sym = 0 To 3
-            m_st(sym) = ""
-        Next sym
+        For k = 0 To 3
+            m_st(k) = ""
+        Next k
 
-        If type_ind(seg, BEAM_L) > 0 Then
+        If type_ind(ind, BEAM_L) > 0 Then
             m_st(0) = "左側の梁： "
             st = Format(datf(13), "##0.00")
             m_st(0) = m_st(0) + st
         End If
-        If type_ind(seg, BEAM_R) > 0 Then
+        If type_ind(ind, BEAM_R) > 0 Then
             m_st(1) = "右側の梁： "
-            If type_ind(seg, BEAM_L) > 0 Then
+            If type_ind(ind, BEAM_L) > 0 Then
                 m_st(1) = ", " + m_st(1)
             End If
             st = Format(datf(15), "##0.00")
             m_st(1) = m_st(1) + st
         End If
-        If type_ind(seg, COL_B) > 0 Then
+        If type_ind(ind, COL_B) > 0 Then
             m_st(2) = ", 下側の柱： "
             st = Format(datf(17), "##0.00")
             m_st(2) = m_st(2) + st
         End If
-        If type_ind(seg, COL_T) > 0 Then
+        If type_ind(ind, COL_T) > 0 Then
             m_st(3) = ", 上側の柱： "
             st = Format(datf(19), "##0.00")
             m_st(3) = m_st(3) + st
@@ -411,17 +411,17 @@ Public Class PPanel
         ' Only one main-bar grade is printed: the left beam's when that beam exists, otherwise the
         ' right beam's.
         If dati(19) = 0 Then
-            If type_ind(seg, BEAM_L) > 0 Then
+            If type_ind(ind, BEAM_L) > 0 Then
                 ' kei_mat maps a bar size index to an index into bar_m_c, so it needs one entry
                 ' per bar size (11).
                 m_st(1) = ", 鉄筋 " + bar_m_c(kei_mat(dati(9))) + "(主筋)"
-            ElseIf type_ind(seg, BEAM_R) > 0 Then
+            ElseIf type_ind(ind, BEAM_R) > 0 Then
                 m_st(1) = ", 鉄筋 " + bar_m_c(kei_mat(dati(11))) + "(主筋)"
             End If
 
-            If type_ind(seg, BEAM_L) > 0 And dati(3) > 0 Then
+            If type_ind(ind, BEAM_L) > 0 And dati(3) > 0 Then
                 m_st(2) = " " + bar_m_c(kei_mat(dati(10))) + "(スラブ筋)"
-            ElseIf type_ind(seg, BEAM_R) > 0 And dati(6) > 0 Then
+            ElseIf type_ind(ind, BEAM_R) > 0 And dati(6) > 0 Then
                 m_st(2) = " " + bar_m_c(kei_mat(dati(12))) + "(スラブ筋)"
             End If
 

@@ -202,7 +202,7 @@ Public Class PPhc
         Dim style As Integer = 0
         Dim width As Integer = 2
         Dim fnt As Font
-        Dim his As Single
+        Dim he As Single
         fnt = New Font(pr_font_name, pr_font_size2)
         Try
         Dim str As String
@@ -216,11 +216,11 @@ Public Class PPhc
 
         ' A PDF page has no Graphics: its text height is 1.05 times the font size, as pdf_init takes it.
         If g Is Nothing Then
-            his = CType(1.05 * pr_font_size2, Single)
+            he = CType(1.05 * pr_font_size2, Single)
         Else
-            his = fnt.GetHeight(g)
+            he = fnt.GetHeight(g)
         End If
-        cen = his / 2
+        cen = he / 2
         'line5
         Call pr_line(g, x0 - 0.25 * w, y0, x0 + 1.25 * w, y0, 0, 1)
         'line1
@@ -245,12 +245,12 @@ Public Class PPhc
         Call pr_print0(g, fnt, xplus - 2 * cen, y0 + 0.5 * cen, str)
         'minMmax
         str = float_to_int_to_str(mmax)
-        Call pr_print0(g, fnt, xmin - (str.Length + 1.5) * cen, zp0 - 0.5 * his, str)
+        Call pr_print0(g, fnt, xmin - (str.Length + 1.5) * cen, zp0 - 0.5 * he, str)
         'minMo
         Dl = y0 - (w / 2) * (m0 / mmax)
         Call pr_line(g, xmin - 0.5 * cen, Dl, xmin + 0.5 * cen, Dl, 0, 1)
         str = float_to_int_to_str(m0)
-        Call pr_print0(g, fnt, xmin - (str.Length + 1.5) * cen, Dl - 0.5 * his, str)
+        Call pr_print0(g, fnt, xmin - (str.Length + 1.5) * cen, Dl - 0.5 * he, str)
         Call pr_print0(g, fnt, xmin, y0 + 0.5 * cen, "0")
         ' Axes and labels are already drawn; the load box is added only when some load is
         ' non-zero.

@@ -83,7 +83,7 @@ Public Class PPile
         Dim endp As Integer
         Dim m_c As Integer
 
-        Dim line As Integer
+        Dim i_flag As Integer
         Dim lcount As Integer
         pnum = pr_page_count
         stp = pr_data_count
@@ -92,7 +92,7 @@ Public Class PPile
         cur_y = origin_y
 
         pr_page(g, pnum)
-        line = 0
+        i_flag = 0
         lcount = 0
         ' 　全ての鉄筋径をバーテーブルに登録
         If (pr_detail3 > 0) Then
@@ -113,11 +113,11 @@ Public Class PPile
             Call write_detail(g, 2, "R04")
             Call write_detail(g, 3, "R04")
             If (pr_query_page) Then
-                If (pr_xn = 1 Or line = 1) Then
+                If (pr_xn = 1 Or i_flag = 1) Then
                     ' Only the header fits on this page, so printing restarts at record 1.
                     Return (1)
                 End If
-                line = 1
+                i_flag = 1
             End If
         End If
         ' 全行印刷か、ONOFFをチェックして印刷するか決定（pr_some_data)
@@ -134,17 +134,17 @@ Public Class PPile
         ' 一行のデータを印刷
         For lp = stp To endp
             m_c = 1
-            If (pr_some_data = 1) Then m_c = CInt(onoff(lp))
+            If (pr_some_data = 1) Then m_c = onoff(lp)
             If (m_c <> 0) Then
                 rs = pile_ref(datf, dati, resf, title, kei_mat, lp)
                 If (rs > 0) Then
                     ' ページ印刷の判定
                     If (pnum = 1 And pr_query_page()) Then
                         lcount = 0
-                        If (pr_xn = 1 Or line = 1) Then
+                        If (pr_xn = 1 Or i_flag = 1) Then
                             Return (lp)
                         End If
-                        line = 1
+                        i_flag = 1
                     End If
                     ' １データ印刷処理
                     Call pile_181(g, datf, dati, resf, title, kei_mat)
@@ -153,12 +153,12 @@ Public Class PPile
                     If (lp >= counter) Then
                     ElseIf (lcount = pr_yn) Then
                         lcount = 0
-                        If (pr_xn = 1 Or line = 1) Then
+                        If (pr_xn = 1 Or i_flag = 1) Then
                             Return (lp + 1)
                         End If
-                        line = 1
+                        i_flag = 1
                     End If
-                    Call pr_set_info(line, lcount)
+                    Call pr_set_info(i_flag, lcount)
                 Else
                     Return (0)
                 End If

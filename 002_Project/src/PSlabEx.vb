@@ -178,10 +178,10 @@ Public Class PSlabEx
     Private Sub slab_181(ByVal g As Graphics, ByVal datf() As Single, ByVal dati() As Integer, ByVal resf() As Double, ByVal title As String)
         Dim mess As String
         Dim nn As Integer
-        Dim small As Font
+        Dim printFont As Font
         Dim y As Single
 
-        small = New Font(pr_font_name, CSng(pr_font_size1))
+        printFont = New Font(pr_font_name, CSng(pr_font_size1))
 
         ' slab_182 leaves the chart scale set, so the text for each slab starts again at 1.
         pr_scale_x = 1.0!
@@ -194,13 +194,13 @@ Public Class PSlabEx
 
         y = 12
 
-        Call pr_print1(g, small, 1, 2, "計算条件")
+        Call pr_print1(g, printFont, 1, 2, "計算条件")
         mess = "Lx = " + Format(datf(0), "##0.00")
         mess = mess + ", Ly = " + Format(datf(1), "##0.00")
         mess = mess + ", t = " + Format(datf(2), "####0")
         mess = mess + ", コンクリート Fc" + Format(datf(8), "####0")
         mess = mess + " ( 単位重量 " + Format(datf(9), "####0.0") + " )"
-        Call pr_print1(g, small, 1, y, mess)
+        Call pr_print1(g, printFont, 1, y, mess)
 
         ' dati(5) = 0 means the impact inputs were used. Otherwise the displacement was entered
         ' directly and the impact line is not printed.
@@ -208,7 +208,7 @@ Public Class PSlabEx
             mess = "衝撃力 V0(N･s) = " + Format(datf(3), "##0.00")
             mess = mess + ", 作用時間 t0(s) = " + Format(datf(4), "##0.00")
             mess = mess + ", 減衰定数 h = " + Format(datf(5), "##0.00")
-            Call pr_print1(g, small, 2, y, mess)
+            Call pr_print1(g, printFont, 2, y, mess)
         End If
 
         mess = "性能評価の指標  "
@@ -219,15 +219,15 @@ Public Class PSlabEx
         Else
             mess = mess + "日本建築学会「建築物の振動に関する居住性能評価指針」による"
         End If
-        Call pr_print1(g, small, 3, 2, mess)
+        Call pr_print1(g, printFont, 3, 2, mess)
 
-        Call pr_print1(g, small, 4, 2, "計算結果")
+        Call pr_print1(g, printFont, 4, 2, "計算結果")
         mess = "全質量 M(kg) = " + Format(resf(0), "#####0.00")
         mess = mess + ", 有効質量 Me(kg) = " + Format(resf(1), "#####0.00")
-        Call pr_print1(g, small, 4, y, mess)
+        Call pr_print1(g, printFont, 4, y, mess)
         mess = "固有振動数 fv(Hz) = " + Format(resf(2), "#####0.00")
         mess = mess + " ( 固有振動数の増大率 " + Format(datf(7), "#####0.00") + " )"
-        Call pr_print1(g, small, 5, y, mess)
+        Call pr_print1(g, printFont, 5, y, mess)
         mess = "変位振幅(μ) = " + Format(resf(3), "#####0.00")
         If dati(5) = 0 Then
             mess = mess + ", 変位振幅の実効値(μ) = " + Format(resf(5), "#####0.00")
@@ -235,7 +235,7 @@ Public Class PSlabEx
         Else
             mess = mess + " ( 直接入力 )"
         End If
-        Call pr_print1(g, small, 6, y, mess)
+        Call pr_print1(g, printFont, 6, y, mess)
 
         If dati(0) = 0 Then
             nn = 2 ^ dati(1)
@@ -251,20 +251,20 @@ Public Class PSlabEx
         Else
             mess = mess + " が確保されていない"
         End If
-        Call pr_print2(g, small, 7, 2, "性能検証", y, mess)
+        Call pr_print2(g, printFont, 7, 2, "性能検証", y, mess)
 
 
         ' The chart is placed 20 characters right and 12 lines down, below the text rows.
         cur_x = cur_x + 20 * chrx
         cur_y = cur_y + 12 * line_h
         Call slab_182(g, dati, resf)
-        small.Dispose()
+        printFont.Dispose()
 
     End Sub
 
     Private Sub slab_182(ByVal g As Graphics, ByVal dati() As Integer, ByVal resf() As Double)
-        Dim small As Font
-        Dim mark As Font
+        Dim font1 As Font
+        Dim font2 As Font
         Dim i, k As Integer
         Dim a As Double
         Dim cx, cy As Single
@@ -275,8 +275,8 @@ Public Class PSlabEx
         Dim mess As String
         Dim base_style As Integer
 
-        small = New Font(pr_font_name, CSng(pr_font_size1))
-        mark = New Font(pr_font_name, CSng(pr_font_size1), FontStyle.Bold)
+        font1 = New Font(pr_font_name, CSng(pr_font_size1))
+        font2 = New Font(pr_font_name, CSng(pr_font_size1), FontStyle.Bold)
 
         ' The same factor on both axes keeps a decade the same length in x and y, so the diagonals
         ' stay at 45°.
@@ -296,7 +296,7 @@ Public Class PSlabEx
         Next
 
         y1 = 318.0! + cy / 4.0#
-        Call pr_print0(g, small, 0.0!, y1, "1")
+        Call pr_print0(g, font1, 0.0!, y1, "1")
         For i = 2 To 10
             For k = 0 To 1
 
@@ -306,7 +306,7 @@ Public Class PSlabEx
                 ' to 1.000 on the vertical axis.
                 If i Mod 5 = 0 Then
                     hz = i * 10 ^ k
-                    Call pr_print0(g, small, x1 - cx, y1, CStr(hz))
+                    Call pr_print0(g, font1, x1 - cx, y1, CStr(hz))
                 End If
 
             Next k
@@ -320,7 +320,7 @@ Public Class PSlabEx
                 If i Mod 5 = 0 Then
                     hz = i * 10 ^ k
                     mess = Format(0.001 * hz, "0.000")
-                    Call pr_print0(g, small, x, y1 - cy / 2, mess)
+                    Call pr_print0(g, font1, x, y1 - cy / 2, mess)
                 End If
 
             Next k
@@ -336,7 +336,7 @@ Public Class PSlabEx
         x2 = OriginX + 212.0!
         y2 = y0
         Call pr_line(g, x1, y1, x2, y2, 0, base_style)
-        Call pr_print0(g, small, x2 + 2 * cx, y2 - cy / 2, "0.1")
+        Call pr_print0(g, font1, x2 + 2 * cx, y2 - cy / 2, "0.1")
         For k = 0 To 3
             For i = 2 To 10
                 x = x0 - k * pr_unit1 - logh(i - 1) * pr_unit1
@@ -359,7 +359,7 @@ Public Class PSlabEx
                     If i Mod 5 = 0 Then
                         hz = i * 10 ^ k
                         mess = Format(0.1 * hz, "#0.0")
-                        Call pr_print0(g, small, x2 + cx + (4 - Len(mess)) * cx, y2 - cy / 2, mess)
+                        Call pr_print0(g, font1, x2 + cx + (4 - Len(mess)) * cx, y2 - cy / 2, mess)
                     End If
                 End If
                 Call pr_line(g, x1, y1, x2, y2, 0, base_style)
@@ -404,7 +404,7 @@ Public Class PSlabEx
                     y2 = OriginY - 318.0!
                     If i Mod 5 = 0 Then
                         hz = i * 10 ^ k / 10
-                        Call pr_print0(g, small, x2 - 2 * cx, y2 - cy - cy / 4.0#, CStr(hz))
+                        Call pr_print0(g, font1, x2 - 2 * cx, y2 - cy - cy / 4.0#, CStr(hz))
                     End If
                 End If
                 Call pr_line(g, x1, y1, x2, y2, 0, base_style)
@@ -441,7 +441,7 @@ Public Class PSlabEx
                     y1 = y
                 Next k
                 ' The labels 1, 2, 4 and 8 match the 環境係数 that slab_181 prints as 2 ^ dati(1).
-                Call pr_print0(g, mark, x + cx, y - cy / 2.0#, CStr(2 ^ i))
+                Call pr_print0(g, font2, x + cx, y - cy / 2.0#, CStr(2 ^ i))
             Next i
         Else
             ' ﾚﾍﾞﾙV-10〜V-90に対する速度の上限値
@@ -460,7 +460,7 @@ Public Class PSlabEx
                 Next k
                 ' The labels V-10 to V-90 in steps of 20 match the level that slab_181 prints as
                 ' 10 + 20 × dati(2).
-                Call pr_print0(g, mark, x + cx, y - cy / 2.0#, "V-" & CStr(hz))
+                Call pr_print0(g, font2, x + cx, y - cy / 2.0#, "V-" & CStr(hz))
                 hz = hz + 20
             Next i
         End If
@@ -468,18 +468,18 @@ Public Class PSlabEx
         base_style = 0
         Call pr_line(g, 0.0!, 318.0!, 212.0!, 318.0!, 0, base_style)
         Call pr_line(g, 0.0!, 0.0!, 0.0!, 318.0!, 0, base_style)
-        Call pr_print0(g, small, OriginX + 106.0! - 4 * cx, OriginY + 2 * cy, "振動数 (Hz)")
-        Call pr_print0(g, small, OriginX + 106.0! - 4 * cx, OriginY - 318.0! - 3 * cy, "加速度 (cm/s/s)")
+        Call pr_print0(g, font1, OriginX + 106.0! - 4 * cx, OriginY + 2 * cy, "振動数 (Hz)")
+        Call pr_print0(g, font1, OriginX + 106.0! - 4 * cx, OriginY - 318.0! - 3 * cy, "加速度 (cm/s/s)")
 
         ' 148.4 is 1.4 decades × 106 above the bottom edge, and 127.2 is 1.2 decades × 106.
         y1 = OriginY - 148.39999999999998
-        Call pr_print0(g, small, OriginX - 14 * cx, y1 - cy, "速度 (cm/s)")
+        Call pr_print0(g, font1, OriginX - 14 * cx, y1 - cy, "速度 (cm/s)")
         y1 = OriginY - 127.19999999999999
-        Call pr_print0(g, small, OriginX + 212.0! + 5 * cx, y1 - cy, "変位 (μm)")
+        Call pr_print0(g, font1, OriginX + 212.0! + 5 * cx, y1 - cy, "変位 (μm)")
 
         Call slab_183(g, resf(2), resf(5))
-        small.Dispose()
-        mark.Dispose()
+        font1.Dispose()
+        font2.Dispose()
 
     End Sub
 

@@ -180,7 +180,7 @@ Public Class PYukoRC
     End Function
 
     Private Sub beam_181(ByVal g As System.Drawing.Graphics, ByVal datf() As Single, ByVal dati() As Integer, ByVal resf() As Double, ByVal kei_mat() As Integer, ByVal title As String)
-        Dim sheet As String
+        Dim str As String
         Dim myFont As New System.Drawing.Font(RC6Mod.pr_font_name, CType(RC6Mod.pr_font_size1, Single))
 
         RC6Mod.pr_scale_x = 1.0
@@ -190,107 +190,107 @@ Public Class PYukoRC
 
         RC6Mod.pr_box(g, 0, RC6Mod.line_h, RC6Mod.pr_xw * RC6Mod.chrx, (RC6Mod.pr_yw - 1) * RC6Mod.line_h, 1)
 
-        sheet = "梁の断面 B = " & Format(datf(0), "#####0")
-        sheet = sheet & ", D = " & Format(datf(1), "#####0")
+        str = "梁の断面 B = " & Format(datf(0), "#####0")
+        str = str & ", D = " & Format(datf(1), "#####0")
         ' Effective depth d is D minus datf(5); e.g. D = 700 and datf(5) = 70 give d = 630.
-        sheet = sheet & ", d = " & Format(datf(1) - datf(5), "#####0")
-        sheet = sheet & ", コンクリート強度 Fc" & Format(datf(10), "#####0")
-        RC6Mod.pr_print1(g, myFont, 1, 2, sheet)
+        str = str & ", d = " & Format(datf(1) - datf(5), "#####0")
+        str = str & ", コンクリート強度 Fc" & Format(datf(10), "#####0")
+        RC6Mod.pr_print1(g, myFont, 1, 2, str)
 
-        sheet = "梁の配筋 主筋径 " & RC6Mod.bar_d_c(dati(0))
+        str = "梁の配筋 主筋径 " & RC6Mod.bar_d_c(dati(0))
         If dati(17) = 1 Then
             ' kei_mat maps a bar diameter index to a material index in bar_m_c.
-            sheet = sheet & "(" & RC6Mod.bar_m_c(kei_mat(dati(0))) & ")"
+            str = str & "(" & RC6Mod.bar_m_c(kei_mat(dati(0))) & ")"
         End If
-        sheet = sheet & ", 本数 " & dati(1) & "(左端上) "
-        sheet = sheet & dati(2) & "(左端下) "
-        sheet = sheet & dati(3) & "(右端上) "
-        sheet = sheet & dati(4) & "(右端下)"
-        RC6Mod.pr_print1(g, myFont, 2, 2, sheet)
+        str = str & ", 本数 " & dati(1) & "(左端上) "
+        str = str & dati(2) & "(左端下) "
+        str = str & dati(3) & "(右端上) "
+        str = str & dati(4) & "(右端下)"
+        RC6Mod.pr_print1(g, myFont, 2, 2, str)
 
-        sheet = "孔の直径 " & Format(datf(2), "#####0")
-        sheet = sheet & ", 孔周囲の補強筋の有効範囲 c = " & Format(resf(9), "#####0")
-        RC6Mod.pr_print1(g, myFont, 3, 2, sheet)
+        str = "孔の直径 " & Format(datf(2), "#####0")
+        str = str & ", 孔周囲の補強筋の有効範囲 c = " & Format(resf(9), "#####0")
+        RC6Mod.pr_print1(g, myFont, 3, 2, str)
 
 
-        sheet = "縦方向の補強筋 "
+        str = "縦方向の補強筋 "
         If dati(9) = 1 Then
-            sheet = sheet & dati(10) & "-" & RC6Mod.bar_d_c(dati(11))
+            str = str & dati(10) & "-" & RC6Mod.bar_d_c(dati(11))
 
-            sheet = sheet & " ( ps = " & Format(resf(11), "0.0000")
+            str = str & " ( ps = " & Format(resf(11), "0.0000")
             ' The index is Sn, which is 24, so changing Sn also changes which result is printed
             ' here.
-            sheet = sheet & ", σy = " & Format(resf(Sn), "####0") & "N/mm2 )"
+            str = str & ", σy = " & Format(resf(Sn), "####0") & "N/mm2 )"
         Else
-            sheet = sheet & "なし"
+            str = str & "なし"
         End If
-        RC6Mod.pr_print1(g, myFont, 4, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 4, 2, str)
 
-        sheet = "斜め45度方向の補強筋 "
+        str = "斜め45度方向の補強筋 "
         If dati(12) = 1 Then
-            sheet = sheet & dati(13) & "-" & RC6Mod.bar_d_c(dati(14))
-            sheet = sheet & " ( ps = " & Format(resf(14), "0.0000")
-            sheet = sheet & ", σy = " & Format(resf(25), "####0") & "N/mm2 )"
+            str = str & dati(13) & "-" & RC6Mod.bar_d_c(dati(14))
+            str = str & " ( ps = " & Format(resf(14), "0.0000")
+            str = str & ", σy = " & Format(resf(25), "####0") & "N/mm2 )"
         Else
-            sheet = sheet & "なし"
+            str = str & "なし"
         End If
-        RC6Mod.pr_print1(g, myFont, 5, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 5, 2, str)
 
-        sheet = "ワイヤメッシュ筋 "
+        str = "ワイヤメッシュ筋 "
         If dati(15) = 1 Then
             ' dati(16) selects the mesh: 0 prints 6φ, 1 prints D6, and 2 prints the entered area
             ' datf(7) with the spacing.
             If dati(16) <> 2 Then
                 If dati(16) = 0 Then
-                    sheet = sheet & "6φ"
+                    str = str & "6φ"
                 Else
-                    sheet = sheet & "D6"
+                    str = str & "D6"
                 End If
-                sheet = sheet & "@" & Format(datf(8), "####0")
+                str = str & "@" & Format(datf(8), "####0")
             Else
-                sheet = sheet & "断面積 " & Format(datf(7), "####0") & "mm2"
-                sheet = sheet & ", 間隔 @" & Format(datf(8), "####0")
+                str = str & "断面積 " & Format(datf(7), "####0") & "mm2"
+                str = str & ", 間隔 @" & Format(datf(8), "####0")
             End If
-            sheet = sheet & " ( ps = " & Format(resf(17), "0.0000")
-            sheet = sheet & ", σy = " & Format(datf(9), "####0") & "N/mm2 )"
+            str = str & " ( ps = " & Format(resf(17), "0.0000")
+            str = str & ", σy = " & Format(datf(9), "####0") & "N/mm2 )"
         Else
-            sheet = sheet & "なし"
+            str = str & "なし"
         End If
-        RC6Mod.pr_print1(g, myFont, 6, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 6, 2, str)
 
-        sheet = "梁の有効長さ " & Format(datf(3), "##0.00") & "m"
-        sheet = sheet & ", 梁の長期せん断力 " & Format(datf(4), "#####0") & "kN"
-        RC6Mod.pr_print1(g, myFont, 7, 2, sheet)
+        str = "梁の有効長さ " & Format(datf(3), "##0.00") & "m"
+        str = str & ", 梁の長期せん断力 " & Format(datf(4), "#####0") & "kN"
+        RC6Mod.pr_print1(g, myFont, 7, 2, str)
 
         If dati(17) = 1 Then
-            sheet = "梁のMyに考慮するスラブ筋 "
+            str = "梁のMyに考慮するスラブ筋 "
             If dati(5) > 0 Then
-                sheet = sheet & dati(5) & "-" & RC6Mod.bar_d_c(dati(6))
-                sheet = sheet & "(" & RC6Mod.bar_m_c(kei_mat(dati(6))) & ")"
+                str = str & dati(5) & "-" & RC6Mod.bar_d_c(dati(6))
+                str = str & "(" & RC6Mod.bar_m_c(kei_mat(dati(6))) & ")"
             Else
-                sheet = sheet & "なし"
+                str = str & "なし"
             End If
-            sheet = sheet & ", 梁のMyの割増率 " & Format(datf(6), "#0.00")
-            RC6Mod.pr_print1(g, myFont, 8, 2, sheet)
+            str = str & ", 梁のMyの割増率 " & Format(datf(6), "#0.00")
+            RC6Mod.pr_print1(g, myFont, 8, 2, str)
         End If
 
         ' dati(17) = 1 takes design shear from yielding at both ends with ΣMy = resf(4) + resf(5).
         ' Otherwise the directly entered shear is printed.
         If dati(17) = 1 Then
-            sheet = "両端降伏時の設計せん断力 Q = " & Format(resf(6), "######0") & "kN"
-            sheet = sheet & " ( ΣMy = " & Format(resf(4) + resf(5), "######0") & "kN･m )"
+            str = "両端降伏時の設計せん断力 Q = " & Format(resf(6), "######0") & "kN"
+            str = str & " ( ΣMy = " & Format(resf(4) + resf(5), "######0") & "kN･m )"
         Else
-            sheet = "直接入力による設計せん断力 Q = " & Format(resf(6), "######0") & "kN"
+            str = "直接入力による設計せん断力 Q = " & Format(resf(6), "######0") & "kN"
         End If
-        RC6Mod.pr_print1(g, myFont, 10, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 10, 2, str)
 
-        sheet = "終局せん断強度 Qsuo = " & Format(resf(21), "######0") & "kN"
-        sheet = sheet & " ( pt = " & Format(resf(7), "0.0000")
-        sheet = sheet & ", M/Qd = " & Format(resf(8), "0.00") & " )"
-        RC6Mod.pr_print1(g, myFont, 11, 2, sheet)
+        str = "終局せん断強度 Qsuo = " & Format(resf(21), "######0") & "kN"
+        str = str & " ( pt = " & Format(resf(7), "0.0000")
+        str = str & ", M/Qd = " & Format(resf(8), "0.00") & " )"
+        RC6Mod.pr_print1(g, myFont, 11, 2, str)
 
-        sheet = "→ 安全率 Qsuo / Q = " & Format(resf(22), "#0.00")
-        RC6Mod.pr_print1(g, myFont, 12, 2, sheet)
+        str = "→ 安全率 Qsuo / Q = " & Format(resf(22), "#0.00")
+        RC6Mod.pr_print1(g, myFont, 12, 2, str)
         myFont.Dispose()
 
     End Sub
@@ -517,7 +517,7 @@ Public Class PYukoSRC
     End Function
 
     Private Sub beam_181(ByVal g As System.Drawing.Graphics, ByVal datf() As Single, ByVal dati() As Integer, ByVal resf() As Double, ByVal kei_mat() As Integer, ByVal title As String)
-        Dim sheet As String
+        Dim str As String
         Dim myFont As System.Drawing.Font
         Dim i2 As Integer
         Dim b_mom As String
@@ -535,28 +535,28 @@ Public Class PYukoSRC
 
         RC6Mod.pr_box(g, 0, RC6Mod.line_h, RC6Mod.pr_xw * RC6Mod.chrx, (RC6Mod.pr_yw - 1) * RC6Mod.line_h, 1)
 
-        sheet = "梁の断面 B = " & Format(datf(0), "#####0")
-        sheet = sheet & ", D = " & Format(datf(1), "#####0")
-        sheet = sheet & ", d = " & Format(datf(1) - datf(5), "#####0")
-        sheet = sheet & ", コンクリート強度 Fc" & Format(datf(10), "#####0")
-        RC6Mod.pr_print1(g, myFont, 1, 2, sheet)
+        str = "梁の断面 B = " & Format(datf(0), "#####0")
+        str = str & ", D = " & Format(datf(1), "#####0")
+        str = str & ", d = " & Format(datf(1) - datf(5), "#####0")
+        str = str & ", コンクリート強度 Fc" & Format(datf(10), "#####0")
+        RC6Mod.pr_print1(g, myFont, 1, 2, str)
 
-        sheet = "梁の配筋 主筋径 " & RC6Mod.bar_d_c(dati(0))
+        str = "梁の配筋 主筋径 " & RC6Mod.bar_d_c(dati(0))
         If dati(17) = 1 Then
-            sheet = sheet & "(" & RC6Mod.bar_m_c(kei_mat(dati(0))) & ")"
+            str = str & "(" & RC6Mod.bar_m_c(kei_mat(dati(0))) & ")"
         End If
-        sheet = sheet & ", 本数 " & dati(1) & "(左端上) "
-        sheet = sheet & dati(2) & "(左端下) "
-        sheet = sheet & dati(3) & "(右端上) "
-        sheet = sheet & dati(4) & "(右端下)"
+        str = str & ", 本数 " & dati(1) & "(左端上) "
+        str = str & dati(2) & "(左端下) "
+        str = str & dati(3) & "(右端上) "
+        str = str & dati(4) & "(右端下)"
 
-        RC6Mod.pr_print1(g, myFont, 2, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 2, 2, str)
 
         For i2 = 0 To 3
             std(i2) = datf(12 + i2)
         Next
         RC6Mod.prn_stl(15, std, dati(19), b_mom)
-        sheet = "梁の鉄骨 端部 " & Trim(b_mom)
+        str = "梁の鉄骨 端部 " & Trim(b_mom)
 
         ' When dati(18) is nonzero, std still holds the end-section values, so the centre is
         ' printed from the same dimensions with its own type dati(20).
@@ -566,112 +566,112 @@ Public Class PYukoSRC
             Next
         End If
         RC6Mod.prn_stl(15, std, dati(20), b_mom)
-        sheet = sheet & ", 中央部 " & Trim(b_mom)
-        RC6Mod.pr_print1(g, myFont, 3, 2, sheet)
+        str = str & ", 中央部 " & Trim(b_mom)
+        RC6Mod.pr_print1(g, myFont, 3, 2, str)
 
-        sheet = "孔の直径 " & Format(datf(2), "#####0")
+        str = "孔の直径 " & Format(datf(2), "#####0")
         If dati(21) = 0 Then
             b_mom = "なし"
         Else
             b_mom = "あり"
         End If
-        sheet = sheet & ", 孔縁のフランジ " & b_mom
-        RC6Mod.pr_print1(g, myFont, 4, 2, sheet)
+        str = str & ", 孔縁のフランジ " & b_mom
+        RC6Mod.pr_print1(g, myFont, 4, 2, str)
 
-        sheet = "縦方向の補強筋 "
+        str = "縦方向の補強筋 "
         If dati(9) = 1 Then
-            sheet = sheet & dati(10) & "-" & RC6Mod.bar_d_c(dati(11))
+            str = str & dati(10) & "-" & RC6Mod.bar_d_c(dati(11))
 
-            sheet = sheet & " ( ps = " & Format(resf(11), "0.0000")
-            sheet = sheet & ", σy = " & Format(resf(24), "####0") & "N/mm2 )"
+            str = str & " ( ps = " & Format(resf(11), "0.0000")
+            str = str & ", σy = " & Format(resf(24), "####0") & "N/mm2 )"
         Else
-            sheet = sheet & "なし"
+            str = str & "なし"
         End If
-        RC6Mod.pr_print1(g, myFont, 5, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 5, 2, str)
 
-        sheet = "斜め45度方向の補強筋 "
+        str = "斜め45度方向の補強筋 "
         If dati(12) = 1 Then
-            sheet = sheet & dati(13) & "-" & RC6Mod.bar_d_c(dati(14))
+            str = str & dati(13) & "-" & RC6Mod.bar_d_c(dati(14))
 
-            sheet = sheet & " ( ps = " & Format(resf(14), "0.0000")
-            sheet = sheet & ", σy = " & Format(resf(23), "####0") & "N/mm2 )"
+            str = str & " ( ps = " & Format(resf(14), "0.0000")
+            str = str & ", σy = " & Format(resf(23), "####0") & "N/mm2 )"
         Else
-            sheet = sheet & "なし"
+            str = str & "なし"
         End If
-        RC6Mod.pr_print1(g, myFont, 6, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 6, 2, str)
 
-        sheet = "ワイヤメッシュ筋 "
+        str = "ワイヤメッシュ筋 "
         If dati(15) = 1 Then
             If dati(16) <> 2 Then
                 If dati(16) = 0 Then
-                    sheet = sheet & "6φ"
+                    str = str & "6φ"
                 Else
-                    sheet = sheet & "D6"
+                    str = str & "D6"
                 End If
-                sheet = sheet & "@" & Format(datf(8), "####0")
+                str = str & "@" & Format(datf(8), "####0")
             Else
-                sheet = sheet & "断面積 " & Format(datf(7), "####0") & "mm2"
-                sheet = sheet & ", 間隔 @" & Format(datf(8), "####0")
+                str = str & "断面積 " & Format(datf(7), "####0") & "mm2"
+                str = str & ", 間隔 @" & Format(datf(8), "####0")
             End If
-            sheet = sheet & " ( ps = " & Format(resf(17), "0.0000")
-            sheet = sheet & ", σy = " & Format(datf(9), "####0") & "N/mm2 )"
+            str = str & " ( ps = " & Format(resf(17), "0.0000")
+            str = str & ", σy = " & Format(datf(9), "####0") & "N/mm2 )"
         Else
-            sheet = sheet & "なし"
+            str = str & "なし"
         End If
-        RC6Mod.pr_print1(g, myFont, 7, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 7, 2, str)
 
-        sheet = "梁の有効長さ " & Format(datf(3), "##0.00") & "m"
-        sheet = sheet & ", 梁の長期せん断力 " & Format(datf(4), "#####0") & "kN"
-        RC6Mod.pr_print1(g, myFont, 8, 2, sheet)
+        str = "梁の有効長さ " & Format(datf(3), "##0.00") & "m"
+        str = str & ", 梁の長期せん断力 " & Format(datf(4), "#####0") & "kN"
+        RC6Mod.pr_print1(g, myFont, 8, 2, str)
 
         If dati(17) = 0 Then
-            sheet = "設計せん断力は直接入力による.  Qd = " & Format(datf(11), "#######0") & "kN"
+            str = "設計せん断力は直接入力による.  Qd = " & Format(datf(11), "#######0") & "kN"
         Else
-            sheet = "設計せん断力は両端降伏時の値とする."
-            sheet = sheet & " 考慮するスラブ筋 "
+            str = "設計せん断力は両端降伏時の値とする."
+            str = str & " 考慮するスラブ筋 "
             If dati(5) > 0 Then
-                sheet = sheet & dati(5) & "-" & RC6Mod.bar_d_c(dati(6))
-                sheet = sheet & "(" & RC6Mod.bar_m_c(kei_mat(dati(6))) & ")"
+                str = str & dati(5) & "-" & RC6Mod.bar_d_c(dati(6))
+                str = str & "(" & RC6Mod.bar_m_c(kei_mat(dati(6))) & ")"
             Else
-                sheet = sheet & "なし"
+                str = str & "なし"
             End If
-            sheet = sheet & ", 鋼材強度割増率 " & Format(datf(6), "#0.00")
+            str = str & ", 鋼材強度割増率 " & Format(datf(6), "#0.00")
         End If
-        RC6Mod.pr_print1(g, myFont, 9, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 9, 2, str)
 
-        sheet = "RC部分の設計せん断力 rQd = " & Format(resf(31), "######0") & "kN"
+        str = "RC部分の設計せん断力 rQd = " & Format(resf(31), "######0") & "kN"
         If dati(17) = 0 Then
             ' The RC part takes 1 - resf(26) and the steel part takes resf(26); e.g. resf(26) =
             ' 0.35 prints rMd/M = 0.65 and sMd/M = 0.35.
-            sheet = sheet & " ( rMd/M = " & Format(1 - resf(26), "#0.00") & " )"
+            str = str & " ( rMd/M = " & Format(1 - resf(26), "#0.00") & " )"
         Else
-            sheet = sheet & " ( ΣrMy = " & Format(resf(4) + resf(5), "######0") & "kN･m"
-            sheet = sheet & " , rMd/M = " & Format(1 - resf(26), "#0.00") & " )"
+            str = str & " ( ΣrMy = " & Format(resf(4) + resf(5), "######0") & "kN･m"
+            str = str & " , rMd/M = " & Format(1 - resf(26), "#0.00") & " )"
         End If
-        RC6Mod.pr_print1(g, myFont, 11, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 11, 2, str)
 
-        sheet = "RC部分の許容せん断力 rQa = " & Format(resf(30), "######0") & "kN"
+        str = "RC部分の許容せん断力 rQa = " & Format(resf(30), "######0") & "kN"
         ' Equal values take the Else branch and print "<".
         If resf(30) > resf(31) Then
-            sheet = sheet & " > rQd"
+            str = str & " > rQd"
         Else
-            sheet = sheet & " < rQd"
+            str = str & " < rQd"
         End If
-        sheet = sheet & " ( rQa1 = " & Format(resf(28), "######0") & ", rQa2 = " & Format(resf(29), "######0")
-        sheet = sheet & ", rα = " & Format(resf(27), "#0.00") & " )"
-        RC6Mod.pr_print1(g, myFont, 12, 2, sheet)
+        str = str & " ( rQa1 = " & Format(resf(28), "######0") & ", rQa2 = " & Format(resf(29), "######0")
+        str = str & ", rα = " & Format(resf(27), "#0.00") & " )"
+        RC6Mod.pr_print1(g, myFont, 12, 2, str)
 
-        sheet = "鉄骨部分の設計せん断力 sQd = " & Format(resf(32), "######0") & "kN"
+        str = "鉄骨部分の設計せん断力 sQd = " & Format(resf(32), "######0") & "kN"
         If dati(17) = 0 Then
-            sheet = sheet & " ( sMd/M = " & Format(resf(26), "#0.00") & " )"
+            str = str & " ( sMd/M = " & Format(resf(26), "#0.00") & " )"
         Else
-            sheet = sheet & " ( sMy = " & Format(resf(25), "######0") & "kN･m"
-            sheet = sheet & " , sMd/M = " & Format(resf(26), "#0.00") & " )"
+            str = str & " ( sMy = " & Format(resf(25), "######0") & "kN･m"
+            str = str & " , sMd/M = " & Format(resf(26), "#0.00") & " )"
         End If
-        RC6Mod.pr_print1(g, myFont, 13, 2, sheet)
+        RC6Mod.pr_print1(g, myFont, 13, 2, str)
 
-        sheet = "上記の設計せん断力から求められる必要ウェブ厚 " & Format(resf(34), "##0.00") & "mm"
-        RC6Mod.pr_print1(g, myFont, 14, 2, sheet)
+        str = "上記の設計せん断力から求められる必要ウェブ厚 " & Format(resf(34), "##0.00") & "mm"
+        RC6Mod.pr_print1(g, myFont, 14, 2, str)
         myFont.Dispose()
 
     End Sub
