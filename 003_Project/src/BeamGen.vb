@@ -160,7 +160,7 @@ Module BeamGen
         Dim z1 As Single
         Dim baa As Single
         Dim bac As Single
-        Dim bad As Single
+        Dim bab As Single
 
         '*** 入力チェック ***
         ret = 0
@@ -473,7 +473,7 @@ Module BeamGen
                 ' candidate strengths here are in N.
                 baa = j1 * kst * dty * tana * j + (ds * con_use - 5 * kst * dty / y1) * tb * D * z1 / 2
                 bac = (y1 * ds * con_use + kst * dty) * tana * j / 3
-                bad = y1 * ds * con_use * tana * j / 2					                    'b
+                bab = y1 * ds * con_use * tana * j / 2					                    'b
 
                 'スリット梁の場合
                 If dati(POS_GAP) = 1 Then
@@ -484,7 +484,7 @@ Module BeamGen
                     anst = resf(9) * x * dati(0) + resf(9 + POS_GAP) * x * dati(1)		'上端筋
                     ' The bond force is reduced by (1 - 10 Rp) only when yield hinges exist
                     ' (dati(8) 0 or 1). In the slit case baa comes from the top bars, bac from the
-                    ' bottom bars, and bad is unchanged.
+                    ' bottom bars, and bab is unchanged.
                     If dati(8) < 2 Then
                         anst = (1 - 10.0 * a_st) * anst
                     End If
@@ -505,24 +505,24 @@ Module BeamGen
 
                 resf(50) = baa		'レポート用デ－タ
                 resf(51) = bac		'レポート用デ－タ
-                resf(52) = bad		'レポート用デ－タ
+                resf(52) = bab		'レポート用デ－タ
                 ' Vu is the smallest of the three candidates. It is floored at 0 and converted
                 ' from N to kN.
                 If baa < bac Then
-                    If baa < bad Then
+                    If baa < bab Then
                         'ba
                         resf(53) = baa
                     Else
                         'bd
-                        resf(53) = bad
+                        resf(53) = bab
                     End If
                 Else
-                    If bac < bad Then
+                    If bac < bab Then
                         'bb
                         resf(53) = bac
                     Else
                         'bd
-                        resf(53) = bad
+                        resf(53) = bab
                     End If
                 End If
                 If resf(53) < 0 Then
@@ -556,18 +556,18 @@ Module BeamGen
     ''' bars give dt = 85.83. This relies on gbar and ybar being filled, which happens in beam_150.
     ''' </summary>
     Private Sub bar_dtf(ByVal n1 As Integer, ByVal n2 As Integer, ByRef dt As Single, ByRef d1 As Single, ByRef d2 As Single)
-        Dim anst As Single
+        Dim gbar1 As Single
 
         '組み込み径
         If bar_use_s > 10 Then
-            anst = hi_bar_data(0)
+            gbar1 = hi_bar_data(0)
         Else
-            anst = gbar(bar_use_s)
+            gbar1 = gbar(bar_use_s)
         End If
 
         ' This does not depend on n1 or n2, so d1 comes out the same for the top-bar and
         ' bottom-bar calls.
-        d1 = dt_s + anst + 0.5 * gbar(bar_use)
+        d1 = dt_s + gbar1 + 0.5 * gbar(bar_use)
         d2 = 1.5 * ybar(bar_use)
         If d2 < 31.25 Then
             d2 = 31.25
