@@ -230,16 +230,16 @@ Partial Public Class frmBwall
     '   　　　　 : resf()     :計算結果実数項目
     '**************************************************************************
     Private Sub show_res()
-        ' body(21) holds 22 flags, one for each label 0 to 21. A nonzero flag paints that result
+        ' b(21) holds 22 flags, one for each label 0 to 21. A nonzero flag paints that result
         ' red.
-        Dim body(21) As Integer
-        bwall_dsp(datf, dati, resf, body, 21)
+        Dim b(MAX_RESF) As Integer
+        bwall_dsp(datf, dati, resf, b, MAX_RESF)
 
         ' --- 結果表示 -----
         Dim i As Integer
-        For i = 0 To 21
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
-            If body(i) = 0 Then
+            If b(i) = 0 Then
                 lblResf(i).ForeColor = Color.Black
             Else
                 lblResf(i).ForeColor = Color.Red

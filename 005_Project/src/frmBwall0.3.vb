@@ -191,11 +191,11 @@ Partial Public Class frmBwall0
     ''' has 22 slots, indices 0 to 21, matching lblResf.
     ''' </summary>
     Private Sub show_res()
-        Dim b(21) As Integer
+        Dim b(MAX_RESF) As Integer
         Dim i As Integer
         Bwall.bwall_dsp( _
-            datf, dati, resf, b, 21)
-        For i = 0 To 21
+            datf, dati, resf, b, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If b(i) = 0 Then
                 lblResf(i).ForeColor = System.Drawing.Color.Black
