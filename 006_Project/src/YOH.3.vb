@@ -211,7 +211,7 @@ Partial Public Module Yoh
         Else
             ' The slope is a 50 px run rising 50 × tan(datf(16)) with the angle in degrees; for
             ' example, 30° rises about 28.9 px. The arrow at mid-run reaches half that rise.
-            r0 = 50 * Math.Tan(3.1415927F * datf(16) / 180.0#)
+            r0 = 50 * Math.Tan(PI * datf(16) / 180.0#)
             Call num_out_22(datf(16), ch)
             Nprint(g, lm + 2 * w0, n6 + 4, ch, 0)
             Nline(g, lm + 50, n6 - r0, lm, n6, 4, 0, 1)
@@ -453,7 +453,7 @@ Partial Public Module Yoh
         If datf(16) < 0.001 Then
             Nline(g, lm, n6, lm + 50, n6, 4, 0, 1)
         Else
-            r0 = 50 * Math.Tan(3.1415927F * datf(16) / 180.0#)
+            r0 = 50 * Math.Tan(PI * datf(16) / 180.0#)
             Call num_out_22(datf(16), ch)
             Nprint(g, lm + 2 * w0, n6 + 4, ch, 0)
             Nline(g, lm + 50, n6 - r0, lm, n6, 4, 0, 1)

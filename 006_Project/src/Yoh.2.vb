@@ -435,7 +435,7 @@ Partial Public Module Yoh
 
             ' tan²(45°+datf(26)/2): with datf(26)=30, tan 60°=1.732, which squared is 3; with
             ' datf(5)=200, WW=2, so res1(28)=3·datf(25).
-            CP = CSng(3.1415927F * (45 + datf(26) / 2) / 180) : CP = Math.Tan(CP)
+            CP = CSng(PI * (45 + datf(26) / 2) / 180) : CP = Math.Tan(CP)
             WW = (datf(5) / 100)
             res1(28) = 0.25 * datf(25) * WW * WW * CP * CP
         Else
@@ -475,7 +475,7 @@ Partial Public Module Yoh
                 End If
             End If
 
-            res1(29) = CP * Math.Tan(3.1415927F * datf(23) / 180) + datf(24) * H1
+            res1(29) = CP * Math.Tan(PI * datf(23) / 180) + datf(24) * H1
             res1(30) = WW * datf(1)
             ' Stored into res1(11); a zero res1(7) yields Infinity.
             res1(PitchErr) = (res1(29) + res1(30) + res1(28)) / res1(7)
@@ -649,8 +649,8 @@ Partial Public Module Yoh
         Dim w2 As Single
         Dim kb, kgp, rd As Single
 
-        wb = 3.1415927F * datf(16) / 180
-        ww = 3.1415927F * datf(17) / 180
+        wb = PI * datf(16) / 180
+        ww = PI * datf(17) / 180
         Pba = Math.Atan(datf(15) / (datf(4) + datf(5) - datf(10)))
         '   逆Ｔ式
         '逆T式橋台版の技術資料 P4.19 2001年4月版
@@ -736,7 +736,7 @@ Partial Public Module Yoh
 
         ' Uses single-precision π, so GtoR followed by RtoG returns the input only to about seven
         ' digits.
-        r = 3.1415927F * g / 180
+        r = PI * g / 180
 
         GtoR = r
     End Function
@@ -746,7 +746,7 @@ Partial Public Module Yoh
     Private Function RtoG(ByVal r As Single) As Single
         Dim g As Single
 
-        g = 180 * r / 3.1415927F
+        g = 180 * r / PI
 
         RtoG = g
     End Function

@@ -17,8 +17,8 @@ Partial Public Module Yoh
     Private Sub yoh_182_a(ByVal g As Graphics, ByVal datf0 As Single(), ByVal opt As Integer(), ByVal res1 As Single(), ByVal nmat As Integer, ByVal load_flg As Integer)
         Dim datf(30) As Single
         Dim wx(7, 1) As Single
-        Dim scl, ox, oy, unit, dxd, dyd, dxr, dyr, dhyo, dhou, pitch, top, hleft, hright As Single
-        Dim PitchCenter As Single
+        Dim scl, ox, oy, yc, dxd, dyd, dxr, dyr, dhyo, dhou, pitch, top, hleft, hright As Single
+        Dim xc As Single
         Dim str As String
         Dim pr_font11 As New Font(pr_font_name, CSng(pr_font_size1))
         Dim pr_font22 As New Font(pr_font_name, CSng(pr_font_size2))
@@ -77,37 +77,37 @@ Partial Public Module Yoh
         wx(6, 1) = wx(7, 1)
 
         'w1
-        PitchCenter = (wx(3, 0) + wx(4, 0)) / 2
-        unit = (wx(3, 1) + wx(4, 1)) / 2
-        Call pr_print0(g, pr_font22, PitchCenter + ox / 2, unit - 1.5 * oy, "w1")
-        Call pr_line(g, PitchCenter, unit, PitchCenter, unit - 15, 0, 1)
-        Call pr_line(g, PitchCenter, unit, PitchCenter - 4, unit - 4, 0, 1)
-        Call pr_line(g, PitchCenter + 4, unit - 4, PitchCenter, unit, 0, 1)
+        xc = (wx(3, 0) + wx(4, 0)) / 2
+        yc = (wx(3, 1) + wx(4, 1)) / 2
+        Call pr_print0(g, pr_font22, xc + ox / 2, yc - 1.5 * oy, "w1")
+        Call pr_line(g, xc, yc, xc, yc - 15, 0, 1)
+        Call pr_line(g, xc, yc, xc - 4, yc - 4, 0, 1)
+        Call pr_line(g, xc + 4, yc - 4, xc, yc, 0, 1)
         'w2
-        PitchCenter = (wx(0, 0) + wx(1, 0)) / 2
-        unit = (wx(0, 1) + wx(1, 1)) / 2
-        Call pr_print0(g, pr_font22, PitchCenter + ox / 2, unit - 1.5 * oy, "w2")
-        Call pr_line(g, PitchCenter, unit, PitchCenter, unit - 15, 0, 1)
-        Call pr_line(g, PitchCenter, unit, PitchCenter - 4, unit - 4, 0, 1)
-        Call pr_line(g, PitchCenter + 4, unit - 4, PitchCenter, unit, 0, 1)
+        xc = (wx(0, 0) + wx(1, 0)) / 2
+        yc = (wx(0, 1) + wx(1, 1)) / 2
+        Call pr_print0(g, pr_font22, xc + ox / 2, yc - 1.5 * oy, "w2")
+        Call pr_line(g, xc, yc, xc, yc - 15, 0, 1)
+        Call pr_line(g, xc, yc, xc - 4, yc - 4, 0, 1)
+        Call pr_line(g, xc + 4, yc - 4, xc, yc, 0, 1)
 
         'w3
         If datf(7) > 0.001F Then
-            PitchCenter = (wx(4, 0) + wx(5, 0)) / 2
-            unit = (wx(4, 1) + wx(5, 1)) / 2
-            Call pr_print0(g, pr_font22, PitchCenter + ox / 2, unit - 1.5 * oy, "w3")
-            Call pr_line(g, PitchCenter, unit, PitchCenter, unit - 15, 0, 1)
-            Call pr_line(g, PitchCenter, unit, PitchCenter - 4, unit - 4, 0, 1)
-            Call pr_line(g, PitchCenter + 4, unit - 4, PitchCenter, unit, 0, 1)
+            xc = (wx(4, 0) + wx(5, 0)) / 2
+            yc = (wx(4, 1) + wx(5, 1)) / 2
+            Call pr_print0(g, pr_font22, xc + ox / 2, yc - 1.5 * oy, "w3")
+            Call pr_line(g, xc, yc, xc, yc - 15, 0, 1)
+            Call pr_line(g, xc, yc, xc - 4, yc - 4, 0, 1)
+            Call pr_line(g, xc + 4, yc - 4, xc, yc, 0, 1)
         End If
         'w4
         If (opt(13) > 0 And datf(6) > 0.001F) Then
-            PitchCenter = (wx(2, 0) + wx(3, 0)) / 2
-            unit = (wx(2, 1) + wx(3, 1)) / 2
-            Call pr_print0(g, pr_font22, PitchCenter - ox, unit - 1.5 * oy, "w4")
-            Call pr_line(g, PitchCenter, unit, PitchCenter, unit - 15, 0, 1)
-            Call pr_line(g, PitchCenter, unit, PitchCenter - 4, unit - 4, 0, 1)
-            Call pr_line(g, PitchCenter + 4, unit - 4, PitchCenter, unit, 0, 1)
+            xc = (wx(2, 0) + wx(3, 0)) / 2
+            yc = (wx(2, 1) + wx(3, 1)) / 2
+            Call pr_print0(g, pr_font22, xc - ox, yc - 1.5 * oy, "w4")
+            Call pr_line(g, xc, yc, xc, yc - 15, 0, 1)
+            Call pr_line(g, xc, yc, xc - 4, yc - 4, 0, 1)
+            Call pr_line(g, xc + 4, yc - 4, xc, yc, 0, 1)
         End If
 
         'PH
@@ -178,17 +178,17 @@ Partial Public Module Yoh
         End If
 
         'GL
-        unit = top - datf(5) / scl
+        yc = top - datf(5) / scl
         str = float_to_int_to_str(10.0# * datf(4))
-        Call pr_print0(g, pr_font22, pitch - 34 - (Len(str) + 1) * ox, (unit + wx(6, 1)) / 2, str)
+        Call pr_print0(g, pr_font22, pitch - 34 - (Len(str) + 1) * ox, (yc + wx(6, 1)) / 2, str)
         str = float_to_int_to_str(10.0# * datf(5))
-        Call pr_print0(g, pr_font22, pitch - 34 - (Len(str) + 1) * ox, (top + unit - oy) / 2, str)
-        Call pr_print0(g, pr_font22, pitch - 2 * ox, unit - oy, "GL")
+        Call pr_print0(g, pr_font22, pitch - 34 - (Len(str) + 1) * ox, (top + yc - oy) / 2, str)
+        Call pr_print0(g, pr_font22, pitch - 2 * ox, yc - oy, "GL")
 
         Call pr_line(g, pitch - 34, top, pitch - 5, top, 0, 0)
         Call pr_line(g, pitch - 34, wx(6, 1), pitch - 5, wx(6, 1), 0, 0)
         Call pr_line(g, pitch - 34, top, pitch - 34, wx(6, 1), 0, 0)
-        Call pr_line(g, pitch - 34, unit, pitch - 5, unit, 0, 0)
+        Call pr_line(g, pitch - 34, yc, pitch - 5, yc, 0, 0)
 
         'b3
         str = float_to_int_to_str(10.0# * datf(9))
@@ -280,20 +280,20 @@ Partial Public Module Yoh
 
         ' The pressure diagram sits 2*oy+60 below the base, clear of the dimension rows at 15 to
         ' 40.
-        unit = 2 * oy + 60
+        yc = 2 * oy + 60
         '□w1, 1
         If (res1(12) > 0.001F And res1(14) + res1(15) > 0.001F And res1(10) > 1.0) Then
-            Call pr_line(g, wx(0, 0), wx(0, 1) + unit, wx(1, 0), wx(1, 1) + unit, 0, 0)
+            Call pr_line(g, wx(0, 0), wx(0, 1) + yc, wx(1, 0), wx(1, 1) + yc, 0, 0)
 
             If (res1(14) < 0.001F And res1(15) > 0.001F) Then
                 hright = 20
-                Call pr_line(g, wx(1, 0), wx(1, 1) + unit, wx(1, 0), wx(1, 1) + unit + hright, 0, 0)
+                Call pr_line(g, wx(1, 0), wx(1, 1) + yc, wx(1, 0), wx(1, 1) + yc + hright, 0, 0)
                 dyr = datf(6) + datf(7) + datf(8) - 100.0# * res1(12)
                 ' dyr is the distance from the resultant to the right edge. With the left edge
                 ' unloaded, the contact zone is three times that distance, so the triangle base is
                 ' 3*dyr after scaling.
                 dxr = 3.0# * dyr / scl
-                Call pr_line(g, wx(1, 0) - dxr, wx(1, 1) + unit, wx(1, 0), wx(1, 1) + unit + 20, 0, 0)
+                Call pr_line(g, wx(1, 0) - dxr, wx(1, 1) + yc, wx(1, 0), wx(1, 1) + yc + 20, 0, 0)
                 dxd = -20.0# / (3.0# * dyr / scl)
             ElseIf (res1(15) > 0.001F) Then
                 If (res1(14) > res1(15)) Then
@@ -305,23 +305,23 @@ Partial Public Module Yoh
                     hright = 20
                     hleft = 20.0# * res1(14) / res1(15)
                 End If
-                Call pr_line(g, wx(0, 0), wx(0, 1) + unit, wx(0, 0), wx(0, 1) + unit + hleft, 0, 0)
-                Call pr_line(g, wx(1, 0), wx(1, 1) + unit, wx(1, 0), wx(1, 1) + unit + hright, 0, 0)
+                Call pr_line(g, wx(0, 0), wx(0, 1) + yc, wx(0, 0), wx(0, 1) + yc + hleft, 0, 0)
+                Call pr_line(g, wx(1, 0), wx(1, 1) + yc, wx(1, 0), wx(1, 1) + yc + hright, 0, 0)
                 If (hleft > hright) Then
-                    Call pr_line(g, wx(1, 0), wx(1, 1) + unit + hright, wx(0, 0), wx(0, 1) + unit + hleft, 0, 0)
+                    Call pr_line(g, wx(1, 0), wx(1, 1) + yc + hright, wx(0, 0), wx(0, 1) + yc + hleft, 0, 0)
                 Else
-                    Call pr_line(g, wx(0, 0), wx(0, 1) + unit + hleft, wx(1, 0), wx(1, 1) + unit + hright, 0, 0)
+                    Call pr_line(g, wx(0, 0), wx(0, 1) + yc + hleft, wx(1, 0), wx(1, 1) + yc + hright, 0, 0)
                 End If
                 ' dxd is the drop in ordinate per drawing unit to the right, which the hatching
                 ' loop uses.
                 dxd = (hleft - hright) / (wx(1, 0) - wx(0, 0))
             Else
-                Call pr_line(g, wx(0, 0), wx(0, 1) + unit, wx(0, 0), wx(0, 1) + unit + 20, 0, 0)
+                Call pr_line(g, wx(0, 0), wx(0, 1) + yc, wx(0, 0), wx(0, 1) + yc + 20, 0, 0)
                 ' With the right edge unloaded, the resultant lies 100*res1(12) from the left. The
                 ' contact triangle spans three times that distance from the left edge.
                 dxr = 300.0# * res1(12) / scl
                 hleft = 20
-                Call pr_line(g, wx(0, 0) + dxr, wx(0, 1) + unit, wx(0, 0), wx(0, 1) + unit + 20, 0, 0)
+                Call pr_line(g, wx(0, 0) + dxr, wx(0, 1) + yc, wx(0, 0), wx(0, 1) + yc + 20, 0, 0)
                 dxd = 20.0# / (300.0# * res1(12) / scl)
             End If
 
@@ -333,15 +333,15 @@ Partial Public Module Yoh
                 dxr = dxr + 5
                 dyd = dyd - 5.0# * dxd
                 If (dxr > wx(1, 0) Or dyd < 0) Then Exit Do
-                Call pr_line(g, dxr, wx(0, 1) + unit, dxr, wx(0, 1) + unit + dyd, 0, 0)
+                Call pr_line(g, dxr, wx(0, 1) + yc, dxr, wx(0, 1) + yc + dyd, 0, 0)
             Loop
             str = float_to_int_to_str(t_to_kn(res1(14)))
-            Call pr_print0(g, pr_font22, wx(0, 0) - (Len(str) + 1) * ox, wx(0, 1) + unit, str)
+            Call pr_print0(g, pr_font22, wx(0, 0) - (Len(str) + 1) * ox, wx(0, 1) + yc, str)
             str = float_to_int_to_str(t_to_kn(res1(15)))
-            Call pr_print0(g, pr_font22, wx(1, 0) + ox, wx(1, 1) + unit, str)
+            Call pr_print0(g, pr_font22, wx(1, 0) + ox, wx(1, 1) + yc, str)
 
             dxr = wx(0, 0) - 40
-            dyd = wx(0, 1) + unit + hleft + 2 * oy
+            dyd = wx(0, 1) + yc + hleft + 2 * oy
             str = "使用材料: Fc" & float_to_str(datf(NUM_DETAIL), 0)
             str = str & " " & bar_m_c(nmat)
             Call pr_print0(g, pr_font11, dxr, dyd, str)

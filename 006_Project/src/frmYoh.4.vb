@@ -32,13 +32,11 @@ Partial Public Class frmYoh
     End Function
 	
 	Private Function do_read(ByVal n As Integer) As Integer
-        Dim i As Integer = Yoh_ref(datf, bar_pla, opt, res1, res2, res3, res4, title, kei_mat, n)
-        Return i
+        Return Yoh_ref(datf, bar_pla, opt, res1, res2, res3, res4, title, kei_mat, n)
     End Function
 	
 	Private Function do_write(ByVal n As Integer) As Integer
-        Dim i As Integer = Yoh_170(datf, bar_pla, opt, res1, res2, res3, res4, title, kei_mat, n, 0)
-        Return i
+        Return Yoh_170(datf, bar_pla, opt, res1, res2, res3, res4, title, kei_mat, n, 0)
     End Function
 	
 	Private Sub get_val()
