@@ -460,7 +460,7 @@ Public Module Beam_t
                 yy = xx1 / fk
                 alpha = CType(1.75 - 1.05 * yy + 0.3 * yy * yy, Single)
                 If alpha < 1.0! Then alpha = 1.0! Else If alpha > 2.3 Then alpha = 2.3
-                rat = CType(yy, Single)
+                rat = yy
 
             End If
         End If

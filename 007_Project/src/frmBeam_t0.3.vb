@@ -25,13 +25,11 @@ Partial Public Class frmBeam_t0
     End Function
     Private Function do_read(ByVal n As Integer) As Integer
         '計算書データの読込
-        Dim nRet As Integer = beam_t_ref(datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, title, n)
-        Return nRet
+        Return beam_t_ref(datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, title, n)
     End Function
     Private Function do_write(ByVal n As Integer) As Integer
         '計算書データの書込
-        Dim nRet As Integer = beam_t_170(datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, title, n, 0)
-        Return nRet
+        Return beam_t_170(datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, title, n, 0)
     End Function
     Private Sub get_val(Optional ByVal nStat As Integer = 0)
         'フォームの値をカレントデータに代入
@@ -684,11 +682,11 @@ Partial Public Class frmBeam_t0
     'XMLファイルを取り込む
     '------------------------------------------------------------
     Private Sub mnuImpXML_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuImpXml.Click
-        Dim ownr As Integer
+        Dim ans As Integer
 
         If t_count > 0 Then
-            ownr = inf_100(10)
-            If ownr = 0 Then Exit Sub '終了　キャンセル
+            ans = inf_100(10)
+            If ans = 0 Then Exit Sub '終了　キャンセル
         End If
 
         If XmlFileName <> "" Then OpenFileDialog2.InitialDirectory = System.IO.Path.GetDirectoryName(XmlFileName)
