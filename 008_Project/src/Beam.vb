@@ -618,8 +618,7 @@ Module Beam
 
     Private Function pp(ByRef k As Single) As Single
         k = k + 1
-        Dim ret As Single = k
-        Return ret
+        Return k
     End Function
 
     Public Sub beam_190()

@@ -313,7 +313,7 @@ Partial Public Class frmYuko
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        job_id = 11
+        job_id = JOB_YUKO_RC
         mode = 0
 
         job_name = "RC有孔梁の設計"
