@@ -163,10 +163,10 @@ Partial Public Class frmKai
 
 	Private Sub show_res()
 		' flag(25) gives 26 entries, one per result label 0-25.
-		Dim flag(25) As Integer
-		kai_dsp(dati, bar_pla, resf, flag, 25)
+		Dim flag(MAX_RESF) As Integer
+		kai_dsp(dati, bar_pla, resf, flag, MAX_RESF)
 		Dim i As Integer
-		For i = 0 To 25
+		For i = 0 To MAX_RESF
 			lblResf(i).Text = m_dsp(i)
 			If flag(i) = 0 Then
 				lblResf(i).ForeColor = System.Drawing.Color.Black
@@ -449,23 +449,23 @@ Partial Public Class frmKai
 	End Sub
 
     Private Sub mnuName_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuName.Click, mnuNameOld.Click
-		Dim sting As Integer = 0
+		Dim fStat As Integer = 0
 		' The old-format save is chosen by comparing the sender's caption (late bound under Option
 		' Strict Off). Renaming that menu item silently turns it into a normal save.
 		If eventSender.text = "旧版の形式で保存(&L)..." Then
-			sting = 1
+			fStat = 1
 		End If
 		SaveFileDialog1.InitialDirectory = cur_dir
 		If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 			' kai_old_file(1) before writing and kai_old_file(2) after must stay paired around
 			' write_data.
-			If sting = 1 Then kai_old_file(1)
-			write_data(SaveFileDialog1.FileName, sting, 2)
+			If fStat = 1 Then kai_old_file(1)
+			write_data(SaveFileDialog1.FileName, fStat, 2)
 			cur_path = SaveFileDialog1.FileName
 			cur_name = System.IO.Path.GetFileNameWithoutExtension(cur_path)
 			cur_dir = System.IO.Path.GetDirectoryName(cur_path)
 			put_recent_file()
-			If sting = 1 Then kai_old_file(2)
+			If fStat = 1 Then kai_old_file(2)
 			Me.Text = frm_caption()
 		End If
 	End Sub

@@ -241,12 +241,12 @@ Partial Public Class frmKai0
 		
 		' kai_dsp fills r_col. Any nonzero entry marks a result that fails its check and is drawn
 		' in red.
-		Dim r_col(25) As Integer
+		Dim r_col(MAX_RESF) As Integer
 		Dim i As Integer
 		
 		'2013.10.23
-		Call kai_dsp(dati, bar_pla, resf, r_col, 25)
-		For i = 0 To 25
+		Call kai_dsp(dati, bar_pla, resf, r_col, MAX_RESF)
+		For i = 0 To MAX_RESF
 			lblResf(i).Text = m_dsp(i)
 			If r_col(i) = 0 Then
 				lblResf(i).ForeColor = System.Drawing.Color.Black
