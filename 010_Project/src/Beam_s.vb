@@ -745,8 +745,6 @@ Module Beam_s
    ByRef resf() As Single, _
    ByRef title As String, ByVal n As Integer) As Integer
 
-		Dim ok As Integer
-
 		'データメモリ参照
 
 		FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Read)
@@ -804,8 +802,7 @@ Module Beam_s
 		' dati3(3) keeps the shape type as stored, so col_s_150 can tell whether dati3(0) has
 		' since been changed.
 		dati3(3) = dati3(0)
-		ok = 1
-		Return ok
+		Return 1
 	End Function
 
 	Public Sub col_s_init( _
