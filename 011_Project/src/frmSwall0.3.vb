@@ -17,17 +17,13 @@ Partial Public Class frmSwall0
         End If
     End Function
     Private Function do_read(ByVal n As Integer) As Integer
-        Dim ret As Integer
-        ret = swall_ref(datf, dati, resf, title, kei_mat, n)
-        Return ret
+        Return swall_ref(datf, dati, resf, title, kei_mat, n)
     End Function
     '
     '   数値データの書き込み
     '
     Private Function do_write(ByVal n As Integer) As Integer
-        Dim ret As Integer
-        ret = swall_170(datf, dati, resf, title, kei_mat, n, 0)
-        Return ret
+        Return swall_170(datf, dati, resf, title, kei_mat, n, 0)
     End Function
     '
     '   入力された値を変数へセット
