@@ -543,23 +543,23 @@ Partial Public Class frmPile_f
         Dim k As Int32 'ワーク(項目数)
         Dim opt0 As Int32
         Dim flag As Int32
-        Dim debug_flag As Int32
+        Dim end_flag As Int32
         Dim s As String
 
         get_pile_flag(opt0, flag)
 
         If flag = 0 Then
 
-            debug_flag = 0
+            end_flag = 0
             For i = 0 To 15
-                ' debug_flag turns 1 at the first row with no entry in dati(i,0) and never goes
+                ' end_flag turns 1 at the first row with no entry in dati(i,0) and never goes
                 ' back, so that row and all below get empty cells.
-                If Pile_f.dati(i, 0) = 0 And debug_flag = 0 Then debug_flag = 1
+                If Pile_f.dati(i, 0) = 0 And end_flag = 0 Then end_flag = 1
                 ' resf(i,0) to resf(i,7) go to columns 4 to 11; resf(i,8) is not shown for this
                 ' type.
                 For j = 0 To 7
                     s = ""
-                    If debug_flag = 0 Then
+                    If end_flag = 0 Then
                         If j = 4 Then
                             num_out_41(Pile_f.resf(i, j), s)
                         Else
@@ -572,14 +572,14 @@ Partial Public Class frmPile_f
 
         ElseIf flag = 1 Then
 
-            debug_flag = 0
+            end_flag = 0
             For i = 0 To 15
-                If Pile_f.dati(i, 0) = 0 And debug_flag = 0 Then debug_flag = 1
+                If Pile_f.dati(i, 0) = 0 And end_flag = 0 Then end_flag = 1
                 For j = 0 To 8
                     ' resf(i,2) is not shown for this type.
                     If j = 2 Then GoTo continu
                     s = ""
-                    If debug_flag = 0 Then
+                    If end_flag = 0 Then
                         If j = 4 Then
                             num_out_41(Pile_f.resf(i, j), s)
                         ElseIf j = 5 Or j = 8 Then
@@ -606,13 +606,13 @@ continu:
 
         Else
 
-            debug_flag = 0
+            end_flag = 0
             For i = 0 To 15
-                If Pile_f.dati(i, 0) = 0 And debug_flag = 0 Then debug_flag = 1
+                If Pile_f.dati(i, 0) = 0 And end_flag = 0 Then end_flag = 1
                 For j = 0 To 8
                     If j = 2 Then GoTo continu2
                     s = ""
-                    If debug_flag = 0 Then
+                    If end_flag = 0 Then
                         If j = 4 Then
                             num_out_41(Pile_f.resf(i, j), s)
                         ElseIf j = 5 Or j = 8 Then
