@@ -350,16 +350,16 @@ Partial Public Class frmPanel0
     '　フォーム上に結果を表示
     '-------------------------------------------------------------------------------
     Private Sub show_res()
-        ' ext(5) holds six elements, 0 to 5, one per lblResf label.
-        Dim ext(5) As Integer
+        ' col(5) holds six elements, 0 to 5, one per lblResf label.
+        Dim col(MAX_RESF) As Integer
         Dim i As Integer
 
-        ' ext gets one flag per result label, and a nonzero flag shows that result in red.
-        panel_dsp(datf, dati, resf, ext, 5)
+        ' col gets one flag per result label, and a nonzero flag shows that result in red.
+        panel_dsp(datf, dati, resf, col, MAX_RESF)
 
-        For i = 0 To 5
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
-            If ext(i) = 0 Then
+            If col(i) = 0 Then
                 lblResf(i).ForeColor = Color.Black
             Else
                 lblResf(i).ForeColor = Color.Red

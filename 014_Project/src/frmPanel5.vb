@@ -269,13 +269,13 @@ Partial Public Class frmPanel
     '結果の表示
 	Private Sub show_res()
         ' Six entries, indices 0 to 5, one per result label.
-        Dim col(5) As Integer
+        Dim col(MAX_RESF) As Integer
         Dim i As Integer
 
         ' panel_dsp fills m_dsp with the texts and col with a flag per result. Non-zero flags are
         ' shown in red.
-        panel_dsp(datf, dati, resf, col, 5)
-        For i = 0 To 5
+        panel_dsp(datf, dati, resf, col, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If col(i) = 0 Then
                 lblResf(i).ForeColor = System.Drawing.Color.Black
