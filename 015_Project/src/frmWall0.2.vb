@@ -73,7 +73,7 @@ Partial Public Class frmWall0
         Dim i As Integer
         Dim tmp As String = ""
         frm_act = 1
-        Dim col As String = cboTitle.Text
+        Dim cur_text As String = cboTitle.Text
         cboTitle.Items.Clear()
         FileOpen(1, FilWrk, OpenMode.Binary, OpenAccess.Read)
         For i = 1 To counter
@@ -81,7 +81,7 @@ Partial Public Class frmWall0
             cboTitle.Items.Add(tmp)
         Next
         FileClose(1)
-        cboTitle.Text = col
+        cboTitle.Text = cur_text
         frm_act = 0
     End Sub
 
