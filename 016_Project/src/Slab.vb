@@ -843,9 +843,9 @@ Public Module [Slab]
         '作業データの格納
         nd = 0
 
-        Dim read As New System.xml.XmlTextReader(XmlMod.XmlFileName)
+        Dim reader As New System.xml.XmlTextReader(XmlMod.XmlFileName)
         ' With no resolver, external DTDs and entities are not fetched while reading.
-        read.XmlResolver = Nothing
+        reader.XmlResolver = Nothing
 
         ' The work file is moved aside so imported records are written from record 1. The copy is
         ' restored below if nothing was imported.
@@ -855,11 +855,11 @@ Public Module [Slab]
         End If
 
         Try
-            Do While read.Read
-                If read.NodeType = System.xml.XmlNodeType.Element Then
-                    If read.Name = "Record" Then
+            Do While reader.Read
+                If reader.NodeType = System.xml.XmlNodeType.Element Then
+                    If reader.Name = "Record" Then
                         Call slab_init(datf, dati, resf, title)
-                        If slab_201(datf, dati, resf, title, read) > 0 Then
+                        If slab_201(datf, dati, resf, title, reader) > 0 Then
                             nd = nd + 1
                             ' flag 1 stores the imported inputs without recalculating, so the
                             ' results stay as slab_init left them.
@@ -874,7 +874,7 @@ Public Module [Slab]
             nd = 0
         End Try
 
-        read.Close()
+        reader.Close()
 
         If nd = 0 Then
             Call err_100(80, 0)

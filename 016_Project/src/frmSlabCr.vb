@@ -237,7 +237,7 @@ Public Class frmSlabCr
 		' Outputs:  none
 		'------------------------------------------------------------
 		
-		job_id = 9
+		job_id = JOB_SLAB_CR
         mode = 0
 		job_name = "床のひび割れ"
 		pr_caption = job_name

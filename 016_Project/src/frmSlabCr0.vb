@@ -27,14 +27,10 @@ Public Class frmSlabCr0
         Return 1
     End Function
     Private Function do_read(n As Integer) As Integer
-        Dim ret As Integer
-        ret = slab_ref(datf, dati, resf, title, n)
-        Return ret
+        Return slab_ref(datf, dati, resf, title, n)
     End Function
     Private Function do_write(n As Integer) As Integer
-        Dim ret As Integer
-        ret = slab_170(datf, dati, resf, title, n, 0)
-        Return ret
+        Return slab_170(datf, dati, resf, title, n, 0)
     End Function
     Private Sub get_val(Optional ByVal nStat As Integer = 0)
         Dim ctr As Integer
