@@ -483,38 +483,38 @@ Partial Public Class frmHogo
 		DataGridRes.SetDataBinding(ds, "Table")
 
 		Dim tbl As DataTable = ds.Tables(0)
-		Dim name_style As New DataGridTableStyle
-		name_style.MappingName = tbl.TableName
-		name_style.RowHeadersVisible = False    ' 行の見出しを表示しない
-		name_style.ColumnHeadersVisible = False ' 各列の見出しを表示しない
-		name_style.AlternatingBackColor = Color.FromArgb(255, 255, 192)
-		name_style.HeaderBackColor = Color.FromArgb(192, 192, 255)
-		name_style.GridLineColor = Color.FromArgb(192, 192, 255)
-		name_style.AllowSorting = False
+		Dim tableStyle As New DataGridTableStyle
+		tableStyle.MappingName = tbl.TableName
+		tableStyle.RowHeadersVisible = False    ' 行の見出しを表示しない
+		tableStyle.ColumnHeadersVisible = False ' 各列の見出しを表示しない
+		tableStyle.AlternatingBackColor = Color.FromArgb(255, 255, 192)
+		tableStyle.HeaderBackColor = Color.FromArgb(192, 192, 255)
+		tableStyle.GridLineColor = Color.FromArgb(192, 192, 255)
+		tableStyle.AllowSorting = False
 
-		Dim coxl As DataGridTextBoxColumn
+		Dim grid As DataGridTextBoxColumn
 		For i As Integer = 0 To 5
-			coxl = New DataGridTextBoxColumn
-			coxl.MappingName = tbl.Columns(i).ColumnName
-			coxl.HeaderText = tbl.Columns(i).ColumnName
-			coxl.NullText = ""
+			grid = New DataGridTextBoxColumn
+			grid.MappingName = tbl.Columns(i).ColumnName
+			grid.HeaderText = tbl.Columns(i).ColumnName
+			grid.NullText = ""
 			If i = 0 Or i = 5 Then
-				coxl.Alignment = HorizontalAlignment.Center
+				grid.Alignment = HorizontalAlignment.Center
 			Else
-				coxl.Alignment = HorizontalAlignment.Right
+				grid.Alignment = HorizontalAlignment.Right
 			End If
 			If i = 0 Then
-				coxl.Width = 32
+				grid.Width = 32
 			ElseIf i < 5 Then
-				coxl.Width = 48
+				grid.Width = 48
 			Else
-				coxl.Width = 40
+				grid.Width = 40
 			End If
-			coxl.ReadOnly = True
-			name_style.GridColumnStyles.Add(coxl)
+			grid.ReadOnly = True
+			tableStyle.GridColumnStyles.Add(grid)
 		Next
 
-		DataGridRes.TableStyles.Add(name_style)
+		DataGridRes.TableStyles.Add(tableStyle)
 
 		' セルの変更による行の追加を禁止する
 		Dim currencyManager1 As CurrencyManager = CType(Me.BindingContext.Item(CType(DataGridRes.DataSource, DataSet), "Table"), CurrencyManager)
