@@ -353,9 +353,7 @@ Public Module Beam
         For i = 0 To Rn
             FilePut(1, resf(i))
         Next
-        Dim iArray(0) As Integer
-        iArray(0) = 1
-        FileSystem.FileClose(iArray)
+        FileSystem.FileClose(1)
         beam_170 = 1
 
     End Function
@@ -384,9 +382,7 @@ Public Module Beam
         For i = 0 To Rn
             FileGet(1, resf(i))
         Next
-        Dim iArray(0) As Integer
-        iArray(0) = 1
-        FileSystem.FileClose(iArray)
+        FileSystem.FileClose(1)
         beam_ref = 1
     End Function
 
@@ -567,8 +563,8 @@ Public Module Beam
 
         pr_print1(g, mfont, 4, 2, "計算結果")
         c_line = "平均ひび割れ間隔 lav(mm) = " & Format(resf(5), "####0.0")
-        ' resf(Dn) is resf(14), the bar spacing in mm, so this depends on Dn being 14.
-        c_line = c_line & " ( c = " & Format(resf(15), "####0") & ", s = " & Format(resf(Dn), "####0")
+        ' resf(14) is the bar spacing in mm.
+        c_line = c_line & " ( c = " & Format(resf(15), "####0") & ", s = " & Format(resf(14), "####0")
         c_line = c_line & ", pe = " & Format(resf(3), "####0.0000") & " )"
         pr_print1(g, mfont, 4, k, c_line)
         c_line = "鉄筋の応力σt(N/mm2) = " & Format(resf(4), "####0.0")
@@ -603,10 +599,10 @@ Public Module Beam
             ByVal title As String _
     )
         Dim i As Integer
-        Dim c_title, c_xsl, c_htm, work_str As String
-        c_title = XmlFileName
+        Dim c_xml, c_xsl, c_htm, work_str As String
+        c_xml = XmlFileName
         work_str = XmlRootName
-        FileSystem.FileOpen(2, c_title, OpenMode.Output)
+        FileSystem.FileOpen(2, c_xml, OpenMode.Output)
         PutDeclare()
         PutTagOpen(work_str, "", -1)
         For i = 1 To SRC6Mod.counter
@@ -617,9 +613,7 @@ Public Module Beam
             End If
         Next
         PutTagClose(work_str, -1)
-        Dim iArray(0) As Integer
-        iArray(0) = 2
-        FileSystem.FileClose(iArray)
+        FileSystem.FileClose(2)
         '
         If bMakeHtm Then
             c_htm = HtmFileName
@@ -635,7 +629,7 @@ Public Module Beam
             Else
                 work_str = XslFileName
             End If
-            ExportHtm(c_title, work_str, c_htm)
+            ExportHtm(c_xml, work_str, c_htm)
         End If
     End Sub
     ''' <summary>
@@ -675,8 +669,8 @@ Public Module Beam
         PutElement("lav", "", Format(resf(5), "#####0.0"), 1, 0)
         PutElement("pe", "", Format(resf(3), "#####0.0000"), 1, 0)
         PutElement("dt", "", Format(resf(2), "#####0.0"), 1, 0)
-        ' resf(Dn) reads resf(14), the bar spacing.
-        PutElement("s", "", Format(resf(Dn), "#####0.0"), 1, 0)
+        ' resf(14) is the bar spacing.
+        PutElement("s", "", Format(resf(14), "#####0.0"), 1, 0)
         PutElement("σt", "", Format(resf(4), "#####0.0"), 1, 0)
         PutElement("εtav", "", Format(resf(6) * 10000.0#, "#####0.00"), 1, 0)
         PutElement("εsh", "", Format(10000.0# * resf(7), "#####0.00"), 1, 0)

@@ -11,24 +11,24 @@ Public Class frmBeamCr
     ''' dati(1) are the main-bar and stirrup sizes, dati(2) to dati(5) the bar counts of txtDati
     ''' and dati(6) the tension-side-only check box.
     ''' </summary>
-    Dim datf(14) As Single
-    Dim dati(9) As Integer
-    Dim resf(19) As Double
+    Dim datf(Dn) As Single
+    Dim dati(Sn) As Integer
+    Dim resf(Rn) As Double
     Dim title As String
     ''' <summary>
     ''' The order is average crack spacing, average bar strain, bar stress, average width, maximum
     ''' width and check result, then σt and M at the target width.
     ''' </summary>
-    Dim lblResf(7) As System.Windows.Forms.Label
+    Dim lblResf(MAX_RESF) As System.Windows.Forms.Label
 	''' <summary>
 	''' The order is beam width, depth, cover, bending moment, shrinkage strain and target crack
 	''' width.
 	''' </summary>
-	Dim txtDatf(5) As System.Windows.Forms.TextBox
+	Dim txtDatf(MAX_DATF) As System.Windows.Forms.TextBox
 	''' <summary>
 	''' The tension bars of the first and second layer, then the compression bars (dati(2) to dati(5)).
 	''' </summary>
-	Dim txtDati(3) As System.Windows.Forms.TextBox
+	Dim txtDati(MAX_DATI) As System.Windows.Forms.TextBox
 
 	Public Sub New()
         MyBase.New()
@@ -45,7 +45,7 @@ Public Class frmBeamCr
             show_res()
             do_calc = 1
         Else
-            For i As Integer = 0 To 7
+            For i As Integer = 0 To MAX_RESF
                 lblResf(i).Text = ""
             Next
             do_calc = 0
@@ -80,14 +80,14 @@ Public Class frmBeamCr
 		' Outputs:  none
 		'------------------------------------------------------------
 		Dim i As Integer
-        For i = 0 To 5
+        For i = 0 To MAX_DATF
             datf(i) = str_to_float(txtDatf(i).Text)
         Next
 		
 		datf(7) = str_to_float(cboFc.Text)
 		dati(0) = cboBar0.SelectedIndex
 		dati(1) = cboBar1.SelectedIndex
-		For i = 0 To 3
+		For i = 0 To MAX_DATI
 			dati(i + 2) = str_to_int(txtDati(i).Text)
 		Next
 		dati(6) = bool_to_int(chkTension.Checked)
@@ -160,14 +160,14 @@ Public Class frmBeamCr
 		Dim i As Integer
 		
 		frm_act = 1
-        For i = 0 To 5
+        For i = 0 To MAX_DATF
             txtDatf(i).Text = float_to_str(datf(i), 0)
         Next
         cboFc.Text = float_to_str(datf(7), 0)
 		
 		cboBar0.SelectedIndex = dati(0)
 		cboBar1.SelectedIndex = dati(1)
-		For i = 0 To 3
+		For i = 0 To MAX_DATI
 			txtDati(i).Text = CStr(dati(i + 2))
 		Next
 		chkTension.Checked = int_to_bool(dati(6))
@@ -189,7 +189,7 @@ Public Class frmBeamCr
 		' lflag has one entry per result label. A nonzero flag shows that value in red.
 		beam_dsp(datf, dati, resf, lflag, 7)
 		
-		For i = 0 To 7
+		For i = 0 To MAX_RESF
 			lblResf(i).Text = m_dsp(i)
 			If (lflag(i) = 0) Then
 				lblResf(i).ForeColor = System.Drawing.Color.Black
@@ -281,7 +281,7 @@ Public Class frmBeamCr
         lblResf(7) = lblResf7
 
 		Dim i As Integer
-		For i = 0 To 7
+		For i = 0 To MAX_RESF
 			lblResf(i).Text = ""
 		Next 
 		
@@ -292,7 +292,7 @@ Public Class frmBeamCr
         txtDatf(4) = txtDatf14
         txtDatf(5) = txtDatf15
 
-        For i = 0 To 5
+        For i = 0 To MAX_DATF
             txtDatf(i).Text = ""
         Next 
 
@@ -728,7 +728,7 @@ Public Class frmBeamCr
             txtDatf(1).Text = ""
             txtDatf(3).Text = ""
 
-            For i As Integer = 0 To 7
+            For i As Integer = 0 To MAX_RESF
                 lblResf(i).Text = ""
             Next
 

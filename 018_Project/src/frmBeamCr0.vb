@@ -5,13 +5,13 @@ Public Class frmBeamCr0
     ''' The form reads and writes only datf(0..5), datf(7) and dati(0..6). The other slots are
     ''' passed on as they are.
     ''' </summary>
-    Dim datf(14) As Single
-    Dim dati(9) As Integer
-    Dim resf(19) As Double
+    Dim datf(Dn) As Single
+    Dim dati(Sn) As Integer
+    Dim resf(Rn) As Double
     Dim title As String
-    Dim lblResf(7) As Label
-    Dim txtDatf(5) As TextBox
-    Dim txtDati(3) As TextBox
+    Dim lblResf(MAX_RESF) As Label
+    Dim txtDatf(MAX_DATF) As TextBox
+    Dim txtDati(MAX_DATI) As TextBox
 
     Private Function do_calc() As Integer
         ' t_count counts successful calculations. While it is above 0, New, Open, archive open and
@@ -33,7 +33,7 @@ Public Class frmBeamCr0
     End Function
     Private Sub get_val(Optional ByVal nStat As Integer = 0)
         Dim ctr As Integer
-        For ctr = 0 To 5
+        For ctr = 0 To MAX_DATF
             datf(ctr) = str_to_float(txtDatf(ctr).Text)
         Next
         datf(7) = str_to_float(cboFc.Text)
@@ -41,7 +41,7 @@ Public Class frmBeamCr0
         ' data.
         dati(0) = cboBar0.SelectedIndex
         dati(1) = cboBar1.SelectedIndex
-        For ctr = 0 To 3
+        For ctr = 0 To MAX_DATI
             dati(ctr + 2) = str_to_int(txtDati(ctr).Text)
         Next
         dati(6) = bool_to_int(chkTension.Checked)
@@ -108,13 +108,13 @@ Public Class frmBeamCr0
 
         frm_act = 1
 
-        For ctr = 0 To 5
+        For ctr = 0 To MAX_DATF
             txtDatf(ctr).Text = float_to_str(datf(ctr), 0)
         Next
         cboFc.Text = float_to_str(datf(7), 0)
         cboBar0.SelectedIndex = dati(0)
         cboBar1.SelectedIndex = dati(1)
-        For ctr = 0 To 3
+        For ctr = 0 To MAX_DATI
             txtDati(ctr).Text = CStr(dati(ctr + 2))
         Next
         chkTension.Checked = int_to_bool(dati(6))
@@ -192,7 +192,7 @@ Public Class frmBeamCr0
         lblResf(6) = lblResf6
         lblResf(7) = lblResf7
         ' 初期値
-        For i = 0 To 7
+        For i = 0 To MAX_RESF
             lblResf(i).Text = ""
         Next
 
@@ -202,14 +202,14 @@ Public Class frmBeamCr0
         txtDatf(3) = txtDatf13
         txtDatf(4) = txtDatf14
         txtDatf(5) = txtDatf15
-        For i = 0 To 5
+        For i = 0 To MAX_DATF
             txtDatf(i).Text = ""
         Next
         txtDati(0) = txtDati2
         txtDati(1) = txtDati3
         txtDati(2) = txtDati4
         txtDati(3) = txtDati5
-        For i = 0 To 3
+        For i = 0 To MAX_DATI
             txtDati(i).Text = ""
         Next
         For i = 0 To 10
