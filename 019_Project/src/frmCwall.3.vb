@@ -202,10 +202,10 @@ Partial Public Class frmCwall
 
         ' stat must hold 34 entries (0 to 33) before cwall_dsp fills it, one per result label; a
         ' nonzero entry shows that label in red.
-        ReDim stat(33)
-        cwall_dsp(datf, dati, resf, stat, 33)
+        ReDim stat(MAX_RESF)
+        cwall_dsp(datf, dati, resf, stat, MAX_RESF)
 
-        For Cnt As Integer = 0 To 33
+        For Cnt As Integer = 0 To MAX_RESF
             lblResf(Cnt).Text = m_dsp(Cnt)
             If stat(Cnt) = 0 Then
                 lblResf(Cnt).ForeColor = Color.Black

@@ -287,11 +287,11 @@ Partial Public Class frmCwall0
         Dim i As Integer
         ' Indexes 0 to 33 match lblResf. dcl is read only after cwall_dsp receives it, and a
         ' nonzero entry paints that result red.
-        Dim dcl(33) As Integer
+        Dim dcl(MAX_RESF) As Integer
         '
         '結果表示
-        cwall_dsp(datf, dati, resf, dcl, 33)
-        For i = 0 To 33
+        cwall_dsp(datf, dati, resf, dcl, MAX_RESF)
+        For i = 0 To MAX_RESF
             ' ** V6.0.1 ちゃんと表示するよう改造
             lblResf(i).Text = m_dsp(i)
             If dcl(i) = 0 Then

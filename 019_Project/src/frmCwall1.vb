@@ -16,7 +16,7 @@ Public Class frmCwall1
     End Sub
 
     Private Sub cwall_draw(ByRef g As Drawing.Graphics)
-        Dim letter As String
+        Dim str As String
         Dim h, fw As Integer
         Dim xmax, ymax, xmin, ymin As Single
         Dim g1, g2 As Integer
@@ -87,47 +87,47 @@ Public Class frmCwall1
         h = fo.Height : fw = h \ 2
         g.DrawString("M", fo, br, sxx + sc + fw, g2 - fw)
         g.DrawString("N", fo, br, g1 - fw, sy0 - sc - fw - h)
-        letter = "( " & Format(Cwall.mnval(0, 1), "######0") & ", "
-        letter = letter & Format(Cwall.mnval(0, 0), "######0") & " )"
+        str = "( " & Format(Cwall.mnval(0, 1), "######0") & ", "
+        str = str & Format(Cwall.mnval(0, 0), "######0") & " )"
         br.Color = Color.Gray
         If (gg(0, 0) < g1) Then
             ix = gg(0, 0) + 2
         Else
             ' The label is shifted left by about fw pixels per character so that it ends at the
             ' point.
-            ix = gg(0, 0) - fw * letter.Length
+            ix = gg(0, 0) - fw * str.Length
         End If
-        g.DrawString(letter, fo, br, ix, gg(0, 1))
-        letter = "( " & Format(Cwall.mnval(3, 1), "######0") & ", "
-        letter = letter & Format(Cwall.mnval(3, 0), "######0") & " )"
+        g.DrawString(str, fo, br, ix, gg(0, 1))
+        str = "( " & Format(Cwall.mnval(3, 1), "######0") & ", "
+        str = str & Format(Cwall.mnval(3, 0), "######0") & " )"
         If (gg(3, 0) < g1) Then
             ix = gg(3, 0) + 2
         Else
-            ix = gg(3, 0) - fw * letter.Length
+            ix = gg(3, 0) - fw * str.Length
         End If
-        g.DrawString(letter, fo, br, ix, gg(3, 1))
+        g.DrawString(str, fo, br, ix, gg(3, 1))
 
         pen1.Color = Color.Red
         ' Values within 0.1 of zero are treated as absent, and their marker is skipped.
         If (System.Math.Abs(Cwall.mnval(6, 1)) > 0.1) Then
             g.DrawLine(pen1, g1, gg(6, 1), gg(6, 0), gg(6, 1))
             g.DrawLine(pen1, gg(6, 0), g2, gg(6, 0), gg(6, 1))
-            letter = Format(Cwall.mnval(6, 1), "######0")
-            g.DrawString(letter, fo, br, gg(6, 0) - 3 * fw, g2 + 2)
+            str = Format(Cwall.mnval(6, 1), "######0")
+            g.DrawString(str, fo, br, gg(6, 0) - 3 * fw, g2 + 2)
         End If
         If (System.Math.Abs(Cwall.mnval(7, 1)) > 0.1) Then
             g.DrawLine(pen1, g1, gg(7, 1), gg(7, 0), gg(7, 1))
             g.DrawLine(pen1, gg(7, 0), g2, gg(7, 0), gg(7, 1))
-            letter = Format(Cwall.mnval(7, 1), "######0")
-            g.DrawString(letter, fo, br, gg(7, 0) - 3 * fw, g2 + 2)
+            str = Format(Cwall.mnval(7, 1), "######0")
+            g.DrawString(str, fo, br, gg(7, 0) - 3 * fw, g2 + 2)
         End If
         If (Cwall.mnval(8, 0) > 0.1) Then
-            letter = Format(Cwall.mnval(8, 0), "######0")
-            g.DrawString(letter, fo, br, g1 + 2, gg(8, 1) - h \ 2)
+            str = Format(Cwall.mnval(8, 0), "######0")
+            g.DrawString(str, fo, br, g1 + 2, gg(8, 1) - h \ 2)
         End If
         If (Cwall.mnval(9, 0) > 0.1) Then
-            letter = Format(Cwall.mnval(9, 0), "######0")
-            g.DrawString(letter, fo, br, g1 + 2, gg(9, 1) - h \ 2)
+            str = Format(Cwall.mnval(9, 0), "######0")
+            g.DrawString(str, fo, br, g1 + 2, gg(9, 1) - h \ 2)
         End If
         pen1.Dispose()
         fo.Dispose()
