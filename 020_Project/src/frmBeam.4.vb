@@ -23,18 +23,12 @@ Partial Public Class frmBeam
         Next i
     End Function
     Private Function do_read(ByVal n As Integer) As Integer
-        Dim stat As Integer
-
-        stat = Beam.beam_ref(datf1, datf2, dati1, dati2, resf, opt, ud, _
+        do_read = Beam.beam_ref(datf1, datf2, dati1, dati2, resf, opt, ud, _
         title, l_name, r_name, kei_mat, n)
-
-        do_read = stat
     End Function
     Private Function do_write(ByVal n As Integer) As Integer
-        Dim stat As Integer
-        stat = Beam.beam_170(datf1, datf2, dati1, dati2, resf, _
+        do_write = Beam.beam_170(datf1, datf2, dati1, dati2, resf, _
             opt, ud, title, l_name, r_name, kei_mat, n, 0)
-        do_write = stat
     End Function
     Private Sub get_val()
         Dim i As Integer
@@ -739,9 +733,9 @@ Partial Public Class frmBeam
             Else
                 write_data(FilTmp, 0)
 
-                Dim zgl As New frmWriteZip
-                zgl.OverwriteZipFile(cur_path, cur_name)
-                zgl.Dispose()
+                Dim frm As New frmWriteZip
+                frm.OverwriteZipFile(cur_path, cur_name)
+                frm.Dispose()
             End If
 
         End If
@@ -752,14 +746,14 @@ Partial Public Class frmBeam
                 Exit Sub
             End If
         End If
-        Dim zgl As New frmReadZip
-        zgl.OpenZipFile()
-        If zgl.nStat > 0 Then
+        Dim frm As New frmReadZip
+        frm.OpenZipFile()
+        If frm.nStat > 0 Then
             If (read_data(FilTmp) > 0) Then
 
-                cur_path = zgl.strZip
+                cur_path = frm.strZip
                 ' cur_path points at the zip itself while cur_name comes from the file inside it.
-                cur_name = Path.GetFileNameWithoutExtension(zgl.strFile)
+                cur_name = Path.GetFileNameWithoutExtension(frm.strFile)
                 cur_dir = Path.GetDirectoryName(cur_path)
                 put_recent_file()
                 Me.Text = frm_caption()
@@ -769,7 +763,7 @@ Partial Public Class frmBeam
             ' the current path and caption stay as they were.
             File.Delete(FilTmp)
         End If
-        zgl.Dispose()
+        frm.Dispose()
     End Sub
     Private Sub mnuSaveZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveZip.Click
 
@@ -777,16 +771,16 @@ Partial Public Class frmBeam
         ' and caption are unchanged.
         write_data(FilTmp, 0)
 
-        Dim zgl As New frmWriteZip
-        zgl.SaveZipFile()
-        If zgl.nStat > 0 Then
-            cur_path = zgl.strZip
-            cur_name = Path.GetFileNameWithoutExtension(zgl.strFile)
+        Dim frm As New frmWriteZip
+        frm.SaveZipFile()
+        If frm.nStat > 0 Then
+            cur_path = frm.strZip
+            cur_name = Path.GetFileNameWithoutExtension(frm.strFile)
             cur_dir = Path.GetDirectoryName(cur_path)
             put_recent_file()
             Me.Text = frm_caption()
         End If
-        zgl.Dispose()
+        frm.Dispose()
     End Sub
     Private Sub mnuExpXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExpXml.Click
         Dim stat As Integer

@@ -1074,17 +1074,17 @@ Partial Public Class frmBeam0
 
         If OpenFileDialog2.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            Dim mbNo As Integer
+            Dim stat As Integer
 
             XmlFileName = OpenFileDialog2.FileName
 
-            mbNo = beam_200(datf1, datf2, dati1, dati2, resf, opt, ud, title, l_name, r_name, kei_mat)
+            stat = beam_200(datf1, datf2, dati1, dati2, resf, opt, ud, title, l_name, r_name, kei_mat)
 
-            If mbNo > 0 Then
+            If stat > 0 Then
 
                 ' beam_200 returns the number of imported records; zero or less leaves the current
                 ' data as it was.
-                counter = mbNo
+                counter = stat
 
                 ' Clearing cur_name makes the next Save go through the save-as dialog, so the
                 ' source file is not overwritten.
@@ -1119,17 +1119,17 @@ Partial Public Class frmBeam0
 
         If OpenFileDialog3.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            Dim mbNo As Integer
+            Dim stat As Integer
 
             TxtFileName = OpenFileDialog3.FileName
 
-            mbNo = beam_300(datf1, datf2, dati1, dati2, resf, opt, ud, title, l_name, r_name, kei_mat)
+            stat = beam_300(datf1, datf2, dati1, dati2, resf, opt, ud, title, l_name, r_name, kei_mat)
 
-            If mbNo > 0 Then
+            If stat > 0 Then
 
                 ' beam_300 returns the number of records read from text; only a positive count
                 ' replaces the data.
-                counter = mbNo
+                counter = stat
 
                 cur_name = ""
                 Me.Text = frm_caption()
