@@ -562,7 +562,7 @@ Module Panel_s
 
         x = 44
         '文字列初期化
-        For i = 0 To MAX_RESF
+        For i = 0 To 7
             q(i) = 0
         Next i
 
@@ -929,34 +929,34 @@ Module Panel_s
         Dim j As Integer
         Dim k As Integer
         Dim stl(7) As Single
-        Dim joint As Integer
+        Dim el As Integer
 
-        ' joint tracks the member being read: -1 none, 0/1 beams, 2/3 columns. Text under a member
+        ' el tracks the member being read: -1 none, 0/1 beams, 2/3 columns. Text under a member
         ' with Status 0 is ignored, so its opt stays 0.
-        joint = -1
+        el = -1
         Try
             Do While reader.Read
                 If reader.NodeType = XmlNodeType.Element Then
                     Name = reader.Name
                     Select Case Name
                         Case "左の梁"
-                            joint = 0
-                            If GetIntAttr(reader, "Status") = 0 Then joint = -1
+                            el = 0
+                            If GetIntAttr(reader, "Status") = 0 Then el = -1
                         Case "右の梁"
-                            joint = 1
-                            If GetIntAttr(reader, "Status") = 0 Then joint = -1
+                            el = 1
+                            If GetIntAttr(reader, "Status") = 0 Then el = -1
                         Case "下の柱"
-                            joint = 2
-                            If GetIntAttr(reader, "Status") = 0 Then joint = -1
+                            el = 2
+                            If GetIntAttr(reader, "Status") = 0 Then el = -1
                         Case "上の柱"
-                            joint = 3
-                            If GetIntAttr(reader, "Status") = 0 Then joint = -1
+                            el = 3
+                            If GetIntAttr(reader, "Status") = 0 Then el = -1
                         ' Both beams share dati(0) and both columns share dati(1), so the last one
                         ' read wins, matching the writer.
                         Case "鉄骨材料" '属性があるだけ
-                            If joint = 0 Or joint = 1 Then
+                            If el = 0 Or el = 1 Then
                                 dati(0) = GetIntAttr(reader, "ID")
-                            ElseIf joint = 2 Or joint = 3 Then
+                            ElseIf el = 2 Or el = 3 Then
                                 dati(1) = GetIntAttr(reader, "ID")
                             End If
                     End Select
@@ -968,24 +968,24 @@ Module Panel_s
                         Case "Name"
                             title = Value
                         Case "部材"
-                            If joint <> -1 Then
+                            If el <> -1 Then
                                 Call get_stl_memb(Value, i, j, stl, 1)
-                                If joint = 0 Then
+                                If el = 0 Then
                                     For k = 0 To 4
                                         datf2(k) = stl(k)
                                     Next k
                                     opt(0) = 1
-                                ElseIf joint = 1 Then
+                                ElseIf el = 1 Then
                                     For k = 0 To 4
                                         datf2(k + 5) = stl(k)
                                     Next k
                                     opt(1) = 1
-                                ElseIf joint = 2 Then
+                                ElseIf el = 2 Then
                                     For k = 0 To 3
                                         datf2(k + 10) = stl(k)
                                     Next k
                                     opt(2) = 1
-                                ElseIf joint = 3 Then
+                                ElseIf el = 3 Then
                                     For k = 0 To 3
                                         datf2(k + 14) = stl(k)
                                     Next k
@@ -993,22 +993,22 @@ Module Panel_s
                                 End If
                             End If
                         Case "NL"
-                            If joint = 2 Then
+                            If el = 2 Then
                                 datf1(0) = str_to_float(Value)
-                            ElseIf joint = 3 Then
+                            ElseIf el = 3 Then
                                 datf1(2) = str_to_float(Value)
                             End If
                         Case "NE"
-                            If joint = 2 Then
+                            If el = 2 Then
                                 datf1(1) = str_to_float(Value)
-                            ElseIf joint = 3 Then
+                            ElseIf el = 3 Then
                                 datf1(3) = str_to_float(Value)
                             End If
                     End Select
                 ElseIf reader.NodeType = XmlNodeType.EndElement Then
                     Select Case reader.Name
                         Case "左の梁", "右の梁", "下の柱", "上の柱"
-                            joint = -1
+                            el = -1
                         Case "Record"
                             ' A record counts only when its closing tag is reached; running out of
                             ' input returns 0.
