@@ -48,7 +48,7 @@ Public Class frmUserShape
                 lstShape.Items.Add(get_shape_str())
             Next i
             lblSum.Text = CStr(num_h)
-            lblMax.Text = CStr(20)
+            lblMax.Text = CStr(MAX_H_PAT)
         Else
             For i = 1 To num_other(cur_sel)
                 For k = 0 To 3
@@ -57,7 +57,7 @@ Public Class frmUserShape
                 lstShape.Items.Add(get_shape_str())
             Next i
             lblSum.Text = CStr(num_other(cur_sel))
-            lblMax.Text = CStr(10)
+            lblMax.Text = CStr(MAX_OTHER_PAT)
         End If
 
         LinkUpdate.Enabled = False
@@ -165,7 +165,7 @@ Public Class frmUserShape
                     ' Only the first value seeks to the area start, and the rest follow in
                     ' sequence. With a count of 0 nothing is read.
                     If cnt = 0 Then
-                        FileGet(1, temp, 1 + 20)
+                        FileGet(1, temp, POS_H_PAT)
                     Else
                         FileGet(1, temp)
                     End If
@@ -179,7 +179,7 @@ Public Class frmUserShape
             For i As Integer = 1 To num_other(SHAPE_W)
                 For k As Integer = 0 To 9
                     If cnt = 0 Then
-                        FileGet(1, t_short, 1 + 500)
+                        FileGet(1, t_short, POS_W_PAT)
                     Else
                         FileGet(1, t_short)
                     End If
@@ -211,7 +211,7 @@ Public Class frmUserShape
             For i As Integer = 1 To num_other(SHAPE_C)
                 For k As Integer = 0 To 9
                     If cnt = 0 Then
-                        FileGet(1, t_short, 1 + 500 + 400)
+                        FileGet(1, t_short, POS_C_PAT)
                     Else
                         FileGet(1, t_short)
                     End If
@@ -240,7 +240,7 @@ Public Class frmUserShape
             For i As Integer = 1 To num_other(SHAPE_L)
                 For k As Integer = 0 To 9
                     If cnt = 0 Then
-                        FileGet(1, t_short, 1 + 500 + 400 + 400)
+                        FileGet(1, t_short, POS_L_PAT)
                     Else
                         FileGet(1, t_short)
                     End If
@@ -318,7 +318,7 @@ Public Class frmUserShape
         For i As Integer = 1 To num_h
             For k As Integer = 0 To 4
                 If cnt = 0 Then
-                    FilePut(1, list_h(i, k), 1 + 20)
+                    FilePut(1, list_h(i, k), POS_H_PAT)
                 Else
                     FilePut(1, list_h(i, k))
                 End If
@@ -355,7 +355,7 @@ Public Class frmUserShape
                         t_short = Int(100 * temp + 0.0001F)
                 End Select
                 If cnt = 0 Then
-                    FilePut(1, t_short, 1 + 500)
+                    FilePut(1, t_short, POS_W_PAT)
                 Else
                     FilePut(1, t_short)
                 End If
@@ -384,7 +384,7 @@ Public Class frmUserShape
                         t_short = Int(100 * temp + 0.0001F)
                 End Select
                 If cnt = 0 Then
-                    FilePut(1, t_short, 1 + 500 + 400)
+                    FilePut(1, t_short, POS_C_PAT)
                 Else
                     FilePut(1, t_short)
                 End If
@@ -425,7 +425,7 @@ Public Class frmUserShape
                         t_short = Int(100 * temp + 0.0001F)
                 End Select
                 If cnt = 0 Then
-                    FilePut(1, t_short, 1 + 500 + 400 + 400)
+                    FilePut(1, t_short, POS_L_PAT)
                 Else
                     FilePut(1, t_short)
                 End If
@@ -446,7 +446,7 @@ Public Class frmUserShape
 
         If cur_sel = SHAPE_H Then
             ' The limits 20 and 10 match lblMax and the space reserved for each shape in the file.
-            If num_h = 20 Then
+            If num_h = MAX_H_PAT Then
                 err_200("これ以上登録出来ません")
                 Exit Sub
             End If
@@ -469,7 +469,7 @@ Public Class frmUserShape
                 lblSum.Text = CStr(num_h)
             End If
         Else
-            If num_other(cur_sel) = 10 Then
+            If num_other(cur_sel) = MAX_OTHER_PAT Then
                 err_200("これ以上登録出来ません")
                 Exit Sub
             End If
