@@ -793,7 +793,7 @@ Module Beam_s
 
         Dim wp_b(4), wp_s(7) As Single
         Dim i, nst As Integer
-        Dim be_ftt, e_shapeD, fc_b, fe, ee, wp_qd, aia, air, life_a, qt_x, qttx, qtsx, qtsy As Single
+        Dim be_ftt, e_shapeD, fc_b, fe, ee, wp_qd, aia, air, va, qt_x, qttx, qtsx, qtsy As Single
         Dim nqt, wk1, bolt_y, bolt_r, ang As Single
         Dim asa() As Single
 
@@ -853,9 +853,9 @@ Module Beam_s
             resf(23) = resf(23) + aia
         Else
             air = 0.1 * sp(0) / 1.4142
-            life_a = air - ai(5) * 1.4142
+            va = air - ai(5) * 1.4142
             aia = 0.707 * wp_qd / (ai(2) / air)
-            aia = aia + 0.707 * wp_qd / (ai(3) / life_a)
+            aia = aia + 0.707 * wp_qd / (ai(3) / va)
             resf(23) = resf(23) + aia / fe
         End If
         aia = 0.1 * resf(19) / ai(0)
