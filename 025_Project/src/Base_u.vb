@@ -503,17 +503,17 @@ Public Module Base_u
         Dim dati1(Sn1), dati2(Sn2) As Integer
         Dim title As String
         Dim rec_ct As Integer = 0
-        Dim rec As New System.Xml.XmlTextReader(XmlFileName)
-        rec.XmlResolver = Nothing
+        Dim reader As New System.Xml.XmlTextReader(XmlFileName)
+        reader.XmlResolver = Nothing
         If System.IO.File.Exists(FilWrk) Then
             Call FileCopy(FilWrk, FilTmp)
             System.IO.File.Delete(FilWrk)
         End If
         Try
-            While rec.Read
-                If rec.NodeType = System.Xml.XmlNodeType.Element AndAlso rec.Name = "Record" Then
+            While reader.Read
+                If reader.NodeType = System.Xml.XmlNodeType.Element AndAlso reader.Name = "Record" Then
                     Call base_u_init(datf1, datf2, dati1, dati2, resf, title)
-                    If base_u_201(datf1, datf2, dati1, dati2, title, rec) > 0 Then
+                    If base_u_201(datf1, datf2, dati1, dati2, title, reader) > 0 Then
                         rec_ct = rec_ct + 1
                         Call base_u_170(datf1, datf2, dati1, dati2, resf, title, rec_ct, 1)
                     End If
@@ -522,7 +522,7 @@ Public Module Base_u
         Catch
             rec_ct = 0
         End Try
-        rec.Close()
+        reader.Close()
         If rec_ct = 0 Then
             Call err_100(80, 0)
             If System.IO.File.Exists(FilTmp) Then
@@ -658,13 +658,13 @@ Public Module Base_u
         load_dialog(New frmMatJis())
     End Sub
     ''' <summary>Opens a dialog at the active window's place; 1 when it closes with OK.</summary>
-    Private Function load_dialog(ByVal demon As System.Windows.Forms.Form) As Integer
+    Private Function load_dialog(ByVal frm As System.Windows.Forms.Form) As Integer
         Dim form1 As System.Windows.Forms.Form = System.Windows.Forms.Form.ActiveForm
         cur_left = form1.Left : cur_top = form1.Top
         load_dialog = 0
-        If demon.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             load_dialog = 1
         End If
-        demon.Dispose()
+        frm.Dispose()
     End Function
 End Module
