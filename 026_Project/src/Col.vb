@@ -515,7 +515,7 @@ Private Function col_152(ByVal datf1() As Single, ByVal dati1() As Integer, ByVa
 
     ' Total bolt area in cm² from the M size in mm. Bolts are counted round the perimeter with
     ' corners once: 2(nx+ny)−4. M20 with 3 bolts each way gives 3.14×8 ≈ 25.1.
-    sgt = 0.01 * 3.1415927F * opt(9) * opt(9) / 4
+    sgt = 0.01 * PI * opt(9) * opt(9) / 4
     sgt = sgt * (2 * (dati1(1) + dati1(7)) - 4)
     Dim d, d0, df, max_cn, max_cm, cn, cm As Single
     For k = 0 To 1
@@ -543,7 +543,7 @@ Private Function col_152(ByVal datf1() As Single, ByVal dati1() As Integer, ByVa
     If opt(0) = 0 Then
         sa = wk1(0, 0) * wk1(0, 1)
     Else
-        sa = 3.1415927F * wk1(0, 1) * wk1(0, 1) / 4.0
+        sa = PI * wk1(0, 1) * wk1(0, 1) / 4.0
     End If
     ' Rectangular sections count perimeter bars the same way as the bolts. Round sections use the
     ' single count made equal in col_150.
