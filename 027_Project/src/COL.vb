@@ -519,7 +519,7 @@ ExitProc:
         If opt(0) = 0 Then
             aa = wk1(0, 0) * wk1(0, 1)
         Else
-            aa = 3.1415927! * wk1(0, 1) * wk1(0, 1) / 4.0
+            aa = PI * wk1(0, 1) * wk1(0, 1) / 4.0
         End If
         If opt(0) = 0 Then
             ao = (2 * (dati1(0) + dati1(6)) - 4) * bar_at(bar_use)
@@ -676,7 +676,7 @@ ExitProc:
         ' 3.14.
         qa(0) = 0.75 * stl_f(opt(10)) / 1.5
         qa(1) = 0.75 * stl_f(opt(10))
-        aa = 0.01 * 3.1415927! * opt(9) * opt(9) / 4.0
+        aa = 0.01 * PI * opt(9) * opt(9) / 4.0
         ' Bolts are counted around the plate with the corners shared: 3 per X side and 3 per Y
         ' side give 2 * 6 - 4 = 8. Both directions use the same total.
         ao = aa * (2 * (dati1(1) + dati1(7)) - 4)
