@@ -120,9 +120,6 @@ Public Module Setu
     ''' </summary>
     Private Const KEISU_HEAD As Integer = 4028
 
-    ''' <summary>
-    ''' resf(MAX_RESF) is the web plate moment, and MAX_RESF − 3 = 13 ends the flange minimum loop.
-    ''' </summary>
     Public Const MAX_RESF As Integer = 16
     Public Const MAX_SHAPE As Integer = 4
 
@@ -650,7 +647,7 @@ Public Module Setu
 
         ' The minimum starts at resf(10) and covers resf(11) to resf(13). resf(9) is not part of
         ' it and only enters through the cap on resf(25).
-        For i = 11 To MAX_RESF - 3
+        For i = 11 To 13
             If resf(14) > resf(i) Then
                 resf(14) = resf(i)
             End If
@@ -692,8 +689,8 @@ Public Module Setu
         ' plate depth, pitch × (i1 − 1) + 2 × edge. Worked example: pitch 60, i1 = 4 and edge 40
         ' give 26 cm, and resf(26) stores 260 mm.
         tp_r = 0.1 * (resf(7) * (i1 - 1) + 2 * resf(8))
-        resf(MAX_RESF) = tp_l * tp_r * tp_r / 4 * mat
-        resf(MAX_RESF) = resf(MAX_RESF) - (tp_l * ddw * mat * tp)
+        resf(16) = tp_l * tp_r * tp_r / 4 * mat
+        resf(16) = resf(16) - (tp_l * ddw * mat * tp)
 
         resf(26) = 10 * tp_r
 
@@ -708,7 +705,7 @@ Public Module Setu
         resf(19) = 0.1 * resf(8) * tp_l * mat * tp
 
         ' ----  ウェブの採用値
-        resf(20) = resf(MAX_RESF)
+        resf(20) = resf(16)
         For i = 17 To 19
             If resf(20) > resf(i) Then
                 resf(20) = resf(i)
