@@ -2009,86 +2009,86 @@ Public Module Beam_n
     '印刷スタイルの設定
     Public Sub load_prn_style()
         Dim form1 As System.Windows.Forms.Form
-        Dim demon As frmPrnStyle
+        Dim dlg As frmPrnStyle
         form1 = System.Windows.Forms.Form.ActiveForm
-        demon = New frmPrnStyle()
+        dlg = New frmPrnStyle()
         cur_left = form1.Left : cur_top = form1.Top
-        demon.ShowDialog()
-        demon.Dispose()
+        dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
     '印刷データの選択
     Public Function load_print_data() As Integer
         Dim form1 As System.Windows.Forms.Form
-        Dim demon As frmPrnData
+        Dim dlg As frmPrnData
         form1 = System.Windows.Forms.Form.ActiveForm
-        demon = New frmPrnData()
+        dlg = New frmPrnData()
         cur_left = form1.Left : cur_top = form1.Top
         load_print_data = 0
-        If demon.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             load_print_data = 1
         End If
-        demon.Dispose()
+        dlg.Dispose()
     End Function
     'タイトルの変更
     Public Function load_title() As Integer
         Dim form1 As System.Windows.Forms.Form
-        Dim demon As frmTitle
+        Dim dlg As frmTitle
         form1 = System.Windows.Forms.Form.ActiveForm
-        demon = New frmTitle()
+        dlg = New frmTitle()
         cur_left = form1.Left : cur_top = form1.Top
         load_title = 0
-        If demon.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             load_title = 1
         End If
-        demon.Dispose()
+        dlg.Dispose()
     End Function
     'データの削除
     Public Function load_delete() As Integer
         Dim form1 As System.Windows.Forms.Form
-        Dim demon As frmDelete
+        Dim dlg As frmDelete
         form1 = System.Windows.Forms.Form.ActiveForm
-        demon = New frmDelete()
+        dlg = New frmDelete()
         cur_left = form1.Left : cur_top = form1.Top
         load_delete = 0
-        If demon.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             load_delete = 1
         End If
-        demon.Dispose()
+        dlg.Dispose()
     End Function
     'データのソート
     Public Function load_sort() As Integer
         Dim form1 As System.Windows.Forms.Form
-        Dim demon As frmSort
+        Dim dlg As frmSort
         form1 = System.Windows.Forms.Form.ActiveForm
-        demon = New frmSort()
+        dlg = New frmSort()
         cur_left = form1.Left : cur_top = form1.Top
         load_sort = 0
-        If demon.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             load_sort = 1
         End If
-        demon.Dispose()
+        dlg.Dispose()
     End Function
     'JIS鋼材
     Public Sub load_jis()
         Dim form1 As System.Windows.Forms.Form
-        Dim demon As frmMatJis
+        Dim dlg As frmMatJis
         form1 = System.Windows.Forms.Form.ActiveForm
-        demon = New frmMatJis()
+        dlg = New frmMatJis()
         cur_left = form1.Left : cur_top = form1.Top
-        demon.ShowDialog()
-        demon.Dispose()
+        dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
     'XML出力
     Public Function load_exp_xml() As Integer
         Dim form1 As System.Windows.Forms.Form
-        Dim demon As frmExpXml
+        Dim dlg As frmExpXml
         form1 = System.Windows.Forms.Form.ActiveForm
-        demon = New frmExpXml()
+        dlg = New frmExpXml()
         cur_left = form1.Left : cur_top = form1.Top
         load_exp_xml = 0
-        If demon.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             load_exp_xml = 1
         End If
-        demon.Dispose()
+        dlg.Dispose()
     End Function
 End Module

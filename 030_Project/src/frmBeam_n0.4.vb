@@ -26,14 +26,12 @@ Partial Public Class frmBeam_n0
 
     'データ読込
     Private Function do_read(ByVal n As Integer) As Integer
-        Dim ret As Integer = beam_n_ref(datf1, datf2, dati, opt, resf, resi, title, n)
-        Return ret
+        Return beam_n_ref(datf1, datf2, dati, opt, resf, resi, title, n)
     End Function
 
     'データ書込
     Private Function do_write(ByVal n As Integer) As Integer
-        Dim ret As Integer = beam_n_170(datf1, datf2, dati, opt, resf, resi, title, n, 0)
-        Return ret
+        Return beam_n_170(datf1, datf2, dati, opt, resf, resi, title, n, 0)
     End Function
 
     'データ取得
