@@ -25,19 +25,13 @@ Partial Public Class frmBeam_g
 	
 	
 	Private Function do_read(ByVal n As Integer) As Integer
-		Dim id As Integer
-		
-		id = beam_g_ref(datf1, datf2, dati, opt, resf, title, n)
-		do_read = id
+		do_read = beam_g_ref(datf1, datf2, dati, opt, resf, title, n)
 		
 	End Function
 	
 	
 	Private Function do_write(ByVal n As Integer) As Integer
-		Dim id As Integer
-		
-		id = beam_g_170(datf1, datf2, dati, opt, resf, title, n, 0)
-		do_write = id
+		do_write = beam_g_170(datf1, datf2, dati, opt, resf, title, n, 0)
 		
 	End Function
 	

@@ -15,12 +15,10 @@ Partial Public Class frmBeam_g0
         Return 0
     End Function
     Private Function do_read(ByVal n As Integer) As Integer
-        Dim ret As Integer = beam_g_ref(datf1, datf2, dati, opt, resf, title, n)
-        Return ret
+        Return beam_g_ref(datf1, datf2, dati, opt, resf, title, n)
     End Function
     Private Function do_write(ByVal n As Integer) As Integer
-        Dim ret As Integer = beam_g_170(datf1, datf2, dati, opt, resf, title, n, 0)
-        Return ret
+        Return beam_g_170(datf1, datf2, dati, opt, resf, title, n, 0)
     End Function
     Private Sub get_val(Optional ByVal nStat As Integer = 0)
 
