@@ -787,32 +787,32 @@ Module Cmq0
 
     Public Sub load_prn_style()
         Dim OpenForm As System.Windows.Forms.Form
-        Dim frmGuide As frmPrnStyle
+        Dim frmPrnStyle1 As frmPrnStyle
 
         OpenForm = System.Windows.Forms.Form.ActiveForm
-        frmGuide = New frmPrnStyle
+        frmPrnStyle1 = New frmPrnStyle
         ' The active form's position is handed to the dialog through cur_left and cur_top. The
         ' dialog is disposed once it closes.
         cur_left = OpenForm.Left
         cur_top = OpenForm.Top
-        frmGuide.ShowDialog()
-        frmGuide.Dispose()
+        frmPrnStyle1.ShowDialog()
+        frmPrnStyle1.Dispose()
     End Sub
 
     Public Function load_print_data() As Integer
         Dim OpenForm As System.Windows.Forms.Form
-        Dim frmMenu As frmPrnData
+        Dim frmPrnData1 As frmPrnData
 
         OpenForm = System.Windows.Forms.Form.ActiveForm
-        frmMenu = New frmPrnData
+        frmPrnData1 = New frmPrnData
         cur_left = OpenForm.Left
         cur_top = OpenForm.Top
         load_print_data = 0
         ' Gives 1 only when the dialog closes with OK.
-        If frmMenu.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If frmPrnData1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             load_print_data = 1
         End If
-        frmMenu.Dispose()
+        frmPrnData1.Dispose()
     End Function
 
     Public Function load_title() As Integer

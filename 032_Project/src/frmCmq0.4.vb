@@ -122,7 +122,7 @@ Partial Public Class frmCmq0
                 ' to cmq_list(18). show_dat and get_pic_stat apply the same offset, so all three
                 ' must change together.
                 If radDati11.Checked = True Then
-                    n = n + 16
+                    n = n + MAX_CMQ_NORMAL
                 End If
                 dati1(i) = cmq_list(n)          '部材形状コード
                 dati2(i) = bool_to_int(chkDati2(i).Checked) '計算Ｉ d2
@@ -229,7 +229,7 @@ Partial Public Class frmCmq0
                     Exit For
                 End If
                 If dati1(5) > 0 Then
-                    cn = cn - 16
+                    cn = cn - MAX_CMQ_NORMAL
                 End If
                 cboCmqNum(i).SelectedIndex = cn
                 chkDati2(i).Checked = int_to_bool(dati2(i))
@@ -251,12 +251,12 @@ Partial Public Class frmCmq0
     '' 配列から画面 上に計算結果を表示する
     '/*******************************************************
     Private Sub show_res()
-        Dim err_code(4) As Integer
+        Dim err_code(MAX_RESF) As Integer
 
         ' cmq0_dsp fills m_dsp and err_code for all five members. A nonzero error code shows that
         ' member's result in red.
-        cmq0_dsp(resf, err_code, 4)
-        For i = 0 To 4
+        cmq0_dsp(resf, err_code, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If err_code(i) = 0 Then
                 lblResf(i).ForeColor = Color.Black
@@ -313,7 +313,7 @@ Partial Public Class frmCmq0
             Exit Sub
         End If
         If radDati11.Checked = True Then
-            nSel = nSel + 16
+            nSel = nSel + MAX_CMQ_NORMAL
         End If
         For i = 1 To 5
             ' load_def(nSel, 0) is the number of inputs for the shape, and load_def(nSel, 1 to 5)
@@ -375,11 +375,11 @@ Partial Public Class frmCmq0
             ' 1 to 16 and the second adds 17 to 20, which is the origin of the 16 offset.
             cboCmqNum(i).Items.Add(cmq_name(0))
             If radDati10.Checked = True Then
-                For j = 1 To 16
+                For j = 1 To MAX_CMQ_NORMAL
                     cboCmqNum(i).Items.Add(cmq_name(j))
                 Next j
             Else
-                For j = 17 To 20
+                For j = MAX_CMQ_NORMAL + 1 To MAX_CMQ_TYPE
                     cboCmqNum(i).Items.Add(cmq_name(j))
                 Next j
             End If
@@ -414,7 +414,7 @@ Partial Public Class frmCmq0
         If nLoad > 0 Then
             If radDati11.Checked = True Then
                 '断面力から選択時としてグラフ定数列を進める
-                nLoad = nLoad + 16
+                nLoad = nLoad + MAX_CMQ_NORMAL
             End If
             If radCmqPic(nTarget, 0).Checked = True Then
                 btmp = 0

@@ -159,7 +159,7 @@ Partial Public Class frmCmq0
 		num = cmq_sel + 1
 		
 		'Get index by mode
-		If (radDati10.Checked And num > 16) Or (radDati11.Checked And num <= 16) Then
+		If (radDati10.Checked And num > MAX_CMQ_NORMAL) Or (radDati11.Checked And num <= MAX_CMQ_NORMAL) Then
 			
             err_200("この荷重形はセットできません", 0)
 			
@@ -170,7 +170,7 @@ Partial Public Class frmCmq0
 		If radDati11.Checked = True Then
 			' The index becomes relative to the second set, e.g. cmq_sel 19 gives num 20 and entry
 			' 4.
-			num = num - 16
+			num = num - MAX_CMQ_NORMAL
 		End If
 		
 		' Setting SelectedIndex to a new value raises SelectedIndexChanged, and that handler

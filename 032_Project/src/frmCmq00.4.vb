@@ -90,7 +90,7 @@ Partial Public Class frmCmq00
                     ' Under radDati11 the combo lists only entries 17 to 20, so the index is
                     ' shifted by 16 to reach cmq_list. For example, combo index 2 reads
                     ' cmq_list(18).
-                    n = n + 16
+                    n = n + MAX_CMQ_NORMAL
                 End If
                 dati1(i) = cmq_list(n)
                 dati2(i) = bool_to_int(chkDati2(i).Checked)
@@ -279,7 +279,7 @@ Partial Public Class frmCmq00
                 If dati1(5) > 0 Then
                     ' Full-list position minus 16 gives the radDati11 combo index. For example, 18
                     ' becomes 2.
-                    n = n - 16
+                    n = n - MAX_CMQ_NORMAL
                 End If
                 cboCmqNum(m).SelectedIndex = n
                 chkDati2(m).Checked = int_to_bool(dati2(m))
@@ -306,12 +306,12 @@ Partial Public Class frmCmq00
     '------------------------------------------------------------------------------------------------------------------- 
     Private Sub show_res()
         Dim i As Integer
-        Dim jud(4) As Integer
+        Dim jud(MAX_RESF) As Integer
 
         ' cmq0_dsp fills m_dsp with the display texts and jud with a flag per result. A nonzero
         ' flag shows that result in red.
-        cmq0_dsp(resf, jud, 4)
-        For i = 0 To 4
+        cmq0_dsp(resf, jud, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If jud(i) = 0 Then
                 lblResf(i).ForeColor = Color.Black
@@ -375,7 +375,7 @@ Partial Public Class frmCmq00
         End If
 
         If radDati11.Checked = True Then
-            nLoad = nLoad + 16
+            nLoad = nLoad + MAX_CMQ_NORMAL
         End If
         For i = 1 To 5
             ' load_def(nLoad, 0) holds how many values the load type takes. Entries 1 onward index
@@ -434,11 +434,11 @@ Partial Public Class frmCmq00
             cboCmqNum(i).Items.Add(cmq_name(0))
             '*ここにコマンドリストを書く*************************************** 
             If radDati10.Checked = True Then
-                For j = 1 To 16
+                For j = 1 To MAX_CMQ_NORMAL
                     cboCmqNum(i).Items.Add(cmq_name(j))
                 Next j
             Else
-                For j = 17 To 20
+                For j = MAX_CMQ_NORMAL + 1 To MAX_CMQ_TYPE
                     cboCmqNum(i).Items.Add(cmq_name(j))
                 Next j
             End If
@@ -470,7 +470,7 @@ Partial Public Class frmCmq00
         If nLoad > 0 Then
             If radDati11.Checked = True Then
                 ' The returned nLoad uses the full-list numbering, the same numbering as load_def.
-                nLoad = nLoad + 16
+                nLoad = nLoad + MAX_CMQ_NORMAL
             End If
             If radCmqPic(nTarget, 0).Checked = True Then
                 nStat = 0

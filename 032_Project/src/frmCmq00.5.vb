@@ -252,11 +252,11 @@ Partial Public Class frmCmq00
             ' cmq_sel is zero-based across both picture sets. Patterns 1 to 16 belong to radDati10
             ' and patterns 17 and up to radDati11, so 16 is subtracted for the second set. For
             ' example, cmq_sel = 19 gives cmq_num 20, which becomes combo index 4.
-            If (radDati10.Checked And cmq_num > 16) Or (radDati11.Checked And cmq_num <= 16) Then
+            If (radDati10.Checked And cmq_num > MAX_CMQ_NORMAL) Or (radDati11.Checked And cmq_num <= MAX_CMQ_NORMAL) Then
                 Call err_200("この荷重形はセットできません", 0)
             Else
                 If radDati11.Checked Then
-                    cmq_num = cmq_num - 16
+                    cmq_num = cmq_num - MAX_CMQ_NORMAL
                 End If
                 cboCmqNum(tag).SelectedIndex = cmq_num
             End If
