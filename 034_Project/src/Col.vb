@@ -2664,17 +2664,15 @@ End Function
     ''' Empty output becomes "      0" so the columns keep their width.
     ''' </summary>
     Private Function col_182(ByVal s As Single) As String
-        Dim st, w_s As String
+        Dim w_s As String
         Call num_out_70(s, w_s)
         If w_s = "" Then w_s = "      0"
-        st = w_s
-        Return st
+        Return w_s
     End Function
     Private Function col_183(ByVal s As Single) As String
-        Dim st, w_s As String
+        Dim w_s As String
         Call num_out_22(s, w_s)
-        st = "  (" + w_s + ")"
-        Return st
+        Return "  (" + w_s + ")"
     End Function
     Private Function pp(ByRef k As Single) As Single
         k = k + 1.0

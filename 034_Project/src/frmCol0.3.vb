@@ -24,14 +24,10 @@ Partial Public Class frmCol0
     ''' n is a 1-based case number, the same numbering title_set uses for record offsets.
     ''' </summary>
     Private Function do_read(ByVal n As Integer) As Integer
-        Dim i As Integer
-        i = col_ref(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, n)
-        Return i
+        Return col_ref(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, n)
     End Function
     Private Function do_write(ByVal n As Integer) As Integer
-        Dim i As Integer
-        i = Col.col_170(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, n, 0)
-        Return i
+        Return Col.col_170(datf1, datf2, dati1, dati2, resf, opt, ud, title, kei_mat, n, 0)
     End Function
 #End Region
 #Region "入出力ルーチン"
