@@ -719,23 +719,23 @@ Partial Public Class frmPanel
 
     '名前を付けて保存(SRC6形式)2005/07/06
     Private Sub mnuSaveZip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSaveZip.Click
-        Dim labelX As frmWriteZip
+        Dim frm As frmWriteZip
         Dim rc As Integer
 
         'FilTmpに保存
         write_data(FilTmp, 0)
 
-        labelX = New frmWriteZip
+        frm = New frmWriteZip
         'モーダルで呼出し、終了後破棄
-        labelX.SaveZipFile()
-        If labelX.nStat > 0 Then
-            cur_path = labelX.strZip
-            cur_name = System.IO.Path.GetFileNameWithoutExtension(labelX.strFile)
+        frm.SaveZipFile()
+        If frm.nStat > 0 Then
+            cur_path = frm.strZip
+            cur_name = System.IO.Path.GetFileNameWithoutExtension(frm.strFile)
             cur_dir = Path.GetDirectoryName(cur_path)
             put_recent_file()
             Me.Text = frm_caption()
         End If
-        labelX.Dispose()
+        frm.Dispose()
 
     End Sub
 
