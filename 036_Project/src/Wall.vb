@@ -1555,7 +1555,7 @@ Public Module Wall
     '     Call-Load
     Sub load_mat1(ByRef kei_mat() As Integer)
         Dim frm1 As frmMat1
-        Dim fact As Form = Form.ActiveForm        ' カレントフォームの設定
+        Dim form0 As Form = Form.ActiveForm        ' カレントフォームの設定
         Dim ii As Integer
         ' The dialog edits the copy in svi1, which holds 11 entries like kei_mat. kei_mat is
         ' updated only on OK, so Cancel leaves it unchanged.
@@ -1563,8 +1563,8 @@ Public Module Wall
             svi1(ii) = kei_mat(ii)
         Next
         frm1 = New frmMat1()
-        cur_left = fact.Left
-        cur_top = fact.Top
+        cur_left = form0.Left
+        cur_top = form0.Top
 
         If frm1.ShowDialog() = DialogResult.OK Then
             For ii = 0 To 10
@@ -1576,33 +1576,33 @@ Public Module Wall
     End Sub
     Sub load_mat2()
         Dim frm2 As frmMat2
-        Dim fact As Form = Form.ActiveForm        ' カレントフォームの設定
+        Dim form0 As Form = Form.ActiveForm        ' カレントフォームの設定
 
         frm2 = New frmMat2()
-        cur_left = fact.Left
-        cur_top = fact.Top
+        cur_left = form0.Left
+        cur_top = form0.Top
         frm2.ShowDialog()
         frm2.Dispose()
     End Sub
 
     Sub load_prn_style()
         Dim frmPs As frmPrnStyle
-        Dim fact As Form = Form.ActiveForm        ' カレントフォームの設定
+        Dim form0 As Form = Form.ActiveForm        ' カレントフォームの設定
 
         frmPs = New frmPrnStyle()
-        cur_left = fact.Left
-        cur_top = fact.Top
+        cur_left = form0.Left
+        cur_top = form0.Top
         frmPs.ShowDialog()
         frmPs.Dispose()
     End Sub
 
     Function load_print_data() As Integer
         Dim frmPd As frmPrnData
-        Dim fact As Form = Form.ActiveForm        ' カレントフォームの設定
+        Dim form0 As Form = Form.ActiveForm        ' カレントフォームの設定
 
         frmPd = New frmPrnData()
-        cur_left = fact.Left
-        cur_top = fact.Top
+        cur_left = form0.Left
+        cur_top = form0.Top
         load_print_data = 0
         If frmPd.ShowDialog() = DialogResult.OK Then
             load_print_data = 1
@@ -1612,11 +1612,11 @@ Public Module Wall
 
     Function load_title() As Integer
         Dim frmTl As frmTitle
-        Dim fact As Form = Form.ActiveForm        ' カレントフォームの設定
+        Dim form0 As Form = Form.ActiveForm        ' カレントフォームの設定
 
         frmTl = New frmTitle()
-        cur_left = fact.Left
-        cur_top = fact.Top
+        cur_left = form0.Left
+        cur_top = form0.Top
         load_title = 0
         If frmTl.ShowDialog() = DialogResult.OK Then
             load_title = 1
@@ -1625,11 +1625,11 @@ Public Module Wall
     End Function
     Function load_delete() As Integer
         Dim frm As frmDelete
-        Dim fact As Form = Form.ActiveForm        ' カレントフォームの設定
+        Dim form0 As Form = Form.ActiveForm        ' カレントフォームの設定
 
         frm = New frmDelete()
-        cur_left = fact.Left
-        cur_top = fact.Top
+        cur_left = form0.Left
+        cur_top = form0.Top
         load_delete = 0
 
         If frm.ShowDialog() = DialogResult.OK Then
@@ -1638,30 +1638,30 @@ Public Module Wall
         frm.Dispose()
     End Function
     Function load_sort() As Integer
-        Dim fnotify As Form
-        Dim fact As Form = Form.ActiveForm        ' カレントフォームの設定
+        Dim dlg As Form
+        Dim form0 As Form = Form.ActiveForm        ' カレントフォームの設定
 
-        fnotify = New frmSort()
-        cur_left = fact.Left
-        cur_top = fact.Top
+        dlg = New frmSort()
+        cur_left = form0.Left
+        cur_top = form0.Top
         load_sort = 0
-        If fnotify.ShowDialog() = DialogResult.OK Then
+        If dlg.ShowDialog() = DialogResult.OK Then
             load_sort = 1
         End If
-        fnotify.Dispose()
+        dlg.Dispose()
     End Function
     Function load_exp_xml() As Integer
-        Dim fnotify As Form
-        Dim fact As Form = Form.ActiveForm        ' カレントフォームの設定
+        Dim dlg As Form
+        Dim form0 As Form = Form.ActiveForm        ' カレントフォームの設定
 
-        fnotify = New frmExpXml
-        cur_left = fact.Left
-        cur_top = fact.Top
+        dlg = New frmExpXml
+        cur_left = form0.Left
+        cur_top = form0.Top
         load_exp_xml = 0
-        If fnotify.ShowDialog() = DialogResult.OK Then
+        If dlg.ShowDialog() = DialogResult.OK Then
             load_exp_xml = 1
         End If
-        fnotify.Dispose()
+        dlg.Dispose()
     End Function
 
 End Module
