@@ -167,7 +167,7 @@ Module Slab
 
         ' resf must hold at least 15 elements. Clearing it first means every early return leaves
         ' zero results.
-        For i = 0 To 14
+        For i = 0 To Rn
             resf(i) = 0
         Next
 
@@ -380,39 +380,26 @@ Module Slab
 
     Private Function cosh(ByVal t As Double) As Double
 
-        Dim r1 As Double
-
-        r1 = (Exp(1) ^ t + Exp(1) ^ (-t)) / 2
-
-        cosh = r1
+        cosh = (Exp(1) ^ t + Exp(1) ^ (-t)) / 2
 
     End Function
 
     Private Function sinh(ByVal t As Double) As Double
 
-        Dim r1 As Double
-
-        r1 = (Exp(1) ^ t - Exp(1) ^ (-t)) / 2
-
-        sinh = r1
+        sinh = (Exp(1) ^ t - Exp(1) ^ (-t)) / 2
 
     End Function
 
     Private Function tanh(ByVal t As Double) As Double
 
-        Dim r1 As Double
-
-
-        r1 = (Exp(1) ^ t - Exp(1) ^ (-t)) / _
+        tanh = (Exp(1) ^ t - Exp(1) ^ (-t)) / _
             (Exp(1) ^ t + Exp(1) ^ (-t))
-
-        tanh = r1
 
     End Function
 
     Private Function GetAlpha(ByVal ramda As Double) As Double
 
-        Dim r1, r2, r3, r4, r5, ramda_n As Double
+        Dim r1, r2, r3, r4, ramda_n As Double
         Dim i As Integer
 
         r1 = 0
@@ -428,9 +415,7 @@ Module Slab
             r1 = r1 + r4
             ramda_n = ramda_n + 2
         Next
-        r5 = r1 / 62.01255853756931
-
-        GetAlpha = r5
+        GetAlpha = r1 / 62.01255853756931
 
     End Function
 
@@ -442,7 +427,6 @@ Module Slab
     Private Function GetDelta(ByVal tf As Double, ByVal h As Double) As Double
 
         Dim tf_053, tf_102 As Double
-        Dim r5, r6, r7, r8 As Double
         Dim tf_hanni(,) As Double
         Dim i As Integer
 
@@ -495,9 +479,7 @@ Module Slab
         i = Int(10 * tf)
         tf_053 = tf_hanni(0, i) + (tf_hanni(0, i + 1) - tf_hanni(0, i)) * (tf - 0.1 * i) * 10
         tf_102 = tf_hanni(1, i) + (tf_hanni(1, i + 1) - tf_hanni(1, i)) * (tf - 0.1 * i) * 10
-        r7 = tf_053 + (tf_102 - tf_053) * h * 10
-        r8 = r7
-        GetDelta = r8
+        GetDelta = tf_053 + (tf_102 - tf_053) * h * 10
 
     End Function
 
@@ -506,21 +488,13 @@ Module Slab
     ''' </summary>
     Private Function Log10(ByVal x As Double) As Double
 
-        Dim r1 As Double
-
-        r1 = Log(x) / Log(10)
-
-        Log10 = r1
+        Log10 = Log(x) / Log(10)
 
     End Function
 
     Private Function GetV(ByVal h As Double, ByVal d As Double) As Double
 
-        Dim r1 As Double
-
-        r1 = 0.000625 * h * d
-
-        GetV = r1
+        GetV = 0.000625 * h * d
 
     End Function
 
@@ -548,17 +522,17 @@ Module Slab
         ' in 51. slab_ref reads them in this same order.
         title_fil(title, 0, (n - 1) * datsize + 1)
 
-        For i = 0 To 14
+        For i = 0 To Dn
             FilePut(1, datf(i))
         Next
 
-        For i = 0 To 9
+        For i = 0 To Sn
             ' dati is stored as Short, so its values must fit −32768..32767.
             y = dati(i)
             FilePut(1, y)
         Next
 
-        For i = 0 To 14
+        For i = 0 To Rn
             FilePut(1, resf(i))
         Next
 
@@ -581,16 +555,16 @@ Module Slab
 
         title_fil(title, 1, (n - 1) * datsize + 1)
 
-        For i = 0 To 14
+        For i = 0 To Dn
             FileGet(1, datf(i))
         Next
 
-        For i = 0 To 9
+        For i = 0 To Sn
             FileGet(1, y)
             dati(i) = y
         Next
 
-        For i = 0 To 14
+        For i = 0 To Rn
             FileGet(1, resf(i))
         Next
 
@@ -605,7 +579,7 @@ Module Slab
 
         Dim i As Integer
 
-        For i = 0 To 14
+        For i = 0 To Dn
             datf(i) = 0
         Next
         ' dati(1) = 1 means coefficient 2^1 = 2, and dati(2) = 3 means V-70 (10 + 20·3).
@@ -614,13 +588,13 @@ Module Slab
         datf(8) = 21
         datf(9) = 24
 
-        For i = 0 To 9
+        For i = 0 To Sn
             dati(i) = 0
         Next
         dati(1) = 1
         dati(2) = 3
 
-        For i = 0 To 14
+        For i = 0 To Rn
             resf(i) = 0
         Next
 
@@ -693,10 +667,10 @@ Module Slab
 
         For i = 2 To 10
             For j = 0 To 1
-                ' The literals 106, 212 and 318 are pr_unit1 times 1, 2 and 3; changing pr_unit1
+                ' The literals 212 and 318 are pr_unit1 times 2 and 3; changing pr_unit1
                 ' alone would misalign the grid and the curves. i Mod 5 labels only the 5× and 10×
                 ' lines of each decade.
-                x1 = OriginX + j * pr_unit1 + 106 * lgx(i - 1)
+                x1 = OriginX + j * pr_unit1 + pr_unit1 * lgx(i - 1)
                 Nline(g, x1, OriginY - 318, x1, OriginY, 8, 0, 1)
                 If i Mod 5 = 0 Then
                     Val_n = i * 10 ^ j
@@ -710,7 +684,7 @@ Module Slab
 
         For i = 2 To 10
             For j = 0 To 2
-                y1 = OriginY - j * pr_unit1 - 106 * lgx(i - 1)
+                y1 = OriginY - j * pr_unit1 - pr_unit1 * lgx(i - 1)
                 Nline(g, OriginX, y1, OriginX + 212, y1, 8, 0, 1)
                 If i Mod 5 = 0 Then
                     Val_n = i * 10 ^ j
@@ -732,8 +706,8 @@ Module Slab
 
         For j = 0 To 3
             For i = 2 To 10
-                x2 = x1 - j * pr_unit1 - 106 * lgx(i - 1)
-                y2 = y1 - j * pr_unit1 - 106 * lgx(i - 1)
+                x2 = x1 - j * pr_unit1 - pr_unit1 * lgx(i - 1)
+                y2 = y1 - j * pr_unit1 - pr_unit1 * lgx(i - 1)
                 x3 = x2
                 y4 = y2
                 ' x3/y3 and x4/y4 carry over between iterations. This works because each line lies
@@ -777,8 +751,8 @@ Module Slab
         Nline(g, x3, y3, x4, y4, 11, 0, 1)
         For j = 0 To 3
             For i = 2 To 10
-                x2 = x1 + j * pr_unit1 + 106 * lgx(i - 1)
-                y2 = y1 - j * pr_unit1 - 106 * lgx(i - 1)
+                x2 = x1 + j * pr_unit1 + pr_unit1 * lgx(i - 1)
+                y2 = y1 - j * pr_unit1 - pr_unit1 * lgx(i - 1)
                 x3 = x2
                 y4 = y2
                 If x2 > OriginX + 212 Then
@@ -896,11 +870,7 @@ Module Slab
     ''' </summary>
     Private Function GetX(ByVal hz As Double) As Single
 
-        Dim r1 As Single
-
-        r1 = OriginX + pr_unit1 * Log10(hz)
-
-        GetX = r1
+        GetX = OriginX + pr_unit1 * Log10(hz)
 
     End Function
 
@@ -909,11 +879,7 @@ Module Slab
     ''' </summary>
     Private Function GetY(ByVal v As Double) As Single
 
-        Dim r1 As Single
-
-        r1 = OriginY - pr_unit1 * Log10(1000 * v)
-
-        GetY = r1
+        GetY = OriginY - pr_unit1 * Log10(1000 * v)
 
     End Function
 
@@ -955,23 +921,21 @@ Module Slab
 
         Dim line_count As Integer
         Dim next_page As Integer
-        ' This local shadows the module-level counter, hence SRC6Mod.counter for the full record
-        ' count.
-        Dim counter As Integer
+        Dim end_data As Integer
 
         line_count = 0
         next_page = 0
 
         ' When printing a selection, the loop ends at the last selected record.
         If pr_some_data = 0 Then
-            counter = SRC6Mod.counter
+            end_data = SRC6Mod.counter
         Else
-            counter = 0
+            end_data = 0
             For i = 1 To SRC6Mod.counter
-                If onoff(i) = 1 Then counter = i
+                If onoff(i) = 1 Then end_data = i
             Next
         End If
-        For i = j To counter
+        For i = j To end_data
             spc_val = 1
             If pr_some_data = 1 Then spc_val = SRC6Mod.onoff(i)
             If spc_val Then
@@ -983,7 +947,7 @@ Module Slab
 
                     ' After pr_yn rows, the page ends if pr_xn is 1 or next_page is already set;
                     ' otherwise next_page is set and printing continues on this page.
-                    If i < counter And line_count = pr_yn Then
+                    If i < end_data And line_count = pr_yn Then
                         line_count = 0
                         If SRC6Mod.pr_xn = 1 Or next_page = 1 Then
                             Return i + 1
@@ -1014,7 +978,7 @@ Module Slab
         Dim str_out As String
         Dim printFont As Font = New Font(pr_font_name, CSng(pr_font_size1))
         Dim i As Integer
-        Dim HzLvl As Integer
+        Dim level As Integer
 
         ' Text is printed at unit scale. slab_182 changes the scale, so it must run after the
         ' text.
@@ -1076,11 +1040,11 @@ Module Slab
         pr_print1(g, printFont, 6, y_ofs, str_out)
 
         If dati(0) = 0 Then
-            HzLvl = CInt(2 ^ dati(1))
-            str_out = "環境係数 " + CStr(HzLvl)
+            level = CInt(2 ^ dati(1))
+            str_out = "環境係数 " + CStr(level)
         Else
-            HzLvl = 10 + 20 * dati(2)
-            str_out = "レベル V-" + CStr(HzLvl)
+            level = 10 + 20 * dati(2)
+            str_out = "レベル V-" + CStr(level)
         End If
         If resf(6) > 1 Then
             str_out = str_out + " が確保されている"
@@ -1138,7 +1102,7 @@ Module Slab
 
         For i = 2 To 10
             For j = 0 To 1
-                x1 = j * pr_unit1 + 106 * lgx(i - 1)
+                x1 = j * pr_unit1 + pr_unit1 * lgx(i - 1)
                 pr_line(g, x1, 318, x1, 0, 0, spc)
                 If i Mod 5 = 0 Then
                     Val_n = CInt(i * 10 ^ j)
@@ -1150,7 +1114,7 @@ Module Slab
         x1 = -6 * dot
         For i = 2 To 10
             For j = 0 To 2
-                y1 = 318 - j * pr_unit1 - 106 * lgx(i - 1)
+                y1 = 318 - j * pr_unit1 - pr_unit1 * lgx(i - 1)
                 pr_line(g, 0, y1, 212, y1, 0, spc)
                 If i Mod 5 = 0 Then
                     Val_n = CInt(i * 10 ^ j)
@@ -1170,8 +1134,8 @@ Module Slab
         pr_print0(g, font1, x4 + 2 * dot, y4 - doty / 2, "0.1")
         For j = 0 To 3
             For i = 2 To 10
-                x2 = x1 - j * pr_unit1 - 106 * lgx(i - 1)
-                y2 = y1 - j * pr_unit1 - 106 * lgx(i - 1)
+                x2 = x1 - j * pr_unit1 - pr_unit1 * lgx(i - 1)
+                y2 = y1 - j * pr_unit1 - pr_unit1 * lgx(i - 1)
                 x3 = x2
                 y4 = y2
                 If x2 < OriginX Then
@@ -1210,8 +1174,8 @@ Module Slab
         pr_line(g, x3, y3, x4, y4, 0, spc)
         For j = 0 To 3
             For i = 2 To 10
-                x2 = x1 + j * pr_unit1 + 106 * lgx(i - 1)
-                y2 = y1 - j * pr_unit1 - 106 * lgx(i - 1)
+                x2 = x1 + j * pr_unit1 + pr_unit1 * lgx(i - 1)
+                y2 = y1 - j * pr_unit1 - pr_unit1 * lgx(i - 1)
                 x3 = x2
                 y4 = y2
                 If x2 > OriginX + 212 Then
@@ -1316,7 +1280,7 @@ Module Slab
 
         Dim i As Integer
         Dim file_nam, file_nam1, root_name As String
-        Dim ret_name As String
+        Dim xslfile As String
 
         file_nam = XmlMod.XmlFileName
         root_name = XmlMod.XmlRootName
@@ -1350,20 +1314,20 @@ Module Slab
             If XmlMod.bSampleXsl Then
 
                 Dim sampleName As String = "Sample_P" + Format(job_id, "00") + ".Xsl"
-                ret_name = xsl_path + "\" + sampleName
+                xslfile = xsl_path + "\" + sampleName
 
                 ' When the stylesheet is missing, the XML has already been written and only the
                 ' HTML step is skipped.
-                If Not System.IO.File.Exists(ret_name) Then
+                If Not System.IO.File.Exists(xslfile) Then
                     err_200("スタイルシート " & sampleName & " が見つかりません", 0)
                     Exit Sub
                 End If
 
             Else
-                ret_name = XmlMod.XslFileName
+                xslfile = XmlMod.XslFileName
             End If
 
-            ExportHtm(file_nam, ret_name, file_nam1)
+            ExportHtm(file_nam, xslfile, file_nam1)
         End If
 
     End Sub
@@ -1566,7 +1530,6 @@ Module Slab
         Dim i As Integer
 
         Dim res As Integer
-        Dim arg1 As String
 
         pr_page_count = 1
         pr_data_count = 1
@@ -1602,9 +1565,7 @@ Module Slab
 
         _c1pdf.Save(PdfFileName)
 
-        arg1 = "このPDF文書を開きますか？"
-
-        res = inf_200(arg1)
+        res = inf_200("このPDF文書を開きますか？")
 
         If res = 1 Then
 

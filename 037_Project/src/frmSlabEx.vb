@@ -220,7 +220,7 @@ Public Class frmSlabEx
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        job_id = 7
+        job_id = JOB_SLAB_EX
         mode = 0
         job_name = "床の振動"
         pr_caption = job_name

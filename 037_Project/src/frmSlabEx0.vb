@@ -138,24 +138,24 @@ Public Class frmSlabEx0
     '----------------------------------------------------------------------
     Private Sub set_ctr()
         Dim i As Integer
-        Dim bJisUser As Boolean
+        Dim b1 As Boolean
 
         ' Index 0 of cboGuide enables the environment-factor list, and any other index enables the
         ' V-level list.
-        bJisUser = cboGuide.SelectedIndex = 0
+        b1 = cboGuide.SelectedIndex = 0
 
-        cboLevel1.Enabled = bJisUser
-        cboLevel2.Enabled = Not bJisUser
+        cboLevel1.Enabled = b1
+        cboLevel2.Enabled = Not b1
 
         'その他
-        bJisUser = chkDirect.Checked
+        b1 = chkDirect.Checked
         ' With direct input the impact inputs V0, t0 and h (boxes 3-5) and the reduction flag are
         ' disabled, and only the amplitude value (box 6) is enabled.
         For i = 3 To 5
-            txtDatf(i).Enabled = Not bJisUser
+            txtDatf(i).Enabled = Not b1
         Next
-        txtDatf(6).Enabled = bJisUser
-        chkTeigen.Enabled = Not bJisUser
+        txtDatf(6).Enabled = b1
+        chkTeigen.Enabled = Not b1
     End Sub
     '----------------------------------------------------------------------
     '　機能：現在のデータの状況を表示する
@@ -780,19 +780,19 @@ Public Class frmSlabEx0
     '　戻値：なし
     '----------------------------------------------------------------------
     Private Sub mnuPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPreview.Click
-        Dim msg As New frmPreview
+        Dim frm As New frmPreview
 
         Call do_calc()
 
         SRC6Mod.pr_page_count = 1           '印刷頁制御のリセット
         SRC6Mod.pr_data_count = 1
         PrintDocument1.DocumentName = SRC6Mod.cur_name
-        msg.PrintPreviewControl1.Document = PrintDocument1
+        frm.PrintPreviewControl1.Document = PrintDocument1
         ' OK in the preview goes on to the print dialog.
-        If msg.ShowDialog() = DialogResult.OK Then
+        If frm.ShowDialog() = DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
-        msg.Dispose()
+        frm.Dispose()
     End Sub
 
     '----------------------------------------------------------------------
