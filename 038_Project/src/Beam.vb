@@ -80,7 +80,7 @@ Public Module Beam
         t_count = 0
         ' datsize is the record length in the work file and must equal the length of records
         ' already stored there.
-        datsize = 301
+        datsize = DATA_BYTE
         cur_name = ""
         cur_path = ""
         pr_xw = 82
@@ -139,7 +139,7 @@ Public Module Beam
     Public Function beam_150(ByVal datf() As Single, ByVal dati() As Integer, ByRef resf() As Double) As Integer
         'コンクリート梁の固有振動数と変位振幅の計算
         Dim BeamConsts1 As Double
-        Dim GravAccel As Double
+        Dim gamma As Double
         Dim pr(4) As Single
         Dim prop(6) As Single
         Dim Ebet As Double
@@ -149,8 +149,8 @@ Public Module Beam
         Dim a2 As Double
         Dim fv As Double
         Dim BeamLen As Double
-        Dim MinBeamW1 As Double
-        Dim MaxBeamW1 As Double
+        Dim lim1 As Double
+        Dim lim2 As Double
         Dim EvalDaP1 As Double
         Dim dvb As Double
         Dim LevelCode As Double
@@ -166,7 +166,7 @@ Public Module Beam
 
         ' All 15 results are cleared first and are written only after every check has passed, so
         ' any early exit leaves resf all zero. resf must have at least 15 elements.
-        For i = 0 To 14
+        For i = 0 To Rn
             resf(i) = 0
         Next i
 
@@ -216,11 +216,11 @@ Public Module Beam
 
         If dati(0) = 0 Then
             BeamConsts1 = datf(16)
-            GravAccel = datf(17)
+            gamma = datf(17)
             ' Young's modulus of concrete from strength Fc (datf(16)) and unit weight (datf(17)).
             ' Example: Fc 21 and weight 24 give 33500 × (23/24)^2 × (21/60)^0.3333 ≈ 33500 × 0.918
             ' × 0.705 ≈ 21,700.
-            Ebet = 33500 * ((GravAccel - 1) / 24) ^ 2 * (BeamConsts1 / 60) ^ 0.3333
+            Ebet = 33500 * ((gamma - 1) / 24) ^ 2 * (BeamConsts1 / 60) ^ 0.3333
             ' Second moment of area of a B × D rectangle; 300 × 600 gives 300 × 600^3 / 12 =
             ' 5.4e9.
             Abet = datf(0) * datf(1) * datf(1) * datf(1) / 12.0
@@ -323,9 +323,9 @@ Public Module Beam
                     LevelCode = (Log10(1000 * LimitVal1(i, 1, 2)) - Log10(1000 * LimitVal1(i, 1, 1))) / _
                                 (Log10(LimitVal1(i, 0, 2)) - Log10(LimitVal1(i, 0, 1)))
                     LevelBase = Log10(1000 * LimitVal1(i, 1, 2)) - LevelCode * Log10(LimitVal1(i, 0, 2))
-                    MinBeamW1 = LevelCode * Log10(fv) + LevelBase
-                    MinBeamW1 = 0.001 * (10 ^ MinBeamW1)
-                    If v < MinBeamW1 Then
+                    lim1 = LevelCode * Log10(fv) + LevelBase
+                    lim1 = 0.001 * (10 ^ lim1)
+                    If v < lim1 Then
                         CompLev = i
                         Exit For
                     End If
@@ -336,9 +336,9 @@ Public Module Beam
                     ' Hz product. Curve 0 at 1.5 Hz is 0.028 × 2 / 1.5 ≈ 0.037.
                     LevelCode = -1
                     LevelBase = Log10(1000 * LimitVal1(i, 1, 1)) + Log10(LimitVal1(i, 0, 1))
-                    MinBeamW1 = LevelCode * Log10(fv) + LevelBase
-                    MinBeamW1 = 0.001 * (10 ^ MinBeamW1)
-                    If v < MinBeamW1 Then
+                    lim1 = LevelCode * Log10(fv) + LevelBase
+                    lim1 = 0.001 * (10 ^ lim1)
+                    If v < lim1 Then
                         CompLev = i
                         Exit For
                     End If
@@ -367,10 +367,10 @@ Public Module Beam
                                 (Log10(LimitVal2(i, 0, 2)) - Log10(LimitVal2(i, 0, 1)))
 
                     LevelBase = Log10(1000 * LimitVal2(i, 1, 2)) - LevelCode * Log10(LimitVal2(i, 0, 2))
-                    MaxBeamW1 = LevelCode * Log10(fv) + LevelBase
-                    MaxBeamW1 = 0.001 * (10 ^ MaxBeamW1)
+                    lim2 = LevelCode * Log10(fv) + LevelBase
+                    lim2 = 0.001 * (10 ^ lim2)
 
-                    If v < MaxBeamW1 Then
+                    If v < lim2 Then
                         CompLev = i
                         Exit For
                     End If
@@ -480,7 +480,7 @@ EXIT_150:
         ' under the habitability guide.
         dati(3) = 1
         dati(4) = 1
-        For i = 0 To Sn   '初期化
+        For i = 0 To Rn   '初期化
             resf(i) = 0
         Next i
         title = ""
@@ -527,7 +527,7 @@ EXIT_150:
         Dim y1 As Single
         Dim x2 As Single
         Dim y2 As Single
-        Dim láy As Single
+        Dim ofs1 As Single
         Dim LeftBorder As Single
         Dim TopBorder As Single
         Dim log10_(9) As Single
@@ -541,23 +541,23 @@ EXIT_150:
 
         ' GetX and GetY read OriginX and OriginY, which beam_182 also changes. They are therefore
         ' set here before any point is mapped.
-        OriginX = 60
+        OriginX = MARGIN_X
         OriginY = 356
 
         height = myFont.Height
-        láy = height / 2
+        ofs1 = height / 2
 
         ' x spans 1 to 100 Hz over 212 pixels, and y spans three decades over 318 pixels.
         For i = 2 To 10
             log10_(i - 1) = Log10(i)
         Next i
 
-        y1 = OriginY + 2
+        y1 = OriginY + MARGIN_TEXT
         Nprint0(g, myFont, OriginX, y1, "1", 0)
 
         For i = 2 To 10
             For j = 0 To 1
-                x1 = OriginX + (j * pr_unit1) + 106 * log10_(i - 1)
+                x1 = OriginX + (j * pr_unit1) + pr_unit1 * log10_(i - 1)
                 Nline(g, x1, OriginY - 318, x1, OriginY, 8, 0, 1)
                 If (i Mod 5 = 0) Then
                     dsp1 = i * (10 ^ j)
@@ -566,12 +566,12 @@ EXIT_150:
             Next j
         Next i
 
-        x1 = OriginX - 5 * láy
+        x1 = OriginX - 5 * ofs1
         Nprint0(g, myFont, x1, OriginY - height / 2, "0.001", 0)
 
         For i = 2 To 10
             For j = 0 To 2
-                y1 = OriginY - (j * pr_unit1) - 106 * log10_(i - 1)
+                y1 = OriginY - (j * pr_unit1) - pr_unit1 * log10_(i - 1)
                 Nline(g, OriginX, y1, OriginX + 212, y1, 8, 0, 1)
                 If (i Mod 5 = 0) Then
                     dsp1 = i * (10 ^ j)
@@ -595,8 +595,8 @@ EXIT_150:
 
         For i = 0 To 3
             For j = 2 To 10
-                x2 = x1 - i * pr_unit1 - 106 * log10_(j - 1)
-                y2 = y1 - i * pr_unit1 - 106 * log10_(j - 1)
+                x2 = x1 - i * pr_unit1 - pr_unit1 * log10_(j - 1)
+                y2 = y1 - i * pr_unit1 - pr_unit1 * log10_(j - 1)
                 x_ = x2
                 y0 = y2
                 ' 水平方向補正
@@ -645,8 +645,8 @@ EXIT_150:
 
         For i = 0 To 3
             For j = 2 To 10
-                x2 = x1 + i * pr_unit1 + 106 * log10_(j - 1)
-                y2 = y1 - i * pr_unit1 - 106 * log10_(j - 1)
+                x2 = x1 + i * pr_unit1 + pr_unit1 * log10_(j - 1)
+                y2 = y1 - i * pr_unit1 - pr_unit1 * log10_(j - 1)
                 x_ = x2
                 y0 = y2
                 ' 水平方向補正
@@ -664,7 +664,7 @@ EXIT_150:
                     y0 = OriginY - 318
                     If (j Mod 5 = 0) Then
                         dsp1 = j * (10 ^ i) / 10
-                        Nprint0(g, myFont, x0 - 2 * láy, y0 - height - 2, dsp1, 11)
+                        Nprint0(g, myFont, x0 - 2 * ofs1, y0 - height - 2, dsp1, 11)
                     End If
                 End If
 
@@ -685,36 +685,36 @@ EXIT_150:
         Next j
 
         Nbox(g, OriginX, OriginY - 318, OriginX + 212, OriginY, 0)
-        LeftBorder = OriginX + pr_unit1 - 4 * láy
+        LeftBorder = OriginX + pr_unit1 - 4 * ofs1
         TopBorder = OriginY + height + 4
 
         Nprint0(g, myFont, LeftBorder, TopBorder, "振動数（Hz）", 0)
 
-        LeftBorder = OriginX + pr_unit1 - 6 * láy
+        LeftBorder = OriginX + pr_unit1 - 6 * ofs1
         TopBorder = OriginY - 318 - 2 * height - 4
 
         Nprint0(g, myFont, LeftBorder, TopBorder, "加速度（cm/s/s）", 11)
 
-        y1 = OriginY - 106 * 1.4
+        y1 = OriginY - pr_unit1 * 1.4
 
-        LeftBorder = OriginX - 6 * láy - height
+        LeftBorder = OriginX - 6 * ofs1 - height
         TopBorder = y1 - height
 
         Nprint0(g, myFont, LeftBorder, TopBorder, "速度", 0)
 
-        LeftBorder = OriginX - 7 * láy - height
+        LeftBorder = OriginX - 7 * ofs1 - height
         TopBorder = y1
 
         Nprint0(g, myFont, LeftBorder, TopBorder, "（cm/s）", 0)
 
-        y1 = OriginY - 106 * 1.2
+        y1 = OriginY - pr_unit1 * 1.2
 
-        LeftBorder = OriginX + 212 + 3 * láy
+        LeftBorder = OriginX + 212 + 3 * ofs1
         TopBorder = y1 - height
 
         Nprint0(g, myFont, LeftBorder, TopBorder, "変位", 2)
 
-        LeftBorder = OriginX + 212 + 2 * láy
+        LeftBorder = OriginX + 212 + 2 * ofs1
         TopBorder = y1
 
         Nprint0(g, myFont, LeftBorder, TopBorder, "（μm）", 2)
@@ -742,19 +742,19 @@ EXIT_150:
             Next i
 
             x_ = OriginX
-            x0 = OriginX + 5 * láy
+            x0 = OriginX + 5 * ofs1
             y_ = OriginY + 3 * height + 4
             y0 = y_
             Nline(g, x_, y_, x0, y0, 12, 0, 1)
 
-            LeftBorder = x0 + láy
+            LeftBorder = x0 + ofs1
             TopBorder = y0 - height / 2
 
             Nprint0(g, myFont, LeftBorder, TopBorder, "環境係数（下から1・2・4・8）", 12)
 
             y0 = y0 + height + 2
 
-            LeftBorder = x0 + láy
+            LeftBorder = x0 + ofs1
             TopBorder = y0 - height / 2
 
             Nprint0(g, myFont, LeftBorder, TopBorder, "設計対象", 12)
@@ -774,7 +774,7 @@ EXIT_150:
                     y_ = y0
                 Next j
 
-                LeftBorder = x0 + láy + 2
+                LeftBorder = x0 + ofs1 + 2
                 TopBorder = y0 - height / 2
 
                 Nprint0(g, myFont_B, LeftBorder, TopBorder, "V-" & dsp1, 12)
@@ -782,19 +782,19 @@ EXIT_150:
             Next i
 
             x_ = OriginX
-            x0 = OriginX + 5 * láy
+            x0 = OriginX + 5 * ofs1
             y_ = OriginY + 3 * height + 4
             y0 = y_
             Nline(g, x_, y_, x0, y0, 12, 0, 1)
 
-            LeftBorder = x0 + láy
+            LeftBorder = x0 + ofs1
             TopBorder = y0 - height / 2
 
             Nprint0(g, myFont, LeftBorder, TopBorder, "評価レベル（下からV-10・30・50・70・90）", 12)
 
             y0 = y0 + height + 2
 
-            LeftBorder = x0 + láy
+            LeftBorder = x0 + ofs1
             TopBorder = y0 - height / 2
 
             Nprint0(g, myFont, LeftBorder, TopBorder, "設計対象", 12)
@@ -809,14 +809,14 @@ EXIT_150:
     ''' 10 Hz lands 106 pixels right of the origin, and 100 Hz lands at 212.
     ''' </summary>
     Private Function GetX(ByVal hz As Double) As Single
-        GetX = OriginX + (106 * Log10(hz))
+        GetX = OriginX + (pr_unit1 * Log10(hz))
     End Function
 
     ''' <summary>
     ''' v = 0.001 sits on the bottom edge, and v = 1 sits 318 above it.
     ''' </summary>
     Private Function GetY(ByVal v As Double) As Single
-        GetY = OriginY - (106 * Log10(1000 * v))
+        GetY = OriginY - (pr_unit1 * Log10(1000 * v))
     End Function
 
     Private Sub DrawPoint(ByVal g As System.Drawing.Graphics, ByVal h As Double, ByVal d As Double)
@@ -826,7 +826,7 @@ EXIT_150:
         v = GetV(h, d)
         x = GetX(h)
         y = GetY(v)
-        NcircleFill(g, x, y, 3, 12)
+        NcircleFill(g, x, y, POINT_RAD, 12)
     End Sub
 
     Public Function beam_180(ByVal g As System.Drawing.Graphics) As Integer
@@ -837,7 +837,7 @@ EXIT_150:
         Dim dati(14) As Integer
         Dim resf(14) As Double
         Dim ss_flag As Integer
-        Dim current As Integer
+        Dim line_count As Integer
         Dim title As String
         Dim on_off As Integer
         Dim n As Integer
@@ -856,7 +856,7 @@ EXIT_150:
         End If
 
         ss_flag = 0
-        current = 0
+        line_count = 0
 
         ' With a selection active, end_data is the last selected record, so unselected records
         ' after it are never visited.
@@ -879,19 +879,19 @@ EXIT_150:
             If on_off <> 0 Then
                 If beam_ref(datf, dati, resf, title, n) > 0 Then
                     beam_181(g, datf, dati, resf, title)
-                    current = current + 1
+                    line_count = line_count + 1
                     ' Records fill a column of pr_yn. A full first column moves printing to the
                     ' second column. A full second column, or a full single column when pr_xn = 1,
                     ' ends the page. No page break follows the last record.
-                    If n < end_data And current = pr_yn Then
-                        current = 0
+                    If n < end_data And line_count = pr_yn Then
+                        line_count = 0
                         If pr_xn = 1 Or ss_flag = 1 Then
                             beam_180 = n + 1
                             Exit Function
                         End If
                         ss_flag = 1
                     End If
-                    pr_set_info(ss_flag, current)
+                    pr_set_info(ss_flag, line_count)
                 Else
                     beam_180 = 0
                     Exit Function
@@ -907,7 +907,7 @@ EXIT_150:
         'このサブルーチンはvb.net用に改定
         Dim myFont As System.Drawing.Font
         Dim tempStr As String
-        Dim pr_font_size_a As Single
+        Dim sp As Single
         Dim dsp1 As Integer
 
         myFont = New System.Drawing.Font(pr_font_name, pr_font_size1)
@@ -917,7 +917,7 @@ EXIT_150:
         pr_title_print(g, title, 0)
         pr_box(g, 0, line_h, pr_xw * chrx, (pr_yw - 1) * line_h, 1)
 
-        pr_font_size_a = 12
+        sp = 12
 
         pr_print1(g, myFont, 1, 2, "梁の断面")
 
@@ -932,7 +932,7 @@ EXIT_150:
             If datf(6) > 0.1 Then tempStr = tempStr & "x" & float_to_str(datf(6), 0)
         End If
         tempStr = tempStr & ", φ = " & Format(datf(8), "#####0.00")
-        pr_print1(g, myFont, 1, pr_font_size_a, tempStr)
+        pr_print1(g, myFont, 1, sp, tempStr)
 
         pr_print1(g, myFont, 2, 2, "梁の条件")
 
@@ -947,7 +947,7 @@ EXIT_150:
         End If
 
         tempStr = tempStr + ", 作用している全荷重(kN) " & float_to_str(datf(10), 0)
-        pr_print1(g, myFont, 2, pr_font_size_a, tempStr)
+        pr_print1(g, myFont, 2, sp, tempStr)
 
         tempStr = "衝撃力の大きさ  "
         tempStr = tempStr & "重量 " & float_to_str(datf(13), 0) & "N の物体が高さ " & float_to_str(datf(14), 0)
@@ -973,17 +973,17 @@ EXIT_150:
         Else
             tempStr = tempStr + " ( 直接入力による )"
         End If
-        pr_print1(g, myFont, 5, pr_font_size_a, tempStr)
+        pr_print1(g, myFont, 5, sp, tempStr)
 
         tempStr = "変位振幅δd(μ) = " + Format(resf(1), "#####0.00")
 
         tempStr = tempStr + " ( δst = " + Format(resf(5), "#####0.00") + " )"
-        pr_print1(g, myFont, 6, pr_font_size_a, tempStr)
+        pr_print1(g, myFont, 6, sp, tempStr)
 
 
         tempStr = "変位振幅の実効値(μ) = " + Format(resf(3), "#####0.00")
         tempStr = tempStr + " ( Cr = " + Format(resf(2), "#####0.00") + " )"
-        pr_print1(g, myFont, 7, pr_font_size_a, tempStr)
+        pr_print1(g, myFont, 7, sp, tempStr)
 
         If dati(2) = 0 Then
             ' The target is shown as 2^dati(3) or as V-(10 + 20 × dati(4)), the same labels that
@@ -1000,7 +1000,7 @@ EXIT_150:
         Else
             tempStr = tempStr & " が確保されていない"
         End If
-        pr_print2(g, myFont, 8, 2, "性能検証", pr_font_size_a, tempStr)
+        pr_print2(g, myFont, 8, 2, "性能検証", sp, tempStr)
         myFont.Dispose()
 
         ' Moves the drawing position past the text block before the chart is drawn.
@@ -1061,7 +1061,7 @@ EXIT_150:
         For i = 2 To 10
 
             For j = 0 To 1
-                x1 = (j * pr_unit1) + 106 * log10_(i - 1)
+                x1 = (j * pr_unit1) + pr_unit1 * log10_(i - 1)
                 pr_line(g, x1, 318, x1, 0, 0, pr_line_style)
                 If (i Mod 5 = 0) Then
                     dsp1 = i * (10 ^ j)
@@ -1073,7 +1073,7 @@ EXIT_150:
         x1 = -6 * deta
         For i = 2 To 10
             For j = 0 To 2
-                y1 = 318 - (j * pr_unit1) - 106 * log10_(i - 1)
+                y1 = 318 - (j * pr_unit1) - pr_unit1 * log10_(i - 1)
                 pr_line(g, 0, y1, 212, y1, 0, pr_line_style)
                 If (i Mod 5 = 0) Then
                     dsp1 = i * (10 ^ j)
@@ -1095,8 +1095,8 @@ EXIT_150:
 
         For i = 0 To 3
             For j = 2 To 10
-                x2 = x1 - i * pr_unit1 - 106 * log10_(j - 1)
-                y2 = y1 - i * pr_unit1 - 106 * log10_(j - 1)
+                x2 = x1 - i * pr_unit1 - pr_unit1 * log10_(j - 1)
+                y2 = y1 - i * pr_unit1 - pr_unit1 * log10_(j - 1)
                 x_ = x2
                 y0 = y2
                 ' 水平方向補正
@@ -1142,8 +1142,8 @@ EXIT_150:
 
         For i = 0 To 3
             For j = 2 To 10
-                x2 = x1 + i * pr_unit1 + 106 * log10_(j - 1)
-                y2 = y1 - i * pr_unit1 - 106 * log10_(j - 1)
+                x2 = x1 + i * pr_unit1 + pr_unit1 * log10_(j - 1)
+                y2 = y1 - i * pr_unit1 - pr_unit1 * log10_(j - 1)
                 x_ = x2
                 y0 = y2
                 ' 水平方向補正
@@ -1225,10 +1225,10 @@ EXIT_150:
         pr_print0(g, myFont, OriginX + pr_unit1 - 4 * deta, OriginY + 2 * hatui, "振動数 (Hz)")
         pr_print0(g, myFont, OriginX + pr_unit1 - 4 * deta, OriginY - 318 - 3 * hatui, "加速度 (cm/s/s)")
 
-        y1 = OriginY - 106 * 1.4
+        y1 = OriginY - pr_unit1 * 1.4
         pr_print0(g, myFont, OriginX - 14 * deta, y1 - hatui, "速度 (cm/s)")
 
-        y1 = OriginY - 106 * 1.2
+        y1 = OriginY - pr_unit1 * 1.2
         pr_print0(g, myFont, OriginX + 212 + 5 * deta, y1 - hatui, "変位 (μm)")
         myFont.Dispose()
         myFont_B.Dispose()
@@ -1379,7 +1379,6 @@ EXIT_150:
     Public Function beam_200(ByVal datf() As Single, ByVal dati() As Integer, ByVal resf() As Double, ByVal title As String) As Integer
         Dim n As Integer
         Dim reader As XmlTextReader
-        Dim rt As Integer
 
         'xmlファイルをオープン
         n = 0
@@ -1414,11 +1413,9 @@ EXIT_150:
         'xmlファイルをクローズ
         reader.Close()
 
-        rt = n
-
         ' On failure the previous work file is copied back from the backup, and in every case the
         ' backup is then deleted.
-        If rt = 0 Then
+        If n = 0 Then
             err_100(80, 0)
             If File.Exists(FilTmp) Then
                 FileCopy(FilTmp, FilWrk)
@@ -1429,7 +1426,7 @@ EXIT_150:
         If File.Exists(FilTmp) Then
             File.Delete(FilTmp)
         End If
-        beam_200 = rt
+        beam_200 = n
     End Function
 
     ''' <summary>
@@ -1511,7 +1508,7 @@ EXIT_150:
     End Function
 
     Public Sub beam_pdf()
-        Dim range_x As Integer
+        Dim res As Integer
 
         pr_page_count = 1
         pr_data_count = 1
@@ -1537,8 +1534,8 @@ EXIT_150:
         Loop
         _pdf = 0
         _c1pdf.Save(PdfFileName)
-        range_x = inf_200("このPDF文書を開きますか？")
-        If range_x = 1 Then
+        res = inf_200("このPDF文書を開きますか？")
+        If res = 1 Then
             Try
                 System.Diagnostics.Process.Start(PdfFileName)
             Catch

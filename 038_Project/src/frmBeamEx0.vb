@@ -136,17 +136,17 @@ Public Class frmBeamEx0
     '----------------------------------------------------------------------
     Private Sub set_ctr()
         Dim i As Integer
-        Dim bJisUser As Boolean
+        Dim b1 As Boolean
 
         ' A reinforced-concrete beam takes B, D, Fc and unit weight, a steel one the H section
         ' (boxes 2-6).
-        bJisUser = cboKind.SelectedIndex = 0
-        txtDatf(0).Enabled = bJisUser
-        txtDatf(1).Enabled = bJisUser
-        cboFc.Enabled = bJisUser
-        cboGamma.Enabled = bJisUser
+        b1 = cboKind.SelectedIndex = 0
+        txtDatf(0).Enabled = b1
+        txtDatf(1).Enabled = b1
+        cboFc.Enabled = b1
+        cboGamma.Enabled = b1
         For i = 2 To 6
-            txtDatf(i).Enabled = Not bJisUser
+            txtDatf(i).Enabled = Not b1
         Next
 
         ' The static deflection (box 11) serves frequency method 0, the given frequency (box 12)
@@ -156,10 +156,10 @@ Public Class frmBeamEx0
 
         ' Index 0 of cboGuide enables the environment-factor list, and any other index enables the
         ' V-level list.
-        bJisUser = cboGuide.SelectedIndex = 0
+        b1 = cboGuide.SelectedIndex = 0
 
-        cboLevel1.Enabled = bJisUser
-        cboLevel2.Enabled = Not bJisUser
+        cboLevel1.Enabled = b1
+        cboLevel2.Enabled = Not b1
     End Sub
     '----------------------------------------------------------------------
     '　機能：現在のデータの状況を表示する
@@ -787,19 +787,19 @@ Public Class frmBeamEx0
     '　戻値：なし
     '----------------------------------------------------------------------
     Private Sub mnuPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPreview.Click
-        Dim msg As New frmPreview
+        Dim frm As New frmPreview
 
         Call do_calc()
 
         SRC6Mod.pr_page_count = 1           '印刷頁制御のリセット
         SRC6Mod.pr_data_count = 1
         PrintDocument1.DocumentName = SRC6Mod.cur_name
-        msg.PrintPreviewControl1.Document = PrintDocument1
+        frm.PrintPreviewControl1.Document = PrintDocument1
         ' OK in the preview goes on to the print dialog.
-        If msg.ShowDialog() = DialogResult.OK Then
+        If frm.ShowDialog() = DialogResult.OK Then
             Call mnuPrint_Click(sender, e)
         End If
-        msg.Dispose()
+        frm.Dispose()
     End Sub
 
     '----------------------------------------------------------------------
