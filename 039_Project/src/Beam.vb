@@ -651,14 +651,14 @@ Module Beam
 
         '''''''参考文献にもとづくデフォルト値
         For i = 0 To Sn
-            dati(i) = CInt(0)
+            dati(i) = 0
         Next
 
         dati(0) = 4
-        dati(1) = CInt(2)
-        dati(2) = CInt(2)
-        dati(3) = CInt(2)
-        dati(4) = CInt(2)
+        dati(1) = 2
+        dati(2) = 2
+        dati(3) = 2
+        dati(4) = 2
         dati(10) = 1
         dati(11) = 1
         dati(MAX_RESF) = 1
@@ -810,7 +810,7 @@ nextdata:
     Private Sub beam_181(ByVal g As Graphics, ByVal datf() As Single, ByVal dati() As Integer, ByVal resf() As Double, ByVal kei_mat() As Integer, ByVal title As String)
 
 
-        Dim str As String, deli As String
+        Dim str As String, buf As String
         Dim my_font As New Font(SRC6Mod.pr_font_name, SRC6Mod.pr_font_size1)
         Dim stl(7) As Single
         Dim i As Integer
@@ -850,9 +850,9 @@ nextdata:
             stl(i) = datf(12 + i)
         Next
 
-        Call SRC6Mod.prn_stl(15, stl, dati(19), deli)
+        Call SRC6Mod.prn_stl(15, stl, dati(19), buf)
 
-        str = "梁の鉄骨 端部 " & Trim(deli)
+        str = "梁の鉄骨 端部 " & Trim(buf)
 
         ' When dati(18) is nonzero, the centre is printed with the end values still held in stl.
         If dati(18) = 0 Then
@@ -861,8 +861,8 @@ nextdata:
             Next
         End If
 
-        Call SRC6Mod.prn_stl(15, stl, dati(MAX_DATF), deli)
-        str = str & ", 中央部 " & Trim(deli)
+        Call SRC6Mod.prn_stl(15, stl, dati(MAX_DATF), buf)
+        str = str & ", 中央部 " & Trim(buf)
 
         Call SRC6Mod.pr_print1(g, my_font, 3, 2, str)
 
@@ -870,11 +870,11 @@ nextdata:
         str = "孔の直径 " & Format(datf(2), "#####0")
 
         If dati(21) = 0 Then
-            deli = "なし"
+            buf = "なし"
         Else
-            deli = "あり"
+            buf = "あり"
         End If
-        str = str & ", 孔縁のフランジ " & deli
+        str = str & ", 孔縁のフランジ " & buf
         Call SRC6Mod.pr_print1(g, my_font, 4, 2, str)
 
         ' ''''鉄筋表示

@@ -354,7 +354,7 @@ Partial Public Class frmYuko
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        job_id = 12
+        job_id = JOB_YUKO_SRC
         mode = 0
 
         job_name = "SRC有孔梁の設計"

@@ -24,16 +24,14 @@ Partial Public Class frmYuko0
 	'データを読み込む
 	Private Function do_read(ByVal n As Integer) As Integer
 
-		Dim ret As Integer = beam_ref(datf, dati, resf, kei_mat, title, n)
-		Return ret
+		Return beam_ref(datf, dati, resf, kei_mat, title, n)
 
 	End Function
 
 	'データを書き込む
 	Private Function do_write(ByVal n As Integer) As Integer
 
-		Dim ret As Integer = beam_170(datf, dati, resf, kei_mat, title, n, 0)
-		Return ret
+		Return beam_170(datf, dati, resf, kei_mat, title, n, 0)
 
 	End Function
 
