@@ -627,7 +627,7 @@ Module Slab
         CountOffset(13) = 186
         CountOffset(14) = 186
 
-        Dim lp, petter, column, aex, ae As Integer
+        Dim lp, m_row, column, aex, ae As Integer
         Dim hu As Integer
         Dim pno As Short
 
@@ -657,82 +657,82 @@ Module Slab
             m(53) = 503  '' 5.03
         End If
 
-        ' Each table holds petter moment rows and then two shear rows, column values each. A
+        ' Each table holds m_row moment rows and then two shear rows, column values each. A
         ' column count of 11 covers ly/lx 1.0–2.0 and 31 covers 1.0–4.0 in steps of 0.1; aex is
-        ' the top ratio. (petter + 2)·column equals the table's count in CountOffset.
+        ' the top ratio. (m_row + 2)·column equals the table's count in CountOffset.
         Select Case tp
             Case 1
-                petter = 4
+                m_row = 4
                 column = 11
                 aex = 2
                 hu = 0
             Case 2
-                petter = 4
+                m_row = 4
                 column = 31
                 aex = 4
                 hu = 1
             Case 3
-                petter = 4
+                m_row = 4
                 column = 11
                 aex = 2
                 hu = 1
             Case 4
-                petter = 4
+                m_row = 4
                 column = 11
                 aex = 2
                 hu = 0
             Case 5
-                petter = 4
+                m_row = 4
                 column = 11
                 aex = 2
                 hu = 0
             Case 6
-                petter = 5
+                m_row = 5
                 column = 11
                 aex = 2
                 hu = 0
             Case 7
-                petter = 5
+                m_row = 5
                 column = 11
                 aex = 2
                 hu = 0
             Case 8
-                petter = 4
+                m_row = 4
                 column = 31
                 aex = 4
                 hu = 1
             Case 9
-                petter = 4
+                m_row = 4
                 column = 11
                 aex = 2
                 hu = 1
             Case 10
-                petter = 4
+                m_row = 4
                 column = 11
                 aex = 2
                 hu = 1
             Case 11
-                petter = 4
+                m_row = 4
                 column = 11
                 aex = 2
                 hu = 1
             Case 12
-                petter = 4
+                m_row = 4
                 column = 11
                 aex = 2
                 hu = 1
             Case 13
-                petter = 4
+                m_row = 4
                 column = 31
                 aex = 4
                 hu = 1
             Case 14
-                petter = 4
+                m_row = 4
                 column = 31
                 aex = 4
                 hu = 0
             Case Else
-                petter = 4
+                m_row = 4
                 column = 11
                 aex = 2
                 hu = 0
@@ -754,7 +754,7 @@ Module Slab
         ' 4. At 2.00 for an 11-column table, a + 1 falls in the next row but its weight is 0.
         a = Int(ae / 10 - 10)
 
-        For x = 0 To petter + 1
+        For x = 0 To m_row + 1
             ' When both neighbours are 0 the table has no coefficient for this case, and the
             ' result is 0.
             If (m(x * column + a) = 0 And m(x * column + a + 1) = 0) Then
@@ -768,7 +768,7 @@ Module Slab
 
                 ' Moment rows scale by w·lx² and shear rows by w·lx. Tables with hu = 1 are stored
                 ' at ten times the scale.
-                If x < petter Then
+                If x < m_row Then
                     If hu = 0 Then
                         rsl(x) = rsl(x) * 0.00001 * dat(2) * dat(0) * dat(0)
                     Else
@@ -1551,8 +1551,8 @@ Module Slab
         Dim opt(15) As Integer
         Dim kei_mat(10) As Integer
         Dim i As Integer
-        Dim sw_text As String
-        Dim xsw_file As String
+        Dim xsl_name As String
+        Dim xml_file As String
         Dim xsl_file As String
 
         Dim bound As Integer
@@ -1560,9 +1560,9 @@ Module Slab
         Dim xn As String
         Dim tmp As String
 
-        xsw_file = XmlMod.XmlFileName
+        xml_file = XmlMod.XmlFileName
 
-        FileOpen(2, xsw_file, OpenMode.Output)
+        FileOpen(2, xml_file, OpenMode.Output)
 
         xn = XmlMod.XmlRootName
         XmlMod.PutDeclare()
@@ -1582,10 +1582,10 @@ Module Slab
         If XmlMod.bMakeHtm Then
             tmp = XmlMod.HtmFileName
             If XmlMod.bSampleXsl Then
-                sw_text = "Sample_R" & Format(job_id, "00") & ".Xsl"
-                xsl_file = xsl_path & "\" & sw_text
+                xsl_name = "Sample_R" & Format(job_id, "00") & ".Xsl"
+                xsl_file = xsl_path & "\" & xsl_name
                 If System.IO.File.Exists(xsl_file) = False Then
-                    err_200("スタイルシート " & sw_text & " が見つかりません", 0)
+                    err_200("スタイルシート " & xsl_name & " が見つかりません", 0)
                     Exit Sub
                 End If
 
@@ -1593,7 +1593,7 @@ Module Slab
                 xsl_file = XmlMod.XslFileName
             End If
 
-            XmlMod.ExportHtm(xsw_file, xsl_file, tmp)
+            XmlMod.ExportHtm(xml_file, xsl_file, tmp)
 
         End If
 
@@ -1611,12 +1611,12 @@ Module Slab
         Dim atr As String
         Dim tmp As String
         Dim bar_table(5) As Integer
-        Dim box(27) As Integer  '' MAX_RESF == 27
+        Dim dsp_flag(MAX_RESF) As Integer
 
         Dim j As Integer
         Dim m_dsp_ml(MAX_RESF) As String
         Dim cw_ml(3) As String
-        Dim loud(2) As Single
+        Dim fs(2) As Single
         Dim efo As Single
 
         cw_ml(0) = "短辺端部"
@@ -1666,7 +1666,7 @@ Module Slab
         XmlMod.PutElement("変位の割増率", "", CStr(opt(15)), 1, 0)
 
         ' nPrint = 2 gives bare numbers without the "<" or "1/" text.
-        slab_dsp(datf, resf, bar_pla, opt, bound, box, MAX_RESF, 2)
+        slab_dsp(datf, resf, bar_pla, opt, bound, dsp_flag, MAX_RESF, 2)
 
         For j = 0 To MAX_RESF
             m_dsp_ml(j) = m_dsp(j)
@@ -1705,8 +1705,8 @@ Module Slab
 
         con_use = 10 * datf(8)
 
-        con_fs(loud)
-        num_out_22(0.1 * loud(opt(14)), tmp)
+        con_fs(fs)
+        num_out_22(0.1 * fs(opt(14)), tmp)
         atr = atr & XmlMod.MakeStrProp("fs", tmp)
 
         XmlMod.PutElement("コンクリート材料", atr, con_name(datf(8), datf(11)), 1, 0)

@@ -172,14 +172,14 @@ Partial Public Class frmSlab
 	Private Sub show_res()
 		Dim idx As Integer
 		Dim m_dsp() As String
-		Dim zeroFlag() As Integer
+		Dim col() As Integer
 
 		m_dsp = New String(27) {}
-		zeroFlag = New Integer(27) {}
+		col = New Integer(27) {}
 
 
 		'表示の作成
-		Slab.slab_dsp(datf, resf, bar_pla, opt, bound, zeroFlag, 27, 0)
+		Slab.slab_dsp(datf, resf, bar_pla, opt, bound, col, 27, 0)
 
 		'内部文字変数を文字変数へ
 		For idx = 0 To 27
@@ -188,8 +188,8 @@ Partial Public Class frmSlab
 
 		For idx = 0 To 27
 			lblResf(idx).Text = m_dsp(idx)
-			' A nonzero zeroFlag shows the value in red.
-			If zeroFlag(idx) = 0 Then
+			' A nonzero col shows the value in red.
+			If col(idx) = 0 Then
 				lblResf(idx).ForeColor = System.Drawing.Color.Black
 			Else
 				lblResf(idx).ForeColor = System.Drawing.Color.Red
