@@ -373,9 +373,9 @@ Module Beam
 
 
         'X形配筋検討
-        Dim card As Single
-        card = 0
-        ' card is the total X-bar area. v1 is the horizontal run (the length scaled by 100 plus
+        Dim aw As Single
+        aw = 0
+        ' aw is the total X-bar area. v1 is the horizontal run (the length scaled by 100 plus
         ' twice datf(35)), and v2 is D minus twice the last d1 or d2 from beam_dtf. So resf(63) is
         ' the bar angle in radians, and rm keeps v1 for the required pw at the end.
         If dati(20) > 0 Then
@@ -386,7 +386,7 @@ Module Beam
             End If
             rm = v1
             If b_act = 0 Then
-                card = dati(20) * bar_at(bar_use)
+                aw = dati(20) * bar_at(bar_use)
                 If dati(21) = 0 Then
                     v2 = datf(1) - 2 * d1
                 Else
@@ -413,7 +413,7 @@ Module Beam
                         'X形筋を加える
                         If dati(20) > 0 Then
 
-                            at = at + card * System.Math.Cos(resf(63))
+                            at = at + aw * System.Math.Cos(resf(63))
 
                         End If
 
@@ -488,7 +488,7 @@ Module Beam
                             q = dpt(j, ((k + 1) Mod 2)) / dpt(j, k)
                         Else
                             'X形筋を加える
-                            at = card * System.Math.Cos(resf(63)) / (datg(j, 0) * (datg(j, 1) - datg(j, 2)))
+                            at = aw * System.Math.Cos(resf(63)) / (datg(j, 0) * (datg(j, 1) - datg(j, 2)))
 
                             n = dpt(j, k) + at
                             q = (dpt(j, ((k + 1) Mod 2)) + at) / n
@@ -544,12 +544,12 @@ Module Beam
 
         '短期設計用せん断力の検討
         If b_act = 0 Then
-            ' resf(65) is the shear carried by the X-bars (card·σ·sinθ / 1000), doubled for
+            ' resf(65) is the shear carried by the X-bars (aw·σ·sinθ / 1000), doubled for
             ' methods 1 to 3. resf(64) is a factor from where the end moment ML ∓ ME changes sign:
             ' d4 is that point as a fraction, folded to at least 0.5, and the factor is 0.5 / d4.
             ' Example: d1 = -30 and d2 = 10 give d4 = 0.75 and a factor of 0.667.
             If dati(20) > 0 Then
-                resf(65) = card * bar_ft(kei_mat(bar_use), 1) * Math.Sin(resf(63)) / 1000
+                resf(65) = aw * bar_ft(kei_mat(bar_use), 1) * Math.Sin(resf(63)) / 1000
                 If opt(0) < 4 Then resf(65) = 2 * resf(65)
                 d1 = datf(3) - datf(7)
                 If ud(2) < 0 Then
@@ -1897,7 +1897,7 @@ Module Beam
     ''' </summary>
     Sub beam_181(ByVal g As Graphics, ByVal datf() As Single, ByVal dati() As Integer, ByVal resf() As Single, ByVal opt() As Integer, ByVal ud() As Integer, ByVal title As String, ByVal l_name As String, ByVal r_name As String, ByVal kei_mat() As Integer)
         Dim i As Integer, j As Integer
-        Dim stem As String
+        Dim str As String
         Dim m(2) As String
         Dim m_cg As String
         Dim seis As Single
@@ -1975,10 +1975,10 @@ Module Beam
                         m(j) = m(j) & "/" & dati(j * Sn + 2 * i + 1)
                     End If
                     m(j) = m(j) & "-" & bar_d_c(dati(18))
-                    ' stem only sets a width of ten characters, to which beam_183 pads the text on
+                    ' str only sets a width of ten characters, to which beam_183 pads the text on
                     ' the left.
-                    stem = "9999999999"
-                    Call beam_183(stem, m(j))
+                    str = "9999999999"
+                    Call beam_183(str, m(j))
                 Else
                     m(j) = ""
                 End If
@@ -2013,8 +2013,8 @@ Module Beam
                 End If
                 m(i) = m(i) & "@" & dati(i * Sn + 5)
 
-                stem = "9999999999"
-                Call beam_183(stem, m(i))
+                str = "9999999999"
+                Call beam_183(str, m(i))
 
             Else
                 m(i) = ""
@@ -2028,8 +2028,8 @@ Module Beam
         For i = 0 To 2
             If ud(i) >= 0 Then
                 Call num_out_22(100 * resf(i * Rn + 9), m(i))
-                stem = "9999999999"
-                Call beam_183(stem, m(i))
+                str = "9999999999"
+                Call beam_183(str, m(i))
 
             Else
                 m(i) = ""
@@ -2280,7 +2280,7 @@ Module Beam
         Dim i As Integer
         Dim n As Integer
 
-        Dim stem As String
+        Dim str As String
         Dim XmlFile As String
         Dim XmlRoot As String
         Dim XslFile As String
@@ -2311,16 +2311,16 @@ Module Beam
 
             If bSampleXsl = True Then
                 XslFile = "Sample_R" + Format(job_id, "00") + ".Xsl"
-                stem = xsl_path + "\" + XslFile
-                If File.Exists(stem) = False Then
+                str = xsl_path + "\" + XslFile
+                If File.Exists(str) = False Then
                     err_200("スタイルシート " + XslFile + " が見つかりません", 0)
                     Exit Sub
                 End If
             Else
-                stem = XslFileName
+                str = XslFileName
             End If
 
-            ExportHtm(XmlFile, stem, HtmFile)
+            ExportHtm(XmlFile, str, HtmFile)
         End If
     End Sub
 
@@ -2328,20 +2328,20 @@ Module Beam
 
         Dim i As Integer
         Dim j As Integer
-        Dim stem As String
+        Dim str As String
         Dim str1 As String
         Dim bf As Integer
 
         Call PutElement("Name", "", title, 1, 0)
 
-        Call num_out_32(datf(8), stem)
-        Call PutElement("L", "", stem, 1, 0)
-        Call num_out_32(datf(9), stem)
-        Call PutElement("Lf左", "", stem, 1, 0)
-        Call num_out_32(datf(29), stem)
-        Call PutElement("Lf右", "", stem, 1, 0)
-        Call num_out_32(datf(8) - datf(9) - datf(29), stem)
-        Call PutElement("Ld", "", stem, 1, 0)
+        Call num_out_32(datf(8), str)
+        Call PutElement("L", "", str, 1, 0)
+        Call num_out_32(datf(9), str)
+        Call PutElement("Lf左", "", str, 1, 0)
+        Call num_out_32(datf(29), str)
+        Call PutElement("Lf右", "", str, 1, 0)
+        Call num_out_32(datf(8) - datf(9) - datf(29), str)
+        Call PutElement("Ld", "", str, 1, 0)
 
         ' The ID of 短期応力 is 1 when short-term results exist (opt(7) = 0); beam_201 reverses this.
         If opt(7) = 0 Then
@@ -2349,13 +2349,13 @@ Module Beam
         Else
             bf = 0
         End If
-        stem = MakeStrProp("ID", bf)
-        Call PutElement("短期応力", stem, "", 1, 0)
+        str = MakeStrProp("ID", bf)
+        Call PutElement("短期応力", str, "", 1, 0)
 
         If dati(20) > 0 Then
             Call PutTagOpen("X形配筋", "", 1)
-            stem = dati(20) & "-" & bar_d_c(dati(18))
-            Call PutElement("主筋", "", stem, 2, 0)
+            str = dati(20) & "-" & bar_d_c(dati(18))
+            Call PutElement("主筋", "", str, 2, 0)
             Call PutElement("θ", "", Format(resf(63) * 180 / 3.14159, "#0.0"), 2, 0)
             Call PutElement("dQA", "", float_to_int_to_str(t_to_kn(resf(65))), 2, 0)
             Call PutElement("γ", "", Format(resf(64), "#0.00"), 2, 0)
@@ -2364,34 +2364,34 @@ Module Beam
         End If
 
         ' Method is written zero-based, and beam_201 adds 1 back.
-        stem = MakeStrProp("Method", opt(0) - 1)
-        Call PutTagOpen("短期設計せん断力", stem, 1)
+        str = MakeStrProp("Method", opt(0) - 1)
+        Call PutTagOpen("短期設計せん断力", str, 1)
 
         If bf = 1 And opt(0) < 4 Then
             Call PutElement("n1", "", Format(datf(32), "#0.00"), 2, 0)
             Call PutElement("n2", "", Format(datf(33), "#0.00"), 2, 0)
             Call PutElement("QM", "", float_to_int_to_str(t_to_kn(resf(18))), 2, 0)
             If (resf(16) > 0.1 Or resf(58) > 0.1) And dati(22) > 0 Then
-                stem = dati(22) & "-" & bar_d_c(dati(23))
-                Call PutElement("スラブ筋", "", stem, 2, 0)
+                str = dati(22) & "-" & bar_d_c(dati(23))
+                Call PutElement("スラブ筋", "", str, 2, 0)
             End If
         End If
         Call PutTagClose("短期設計せん断力", 1)
 
-        stem = MakeStrProp("ID", dati(24))
-        Call PutElement("短期扱い", stem, "", 1, 0)
+        str = MakeStrProp("ID", dati(24))
+        Call PutElement("短期扱い", str, "", 1, 0)
 
-        stem = MakeStrProp("ID", opt(6))
+        str = MakeStrProp("ID", opt(6))
         If opt(6) = 0 Then
             str1 = "Fc"
         Else
             str1 = "Lc"
         End If
         str1 = str1 & Format(Int(datf(30) + 0.1), "####")
-        Call PutElement("コンクリート材料", stem, str1, 1, 0)
+        Call PutElement("コンクリート材料", str, str1, 1, 0)
 
-        stem = MakeStrProp("ID", kei_mat(dati(18)))
-        Call PutElement("主筋材料", stem, bar_m_c(kei_mat(dati(18))), 1, 0)
+        str = MakeStrProp("ID", kei_mat(dati(18)))
+        Call PutElement("主筋材料", str, bar_m_c(kei_mat(dati(18))), 1, 0)
 
 
         If dati(19) > 10 Then
@@ -2401,9 +2401,9 @@ Module Beam
             j = kei_mat(dati(19))
             str1 = bar_m_c(kei_mat(dati(19)))
         End If
-        stem = MakeStrProp("ID", j)
-        stem = stem & MakeStrProp("かぶり厚", float_to_int_to_str(datf(31)))
-        Call PutElement("スタラップ筋材料", stem, str1, 1, 0)
+        str = MakeStrProp("ID", j)
+        str = str & MakeStrProp("かぶり厚", float_to_int_to_str(datf(31)))
+        Call PutElement("スタラップ筋材料", str, str1, 1, 0)
 
 
         For i = 0 To 2
@@ -2424,19 +2424,19 @@ Module Beam
             End If
 
 
-            stem = MakeStrProp("Status", j)
+            str = MakeStrProp("Status", j)
             If j > 0 Then
                 If i = 0 Then
-                    stem = stem & MakeStrProp("Name", Trim(l_name) & "端")
+                    str = str & MakeStrProp("Name", Trim(l_name) & "端")
                 ElseIf i = 1 Then
-                    stem = stem & MakeStrProp("Name", "中央")
+                    str = str & MakeStrProp("Name", "中央")
 
                 Else
-                    stem = stem & MakeStrProp("Name", Trim(r_name) & "端")
+                    str = str & MakeStrProp("Name", Trim(r_name) & "端")
                 End If
             End If
 
-            Call PutTagOpen("Place", stem, 1)
+            Call PutTagOpen("Place", str, 1)
 
             If ud(i) >= 0 Then
 
@@ -2460,22 +2460,22 @@ Module Beam
                 Call PutElement("MS上", "", float_to_int_to_str(t_to_kn(resf(i * Rn))), 2, 0)
                 Call PutElement("MS下", "", float_to_int_to_str(t_to_kn(resf(i * Rn + 1))), 2, 0)
 
-                stem = dati(i * 6)
-                If dati(i * 6 + 1) > 0 Then stem = stem & "/" & dati(i * 6 + 1)
-                stem = stem & "-" & bar_d_c(dati(18))
-                Call PutElement("上端主筋", "", stem, 2, 0)
-                stem = dati(i * 6 + 2)
-                If dati(i * 6 + 3) > 0 Then stem = stem & "/" & dati(i * 6 + 3)
-                stem = stem & "-" & bar_d_c(dati(18))
-                Call PutElement("下端主筋", "", stem, 2, 0)
-                Call num_out_22(100 * resf(i * Rn + 2), stem)
-                Call PutElement("pt", "", stem, 2, 0)
+                str = dati(i * 6)
+                If dati(i * 6 + 1) > 0 Then str = str & "/" & dati(i * 6 + 1)
+                str = str & "-" & bar_d_c(dati(18))
+                Call PutElement("上端主筋", "", str, 2, 0)
+                str = dati(i * 6 + 2)
+                If dati(i * 6 + 3) > 0 Then str = str & "/" & dati(i * 6 + 3)
+                str = str & "-" & bar_d_c(dati(18))
+                Call PutElement("下端主筋", "", str, 2, 0)
+                Call num_out_22(100 * resf(i * Rn + 2), str)
+                Call PutElement("pt", "", str, 2, 0)
 
                 Call PutElement("耐力ML", "", float_to_int_to_str(t_to_kn(resf(i * Rn + 3))), 2, 0)
 
 
-                Call num_out_22(resf(i * Rn + 6), stem)
-                Call PutElement("検定比ML", "", stem, 2, 0)
+                Call num_out_22(resf(i * Rn + 6), str)
+                Call PutElement("検定比ML", "", str, 2, 0)
 
 
                 If bf = 1 Then
@@ -2496,27 +2496,27 @@ Module Beam
                     Call PutElement("QE", "", float_to_int_to_str(datf(6)), 2, 0)
                     Call PutElement("QS", "", float_to_int_to_str(t_to_kn(resf(i * Rn + 19))), 2, 0)
                 End If
-                stem = dati(i * 6 + 4) & "-"
+                str = dati(i * 6 + 4) & "-"
                 If dati(19) <= 10 Then
-                    stem = stem & bar_d_c(dati(19))
+                    str = str & bar_d_c(dati(19))
 
                 End If
-                stem = stem & "@" & Format(dati(i * 6 + 5), "####")
-                Call PutElement("ST", "", stem, 2, 0)
+                str = str & "@" & Format(dati(i * 6 + 5), "####")
+                Call PutElement("ST", "", str, 2, 0)
 
-                Call num_out_22(100 * resf(i * Rn + 9), stem)
-                Call PutElement("pw", "", stem, 2, 0)
+                Call num_out_22(100 * resf(i * Rn + 9), str)
+                Call PutElement("pw", "", str, 2, 0)
                 Call PutElement("耐力QL", "", float_to_int_to_str(t_to_kn(resf(i * Rn + Dn))), 2, 0)
 
-                Call num_out_22(resf(i * Rn + 14), stem)
-                Call PutElement("α長期", "", stem, 2, 0)
+                Call num_out_22(resf(i * Rn + 14), str)
+                Call PutElement("α長期", "", str, 2, 0)
 
                 Call PutElement("検定比QL", "", Format(resf(i * Rn + 12), "#0.00"), 2, 0)
 
                 If bf = 1 Then
                     Call PutElement("耐力QS", "", float_to_int_to_str(t_to_kn(resf(i * Rn + 11))), 2, 0)
-                    Call num_out_22(resf(i * Rn + 15), stem)
-                    Call PutElement("α短期", "", stem, 2, 0)
+                    Call num_out_22(resf(i * Rn + 15), str)
+                    Call PutElement("α短期", "", str, 2, 0)
 
 
                     Call PutElement("検定比QS", "", Format(resf(i * Rn + 13), "#0.00"), 2, 0)

@@ -130,20 +130,20 @@ Partial Public Class frmBeam
 	''' </summary>
 	Private Sub set_ctr()
 		Dim b As Boolean
-		Dim draft(17) As Boolean
+		Dim IsEnabled(17) As Boolean
 		Dim i As Integer
 		For i = 0 To 17
-			draft(i) = True
+			IsEnabled(i) = True
 		Next 
 		If chkHunch.Checked = False Then
 			For i = 2 To 5
-				draft(i) = False
+				IsEnabled(i) = False
 			Next 
 		End If
 		If chkTanki.Checked = False Then
 			For i = 9 To 17
 				If Not (i = 12) And Not (i = 13) Then
-					draft(i) = False
+					IsEnabled(i) = False
 				End If
 			Next 
 		End If
@@ -164,9 +164,9 @@ Partial Public Class frmBeam
 			' Fields that map to datf index 20 or above are always disabled. With t_t = 2 every
 			' datf box is disabled, and index 15 stays enabled when t_t = 1.
 			If (t_t > 0 And (datf_ind(i) >= 10) And Not (i = 15)) Or datf_ind(i) >= 20 Or t_t = 2 Then
-				draft(i) = False
+				IsEnabled(i) = False
 			End If
-			txtDatf(i).Enabled = draft(i)
+			txtDatf(i).Enabled = IsEnabled(i)
 			' The same rule is used in show_res. Boxes disabled here are not overwritten there.
 			If (t_t > 0 And i >= 12) Or (t_t = 2 And i >= 6) Then
 				txtDati(i).Enabled = False

@@ -176,7 +176,7 @@ Public Class frmBeam2
     Private Sub show_m()
         Dim i, pa, nm, mu, nt As Integer
         Dim mtu, mo, pw As Single
-        Dim dateL As String
+        Dim sn As String
         Dim rc As Single
         Dim pg, pg0 As Single
         Dim ct0 As Single
@@ -213,7 +213,7 @@ Public Class frmBeam2
         Next i
 
         Me.lblMd.Text = float_to_int_to_str(t_to_kn(pg))
-        dateL = "-" + Beam.bar_d_c(Beam.bar_use)
+        sn = "-" + Beam.bar_d_c(Beam.bar_use)
 
         pg0 = 0
         For i = 1 To 5
@@ -239,11 +239,11 @@ Public Class frmBeam2
                 ' The count is capped at 99 so it fits the "##" format.
                 If nm > 99 Then nm = 99
                 If mu > 99 Then mu = 99
-                lblResm(pa + 2 + ud(section)).Text = Format$(nm, "##") + dateL
+                lblResm(pa + 2 + ud(section)).Text = Format$(nm, "##") + sn
                 ' ud(section) picks the row that gets the tension count: 0 puts it in the top-bar
                 ' row and the compression count in the bottom-bar row, and 1 swaps them. Mod 2
                 ' always picks the other row.
-                lblResm(pa + 2 + ((ud(section) + 1) Mod 2)).Text = Format$(mu, "##") + dateL
+                lblResm(pa + 2 + ((ud(section) + 1) Mod 2)).Text = Format$(mu, "##") + sn
             End If
         Next i
 
