@@ -2472,9 +2472,9 @@ Public Module Base
                                ByVal resf(,) As Single, ByVal resi(,) As Integer, ByVal ls() As Integer,
                                ByVal title As String, ByVal kei_mat() As Integer) As Integer
         Dim cnt As Integer = 0 '　件数
-        Dim key As New System.Xml.XmlTextReader(XmlFileName)
+        Dim reader As New System.Xml.XmlTextReader(XmlFileName)
         ' With no resolver, the reader does not fetch external DTDs or entities named in the file.
-        key.XmlResolver = Nothing
+        reader.XmlResolver = Nothing
 
         ' FilWrkのコピー
         If Exists(FilWrk) Then
@@ -2484,13 +2484,13 @@ Public Module Base
 
         '  データ読込
         Try
-            Do While key.Read()
-                If key.NodeType = System.Xml.XmlNodeType.Element Then
-                    If key.Name = "Record" Then
+            Do While reader.Read()
+                If reader.NodeType = System.Xml.XmlNodeType.Element Then
+                    If reader.Name = "Record" Then
                         ' Each Record starts from defaults, so absent elements keep the
                         ' base_c_init values.
                         Call base_c_init(datf, dati1, dati2, resf, resi, ls, title, kei_mat)
-                        If base_c_201(datf, dati1, dati2, resf, resi, ls, title, kei_mat, key) > 0 Then
+                        If base_c_201(datf, dati1, dati2, resf, resi, ls, title, kei_mat, reader) > 0 Then
                             cnt = cnt + 1
                             ' cnt doubles as the record position. flag = 1 stores without
                             ' calculating, so imported records carry zeroed results and dati2(11)
@@ -2504,7 +2504,7 @@ Public Module Base
             ' Any reader error drops the count to 0, so the backup replaces whatever was written.
             cnt = 0
         End Try
-        key.Close()
+        reader.Close()
         ' データなしならFilWrkを復元
         If cnt = 0 Then
             err_100(80, 0)

@@ -31,17 +31,13 @@ Partial Public Class frmBase
     '/* ファイルの読込み */
 
     Private Function do_read(ByVal n As Integer) As Integer
-        Dim get_cnt As Integer
-        get_cnt = base_c_ref(datf, dati1, dati2, resf, resi, ls, title, kei_mat, n)
-        do_read = get_cnt
+        do_read = base_c_ref(datf, dati1, dati2, resf, resi, ls, title, kei_mat, n)
     End Function
 
     '/* ファイルへの書込み */
 
     Private Function do_write(ByVal n As Integer) As Integer
-        Dim put_cnt As Integer
-        put_cnt = base_c_170(datf, dati1, dati2, resf, resi, ls, title, kei_mat, n, 0)
-        do_write = put_cnt
+        do_write = base_c_170(datf, dati1, dati2, resf, resi, ls, title, kei_mat, n, 0)
     End Function
 
     '/* 画面から基礎データを読み込み */
