@@ -1743,14 +1743,14 @@ Public Module BeamF
                   ByRef reader As Xml.XmlTextReader) As Integer
 
         Dim v As String
-        Dim colname As String
+        Dim tag As String
         Try
             Do While reader.Read()
                 If reader.NodeType = Xml.XmlNodeType.Element Then
-                    colname = reader.Name
+                    tag = reader.Name
                 ElseIf reader.NodeType = Xml.XmlNodeType.Text Then
                     v = reader.Value
-                    Select Case colname
+                    Select Case tag
                         Case "Name" : title = v
                         Case "B" : datf(0) = str_to_float(v)
                         Case "D" : datf(1) = str_to_float(v)

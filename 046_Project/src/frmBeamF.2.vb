@@ -164,12 +164,12 @@ Partial Public Class frmBeamF
     End Sub
     Private Sub show_res()
         Dim i As Integer
-        Dim sd(23) As Integer
+        Dim sd(MAX_RESF) As Integer
 
         ' sd receives one flag per result label; a nonzero flag marks a result that is shown in
         ' red.
-        BeamF.beam_dsp(dati, resf, resi, sd, 23)
-        For i = 0 To 23
+        BeamF.beam_dsp(dati, resf, resi, sd, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = BeamF.m_dsp(i)
             If sd(i) = 0 Then
                 lblResf(i).ForeColor = System.Drawing.Color.Black

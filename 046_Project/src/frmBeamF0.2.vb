@@ -249,15 +249,15 @@ Partial Public Class frmBeamF0
     Private Sub show_res()
         '   結果表示
 
-        Dim waf_cap(23) As Integer
-        ' beam_dsp fills waf_cap for the 24 result slots; a nonzero entry shows that result in
+        Dim sd(MAX_RESF) As Integer
+        ' beam_dsp fills sd for the 24 result slots; a nonzero entry shows that result in
         ' red.
-        beam_dsp(dati, resf, resi, waf_cap, 23)
+        beam_dsp(dati, resf, resi, sd, MAX_RESF)
 
         ' 0 to 23 must match the 24 labels mapped into lblResf in Load.
-        For i As Integer = 0 To 23
+        For i As Integer = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
-            If waf_cap(i) = 0 Then
+            If sd(i) = 0 Then
                 lblResf(i).ForeColor = System.Drawing.Color.Black
             Else
                 lblResf(i).ForeColor = System.Drawing.Color.Red
