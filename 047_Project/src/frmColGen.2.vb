@@ -193,11 +193,11 @@ Partial Public Class frmColGen
 
         ' 17 entries, indices 0-16, one per result label. col_dsp sets a nonzero status for values
         ' shown in red.
-        Dim status_res(16) As Integer
+        Dim status_res(MAX_RESF) As Integer
 
-        Call col_dsp(dati, resf, status_res, 16)
+        Call col_dsp(dati, resf, status_res, MAX_RESF)
 
-        For i As Integer = 0 To 16
+        For i As Integer = 0 To MAX_RESF
 
             lblResf(i).Text = m_dsp(i)
 

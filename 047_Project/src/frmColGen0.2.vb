@@ -287,11 +287,11 @@ Partial Public Class frmColGen0
     ' --------------------------------------------------------
     Private Sub show_res()
         ' 17 flags, indices 0..16, one per lblResf label; a nonzero flag shows that result in red.
-        Dim ary(16) As Integer
+        Dim ary(MAX_RESF) As Integer
         Dim ii As Integer
 
-        col_dsp(dati, resf, ary, 16)
-        For ii = 0 To 16
+        col_dsp(dati, resf, ary, MAX_RESF)
+        For ii = 0 To MAX_RESF
             lblResf(ii).Text = m_dsp(ii)
             If ary(ii) = 0 Then
                 lblResf(ii).ForeColor = Color.Black

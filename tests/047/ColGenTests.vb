@@ -94,7 +94,7 @@ Public Class ColGenTests
         OnUi(Sub()
                  Dim frm = WithCases(0)
                  Try
-                     Enter(frm, "issue column")
+                     Enter(frm, "hoop column")
                      frm.txtDatf0.Text = "500" : frm.txtDatf1.Text = "700" : frm.txtDatf2.Text = "2.8"
                      frm.txtDatf3.Text = "2000" : frm.txtDatf4.Text = "300" : frm.txtDatf5.Text = "3500" : frm.txtDatf8.Text = "600"
                      frm.cboFc.Text = "24" : frm.txtDatf7.Text = "45"
