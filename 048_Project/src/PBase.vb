@@ -635,7 +635,7 @@ Public Class PBeam_g
             FilePut(2, ii)
         Next i
 
-        ii = CType(opt(4), Short)
+        ii = opt(4)
         FilePut(2, ii)
 
         ' This reverses the split in beam_g_ref. DnOld is used as the index 16 here, not as a

@@ -16,7 +16,7 @@ Public Class PPile
     Const UNT2 As Single = 10 ^ (-5)
 
     Function pile_180() As Integer
-        Dim ind3(Dnmax) As Single
+        Dim datf(Dnmax) As Single
         Dim dati(Snmax), i As Integer
         Dim resf(Rnmax) As Single
         Dim kei_mat() As Integer, title As String
@@ -29,14 +29,14 @@ Public Class PPile
         datsize_old = DATA_BYTE_OLD
 
         For i = 1 To counter
-            pile_ref(ind3, dati, resf, title, kei_mat, i)
+            pile_ref(datf, dati, resf, title, kei_mat, i)
             ' Three fields are scaled by 10. Index 13 is the one stored after resf; for example
             ' 0.5 becomes 5.
-            ind3(0) = 10 * ind3(0)
-            ind3(6) = 10 * ind3(6)
-            ind3(13) = 10 * ind3(13)
+            datf(0) = 10 * datf(0)
+            datf(6) = 10 * datf(6)
+            datf(13) = 10 * datf(13)
             ' 1.7-バージョンのファイルへ書き込み
-            pile_170(ind3, dati, resf, title, kei_mat, i)
+            pile_170(datf, dati, resf, title, kei_mat, i)
         Next i
 
         Return 1
