@@ -24,13 +24,11 @@ Partial Public Class frmCol_n0
     End Function
 
     Private Function do_read(ByVal n As Integer) As Integer
-        Dim i As Integer = col_n_ref(datf1, datf2, dati, opt, resf, resi, title, n)
-        Return i
+        Return col_n_ref(datf1, datf2, dati, opt, resf, resi, title, n)
     End Function
 
     Private Function do_write(ByVal n As Integer) As Integer
-        Dim i As Integer = col_n_170(datf1, datf2, dati, opt, resf, resi, title, n, 0)
-        Return i
+        Return col_n_170(datf1, datf2, dati, opt, resf, resi, title, n, 0)
     End Function
 
     Private Sub get_val(Optional ByVal nStat As Integer = 0)

@@ -1512,7 +1512,7 @@ Module Col_n
 
         FileOpen(2, XmlName, OpenMode.Output)
         Dim resindex As Integer
-        Dim par As String
+        Dim XslPath As String
         Try
         '
         XmlMod.PutDeclare()
@@ -1534,15 +1534,15 @@ Module Col_n
             If XmlMod.bSampleXsl Then
                 ' Sample stylesheets are named by job_id in two digits.
                 XslFil = "Sample_S" & Format(job_id, "00") & ".Xsl"
-                par = xsl_path & "\" & XslFil
-                If Not System.IO.File.Exists(par) Then
+                XslPath = xsl_path & "\" & XslFil
+                If Not System.IO.File.Exists(XslPath) Then
                     err_200("スタイルシート " & XslFil & " が見つかりません", 0)
                     Exit Sub
                 End If
             Else
-                par = XmlMod.XslFileName
+                XslPath = XmlMod.XslFileName
             End If
-            XmlMod.ExportHtm(XmlName, par, HtmFil)
+            XmlMod.ExportHtm(XmlName, XslPath, HtmFil)
         End If
     End Sub
 
