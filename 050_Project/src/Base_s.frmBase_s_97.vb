@@ -39,13 +39,9 @@ Partial Public Class frmBase_s0
     '****************************************************************************
     Private Function do_read(ByVal n As Integer) As Integer
 
-        Dim rtn As Integer
-
         ' n is the 1-based case number read into the shared arrays and title. Callers treat a
         ' result of 0 or less as a failed read.
-        rtn = Base_s.base_s_ref(datf, dati, resf, addi, datf2, resf2, title, n)
-
-        Return rtn
+        Return Base_s.base_s_ref(datf, dati, resf, addi, datf2, resf2, title, n)
 
     End Function
 
@@ -57,13 +53,9 @@ Partial Public Class frmBase_s0
     '****************************************************************************
     Private Function do_write(ByVal n As Integer) As Integer
 
-        Dim rtn As Integer
-
         ' Stores the form's arrays and title as case n. Callers treat a result of 0 or less as
         ' failure and stay on the current case.
-        rtn = Base_s.base_s_170(datf, dati, resf, addi, datf2, resf2, title, n, 0)
-
-        Return rtn
+        Return Base_s.base_s_170(datf, dati, resf, addi, datf2, resf2, title, n, 0)
 
     End Function
 

@@ -31,19 +31,12 @@ Partial Public Class frmBase_s
 	
 	Private Function do_read(ByVal n As Integer) As Integer
 		
-		Dim flg As Integer
-		
-		flg = base_s_ref(datf, dati, resf, addi, datf2, resf2, title, n)
-
-        do_read = flg
+		do_read = base_s_ref(datf, dati, resf, addi, datf2, resf2, title, n)
 
     End Function
 
     Private Function do_write(ByVal n As Integer) As Integer
-        Dim flg As Integer
-
-        flg = base_s_170(datf, dati, resf, addi, datf2, resf2, title, n, 0)
-        do_write = flg
+        do_write = base_s_170(datf, dati, resf, addi, datf2, resf2, title, n, 0)
 
     End Function
 
