@@ -659,9 +659,9 @@ Module Deck
             m_dsp(5 + i) = "1/ " + msg
         Next
 
-        ' Sn + 4 is resf(9), the service span ratio; below 250 it flags column 6.
-        If resf(Sn + 4) < 250 Then
-            dsp_flag(Sn + 1) = 1
+        ' resf(9) is the service span ratio; below 250 it flags column 6.
+        If resf(9) < 250 Then
+            dsp_flag(6) = 1
         End If
 
         If dati(0) = 0 Then
@@ -878,7 +878,7 @@ Module Deck
 
         s1(0) = "正曲げ  " + "w = " + deck_182(resf(11))
         s1(1) = ", " + "M = " + deck_183(resf(15))
-        num_out_51(resf(Dn), s)
+        num_out_51(resf(17), s)
 
         ' For structural slabs resf(17) is the plate's Ze+, so it is labelled Z.
         If dati(0) = 2 Then
@@ -1239,7 +1239,7 @@ Module Deck
         Call PutElement("w", "", out, 2, 0)      'xKN/m^2
         num_out_42(resf(15), out)
         Call PutElement("M", "", out, 2, 0)      '(kN.m)
-        num_out_51(resf(Dn), out)
+        num_out_51(resf(17), out)
         Call PutElement("Z-引張側", "", out, 2, 0)
         num_out_22(resf(6), out)
         Call PutElement("検定比-引張側", "", out, 2, 0)
@@ -1362,8 +1362,8 @@ Module Deck
                         Case "設計条件"
                             dati(0) = GetIntAttr(reader, "ID")
                         Case "コンクリート材料"
-                            ' Sn + 7 is index 12, the concrete unit weight.
-                            datf(Sn + 7) = GetFloatAttr(reader, "γ")
+                            ' datf(12) is the concrete unit weight.
+                            datf(12) = GetFloatAttr(reader, "γ")
                         Case "鉄筋材料"
                             dati(5) = GetIntAttr(reader, "ID")
                         Case "施工時"
