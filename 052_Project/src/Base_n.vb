@@ -925,7 +925,7 @@ Public Module Base_n
     Public Sub base_n_190(ByVal datf() As Single, ByVal dati() As Integer, ByVal resf() As Single, ByVal title As String)
         Dim n As Integer
         Dim s As String
-        Dim words As String
+        Dim xsl_name As String
         Dim tag As String
         Dim xmlname As String
         xmlname = XmlFileName
@@ -949,10 +949,10 @@ Public Module Base_n
             ' The sample name uses job_id with two digits, e.g. 5 gives Sample_S05.Xsl. If it is
             ' missing, the XML is already written and only the HTML is skipped.
             If bSampleXsl Then
-                words = "Sample_S" & Format(job_id, "00") & ".Xsl"
-                s = xsl_path & "\" & words
+                xsl_name = "Sample_S" & Format(job_id, "00") & ".Xsl"
+                s = xsl_path & "\" & xsl_name
                 If Not System.IO.File.Exists(s) Then
-                    Call err_200("スタイルシート " & words & " が見つかりません", 0)
+                    Call err_200("スタイルシート " & xsl_name & " が見つかりません", 0)
                     Exit Sub
                 End If
             Else
