@@ -65,7 +65,7 @@ Module Brace
         Dim i, n As Integer
         Dim snum(4) As Single, pnum(7) As Single
         max_l = 17 + l_pat
-        max_w = MAX_RESF + w_pat
+        max_w = 12 + w_pat
 
         ' List layout: index 0 is the placeholder, 1..max_l the angles, then max_w channel shapes.
         ' With l_pat = w_pat = 0 that is 1..17 and 18..29.
@@ -143,8 +143,8 @@ Module Brace
             stl_shp(74 + dati(9) - 1, snum, pnum)
         End If
 
-        ' dati(MAX_RESF) is the steel grade: 0 gives fu = 400 N/mm², any other value gives 490.
-        If dati(MAX_RESF) = 0 Then
+        ' dati(12) is the steel grade: 0 gives fu = 400 N/mm², any other value gives 490.
+        If dati(12) = 0 Then
             f_n = stl_f(0) : fu = 400
         Else
             f_n = stl_f(2) : fu = 490
@@ -371,10 +371,10 @@ Module Brace
                 count = count + 1
                 If mat < 2 Then
                     ' An index past the current list is reset to the last built-in entry: 17 for
-                    ' angles or MAX_RESF for channels.
+                    ' angles or 12 for channels.
                     ln = 17
                 Else
-                    ln = MAX_RESF
+                    ln = 12
                 End If
                 ' mat is written back unchanged only to position the file at st, so that ln lands
                 ' on dati(9).
@@ -388,7 +388,7 @@ Module Brace
     End Sub
 
     ''' <summary>
-    ''' Counts records whose shape index lies beyond the 17 built-in angle or MAX_RESF built-in
+    ''' Counts records whose shape index lies beyond the 17 built-in angle or 12 built-in
     ''' channel entries, i.e. those shape_check would clamp if l_pat and w_pat were 0.
     ''' </summary>
     Public Function get_user_shape() As Integer
@@ -403,7 +403,7 @@ Module Brace
             FileGet(1, mat, st)
             FileGet(1, ln)
             If (mat < 2 And ln > 17) _
-                Or (mat >= 2 And ln > MAX_RESF) Then
+                Or (mat >= 2 And ln > 12) Then
                 count = count + 1
             End If
         Next
@@ -502,7 +502,7 @@ Module Brace
             s = s & "x" & float_to_str(snum(2), 0) & "x" & float_to_str(snum(3), 0)
         End If
         s = s & " ("
-        If dati(MAX_RESF) = 0 Then
+        If dati(12) = 0 Then
             s = s & "400N級"
         Else
             s = s & "490N級"
@@ -643,12 +643,12 @@ Module Brace
         End If
         XmlMod.PutElement("部材", XmlMod.MakeStrProp("ID", dati(8)), s, 1, 0)
 
-        If dati(MAX_RESF) = 0 Then
+        If dati(12) = 0 Then
             s = "400N級"
         Else
             s = "490N級"
         End If
-        XmlMod.PutElement("鋼材種別", XmlMod.MakeStrProp("ID", dati(MAX_RESF)), s, 1, 0)
+        XmlMod.PutElement("鋼材種別", XmlMod.MakeStrProp("ID", dati(12)), s, 1, 0)
 
         XmlMod.PutTagOpen("ボルト", "", 1)
         s = XmlMod.MakeStrProp("列数", dati(11) + 1)
@@ -766,7 +766,7 @@ Module Brace
                     current = reader.Name
                     Select Case current
                         Case "鋼材種別"
-                            dati(MAX_RESF) = XmlMod.GetIntAttr(reader, "ID")
+                            dati(12) = XmlMod.GetIntAttr(reader, "ID")
                         Case "本数"
                             dati(11) = XmlMod.GetIntAttr(reader, "列数") - 1
                             dati(14) = XmlMod.GetIntAttr(reader, "せん断面")
