@@ -82,7 +82,7 @@ Public Module Beam_n
         Dim pst((7)) As Single           '回転半径
         Dim lb, i0, c, aaa, ipd As Single
         Dim i, ic As Integer
-        Dim xa, e1, A, ci, pet As Single
+        Dim xa, e1, A, ci, m2 As Single
         Dim m0 As Single
         Dim sp1(4) As Single
         Dim pt, iy, pzp, mp, E, [me], lbyy, aa As Single
@@ -177,33 +177,33 @@ Public Module Beam_n
         ' 細長比の検討
         '----------------------------------
         ci = 0.0
-        pet = 0.0
+        m2 = 0.0
 
         If datf1(0) - datf1(1) > 0.1 Then
             ci = datf1(3)
-            pet = -datf1(4)
+            m2 = -datf1(4)
             m0 = datf1(5)
             ' The three moments are fitted with a parabola M(x) = A·x² + Xa·x + e1 through
-            ' datf1(3) at x = 0, datf1(4) at x = L/2 and datf1(5) at x = L. pet holds the negated
+            ' datf1(3) at x = 0, datf1(4) at x = L/2 and datf1(5) at x = L. m2 holds the negated
             ' midspan moment, and the A and Xa formulas rely on that sign.
-            A = (2.0 * (m0 - ci) + 4.0 * (pet + ci)) / datf1(0) / datf1(0)
-            Xa = (-4.0 * pet - 3.0 * ci - m0) / datf1(0)
+            A = (2.0 * (m0 - ci) + 4.0 * (m2 + ci)) / datf1(0) / datf1(0)
+            Xa = (-4.0 * m2 - 3.0 * ci - m0) / datf1(0)
             e1 = ci
             ' The moment at distance lb is taken from the end with the larger absolute moment, and
-            ' a tie within 0.01 goes to the left end. ci becomes that end moment and pet the
+            ' a tie within 0.01 goes to the left end. ci becomes that end moment and m2 the
             ' fitted moment lb away from it.
             If Math.Abs(datf1(3)) - Math.Abs(datf1(5)) > -0.01 Then
                 ci = datf1(3)
-                pet = A * datf1(1) * datf1(1) + Xa * datf1(1) + e1
+                m2 = A * datf1(1) * datf1(1) + Xa * datf1(1) + e1
             Else
                 ci = datf1(5)
-                pet = A * (datf1(0) - datf1(1)) * (datf1(0) - datf1(1)) + Xa * (datf1(0) - datf1(1)) + e1
+                m2 = A * (datf1(0) - datf1(1)) * (datf1(0) - datf1(1)) + Xa * (datf1(0) - datf1(1)) + e1
             End If
 
             ' c is the ratio of the two moments with its sign flipped, folded to at most 1.
             ' Example: c = 0 gives pt 0.6 and aaa 1.75, and c = -1 gives 0.3 and 1.0, the values
             ' the else branch uses. c = 1 would give aaa 3.1, which the cap holds to 2.3.
-            If ci <> 0 Then c = -pet / ci Else c = 0
+            If ci <> 0 Then c = -m2 / ci Else c = 0
             If Math.Abs(c) > 1 Then
                 c = 1 / c
             End If
@@ -252,7 +252,7 @@ Public Module Beam_n
             resi(2) = 2
         End If
         resf(4) = ci
-        resf(5) = pet
+        resf(5) = m2
         resf(6) = aaa
         resf(7) = lbyy
         resf(8) = pt
