@@ -43,17 +43,13 @@ Public Class frmCol_n
     '* データ読込み                                   *
     '**************************************************
     Private Function do_read(ByVal n As Integer) As Integer
-        Dim ret As Integer
-        ret = Col_n.col_n_ref(datf1, datf2, dati, resf, resi, title, n)
-        Return ret
+        Return Col_n.col_n_ref(datf1, datf2, dati, resf, resi, title, n)
     End Function
     '**************************************************
     '* データ書込み                                   *
     '**************************************************
     Private Function do_write(ByVal n As Integer) As Integer
-        Dim ret As Integer
-        ret = Col_n.col_n_170(datf1, datf2, dati, resf, resi, title, n, 0)
-        Return ret
+        Return Col_n.col_n_170(datf1, datf2, dati, resf, resi, title, n, 0)
     End Function
     '********************************
     '* 状態設定                     *
