@@ -60,7 +60,7 @@ Partial Public Class frmPanel_s0
         ' whatever its text box holds.
         For i = 0 To 19
 
-            datf2(i) = CSng(0)
+            datf2(i) = 0
 
             If i <= 4 And opt(0) = 0 Then Continue For
             If 5 <= i And i <= 9 And opt(1) = 0 Then Continue For
