@@ -35,7 +35,7 @@ Friend Class PPile_q
 
         Dim txt(8) As String
         Dim i, j, pc, nr As Integer
-        Dim app As Single
+        Dim kf As Single
         Dim font As System.Drawing.Font
         Dim font_small As System.Drawing.Font
 
@@ -146,12 +146,12 @@ Friend Class PPile_q
             End If
             Call num_out_23(wrk(i, 0) * 0.0000001, txt(2))
             If opt(5) <> 2 Then
-                app = res2(i, 1)
+                kf = res2(i, 1)
             Else
-                app = datf(i, 1)
+                kf = datf(i, 1)
             End If
-            If opt(5) <> 2 Then app = 10000.0 * app
-            Call num_out_50(app, txt(3))
+            If opt(5) <> 2 Then kf = 10000.0 * kf
+            Call num_out_50(kf, txt(3))
             txt(4) = "  " & Format(100.0 * res2(i, 2), "0.000")
             Call num_out_23(res2(i, 3), txt(5))
             Call num_out_30(dati(i, 2), txt(6))
