@@ -340,8 +340,8 @@ Public Class PBase_a
                 For k = 0 To 1
                     ' k = 0 reads columns 18/19 and k = 1 reads columns 22/23. The second of each
                     ' pair is scaled by 1000 for printing.
-                    If Math.Abs(resf(j, Dn + 4 * k)) > 0.001 Then
-                        num_out_60(t_to_kn(resf(j, Dn + 4 * k)), str)
+                    If Math.Abs(resf(j, 18 + 4 * k)) > 0.001 Then
+                        num_out_60(t_to_kn(resf(j, 18 + 4 * k)), str)
                         pos(3 + 2 * k) = " " + str
                         num_out_60(1000 * resf(j, 19 + 4 * k), str)
                         pos(4 + 2 * k) = str
@@ -401,14 +401,12 @@ Public Class PBase_a
                     End If
                 Next k
                 Call pr_print1(g, font_b, 6 + 11 * j, 11, pos(10) + "(" + pos(11) + ")")
-                ' pos(Snmax), pos(Dn) and pos(Rn) are slots 13, 18 and 25. Changing those
-                ' constants moves these slots.
-                Call pr_print1(g, font_b, 6 + 11 * j, 26, pos(12) + "(" + pos(Snmax) + ")")
+                Call pr_print1(g, font_b, 6 + 11 * j, 26, pos(12) + "(" + pos(13) + ")")
                 Call pr_print1(g, font_b, 7 + 11 * j, 11, pos(14))
                 Call pr_print1(g, font_b, 7 + 11 * j, 26, pos(16))
                 For k = 0 To 1
                     If resf(j, 12 + k) > 0.001 Then
-                        num_out_32(kgcm2_to_nmm2(resf(j, 12 + k)), pos(Dn + 2 * k))
+                        num_out_32(kgcm2_to_nmm2(resf(j, 12 + k)), pos(18 + 2 * k))
                         If unit_si = 0 Then
                             num_out_31(qf(j), pos(19 + 2 * k))
                         Else
@@ -425,15 +423,15 @@ Public Class PBase_a
                         End If
                     End If
                 Next k
-                Call pr_print2(g, font_b, 8 + 11 * j, 11, pos(Dn) + pos(19), 26, pos(20) + pos(21))
+                Call pr_print2(g, font_b, 8 + 11 * j, 11, pos(18) + pos(19), 26, pos(20) + pos(21))
                 '
                 If dati2(12) > 0 Then
                     ' The τ-to-fa rows print only when the middle digit of the last packed field
                     ' is nonzero.
                     For k = 0 To 1
-                        num_out_32(kgcm2_to_nmm2(resf(j, 9 + 2 * k)), pos(Dn + 2 * k))
-                        If pos(Dn + 2 * k) = "" Then
-                            pos(Dn + 2 * k) = "  0.00"
+                        num_out_32(kgcm2_to_nmm2(resf(j, 9 + 2 * k)), pos(18 + 2 * k))
+                        If pos(18 + 2 * k) = "" Then
+                            pos(18 + 2 * k) = "  0.00"
                         End If
                         If unit_si = 0 Then
                             num_out_32(ft(j), pos(19 + 2 * k))
@@ -446,7 +444,7 @@ Public Class PBase_a
                             pos(19 + 2 * k) = " > " + Trim(pos(19 + 2 * k))
                         End If
                     Next k
-                    Call pr_print2(g, font_b, 9 + 11 * j, 11, pos(Dn) + pos(19), 26, pos(20) + pos(21))
+                    Call pr_print2(g, font_b, 9 + 11 * j, 11, pos(18) + pos(19), 26, pos(20) + pos(21))
                 End If
                 If resf(j, 14) > 0.001 Then
                     num_out_50(t_to_kn(resf(j, 14)), pos(22))
@@ -464,7 +462,7 @@ Public Class PBase_a
                         pos(24 + k) = pos(24 + k) & "-" & bar_d_c(dati2(1 + k))
                     End If
                 Next k
-                Call pr_print2(g, font_b, 11 + 11 * j, 17, pos(24), 32, pos(Rn))
+                Call pr_print2(g, font_b, 11 + 11 * j, 17, pos(24), 32, pos(25))
             End If
         Next j
         For k = 0 To 1

@@ -212,7 +212,7 @@ Public Class PBase_n
             pr_print1(g, kj_font, kp, 2.0!, "コンクリートの圧縮  " + pstr(0) + pstr(1) + pstr(2))
 
         End If
-        If (resf(MAX_RESF)) > EPS Then
+        If (resf(7)) > EPS Then
             pstr(0) = "σt/ft = " + Format(resf(9), "#0.00")
             ' The +0.1 keeps a stored value like 175.99 from flooring to 175. For example, 235
             ' gives 176.25, which prints as 176.

@@ -35,7 +35,7 @@ Public Class PBeam
         RC6Mod.bar_d_c(7) = "D32"
         RC6Mod.bar_d_c(8) = "D35"
         RC6Mod.bar_d_c(9) = "D38"
-        RC6Mod.bar_d_c(Dn) = "D41"             'ver013
+        RC6Mod.bar_d_c(10) = "D41"             'ver013
 
         ' Each area entry matches the bar name at the same index in bar_d_c.
         RC6Mod.bar_at(0) = 0.71!
@@ -48,7 +48,7 @@ Public Class PBeam
         RC6Mod.bar_at(7) = 7.94!
         RC6Mod.bar_at(8) = 9.57!
         RC6Mod.bar_at(9) = 11.4!
-        RC6Mod.bar_at(Dn) = 13.4!          'ver013
+        RC6Mod.bar_at(10) = 13.4!          'ver013
         ' (とりあえず入れる)
 
         RC6Mod.con_use = 21.0F '  /* コンクリート使用Fc */
@@ -84,13 +84,12 @@ Public Class PBeam
         Dim dati(Snmax) As Integer
         Dim bv As Integer
         Dim title As String
-        ' The bound Dn - 1 gives indices 0..9. beam_ref writes opt(9), so this bound cannot
-        ' shrink.
-        Dim opt(Dn - 1) As Integer
+        ' beam_ref writes opt(9), so this bound cannot shrink.
+        Dim opt(9) As Integer
         Dim ud(2) As Integer
         Dim l_name As String
         Dim r_name As String
-        Dim kei_mat(Dn) As Integer
+        Dim kei_mat(10) As Integer
         '-------------------------- 障害物デ-タ領域 2row;
         Dim vbPr_stat1, vbPr_stat2 As Integer
         Dim vbPr_page As Integer    '/* ﾍﾟｰｼﾞ数 */
@@ -282,8 +281,8 @@ Public Class PBeam
         For j1 = 0 To 2
             If CBool(ud(j1) >= 0) Then
                 str(j1) = Format(dati(j1 * Sn + 4), "0") & "-"
-                ' Indices above Dn lie beyond bar_d_c, so hi_bar_name is printed instead.
-                If dati(19) <= Dn Then
+                ' Indices above 10 lie beyond bar_d_c, so hi_bar_name is printed instead.
+                If dati(19) <= 10 Then
                     str(j1) = str(j1) & RC6Mod.bar_d_c(dati(19))
                 Else
                     str(j1) = str(j1) & RC6Mod.hi_bar_name
@@ -455,8 +454,8 @@ Public Class PBeam
         str(0) = str(0) & Format(Int(datf(30) + 0.001!), "####")
         ' kei_mat maps a bar size index to a grade index into bar_m_c (0..3).
         str(1) = RC6Mod.bar_m_c(kei_mat(dati(18))) & "(主筋)"
-        ' Indices above Dn lie beyond bar_d_c and are printed as the high-strength name instead.
-        If dati(19) > Dn Then
+        ' Indices above 10 lie beyond bar_d_c and are printed as the high-strength name instead.
+        If dati(19) > 10 Then
             str(2) = "高強度筋"
         Else
             str(2) = RC6Mod.bar_m_c(kei_mat(dati(19)))
@@ -547,7 +546,7 @@ Public Class PBeam
 
         ' The file stores these three values in the order 31, 32, 30, so the reads must keep this
         ' sequence.
-        FileGet(1, datf(MAX_RESF))  '/* 最下階柱補正前のcon_useを格納 */
+        FileGet(1, datf(31))  '/* 最下階柱補正前のcon_useを格納 */
 
         FileGet(1, datf(32))    '  /* 損傷制御 */
         FileGet(1, datf(30))
@@ -578,10 +577,10 @@ Public Class PBeam
 
         FileGet(1, s)
         opt(9) = s \ 100  '/* ｽﾄﾗｯﾌﾟ区分 */
-        ' The packed short holds three decimal digits and Dn (10) serves as the base, so changing
-        ' Dn breaks this decoding: s = 123 gives opt(9) = 1, opt(8) = 2, opt(7) = 3.
-        opt(8) = (s Mod 100) \ Dn     '/* 端部補強区分 */
-        opt(7) = s Mod Dn '/* 長期、短期応力度の出力指定 */
+        ' The packed short holds three decimal digits: s = 123 gives opt(9) = 1, opt(8) = 2,
+        ' opt(7) = 3.
+        opt(8) = (s Mod 100) \ 10     '/* 端部補強区分 */
+        opt(7) = s Mod 10 '/* 長期、短期応力度の出力指定 */
 
         FileGet(1, s)
         dati(18) = s                        '/* 主筋種類 */
@@ -590,8 +589,8 @@ Public Class PBeam
 
         FileGet(1, s)
         ' Two digits are packed here as well: s = 13 gives dati(25) = 1 and opt(6) = 3.
-        dati(25) = s \ Dn '/* 長期荷重時のせん断ひび割れ */
-        opt(6) = s Mod Dn '/* 最下階柱補正前許容曲げモ－メント出力 */
+        dati(25) = s \ 10 '/* 長期荷重時のせん断ひび割れ */
+        opt(6) = s Mod 10 '/* 最下階柱補正前許容曲げモ－メント出力 */
 
         RC6Mod.name_fil(l_name, 1, 5)          '/* 左端名称 */
         RC6Mod.name_fil(r_name, 1, 5)          '/* 右端名称 */

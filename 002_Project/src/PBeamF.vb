@@ -174,7 +174,7 @@ Public Class PBeamF
     End Function
 
     Private Sub beam_181(ByVal g As Graphics, ByVal datf() As Single, ByVal dati() As Integer, ByVal resf() As Single, ByVal resi() As Integer, ByVal title As String, ByVal kei_mat() As Integer)
-        Dim str(Sn - 1) As String
+        Dim str(23) As String
         Dim strp1 As String
         Dim strp2 As String
         Dim n As Integer
@@ -192,14 +192,14 @@ Public Class PBeamF
         str(0) = "梁断面: " & float_to_str(datf(0), 0) & " x " & float_to_str(datf(1), 0)
         str(1) = ", 内のり長さ: " & Format(datf(5), "##0.00") & "m"
         ' A value of 0.001 or less leaves the end-check position out.
-        If datf(Dn - 6) > 0.001F Then
-            str(2) = ", 端部の検定位置: " & Format(datf(Dn - 6), "##0.00") & "m"
+        If datf(8) > 0.001F Then
+            str(2) = ", 端部の検定位置: " & Format(datf(8), "##0.00") & "m"
         Else
             str(2) = ""
         End If
         Call pr_print1(g, fnt1, pp(jp), 2, str(0) & str(1) & str(2))
 
-        strp2 = bar_d_c(dati(Dn + 2))
+        strp2 = bar_d_c(dati(16))
 
         For n = 0 To 1
             ' Ends use dati(0..5) and the middle uses dati(6..11): top count, top second-layer
@@ -210,10 +210,10 @@ Public Class PBeamF
             str(3 * n + 1) = CStr(dati(6 * n + 2)) : If dati(6 * n + 3) > 0 Then str(3 * n + 1) = str(3 * n + 1) & "/" & CStr(dati(6 * n + 3))
             str(3 * n + 1) = str(3 * n + 1) & "-" & strp2
             str(3 * n + 2) = CStr(dati(6 * n + 4))
-            If dati(Dn + 3) > 10 Then
+            If dati(17) > 10 Then
                 str(3 * n + 2) = str(3 * n + 2) & "-" & hi_bar_name & "@" & CStr(dati(6 * n + 5)) '高強度筋
             Else
-                str(3 * n + 2) = str(3 * n + 2) & "-" & bar_d_c(dati(Dn + 3)) & "@" & CStr(dati(6 * n + 5))
+                str(3 * n + 2) = str(3 * n + 2) & "-" & bar_d_c(dati(17)) & "@" & CStr(dati(6 * n + 5))
             End If
         Next n
 
@@ -224,21 +224,21 @@ Public Class PBeamF
         Call pr_print1(g, fnt1, pp(jp), 2, "端部配筋  上端 " & str(0) & ", 下端 " & str(1) & ", ST. " & str(2))
         Call pr_print1(g, fnt1, pp(jp), 2, "中央配筋  上端 " & str(3) & ", 下端 " & str(4) & ", ST. " & str(5))
 
-        If dati(Dn + 1) = 0 Then
+        If dati(15) = 0 Then
             str(0) = "Fc"
         Else
             str(0) = "Lc"
         End If
-        str(0) = str(0) & float_to_str(datf(Dn - 4), 0)
+        str(0) = str(0) & float_to_str(datf(10), 0)
 
         ' kei_mat maps a bar-size index 0..10 to a material index into bar_m_c, which holds 0..3.
-        str(1) = bar_m_c(kei_mat(dati(Dn + 2))) & "(主筋)" '' 通筋
+        str(1) = bar_m_c(kei_mat(dati(16))) & "(主筋)" '' 通筋
         ' Stirrup indices above 10 mean the high-strength bar. bar_d_c and kei_mat only hold
         ' indices 0 to 10, so such bars get a fixed label instead of a lookup.
-        If dati(Dn + 3) > 10 Then
+        If dati(17) > 10 Then
             str(2) = "高強度筋"
         Else
-            str(2) = bar_m_c(kei_mat(dati(Dn + 3)))
+            str(2) = bar_m_c(kei_mat(dati(17)))
         End If
         str(2) = str(2) & "(ST.)"
 
@@ -247,7 +247,7 @@ Public Class PBeamF
 
         ' CInt rounds to the nearest integer and sends halves to the even one, so 2.5 becomes 2.
         str(0) = "端部のカットオフ筋の長さ " & CStr(CInt(resf(8)))
-        If dati(Dn - 1) = 0 Then
+        If dati(13) = 0 Then
             str(0) = str(0) & " (直接入力による)"
         Else
             str(0) = str(0) & " (L/4+15d による)"
@@ -262,7 +262,7 @@ Public Class PBeamF
         Call pr_print1(g, fnt1, pp(jp), 2, str(0))
 
         ' Only exactly 1 prints the check; any other value prints the not-performed line.
-        If dati(Dn + 4) = 1 Then
+        If dati(18) = 1 Then
             Call pr_print1(g, fnt2, pp(jp), 2, "損傷制御の検討")
             str(0) = "存在応力  端部 ML = " & float_to_str(datf(2), 0)
             str(0) = str(0) & ", ME = " & float_to_str(datf(4), 0)
@@ -273,7 +273,7 @@ Public Class PBeamF
                 str(0) = "カットオフ筋が不要になる位置 " & CStr(CInt(resf(Dn)))
                 Call pr_print1(g, fnt1, pp(jp), 2, str(0))
             End If
-            str(0) = "fa = " & Format(resf(Dn + 8), "##0.00")
+            str(0) = "fa = " & Format(resf(22), "##0.00")
             str(0) = str(0) & " → 0.8fa = " & Format(resf(Dn + 9), "##0.00")
             Call pr_print1(g, fnt1, pp(jp), 2, str(0))
         Else
@@ -284,7 +284,7 @@ Public Class PBeamF
             Call pr_print1(g, fnt2, pp(jp), 2, "安全性の確保の検討")
             str(0) = "My = " & CStr(CInt(resf(43))) & "(上引張時)"
             str(0) = str(0) & ", " & CStr(CInt(resf(44))) & "(下引張時)"
-            str(0) = str(0) & " 割増係数 " & Format(datf(Dn - 3), "##0.00")
+            str(0) = str(0) & " 割増係数 " & Format(datf(11), "##0.00")
             Call pr_print1(g, fnt1, pp(jp), 2, str(0))
 
             If resf(46) > 0.1 Then
@@ -326,7 +326,7 @@ Public Class PBeamF
             str(n) = ""
         Next n
 
-        If dati(Dn + 4) = 1 Then
+        If dati(18) = 1 Then
             If resi(0) = 1 Then
                 Call num_out_00(resf(9), str(0)) '' tf
                 Call num_out_22(resf(11), strp1) '' taf
@@ -338,8 +338,8 @@ Public Class PBeamF
                     str(1) = strp1 & " >" & strp2
                 End If
                 Call num_out_00(resf(15), strp1) '' wfa(1)
-                Call num_out_00(resf(Dn - 6), strp2) '' ar
-                If resf(15) < resf(Dn - 6) Then
+                Call num_out_00(resf(8), strp2) '' ar
+                If resf(15) < resf(8) Then
                     str(2) = strp1 & " < " & strp2
                 Else
                     str(2) = strp1 & " > " & strp2
@@ -357,17 +357,17 @@ Public Class PBeamF
             End If
 
             If resi(1) = 1 Then '' 二段筋があるとき
-                Call num_out_00(resf(Dn - 4), str(6)) '' tf1
-                Call num_out_22(resf(Dn - 2), strp1) '' tafu
+                Call num_out_00(resf(10), str(6)) '' tf1
+                Call num_out_22(resf(12), strp1) '' tafu
                 Call num_out_22(resf(Dn + 9), strp2)
-                If resf(Dn - 2) < resf(Dn + 9) Then
+                If resf(12) < resf(Dn + 9) Then
                     str(7) = strp1 & " <" & strp2
                 Else
                     str(7) = strp1 & " >" & strp2
                 End If
                 Call num_out_00(resf(15), strp1) '' wfa(1)
-                Call num_out_00(resf(Dn - 6), strp2) '' ar
-                If resf(15) < resf(Dn - 6) Then
+                Call num_out_00(resf(8), strp2) '' ar
+                If resf(15) < resf(8) Then
                     str(8) = strp1 & " < " & strp2
                 Else
                     str(8) = strp1 & " > " & strp2
@@ -401,15 +401,13 @@ Public Class PBeamF
 
         End If
 
-        ' Here str(Dn-2), str(Dn-1), str(Dn), str(Dn+6) and str(Rni) are cells 12, 13, 14, 20 and
-        ' 19, mixed with literal cells 15 to 23, and resf(MAX_RESF) is resf(31). Changing those
-        ' constants moves these cells. Cells 12-17 fill the end first-layer column at rows 9-14,
-        ' and cells 18-23 fill the second-layer column.
+        ' Here str(Dn) and str(Rni) are cells 14 and 19, mixed with literal cells. Cells 12-17 fill
+        ' the end first-layer column at rows 9-14, and cells 18-23 fill the second-layer column.
         If dati(Rni) = 1 Then
-            Call num_out_31(resf(MAX_RESF), strp1) '' a
+            Call num_out_31(resf(31), strp1) '' a
             Call num_out_31(resf(32), strp2) '' b
-            str(Dn - 2) = strp1 & ", " & Trim(strp2)
-            str(Dn - 1) = Format(resf(33), "##0.00")
+            str(12) = strp1 & ", " & Trim(strp2)
+            str(13) = Format(resf(33), "##0.00")
 
             If resi(1) <> -1 Then
                 Call num_out_31(resf(34), strp1) '' a(2)
@@ -427,8 +425,8 @@ Public Class PBeamF
                 End If
 
                 Call num_out_00(resf(47), strp1) '' wfa(1)
-                Call num_out_00(resf(Dn - 6), strp2) '' ar
-                If resf(47) < resf(Dn - 6) Then
+                Call num_out_00(resf(8), strp2) '' ar
+                If resf(47) < resf(8) Then
                     str(15) = strp1 & " < " & strp2
                 Else
                     str(15) = strp1 & " > " & strp2
@@ -454,8 +452,8 @@ Public Class PBeamF
                 End If
 
                 Call num_out_00(resf(47), strp1) '' wfa(1)
-                Call num_out_00(resf(Dn - 6), strp2) '' ar
-                If resf(47) < resf(Dn - 6) Then
+                Call num_out_00(resf(8), strp2) '' ar
+                If resf(47) < resf(8) Then
                     str(21) = strp1 & " < " & strp2
                 Else
                     str(21) = strp1 & " > " & strp2
@@ -479,28 +477,27 @@ Public Class PBeamF
 
             Call pr_print2(g, fnt1, 9, 74, str(12), 88, str(18))
             Call pr_print2(g, fnt1, 10, 74, str(13), 88, str(Rni))
-            Call pr_print2(g, fnt1, 11, 74, str(Dn), 88, str(Dn + 6))
+            Call pr_print2(g, fnt1, 11, 74, str(Dn), 88, str(20))
             Call pr_print2(g, fnt1, 12, 74, str(15), 88, str(21))
             Call pr_print2(g, fnt1, 13, 74, str(16), 88, str(22))
             Call pr_print2(g, fnt1, 14, 74, str(17), 88, str(23))
         End If
 
-        ' Rules at 58, 74 and 88 characters (Rn-1, +16, +30) frame the labels printed from column
-        ' 59 and the values printed from 74 and 88. The inner two rules leave a gap between 8 and
-        ' 9 line heights.
-        Call pr_line(g, (Rn - 1) * chrx, line_h, (Rn - 1) * chrx, (pr_yw - 1) * line_h, 0, 1)
+        ' Rules at 58, 74 and 88 characters frame the labels printed from column 59 and the values
+        ' printed from 74 and 88. The inner two rules leave a gap between 8 and 9 line heights.
+        Call pr_line(g, 58 * chrx, line_h, 58 * chrx, (pr_yw - 1) * line_h, 0, 1)
 
-        Call pr_line(g, (Rn - 1 + 16) * chrx, line_h, (Rn - 1 + 16) * chrx, 8 * line_h, 0, 1)
-        Call pr_line(g, (Rn - 1 + 16) * chrx, 9 * line_h, (Rn - 1 + 16) * chrx, (pr_yw - 1) * line_h, 0, 1)
-        Call pr_line(g, (Rn - 1 + 30) * chrx, line_h, (Rn - 1 + 30) * chrx, 8 * line_h, 0, 1)
-        Call pr_line(g, (Rn - 1 + 30) * chrx, 9 * line_h, (Rn - 1 + 30) * chrx, (pr_yw - 1) * line_h, 0, 1)
+        Call pr_line(g, 74 * chrx, line_h, 74 * chrx, 8 * line_h, 0, 1)
+        Call pr_line(g, 74 * chrx, 9 * line_h, 74 * chrx, (pr_yw - 1) * line_h, 0, 1)
+        Call pr_line(g, 88 * chrx, line_h, 88 * chrx, 8 * line_h, 0, 1)
+        Call pr_line(g, 88 * chrx, 9 * line_h, 88 * chrx, (pr_yw - 1) * line_h, 0, 1)
 
-        Call pr_line(g, (Rn - 1) * chrx, 2 * line_h, pr_xw * chrx, 2 * line_h, 0, 1)
-        Call pr_line(g, (Rn - 1) * chrx, 5 * line_h, pr_xw * chrx, 5 * line_h, 0, 1)
-        Call pr_line(g, (Rn - 1) * chrx, 8 * line_h, pr_xw * chrx, 8 * line_h, 0, 1)
-        Call pr_line(g, (Rn - 1) * chrx, (8 + 1) * line_h, pr_xw * chrx, (8 + 1) * line_h, 0, 1)
-        Call pr_line(g, (Rn - 1) * chrx, (10 + 1) * line_h, pr_xw * chrx, (10 + 1) * line_h, 0, 1)
-        Call pr_line(g, (Rn - 1) * chrx, (12 + 1) * line_h, pr_xw * chrx, (12 + 1) * line_h, 0, 1)
+        Call pr_line(g, 58 * chrx, 2 * line_h, pr_xw * chrx, 2 * line_h, 0, 1)
+        Call pr_line(g, 58 * chrx, 5 * line_h, pr_xw * chrx, 5 * line_h, 0, 1)
+        Call pr_line(g, 58 * chrx, 8 * line_h, pr_xw * chrx, 8 * line_h, 0, 1)
+        Call pr_line(g, 58 * chrx, (8 + 1) * line_h, pr_xw * chrx, (8 + 1) * line_h, 0, 1)
+        Call pr_line(g, 58 * chrx, (10 + 1) * line_h, pr_xw * chrx, (10 + 1) * line_h, 0, 1)
+        Call pr_line(g, 58 * chrx, (12 + 1) * line_h, pr_xw * chrx, (12 + 1) * line_h, 0, 1)
         fnt1.Dispose()
         fnt2.Dispose()
     End Sub
@@ -602,10 +599,10 @@ Public Class PBeamF
 
         ' These overwrites must follow the loops above, which also fill datf(9), datf(10),
         ' dati(16) and dati(17) from the record; the separately stored values replace them.
-        datf(Dn - 5) = v1
-        datf(Dn - 4) = v2 'Fc
-        dati(Dn + 3) = k2
-        dati(Dn + 2) = k1
+        datf(9) = v1
+        datf(10) = v2 'Fc
+        dati(17) = k2
+        dati(16) = k1
         For i = 0 To MAX_DISP
             FileGet(1, resf(i))
         Next i

@@ -207,10 +207,10 @@ Public Class PBeam_s
 			ss = "0.0"
 		End If
 		s = s & ", N = " & Trim(ss)
-		If Math.Abs(datf1(MAX_SHAPE)) > EPS Or Math.Abs(datf1(12)) > EPS Then
+		If Math.Abs(datf1(11)) > EPS Or Math.Abs(datf1(12)) > EPS Then
 			s = s & " (強制曲げ"
-			If Math.Abs(datf1(MAX_SHAPE)) > EPS Then
-				s = s & " 左" & " " & float_to_str(datf1(MAX_SHAPE), 0)
+			If Math.Abs(datf1(11)) > EPS Then
+				s = s & " 左" & " " & float_to_str(datf1(11), 0)
 				If Math.Abs(datf1(12)) > EPS Then
 					s = s & ","
 				End If

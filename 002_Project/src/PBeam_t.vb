@@ -184,9 +184,9 @@ Fin:
         RC6Mod.pr_print2(g, pfont, 2, 2, bufn(0) & bufn(1), 40, bufn(2) & bufn(3))
 
         'はりの応力度
-        bufn(0) = "応力   M = " & Trim(RC6Mod.num_out_str(resf(MAX_SHAPE * dati3(8))))
+        bufn(0) = "応力   M = " & Trim(RC6Mod.num_out_str(resf(10 * dati3(8))))
         bufn(0) = bufn(0) & ", Q = " & Trim(RC6Mod.num_out_str(resf(20)))
-        bufn(1) = "応力   M = " & Trim(RC6Mod.num_out_str(resf(1 + MAX_SHAPE * dati3(9))))
+        bufn(1) = "応力   M = " & Trim(RC6Mod.num_out_str(resf(1 + 10 * dati3(9))))
         RC6Mod.pr_print2(g, pfont, 8, 2, bufn(0), 40, bufn(1))
 
         '材料および端部ボルト
@@ -353,24 +353,24 @@ Fin:
             dsp_flag(i) = 0
         Next
         ' When both strong-axis moments are near zero, every display string stays blank.
-        If Math.Abs(resf(0)) + Math.Abs(resf(MAX_SHAPE)) < 0.001 Then Exit Sub
+        If Math.Abs(resf(0)) + Math.Abs(resf(10)) < 0.001 Then Exit Sub
         For j = 0 To 1
             For i = 0 To 1
                 '１.長期応力度
-                m_dsp(0 + 7 * j + i) = Format(resf(MAX_SHAPE * j + i), "####0.0")
-                m_dsp(2 + 7 * j + i) = Format(resf(2 + MAX_SHAPE * j + i), "##0.00")
+                m_dsp(0 + 7 * j + i) = Format(resf(10 * j + i), "####0.0")
+                m_dsp(2 + 7 * j + i) = Format(resf(2 + 10 * j + i), "##0.00")
                 ' A ratio above 1.0 exceeds the allowable value and is flagged.
-                If resf(2 + MAX_SHAPE * j + i) > 1.0 Then dsp_flag(2 + 7 * j + i) = 1
+                If resf(2 + 10 * j + i) > 1.0 Then dsp_flag(2 + 7 * j + i) = 1
             Next i
-            m_dsp(4 + 7 * j) = Format((resf(2 + MAX_SHAPE * j) + resf(3 + MAX_SHAPE * j)), "##0.00")
-            If resf(2 + MAX_SHAPE * j) + resf(3 + MAX_SHAPE * j) > 1.0 Then dsp_flag(4 + 7 * j) = 1
-            m_dsp(5 + 7 * j) = Format(10.0 * resf(8 + MAX_SHAPE * j), "####0.0")
+            m_dsp(4 + 7 * j) = Format((resf(2 + 10 * j) + resf(3 + 10 * j)), "##0.00")
+            If resf(2 + 10 * j) + resf(3 + 10 * j) > 1.0 Then dsp_flag(4 + 7 * j) = 1
+            m_dsp(5 + 7 * j) = Format(10.0 * resf(8 + 10 * j), "####0.0")
             ' The span/deflection ratio is truncated and capped, e.g. 432.7 prints as (1/432) and
             ' anything above 9999 prints as (1/9999).
-            If resf(9 + MAX_SHAPE * j) > 9999.0 Then
+            If resf(9 + 10 * j) > 9999.0 Then
                 bufc = "9999"
             Else
-                bufc = Format(Int(resf(9 + MAX_SHAPE * j)), "####")
+                bufc = Format(Int(resf(9 + 10 * j)), "####")
             End If
             m_dsp(6 + 7 * j) = "(1/" & bufc & ")"
         Next j

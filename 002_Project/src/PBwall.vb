@@ -325,15 +325,15 @@ Public Class PBwall
             strp(i) = ""
         Next
 
-        ' resf(Dn) and resf(MaxDati) are resf(19) and resf(24); when both are near zero the
-        ' long-term bending check is reported as not done.
-        If resf(Dn) < 0.001 And resf(MaxDati) < 0.001 Then
+        ' When resf(19) and resf(24) are both near zero, the long-term bending check is reported
+        ' as not done.
+        If resf(19) < 0.001 And resf(24) < 0.001 Then
             strp(0) = "行わない"
-        ElseIf resf(Dn) > 0.001 Then          ' 方法２がある場合 (-)2
+        ElseIf resf(19) > 0.001 Then          ' 方法２がある場合 (-)2
             strp(0) = "σc = " + set_str_len(Format(resf(16), "#####"), 2)
             strp(1) = ", σt = " + set_str_len(Format(resf(17), "#####"), 3)
             strp(2) = ", Ma = " + Format(resf(18), "#####")
-            temp = set_str_len(Format(resf(Dn), "#####"), 4) & "kN･m"
+            temp = set_str_len(Format(resf(19), "#####"), 4) & "kN･m"
             ' The sign printed comes from resf(20), not from comparing the two printed numbers;
             ' the checks below follow the same rule.
             If resf(20) < 1 Then
@@ -341,11 +341,11 @@ Public Class PBwall
             Else
                 strp(3) = " < " & temp
             End If
-        ElseIf resf(MaxDati) > 0.001 Then
+        ElseIf resf(24) > 0.001 Then
             strp(0) = "σc = " + set_str_len(Format(resf(21), "#####"), 2)
             strp(1) = ", σt = " + set_str_len(Format(resf(22), "#####"), 3)
             strp(2) = ", Ma = " + Format(resf(23), "#####")
-            temp = set_str_len(Format(resf(MaxDati), "#####"), 4) & "kN･m"
+            temp = set_str_len(Format(resf(24), "#####"), 4) & "kN･m"
             If resf(25) < 1 Then
                 strp(3) = " > " & temp
             Else

@@ -182,7 +182,7 @@ Public Class PCmq0
     ByVal dati1() As Integer, ByVal dati2() As Integer, _
     ByVal dat_name() As String)
 
-        Dim datfx(Rn + 1) As Single
+        Dim datfx(5) As Single
         Dim ft2 As New Font(RC6Mod.pr_font_name, RC6Mod.pr_font_size2)
         Dim w_tp As Integer
         Dim i, j As Integer

@@ -4,8 +4,7 @@ Option Explicit On
 Public Class PCol
     ''' <summary>
     ''' Per-direction strides: Y data starts Dn entries after X data in datf, Sn entries after it in
-    ''' dati and Rn entries after it in resf. The same constants also serve as plain indices, so
-    ''' dati(Dn) is dati(14) and dati(Rn) is dati(16).
+    ''' dati and Rn entries after it in resf.
     ''' </summary>
     Const Dn = 14
     Const Sn = 6
@@ -78,7 +77,7 @@ Public Class PCol
         Dim datf(Dnmax) As Single
         Dim dati(Snmax) As Integer
         Dim resf(Rnmax) As Single
-        Dim kei_mat(MAX_QS - 1) As Integer
+        Dim kei_mat(10) As Integer
         Dim ud(2) As Integer
         Dim title As String
 
@@ -258,9 +257,9 @@ Public Class PCol
         d_str(1) = ""
         If dati(15) = 0 Then
             If ud(0) <> -1 Then num_out_60(10 * datf(2), d_str(0))
-            ' datf(Rn) is datf(Dn + 2), the Y direction's dt.
-            If ud(1) <> -1 Then num_out_60(10 * datf(Rn), d_str(1))
-            If dati(Rn) = 0 Then
+            ' datf(16) is the Y direction's dt.
+            If ud(1) <> -1 Then num_out_60(10 * datf(16), d_str(1))
+            If dati(16) = 0 Then
                 ' Bars around a rectangle: corner bars belong to both faces, so 4 is subtracted.
                 ' For example, 4 and 5 bars per face give 2*(4+5)-4 = 14.
                 h = 2 * (dati(0) + dati(6)) - 4
@@ -396,8 +395,7 @@ Public Class PCol
 
         For i = 0 To 1
             If ud(i) >= 0 Then
-                ' resf(i*Rn + Dn) is resf(i*Rn + 14).
-                num_out_32(resf(i * Rn + Dn), d_str(i))
+                num_out_32(resf(i * Rn + 14), d_str(i))
                 num_out_22(resf(40 + i), str)
                 d_str(i) = d_str(i) + "," + str
             Else
@@ -534,7 +532,7 @@ Public Class PCol
             End If
         Next
 
-        If dati(Dn) = 0 Then
+        If dati(14) = 0 Then
             d_str(0) = "Fc"
         Else
             d_str(0) = "Lc"
@@ -655,9 +653,9 @@ Public Class PCol
         FileGet(1, s, -1) : dati(13) = s
         ' One short packs three digits; for example, 112 gives dati(14) = 2, dati(15) = 1 and
         ' dati(16) = 1.
-        FileGet(1, s, -1) : dati(Dn) = s Mod 10
+        FileGet(1, s, -1) : dati(14) = s Mod 10
         dati(15) = (s Mod 100) \ 10
-        dati(Rn) = s \ 100
+        dati(16) = s \ 100
 
         ' Stored from dati(21) down to dati(17).
         For i = Snmax To 17 Step -1

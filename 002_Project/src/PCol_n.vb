@@ -433,7 +433,7 @@ Public Class PCol_n
             row = row + 1
             Call pr_print1(g, myFont, row, k, com(0) + com(1))
 
-            Call num_out_22(datf1(DnOld + 0), ct)
+            Call num_out_22(datf1(21), ct)
             com(0) = "ウェブの有効率: " & ct
             row = row + 1
             Call pr_print1(g, myFont, row, k, com(0))
@@ -452,7 +452,7 @@ Public Class PCol_n
             com(0) = "冷間成形角形鋼管の"
             row = row + 1
             Call pr_print1(g, myFont, row, k, com(0))
-            Call num_out_22(datf1(MAX_RESF), ct)
+            Call num_out_22(datf1(22), ct)
             com(0) = "地震時応力割増し率: " + ct
 
             row = row + 1

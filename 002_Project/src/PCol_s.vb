@@ -76,7 +76,7 @@ Public Class PCol_s
 
         ReDim dati1(2)
         ReDim dati2(2)
-        ReDim dati3(MAX_RESF - 1)
+        ReDim dati3(11)
         ReDim opt(4)
 
         i_page = RC6Mod.pr_page_count
@@ -221,9 +221,9 @@ Public Class PCol_s
 
         s2 = "部材 "
 
-        ' Shape codes of MAX_RESF (12) and above shift up by one, so 12 becomes 13 and 14 becomes
-        ' 15, the same gap as in DATA_TO_SNUM.
-        If dati3(0) < MAX_RESF Then
+        ' Shape codes of 12 and above shift up by one, so 12 becomes 13 and 14 becomes 15, the same
+        ' gap as in DATA_TO_SNUM.
+        If dati3(0) < 12 Then
             igetac = dati3(0)
         Else
             igetac = dati3(0) + 1
@@ -265,14 +265,14 @@ Public Class PCol_s
                 s2 = s2 & ", I = " & Format(resf(11), "#######.0")
             End If
 
-            If resf(MAX_RESF) > 1000000.0 Then
-                s2 = s2 & ", Z = " & RC6Mod.float_to_str(resf(MAX_RESF), 1)
+            If resf(12) > 1000000.0 Then
+                s2 = s2 & ", Z = " & RC6Mod.float_to_str(resf(12), 1)
             Else
-                s2 = s2 & ", Z = " & Format(resf(MAX_RESF), "######.0")
+                s2 = s2 & ", Z = " & Format(resf(12), "######.0")
             End If
         Else
             s2 = s2 & ", Iu = " & Format(resf(11), "#######.0")
-            s2 = s2 & ", Iv = " & Format(resf(MAX_RESF), "#######.0")
+            s2 = s2 & ", Iv = " & Format(resf(12), "#######.0")
         End If
 
         If datf1(1) > EPS Then

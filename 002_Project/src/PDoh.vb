@@ -304,8 +304,8 @@ Public Class PDoh
         If resf(9) > 1 Then
             dsp_flag(6) = 1
         End If
-        num_out_22(resf(MAX_RESF), m_dsp(7))
-        If resf(MAX_RESF) > 1 Then
+        num_out_22(resf(10), m_dsp(7))
+        If resf(10) > 1 Then
             dsp_flag(7) = 1
         End If
         m_dsp(8) = Format(10.0 * resf(16), "####0.0")

@@ -49,9 +49,9 @@ Public Class PPanel_sGen
 		Dim datf2(19) As Single
 		Dim i As Integer
 		Dim DATI(Sn) As Integer
-		Dim opt(Rn - 4) As Integer
+		Dim opt(5) As Integer
 		Dim resf(Rn) As Single
-		Dim resi(Rn - 4) As Integer
+		Dim resi(5) As Integer
 		Dim title As String
 		Dim p_ans As Integer 'function result
 		Dim st_p As Integer

@@ -200,7 +200,7 @@ Public Class PPile
 
         ltmp = 1
         num_out_60(datf(0), outstr(0))
-        num_out_60(datf(Dn), outstr(1))
+        num_out_60(datf(6), outstr(1))
         Call pr_print2(g, list_t, pp(ltmp), 11, outstr(0), 24, outstr(1))
         For i = 0 To 1
             ' dati layout for each end i: i * Sn holds the main bar count, + 1 the hoop count, + 2
@@ -208,7 +208,7 @@ Public Class PPile
             ' slurry flag.
             fs = CSng(dati(i * Sn))
             If (fs > 0) Then
-                outstr(i) = CStr(dati(i * Sn)) + "-" + bar_d_c(dati(Dn))
+                outstr(i) = CStr(dati(i * Sn)) + "-" + bar_d_c(dati(6))
                 ' Left-pads to 10 characters so the column is right-aligned; "12-D25" gets four
                 ' leading spaces.
                 Call pile_183("9999999999", outstr(i))
@@ -305,7 +305,7 @@ Public Class PPile
 
         outstr(0) = "Fc"
         ' UNT1 is added before Int so a stored 23.9999 prints as 24 rather than 23.
-        outstr(0) = outstr(0) + Format(Int(datf(Dn + 6) + UNT1), "####")
+        outstr(0) = outstr(0) + Format(Int(datf(12) + UNT1), "####")
         If (dati(8) = 0) Then
             outstr(0) = outstr(0) + "(泥水無)"
         Else
@@ -377,7 +377,7 @@ Public Class PPile
             FileSystem.FileGet(1, tmp)
             dati(i) = tmp
         Next i
-        For i = 0 To Dn + Sn + 1
+        For i = 0 To 10
             FileSystem.FileGet(1, tmp)
             kei_mat(i) = tmp
         Next

@@ -265,10 +265,10 @@ Public Class PSetu
         pr_print3(g, fn, sfk, 2, "添板形状", 13, "フランジ上", 23, cname(0) & ", フランジ下" & cname(1))
 
         ' setu_183 caps at 999, so deeper web plates need their own format.
-        If resf(Rn) > 999 Then
-            c = Format(Int(resf(Rn) + EPS), "####")
+        If resf(26) > 999 Then
+            c = Format(Int(resf(26) + EPS), "####")
         Else
-            c = setu_183(Int(resf(Rn) + EPS))
+            c = setu_183(Int(resf(26) + EPS))
         End If
         cname(0) = setu_183(dati(13)) & "(厚) x " & c & "(せい) x 2(面)"
         sfk = sfk + 1
@@ -543,9 +543,9 @@ Public Class PSetu
             FileGet(1, datr(0), seek)
             FileGet(1, datr(1))
 
-            ' Rn bytes further (13 Shorts) are dati(14) and dati(15), the section codes passed to
+            ' 26 bytes further (13 Shorts) are dati(14) and dati(15), the section codes passed to
             ' stl_shp.
-            FileGet(1, resf(0), seek + Rn)
+            FileGet(1, resf(0), seek + 26)
             FileGet(1, resf(1))
             ' Only the member that exceeds h_pat is rewritten.
             If (datr(0) = 4 And resf(0) > h_pat) Or (datr(1) = 4 And resf(1) > h_pat) Then
@@ -561,7 +561,7 @@ Public Class PSetu
                 Next j
                 FilePut(1, datr(0), seek)
                 FilePut(1, datr(1))
-                FilePut(1, resf(0), seek + Rn)
+                FilePut(1, resf(0), seek + 26)
                 FilePut(1, resf(1))
             End If
         Next i

@@ -321,7 +321,7 @@ Public Class PSlab
         End If
         pr_print1(g, f, 2, 2, work(2) & work(3) & work(9))
         work(0) = "支持条件: " & bound_name(bound)
-        work(1) = ", 使用材料: " & con_name(datf(8), datf(Dn))
+        work(1) = ", 使用材料: " & con_name(datf(8), datf(11))
         work(1) = work(1) & " " & bar_m_c(slab_bar_mat(bar_pla, kei_mat))
         pr_print1(g, f, 3, 2, work(0) & work(1))
         work(7) = "荷重の種別: "

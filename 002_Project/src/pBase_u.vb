@@ -37,7 +37,7 @@ Public Class PBase_u
 	Public Function base_u_180(ByVal g As Graphics) As Integer
 		Dim i, n As Integer
 		Dim dati2(Sn2), dati1(Sn1), j2 As Integer
-		Dim datf1(Rn - 1), datf2(7), resf(Rn) As Single, flg As Integer
+		Dim datf1(Dn1), datf2(7), resf(Rn) As Single, flg As Integer
 		Dim title As String
 		bar_n(0) = 10
 		bar_n(1) = 13
