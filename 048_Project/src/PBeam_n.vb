@@ -177,8 +177,8 @@ End Function
         FileGet(1, dumi)
         ' dati(0) to dati(10) were read one by one above; dati(11) and dati(Sn) exist only in this
         ' packed code.
-        opt(3) = dumi Mod SnOld
-        dati(11) = (dumi Mod 100) \ SnOld
+        opt(3) = dumi Mod 10
+        dati(11) = (dumi Mod 100) \ 10
         dati(Sn) = (dumi Mod 1000) \ 100
         opt(7) = (dumi Mod 10000) \ 1000
         opt(6) = dumi \ 10000

@@ -249,11 +249,10 @@ Public Class PBeam_t
 
 
         FileGet(1, dat_s)
-        ' MAX_SHAPE must stay 10, the literal slot beam_t_170 packs.
-        dati3(MAX_SHAPE) = dat_s Mod 10
+        dati3(10) = dat_s Mod 10
         dati3(11) = dat_s \ 10
 
-        For i = 0 To MAX_SHAPE - 1
+        For i = 0 To 9
             FileGet(1, dat_s)
             dati3(i) = dat_s
         Next i

@@ -88,21 +88,21 @@ Public Class PCol
 
         ' Slots 47 down to 28 are stored first, highest index first, then slots 0 to 27. col_ref
         ' reads them in the same order.
-        For i = Dnmax To Dn + 14 Step -1
+        For i = Dnmax To 28 Step -1
             FilePut(2, datf(i))
         Next i
 
 
-        For i = 0 To Dn + 13
+        For i = 0 To 27
             FilePut(2, datf(i))
         Next i
 
         ' Results use the same split: 41 down to 32, then 0 to 31.
-        For i = Rnmax To Rn + 16 Step -1
+        For i = Rnmax To 32 Step -1
             FilePut(2, resf(i))
         Next i
 
-        For i = 0 To Rn + 15
+        For i = 0 To 31
             FilePut(2, resf(i))
         Next i
 
@@ -126,12 +126,12 @@ Public Class PCol
 
         ' dati(14) = 1, dati(15) = 0 and dati(16) = 2 give 201. The two lower digits must stay 0
         ' to 9.
-        dat_s = dati(Dn) + 10 * dati(15) + 100 * dati(Rn)
+        dat_s = dati(14) + 10 * dati(15) + 100 * dati(16)
         FilePut(2, dat_s)
 
 
         ' Slots 21 down to 17, highest index first.
-        For i = Snmax To Sn + 11 Step -1
+        For i = Snmax To 17 Step -1
             dat_s = dati(i)
             FilePut(2, dat_s)
         Next i
@@ -161,19 +161,19 @@ Public Class PCol
         title_fil(title, 1, (n - 1) * datsize_old + 1)
 
 
-        For i = Dnmax To Dn + 14 Step -1
+        For i = Dnmax To 28 Step -1
             FileGet(1, datf(i))
         Next i
 
-        For i = 0 To Dn + 13
+        For i = 0 To 27
             FileGet(1, datf(i))
         Next i
 
-        For i = Rnmax To Rn + 16 Step -1
+        For i = Rnmax To 32 Step -1
             FileGet(1, resf(i))
         Next i
 
-        For i = 0 To Rn + 15
+        For i = 0 To 31
             FileGet(1, resf(i))
         Next i
 
@@ -204,7 +204,7 @@ Public Class PCol
         dati(Rn) = dat_s \ 100
 
 
-        For i = Snmax To Sn + 11 Step -1
+        For i = Snmax To 17 Step -1
             FileGet(1, dat_s)
             dati(i) = dat_s
         Next i

@@ -14,7 +14,7 @@ Public Class PDeck
     Const DATA_BYTE As Integer = 227
 
     ' 鉄筋本数,径,間隔,配置段数
-    Dim bar_c(MAX_RESF - 1) As String
+    Dim bar_c(5) As String
 
     Function deck_180() As Integer
 

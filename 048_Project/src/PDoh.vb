@@ -75,10 +75,10 @@ Public Class PDoh
         wi = opt(4) ' 適・不適の判定(スラブ幅)
         FilePut(2, wi)
 
-        ' Joins the parts as units, tens and hundreds, with MAX_RESF = 10. For example, opt(3) =
-        ' 7, dati(6) = 4 and dati(7) = 3 give 347. The lower two must stay below 10 or they read
-        ' back as different parts.
-        wi = opt(3) + dati(6) * MAX_RESF + dati(7) * 100
+        ' Joins the parts as units, tens and hundreds. For example, opt(3) = 7, dati(6) = 4 and
+        ' dati(7) = 3 give 347. The lower two must stay below 10 or they read back as different
+        ' parts.
+        wi = opt(3) + dati(6) * 10 + dati(7) * 100
         FilePut(2, wi)
 
         Return 1
@@ -118,8 +118,8 @@ Public Class PDoh
         FileGet(1, wi)
         ' Splits the packed short, so 347 gives 7, 4 and 3. Mod and \ both truncate toward zero,
         ' so a negative value splits into negative parts and rejoins to the same value.
-        opt(3) = wi Mod MAX_RESF
-        dati(6) = (wi Mod 100) \ MAX_RESF
+        opt(3) = wi Mod 10
+        dati(6) = (wi Mod 100) \ 10
         dati(7) = wi \ 100
 
 

@@ -75,7 +75,7 @@ Public Class PHogo
         wi = dati(2)
         ' Packs dati(Sn) into the stored dati(2) as 10 * (dati(Sn) + 1) + dati(2). For example,
         ' dati(Sn) = 2 and dati(2) = 7 give 37.
-        dati(2) = SnOld * (dati(Sn) + 1) + dati(2)
+        dati(2) = 10 * (dati(Sn) + 1) + dati(2)
 
         ' Only the first 11 entries of dati are written as shorts.
         For j = 0 To SnOld
@@ -88,7 +88,7 @@ Public Class PHogo
 
         ' Puts the three saved digits back above the units digit. Units 1, dati(11) = 2, dati(12)
         ' = 3 and dati(13) = 4 give 4321. The sign is applied after packing, so -1 becomes -4321.
-        wi = wi + SnOld * dati(Mn) + 100 * dati(12) + 1000 * dati(13) ' for SA set
+        wi = wi + 10 * dati(11) + 100 * dati(12) + 1000 * dati(13) ' for SA set
 
         If resi(Mn) < 0 Then wi = -1 * wi
 

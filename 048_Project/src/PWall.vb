@@ -108,8 +108,7 @@ Public Class PWall
             FilePut(2, s)
         Next j
 
-        ' kei_mat covers 0..PitchErr - 1, which is 11 Shorts.
-        For j = 0 To PitchErr - 1
+        For j = 0 To 10
             s = kei_mat(j)
             FilePut(2, s)
         Next j
@@ -179,7 +178,7 @@ Public Class PWall
             opt0(j) = s
         Next j
 
-        For j = 0 To PitchErr - 1
+        For j = 0 To 10
             FileGet(1, s)
             kei_mat(j) = s
         Next j

@@ -95,8 +95,7 @@ Public Class PYoh
             Next k
         Next j
 
-        ' 37 equals Rn, which the read side uses, so the two must change together.
-        For j = 0 To 37
+        For j = 0 To Rn
             FilePut(2, res3(j))
         Next j
 
