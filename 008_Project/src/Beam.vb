@@ -41,7 +41,7 @@ Module Beam
     Public stl_c(5) As String
     Public blt_c(4) As String
     Public htb_c(2) As String
-    Public m_dsp(9) As String
+    Public m_dsp(MAX_RESF) As String
 
     <STAThread()> _
     Public Sub Main()
@@ -452,12 +452,12 @@ Module Beam
     ''' </summary>
     Public Function beam_180(ByVal g As Graphics) As Integer
         Dim start_no, last_no As Integer
-        Dim datf(19) As Single
-        Dim dati(24) As Integer
+        Dim datf(Dn) As Single
+        Dim dati(Sn) As Integer
         Dim onflag, n As Integer
         Dim kei_mat(10) As Integer
         Dim page As Integer
-        Dim resf(29) As Double
+        Dim resf(Rn) As Double
 
         page = SRC6Mod.pr_page_count
         start_no = SRC6Mod.pr_data_count
@@ -622,11 +622,11 @@ Module Beam
     End Function
 
     Public Sub beam_190()
-        Dim datf(19) As Single
-        Dim dati(24) As Integer
+        Dim datf(Dn) As Single
+        Dim dati(Sn) As Integer
         Dim n As Integer
         Dim kei_mat(10) As Integer
-        Dim resf(29) As Double
+        Dim resf(Rn) As Double
         Dim xsl_name, htm_name, root_name As String
         Dim xml_name As String = XmlMod.XmlFileName
 
@@ -726,9 +726,9 @@ Module Beam
         Dim reader As New System.Xml.XmlTextReader(XmlMod.XmlFileName)
         ' Stops the reader from resolving external DTDs or entities the file refers to.
         reader.XmlResolver = Nothing
-        Dim datf(19) As Single
-        Dim dati(24) As Integer
-        Dim resf(29) As Double
+        Dim datf(Dn) As Single
+        Dim dati(Sn) As Integer
+        Dim resf(Rn) As Double
         Dim kei_mat(10) As Integer
 
         SRC6Mod.get_kei_mat(kei_mat)
