@@ -17,8 +17,7 @@ Public Module Kai
     ''' </summary>
     Public Const KeiErr = 9
     ''' <summary>
-    ''' Count of at_n pitches, 0..10. The same number is the row stride of several plat_100 tables
-    ''' and the kei_mat count in records.
+    ''' Count of at_n pitches, 0..10.
     ''' </summary>
     Public Const PitchErr = 11
     Private Const DATA_BYTE_OLD = 327   'Ver1-0
@@ -685,37 +684,37 @@ Public Module Kai
 
         Select Case tp
             Case 1                                                              '曲げモーメント
-                i3 = 4 : i4 = PitchErr : i5 = 2 : sw = 0
+                i3 = 4 : i4 = 11 : i5 = 2 : sw = 0
             Case 2                                                              '鋼材許容せん断力
                 i3 = 4 : i4 = 31 : i5 = 4 : sw = 1
             Case 3                                                              'コンクリート許容せん断力
-                i3 = 4 : i4 = PitchErr : i5 = 2 : sw = 1
+                i3 = 4 : i4 = 11 : i5 = 2 : sw = 1
             Case 4                                                              '付着
-                i3 = 4 : i4 = PitchErr : i5 = 2 : sw = 0
+                i3 = 4 : i4 = 11 : i5 = 2 : sw = 0
             Case 5                                                              '圧縮（N/nD）
-                i3 = 4 : i4 = PitchErr : i5 = 2 : sw = 0
+                i3 = 4 : i4 = 11 : i5 = 2 : sw = 0
 
             Case 6
-                i3 = 5 : i4 = PitchErr : i5 = 2 : sw = 0
+                i3 = 5 : i4 = 11 : i5 = 2 : sw = 0
             Case 7
-                i3 = 5 : i4 = PitchErr : i5 = 2 : sw = 0
+                i3 = 5 : i4 = 11 : i5 = 2 : sw = 0
             Case 8                                                              'スパン端
                 i3 = 4 : i4 = 31 : i5 = 4 : sw = 1
             Case 9
-                i3 = 4 : i4 = PitchErr : i5 = 2 : sw = 1
+                i3 = 4 : i4 = 11 : i5 = 2 : sw = 1
             Case 10
-                i3 = 4 : i4 = PitchErr : i5 = 2 : sw = 1
+                i3 = 4 : i4 = 11 : i5 = 2 : sw = 1
             Case 11
-                i3 = 4 : i4 = PitchErr : i5 = 2 : sw = 1
+                i3 = 4 : i4 = 11 : i5 = 2 : sw = 1
             Case 12
-                i3 = 4 : i4 = PitchErr : i5 = 2 : sw = 1
+                i3 = 4 : i4 = 11 : i5 = 2 : sw = 1
             Case 13
                 i3 = 4 : i4 = 31 : i5 = 4 : sw = 1
             Case 14                                                             '付着(スパン内)
                 i3 = 4 : i4 = 31 : i5 = 4 : sw = 0
             Case Else
                 'ありえない (i=0ならば)
-                i3 = 4 : i4 = PitchErr : i5 = 2 : sw = 0
+                i3 = 4 : i4 = 11 : i5 = 2 : sw = 0
         End Select
 
         'dat(0) はアングルまたはボウルトンの外端の長さ
@@ -886,9 +885,8 @@ Public Module Kai
         ' be 0..9. For example, 1, 0, 1 is stored as 101, and kai_ref splits it back.
         it1 = opt1(2) + opt1(3) * 10 + opt1(4) * 100 : FilePut(1, it1)
 
-        ' 11 kei_mat entries are stored, indices 0..10. PitchErr is used here only as the count
-        ' 11.
-        For i = 0 To PitchErr - 1
+        ' 11 kei_mat entries are stored, indices 0..10.
+        For i = 0 To 10
             it1 = kei_mat(i) : FilePut(1, it1)
         Next
         it1 = dati(2) : FilePut(1, it1)
@@ -945,7 +943,7 @@ Public Module Kai
         opt1(3) = (it1 Mod 100) \ 10
         opt1(4) = it1 \ 100
 
-        For i = 0 To PitchErr - 1
+        For i = 0 To 10
             FileGet(1, it1)
             kei_mat(i) = it1
         Next
