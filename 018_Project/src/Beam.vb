@@ -461,7 +461,7 @@ Public Module Beam
         ' Lays out one page starting at record pr_data_count. Returns the record for the next
         ' page, or 0 when finished or a read fails. At most two columns of pr_yn records fit a
         ' page, and the second column is used only when pr_xn is not 1.
-        Dim i, start_ As Integer
+        Dim i, end_data As Integer
         Dim datf(Dn) As Single
         Dim dati(Sn) As Integer
         Dim resf(Rn) As Double
@@ -477,23 +477,23 @@ Public Module Beam
         add_flag = 0
         k_line = 0
         If pr_some_data = 0 Then
-            ' start_ is the last record to print: all records, or the highest-numbered selected
+            ' end_data is the last record to print: all records, or the highest-numbered selected
             ' one when pr_some_data is 1.
-            start_ = SRC6Mod.counter
+            end_data = SRC6Mod.counter
         Else
-            start_ = 0
+            end_data = 0
             For i = 1 To SRC6Mod.counter
-                If SRC6Mod.onoff(i) = 1 Then start_ = i
+                If SRC6Mod.onoff(i) = 1 Then end_data = i
             Next
         End If
-        For i = pr_data_count To start_
+        For i = pr_data_count To end_data
             on_flag = 1
             If pr_some_data = 1 Then on_flag = SRC6Mod.onoff(i)
             If on_flag <> 0 Then
                 If beam_ref(datf, dati, resf, title, i) > 0 Then
                     beam_181(g, datf, dati, resf, title)
                     k_line = k_line + 1
-                    If i < start_ And k_line = pr_yn Then
+                    If i < end_data And k_line = pr_yn Then
                         k_line = 0
                         If pr_xn = 1 Or add_flag = 1 Then
                             beam_180 = i + 1
