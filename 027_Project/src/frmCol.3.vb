@@ -502,7 +502,7 @@ Partial Public Class frmCol
 
         Dim i, j As Integer
 
-        job_id = 4
+        job_id = JOB_COL_BASE_B
         mode = 0
         job_name = "埋込柱脚の設計"
         pr_caption = job_name
