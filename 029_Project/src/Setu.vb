@@ -619,7 +619,7 @@ Public Module Setu
         resf(10) = resf(10) + ((2 * tp_a) * (tp_r - lmin / 2)) * mat * (sb(0) - (2 * sb(3)) - tp_a)
 
         ' フランジボルトの有効断面積
-        wh = k0 * 3.1415927F * blt_r(blt_d) * blt_r(blt_d) / 4
+        wh = k0 * PI * blt_r(blt_d) * blt_r(blt_d) / 4
 
         ' tp1 is the flange bolt count. Double shear (× 2) applies only when both lower plate
         ' thickness and width are given, and the lever arm then drops to depth − flange thickness.
@@ -695,7 +695,7 @@ Public Module Setu
         resf(26) = 10 * tp_r
 
         'ウェブ高力ボルトの面積
-        wh = k0 * 3.1415927F * blt_r(blt_d_w) * blt_r(blt_d_w) / 4
+        wh = k0 * PI * blt_r(blt_d_w) * blt_r(blt_d_w) / 4
 
         'ウェブボルトの終局曲げモーメント
         resf(17) = 0.75 * (dati(9) + 1) * wh * tf * tp
@@ -730,14 +730,14 @@ Public Module Setu
         Next
 
         '単位の換算
-        For i = 9 To Sn
-            ' Only the moments resf(9) to resf(Sn) are divided by 100. The shear values resf(21)
+        For i = 9 To 20
+            ' Only the moments resf(9) to resf(20) are divided by 100. The shear values resf(21)
             ' to resf(24) keep the scale they were computed in.
             resf(i) = resf(i) / 100
         Next
 
         ' Mu is the flange plus web adopted values, capped at base flange + base web.
-        resf(25) = resf(14) + resf(Sn)
+        resf(25) = resf(14) + resf(20)
 
         If resf(25) > resf(9) + resf(15) Then
             resf(25) = resf(9) + resf(15)
@@ -790,7 +790,7 @@ Public Module Setu
                 If Math.Abs(resf(14) - resf(i + 9)) < EPS Then
                     dsp_flag_i(0) = i
                 End If
-                If Math.Abs(resf(Sn) - resf(i + 15)) < EPS Then
+                If Math.Abs(resf(20) - resf(i + 15)) < EPS Then
                     dsp_flag_i(1) = (i + 5)
                 End If
             End If
@@ -1017,7 +1017,7 @@ Public Module Setu
 
         ' Only opt(0) to opt(3) are zeroed, and opt(2), opt(4) and opt(5) are then set. opt(6) to
         ' opt(8) keep their previous values.
-        For i = 0 To Dn - 1 '3
+        For i = 0 To 3
             opt(i) = 0
         Next
 
