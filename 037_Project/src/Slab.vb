@@ -231,7 +231,7 @@ Module Slab
             ' Fundamental frequency of a simply supported Lx-by-Ly plate, π/(2·Lx²)·(1 +
             ' Lx²/Ly²)·√(D/m), with lengths in cm. For example, Lx = 6 m and t = 150 mm enter as
             ' r0 = 600 and r1 = 15.
-            delta = 3.14159265! / (2 * r0 * r0) * (1 + r0 * r0 / (r2 * r2))
+            delta = PI / (2 * r0 * r0) * (1 + r0 * r0 / (r2 * r2))
             ' γ·0.0001·t is the weight per cm², and dividing by 980 (cm/s²) turns it into the mass
             ' m under the root.
             delta = delta * Sqrt(y1 / (r1 * r3 * 0.0001 / 980))
@@ -248,7 +248,7 @@ Module Slab
             '----------------
             de = y1 / (alpha * r0 * r0)
             '----------------
-            r5 = de / (delta * delta * 4 * 3.14159265! * 3.14159265!)
+            r5 = de / (delta * delta * 4 * PI * PI)
             vur = r0 * r2 * r1 * r3 * 0.0001 / 980
             '----------------
             If dati(5) = 0 Then
@@ -262,7 +262,7 @@ Module Slab
                 Else
                     de = GetDelta(koyu * delta, r4)
                     '----------------
-                    disp = 10000 * de * v0 / 9.8 / (2 * 3.14159265! * delta * r5)
+                    disp = 10000 * de * v0 / 9.8 / (2 * PI * delta * r5)
                 End If
 
                 If dati(4) = 0 Then
@@ -409,7 +409,7 @@ Module Slab
         ' tends to 1/n³, and 1.05118 / 62.0126 ≈ 0.01695. If 19π·λ/2 passes about 709 (λ above
         ' about 23.8), Exp(1)^t overflows and tanh returns NaN.
         For i = 1 To 10
-            r2 = ramda_n * 3.14159265! * ramda / 2
+            r2 = ramda_n * PI * ramda / 2
             r3 = cosh(r2)
             r4 = (tanh(r2) - r2 / r3 / r3) / (ramda_n * ramda_n * ramda_n)
             r1 = r1 + r4
@@ -993,7 +993,7 @@ Module Slab
         Dim y_ofs As Single
         y_ofs = 12
 
-        pr_print1(g, printFont, 1, MARGIN_TEXT, "計算条件")
+        pr_print1(g, printFont, 1, 2, "計算条件")
 
         str_out = "Lx = " + Format(datf(0), "##0.00")
         str_out = str_out + ", Ly = " + Format(datf(1), "##0.00")
@@ -1018,9 +1018,9 @@ Module Slab
         Else
             str_out = str_out + "日本建築学会「建築物の振動に関する居住性能評価指針」による"
         End If
-        pr_print1(g, printFont, 3, MARGIN_TEXT, str_out)
+        pr_print1(g, printFont, 3, 2, str_out)
 
-        pr_print1(g, printFont, 4, MARGIN_TEXT, "計算結果")
+        pr_print1(g, printFont, 4, 2, "計算結果")
 
         str_out = "全質量 M(kg) = " + Format(resf(0), "#####0.00")
         str_out = str_out + ", 有効質量 Me(kg) = " + Format(resf(1), "#####0.00")
@@ -1051,7 +1051,7 @@ Module Slab
         Else
             str_out = str_out + " が確保されていない"
         End If
-        pr_print2(g, printFont, 7, MARGIN_TEXT, "性能検証", y_ofs, str_out)
+        pr_print2(g, printFont, 7, 2, "性能検証", y_ofs, str_out)
         printFont.Dispose()
 
         cur_x = cur_x + 20 * chrx
