@@ -254,7 +254,7 @@ Public Module Beam
                 BeamConsts1 = 3.14 + (4.73 - 3.14) * datf(9)
             End If
             ' fv = λ² √EI / (2π L²), with L in the units of BeamLen set above.
-            fv = (BeamConsts1 * BeamConsts1 * Sqrt(EI)) / (BeamLen * BeamLen * 2 * 3.1415927F)
+            fv = (BeamConsts1 * BeamConsts1 * Sqrt(EI)) / (BeamLen * BeamLen * 2 * PI)
         Else
             '入力値を採用
             fv = datf(12)
