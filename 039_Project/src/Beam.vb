@@ -53,10 +53,6 @@ Module Beam
     Public Const Sn As Integer = 29
     Public Const Rn As Integer = 39
 
-    ''' <summary>
-    ''' MAX_RESF is also used as plain index 13 (datf(13), dati(13), resf(13)), and MAX_DATF as
-    ''' index 20. Changing either constant moves those reads and writes.
-    ''' </summary>
     Public Const MAX_RESF As Integer = 13
     Public Const MAX_DATF As Integer = 20
 
@@ -205,12 +201,12 @@ Module Beam
 
         ' End section values datf(12)..(15) must be positive, and two datf(15) must fit in the
         ' depth datf(12).
-        If datf(12) < 0.001 Or datf(MAX_RESF) < 0.001 Or datf(14) < 0.001 Or datf(15) < 0.001 Or (2 * (datf(15)) > datf(12)) Then
+        If datf(12) < 0.001 Or datf(13) < 0.001 Or datf(14) < 0.001 Or datf(15) < 0.001 Or (2 * (datf(15)) > datf(12)) Then
             Call SRC6Mod.err_300("端部の鉄骨断面")
             Exit Function
         End If
 
-        If datf(17) < 0.001 Or datf(18) < 0.001 Or datf(19) < 0.001 Or datf(MAX_DATF) < 0.001 Or (2 * datf(MAX_DATF) > datf(17)) Then
+        If datf(17) < 0.001 Or datf(18) < 0.001 Or datf(19) < 0.001 Or datf(20) < 0.001 Or (2 * datf(20) > datf(17)) Then
             Call SRC6Mod.err_300("中央部の鉄骨断面")
             Exit Function
         End If
@@ -244,7 +240,7 @@ Module Beam
             Exit Function
         End If
 
-        If datf(MAX_RESF) > datf(0) Or datf(18) > datf(0) Then
+        If datf(13) > datf(0) Or datf(18) > datf(0) Then
             Call SRC6Mod.err_200("鉄骨の幅が梁幅を超えています", 0)
             Exit Function
         End If
@@ -254,7 +250,7 @@ Module Beam
             Exit Function
         End If
 
-        If dati(12) = 1 And dati(MAX_RESF) = 0 Then
+        If dati(12) = 1 And dati(13) = 0 Then
             Call SRC6Mod.err_200("斜め補強筋の本数を指定してください", 0)
             Exit Function
         End If
@@ -403,10 +399,10 @@ Module Beam
 
         If dati(12) = 1 Then
 
-            resf(MAX_RESF) = 200 * dati(MAX_RESF) * bar_at(dati(14))
+            resf(13) = 200 * dati(13) * bar_at(dati(14))
 
             ' 1.4142 is √2 for the 45° bars.
-            resf(14) = resf(MAX_RESF) * 1.4142 / (resf(9) * datf(0))
+            resf(14) = resf(13) * 1.4142 / (resf(9) * datf(0))
             resf(23) = 0.1 * bar_ft(kei_mat(dati(14)), 1)
 
             resf(15) = resf(14) * resf(23)
@@ -432,7 +428,7 @@ Module Beam
 
         End If
 
-        resf(MAX_DATF) = resf(12) + resf(15) + resf(18)
+        resf(20) = resf(12) + resf(15) + resf(18)
 
         resf(27) = 4 / (resf(8) + 1)
 
@@ -443,14 +439,14 @@ Module Beam
         ' rQa1 is the α-weighted concrete term reduced for the hole, plus half the reinforcement
         ' term, over B and 7/8·j. For example, j = 640 gives 560.
         shy = resf(27) * 0.1 * ct(1) * (1 - 1.6 * datf(2) / datf(1))
-        shy = shy + 0.5 * resf(MAX_DATF)
+        shy = shy + 0.5 * resf(20)
         resf(28) = 0.001 * shy * datf(0) * j * 7 / 8
 
         ' rQa2 reduces the concrete term by the share of B taken by the centre flange width
         ' datf(18), and adds the full reinforcement term. The lesser of the two becomes rQa.
         shy = 0.2 * ct(1) * (datf(0) - datf(18)) / datf(0)
 
-        shy = shy + resf(MAX_DATF)
+        shy = shy + resf(20)
         resf(29) = 0.001 * shy * datf(0) * j * 7 / 8
 
 
@@ -480,12 +476,12 @@ Module Beam
 
 
         ' Shear yield is taken from the tensile value divided by √3.
-        pbr = 100 * stl_f(dati(MAX_DATF)) / 1.73205
+        pbr = 100 * stl_f(dati(20)) / 1.73205
 
         ' Web height left at the hole is centre depth minus two flanges minus the hole. It is
         ' taken at 85% when dati(21) = 0. resf(34) is the web thickness needed, compared with
         ' datf(19) in beam_dsp.
-        shy = 0.001 * (datf(17) - 2 * datf(MAX_DATF) - datf(2)) * pbr
+        shy = 0.001 * (datf(17) - 2 * datf(20) - datf(2)) * pbr
 
         If dati(21) = 0 Then shy = 0.85 * shy
 
@@ -501,7 +497,7 @@ Module Beam
 
         shy = shy / (resf(8) + 0.12)
 
-        shy = shy + 0.85 * System.Math.Sqrt(resf(MAX_DATF))
+        shy = shy + 0.85 * System.Math.Sqrt(resf(20))
 
         shy = shy * datf(0) * j * 7 / 8
         resf(21) = 0.001 * shy
@@ -661,7 +657,7 @@ Module Beam
         dati(4) = 2
         dati(10) = 1
         dati(11) = 1
-        dati(MAX_RESF) = 1
+        dati(13) = 1
         dati(14) = 1
         dati(17) = 1
         dati(21) = 1
@@ -861,7 +857,7 @@ nextdata:
             Next
         End If
 
-        Call SRC6Mod.prn_stl(15, stl, dati(MAX_DATF), buf)
+        Call SRC6Mod.prn_stl(15, stl, dati(20), buf)
         str = str & ", 中央部 " & Trim(buf)
 
         Call SRC6Mod.pr_print1(g, my_font, 3, 2, str)
@@ -891,7 +887,7 @@ nextdata:
 
         str = "斜め45度方向の補強筋 "
         If dati(12) = 1 Then
-            str = str & CStr(dati(MAX_RESF)) & "-" & bar_d_c(dati(14))
+            str = str & CStr(dati(13)) & "-" & bar_d_c(dati(14))
             str = str & " ( ps = " & Format(resf(14), "0.0000")
             str = str & ", σy = " & Format(resf(23), "####0") & "N/mm2 )"
         Else
