@@ -268,7 +268,7 @@ Module Slab
 
         ''
         Call slab_dlt(datf, bound, a)
-        resf(Rn) = a
+        resf(20) = a
 
         Call bar_310(kei_mat) '' get kei_ft
 
@@ -827,7 +827,7 @@ Module Slab
             zefz_u = 10
             Select Case bound
                 Case 0, 1
-                    zefy = 5353 : zefz_u = Rn
+                    zefy = 5353 : zefz_u = 20
                 Case 4
                     zefy = 5395
                     zefz_u = 30
@@ -1227,8 +1227,8 @@ Module Slab
 
         For j = 0 To 3
             num_out_22(resf(16 + j), ax)
-            m_dsp(Rn + j) = ax
-            If resf(16 + j) > 1 Then dsp_flag(Rn + j) = 1
+            m_dsp(20 + j) = ax
+            If resf(16 + j) > 1 Then dsp_flag(20 + j) = 1
         Next j
 
         For j = 0 To 7
@@ -1292,28 +1292,28 @@ Module Slab
         Dim efo As Single
 
         If datf(2) > 0.0 Then
-            efo = opt(15) * resf(Rn)
-            m_dsp(MAX_RESF) = Format(10 * efo, "##0.0")
+            efo = opt(15) * resf(20)
+            m_dsp(27) = Format(10 * efo, "##0.0")
 
             ay = ""
 
             ' Example: lx = 4 m and a factored deflection of 1.2 cm give 400/1.2 = 333, shown as
             ' 1/333. Below 250 is flagged; above 10000 shows 9999.
-            If resf(Rn) > 0.001# Then
+            If resf(20) > 0.001# Then
 
                 If 100 * datf(0) / efo > 10000 Then
                     ay = "9999"
                 Else
                     ay = Format(Int(100 * datf(0) / efo), "####")
                     If 100 * datf(0) / efo < 250 Then
-                        dsp_flag(MAX_RESF) = 1
+                        dsp_flag(27) = 1
                     End If
                 End If
 
                 If nPrint < 2 Then
-                    m_dsp(MAX_RESF) = m_dsp(MAX_RESF) & " (1/" & ay & ")"
+                    m_dsp(27) = m_dsp(27) & " (1/" & ay & ")"
                 Else
-                    m_dsp(MAX_RESF) = ay
+                    m_dsp(27) = ay
                 End If
 
             End If
@@ -1504,7 +1504,7 @@ Module Slab
         pr_print4(g, fnt_2, dfoffset + 6, 14, ax(8), 28, ax(9), 42, ax(10), 56, ax(11))
         pr_print4(g, fnt_2, dfoffset + 7, 16, ax(12), 30, ax(13), 44, ax(14), 58, ax(15))
         pr_print4(g, fnt_2, dfoffset + 8, 16, ax(16), 30, ax(17), 44, ax(18), 58, ax(19))
-        pr_print4(g, fnt_2, dfoffset + 9, 21, ax(Rn), 35, ax(21), 49, ax(22), 63, ax(23))
+        pr_print4(g, fnt_2, dfoffset + 9, 21, ax(20), 35, ax(21), 49, ax(22), 63, ax(23))
 
         If datf(9) > 0.001 Then
             ax(8) = "必要スラブ厚(mm): "
@@ -1682,7 +1682,7 @@ Module Slab
             XmlMod.PutElement("Q", "", m_dsp_ml(8 + i), 2, 0)
             XmlMod.PutElement("上端配筋", "", m_dsp_ml(12 + i), 2, 0)
             XmlMod.PutElement("下端配筋", "", m_dsp_ml(16 + i), 2, 0)
-            XmlMod.PutElement("検定比", "", m_dsp_ml(Rn + i), 2, 0)
+            XmlMod.PutElement("検定比", "", m_dsp_ml(20 + i), 2, 0)
 
             XmlMod.PutTagClose("Place", 1)
         Next i
@@ -1693,7 +1693,7 @@ Module Slab
         XmlMod.PutElement("τmax", "", m_dsp_ml(26), 1, 0)
 
         If datf(2) > 0.0 Then
-            efo = opt(15) * resf(Rn)
+            efo = opt(15) * resf(20)
             XmlMod.PutElement("δ", "", Format(10 * efo, "##0.0"), 1, 0)
             XmlMod.PutElement("δ_lx", "", m_dsp_ml(MAX_RESF), 1, 0)
             XmlMod.PutElement("t_lx", "", m_dsp_ml(25), 1, 0)
