@@ -930,7 +930,7 @@ Module RC6Mod
         Dim i As Integer
         Try
             FileOpen(1, rc_usr, OpenMode.Binary, OpenAccess.Write)
-            FilePut(1, 1, 5818)
+            FilePut(1, 1, USR_HEAD_MAT)
             For i = 0 To 5
                 FilePut(1, user_bar(i))
             Next i
@@ -950,7 +950,7 @@ Module RC6Mod
         Dim i As Integer
         Try
             FileOpen(1, rc_usr, OpenMode.Binary, OpenAccess.Write)
-            FilePut(1, 1, 5862)
+            FilePut(1, 1, USR_HEAD_HIBAR)
             For i = 0 To 5
                 FilePut(1, hi_bar_data(i))
             Next i
@@ -1902,7 +1902,7 @@ Module RC6Mod
         n2 = 0
         nBar = 0
         strBar = Strings.Trim(strBar)
-        get_sub_string(strBar, NO_COMMENT, ss1, ss2, nPos)
+        get_sub_string(strBar, "-", ss1, ss2, nPos)
         If nPos < 1 Then Return
         '   鉄筋の種類
         nBar = get_list_index(ss2, strList, nList)
@@ -1929,7 +1929,7 @@ Module RC6Mod
         nBar = 0
         nPitch = 0
         strBar = Strings.Trim(strBar)
-        get_sub_string(strBar, NO_COMMENT, ss1, ss2, nPos)
+        get_sub_string(strBar, "-", ss1, ss2, nPos)
         If nPos < 1 Then
             ss1 = "0"
             ss2 = strBar
