@@ -896,9 +896,7 @@ Module Beam
                     Else
                         Call beam_rqa(datg(j, 0), datg(j, 1), datg(j, 2), fc(k), ft(k), resf(Rn * j + 14 + k), resf(Rn * j + 9), k, dati(25), nqv, rqa)
                         If rqa > 0.001 Then
-                            ' Dn is used here as the offset 10 inside the resf block of place j,
-                            ' not as a datf stride.
-                            resf(Rn * j + Dn + k) = rqa
+                            resf(Rn * j + 10 + k) = rqa
                             If k = 0 Then
                                 resf(Rn * j + 12) = datf(Dn * j + 5) / rqa
                             Else
@@ -1552,7 +1550,7 @@ Module Beam
 
         ' The fields after the names are written with descending indices, and beam_ref reads them
         ' the same way.
-        For i = 37 To 33 Step -1
+        For i = Dnmax To 33 Step -1
             FilePut(ifl, datf(i))
         Next
 
@@ -1561,7 +1559,7 @@ Module Beam
             FilePut(ifl, sbf)
         Next
 
-        For i = 67 To 63 Step -1
+        For i = Rnmax To 63 Step -1
             FilePut(ifl, resf(i))
         Next
 
@@ -1637,7 +1635,7 @@ Module Beam
         Call name_fil(l_name, 1, 5)
         Call name_fil(r_name, 1, 5)
 
-        For i = 37 To 33 Step -1
+        For i = Dnmax To 33 Step -1
             FileGet(ifl, datf(i))
         Next
 
@@ -1646,7 +1644,7 @@ Module Beam
             dati(i) = sbf
         Next
 
-        For i = 67 To 63 Step -1
+        For i = Rnmax To 63 Step -1
             FileGet(ifl, resf(i))
         Next
 
@@ -1805,10 +1803,10 @@ Module Beam
         Dim pr_flg As Integer
         Dim pr_on As Integer
         Dim dat1(Dnmax) As Single
-        Dim dati(26) As Integer
+        Dim dati(Snmax) As Integer
         Dim resf(Rnmax) As Single
         Dim opt(9) As Integer
-        Dim dlg As Integer
+        Dim j2 As Integer
         Dim kei_mat(10) As Integer
         Dim title As String
         Dim label_1 As String
@@ -1834,20 +1832,20 @@ Module Beam
         pr_flg = 0
         xn = 0
 
-        ' dlg is the last record to print: all records, or the highest one marked in onoff.
+        ' j2 is the last record to print: all records, or the highest one marked in onoff.
         If pr_some_data = 0 Then
-            dlg = counter
+            j2 = counter
         Else
 
-            dlg = 0
+            j2 = 0
             For i = 1 To counter
                 If onoff(i) = 1 Then
-                    dlg = i
+                    j2 = i
                 End If
             Next
         End If
 
-        For i = j To dlg
+        For i = j To j2
 
             pr_on = 1
             If pr_some_data = 1 Then
@@ -1865,7 +1863,7 @@ Module Beam
 
                     xn += 1
 
-                    If i < dlg And xn = pr_yn Then
+                    If i < j2 And xn = pr_yn Then
                         xn = 0
                         If pr_xn = 1 Or pr_flg = 1 Then
                             beam_180 = i + 1
@@ -2506,7 +2504,7 @@ Module Beam
 
                 Call num_out_22(100 * resf(i * Rn + 9), str)
                 Call PutElement("pw", "", str, 2, 0)
-                Call PutElement("耐力QL", "", float_to_int_to_str(t_to_kn(resf(i * Rn + Dn))), 2, 0)
+                Call PutElement("耐力QL", "", float_to_int_to_str(t_to_kn(resf(i * Rn + 10))), 2, 0)
 
                 Call num_out_22(resf(i * Rn + 14), str)
                 Call PutElement("α長期", "", str, 2, 0)
