@@ -1535,10 +1535,10 @@ Module Col
         ' Draws one page and returns the next case number to print, or 0 when done or a read
         ' fails. Cases are laid out pr_yn per column, in one or two columns (pr_xn).
         Dim ii As Integer
-        Dim datf(47) As Single
-        Dim dati(21) As Integer
+        Dim datf(Dnmax) As Single
+        Dim dati(Snmax) As Integer
         Dim dt, nc As Integer
-        Dim resf(41) As Single
+        Dim resf(Rnmax) As Single
         Dim ud(2) As Integer
         Dim title As String
         Dim kei_mat(10) As Integer
