@@ -1426,10 +1426,10 @@ Partial Public Module Beam_r
 				dat_i1(t, 5 + 4 * s) = 2
                 dat_i1(t, 7 + 4 * s) = 2
                 dat_i1(t, 18 + 2 * s) = 2
-                dat_i1(t, Snmax + 2 * s) = 200
+                dat_i1(t, 19 + 2 * s) = 200
             Next s
 
-			For s = 0 To 4
+			For s = 0 To MAX_PIC
 				dat_i2(t, s) = 0
 				dat_name(t, s) = ""
 			Next s
@@ -1443,8 +1443,8 @@ Partial Public Module Beam_r
 			For s = 0 To 34
 				dat_f1(t, s) = 0
 			Next s
-			For s = 0 To 4
-				For tmp = 0 To 4
+			For s = 0 To MAX_PIC
+				For tmp = 0 To MAX_PIC
 					dat_f2(t, s, tmp) = 0
 				Next tmp
 			Next s
