@@ -1283,9 +1283,9 @@ Public Module BeamF
                 num_out_22(resf(51), str1)
                 num_out_22(resf(42), str2)
                 If resf(51) < resf(42) Then
-                    st(MAX_RESF) = str1 + " <" + str2
+                    st(23) = str1 + " <" + str2
                 Else
-                    st(MAX_RESF) = str1 + " >" + str2
+                    st(23) = str1 + " >" + str2
                 End If
             End If
 
@@ -1298,7 +1298,7 @@ Public Module BeamF
             Call pr_print2(g, font_h1, 11, 74, st(Dn), 88, st(20))
             Call pr_print2(g, font_h1, 12, 74, st(15), 88, st(21))
             Call pr_print2(g, font_h1, 13, 74, st(16), 88, st(22))
-            Call pr_print2(g, font_h1, 14, 74, st(17), 88, st(MAX_RESF))
+            Call pr_print2(g, font_h1, 14, 74, st(17), 88, st(23))
         End If
 
         Call pr_line(g, 58 * chrx, line_h, 58 * chrx, (pr_yw - 1) * line_h, 0, 1)
