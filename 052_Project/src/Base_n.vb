@@ -344,7 +344,7 @@ Public Module Base_n
         Else
             '//  引張時
             k = dati(4) / 10
-            k = 3.1415927! * k * k / 4
+            k = PI * k * k / 4
             ' Tension is shared equally by dati(Dn) bolts of diameter dati(4). E.g. h = -10 t with
             ' four 24 mm bolts: area 4.52 cm2, so 10000 / (4*4.52) = 553.
             resf(7) = -1000 * h / (dati(Dn) * k)
@@ -713,8 +713,8 @@ Public Module Base_n
         ' page from, or 0 when all are printed.
         Dim datf(Dn) As Single
         Dim i As Integer, j As Integer, ii As Integer
-        Dim resf(21) As Single
-        Dim dati(15) As Integer
+        Dim resf(Rn) As Single
+        Dim dati(Sn) As Integer
         Dim page_count As Integer, data_count As Integer
         Dim title As String
         Dim next_page As Integer, next_line As Integer
