@@ -13,13 +13,13 @@ Public Module Beam
     Public Const Dn1 As Integer = 10
     ''' <summary>
     ''' Dn1 (10) is both the stride between the left, centre and right blocks of datf1 and, in
-    ''' places, a literal index: opt(Dn1), resf(j, Dn1), and the kei_mat upper bound. Dn1max is the
-    ''' top index of datf1.
+    ''' places, a literal index: resf(j, Dn1) and the kei_mat upper bound. Dn1max is the top index
+    ''' of datf1.
     ''' </summary>
     Public Const Dn1max As Integer = 41
     ''' <summary>
-    ''' Also the index of Lj右 in datf1, the last index written after the 30..41 block in a record,
-    ''' and the print height pr_yw.
+    ''' Also the last index written after the 30..41 block in a record, and the print height
+    ''' pr_yw.
     ''' </summary>
     Public Const Dn1maxOld As Integer = 29
     ''' <summary>
@@ -31,7 +31,7 @@ Public Module Beam
     Public Const Sn2 As Integer = 8
     Public Const Optmax As Integer = 19
     ''' <summary>
-    ''' Also the index of Lf右 in datf1, and the top column index of resf.
+    ''' The top column index of resf.
     ''' </summary>
     Public Const Rn As Integer = 28
 
@@ -319,7 +319,7 @@ EXTRACT:
         If err_no = 0 Then
             If datf1(7) < 0.001F Then
                 err_no = 3
-            ElseIf datf1(8) + datf1(Rn) > datf1(7) Then
+            ElseIf datf1(8) + datf1(28) > datf1(7) Then
                 err_no = 4
             ElseIf datf1(33) < 0.001F Then
                 err_no = 5
@@ -386,7 +386,7 @@ EXTRACT:
         ' With opt(1) = 1, the right end mirrors the left: Lf右 = Lf左 here, and the right-end
         ' moments copy the left ones below.
         If opt(1) = 1 Then
-            datf1(Rn) = datf1(8)
+            datf1(28) = datf1(8)
         End If
 
         '== データの初期化 ==
@@ -423,7 +423,7 @@ EXTRACT:
             ud(1) = -1
         End If
 
-        If datf1(Dn1maxOld) < 0.001F Then
+        If datf1(29) < 0.001F Then
             ud(3) = -1
         End If
 
@@ -464,7 +464,7 @@ EXTRACT:
         '右継手位置
         If ud(3) <> -1 Then
             ' The right joint sits at x = L - Lj右, measured from the left end.
-            mdl = stl_span - datf1(Dn1maxOld)
+            mdl = stl_span - datf1(29)
             resk(0, 3) = alp * mdl * mdl + bet * mdl + z
             resk(3, 3) = Math.Abs(resk(3, 0) - mdl * (resk(3, 0) + resk(3, 4)) / stl_span)
         End If
@@ -508,16 +508,16 @@ EXTRACT:
 
         If ud(3) <> -1 Then
             '右側
-            resk(1, 3) = resk(1, 4) - kej * datf1(Dn1maxOld)
+            resk(1, 3) = resk(1, 4) - kej * datf1(29)
             resk(4, 3) = kej
         End If
 
         ' When opt(10) = 0, the end ME is reduced by kej·Lf. The right end is reduced only when it
         ' is evaluated.
-        If opt(Dn1) = 0 Then
+        If opt(10) = 0 Then
             resk(1, 0) -= kej * datf1(8)
             If ud(4) <> -1 Then
-                resk(1, 4) -= kej * datf1(Rn)
+                resk(1, 4) -= kej * datf1(28)
             End If
         End If
 
@@ -670,7 +670,7 @@ RMA:
 
         ' ΣrMy / L', where L' = L - Lf左 - Lf右. Example: rMy of 300 at each end with L' = 6 gives
         ' 100.
-        alp = (resf(0, 21) + resf(4, 21)) / (datf1(7) - datf1(8) - datf1(Rn))
+        alp = (resf(0, 21) + resf(4, 21)) / (datf1(7) - datf1(8) - datf1(28))
 
         For j = 0 To 4
             If ud(j) = -1 Then GoTo NEXT_J

@@ -360,7 +360,7 @@ Partial Public Class frmBeam
         End If
     End Sub
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        job_id = 1
+        job_id = JOB_BEAM_SR
         mode = 0
         job_name = "SRC梁の設計"
         pr_caption = job_name
