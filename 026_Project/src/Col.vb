@@ -120,12 +120,12 @@ Sub ext_def()
     datf_ind(7) = 18
     datf_ind(8) = 5
     datf_ind(9) = 19
-    datf_ind(LOAD_IND) = 6
-    datf_ind(Sn1max) = 20
+    datf_ind(10) = 6
+    datf_ind(11) = 20
     datf_ind(12) = 7
     datf_ind(13) = 21
-    datf_ind(Dn1) = 8
-    datf_ind(Optmax) = 22
+    datf_ind(14) = 8
+    datf_ind(15) = 22
     datf_ind(16) = 13
     datf_ind(MAX_DATF) = 27
 
@@ -174,14 +174,14 @@ Function col_150(ByRef datf10() As Single, ByRef datf2(,) As Single, ByRef dati1
     'Y方向の入力が無いとき
     If opt(1) = 1 Then
         datf10(Dn1) = datf10(1)
-        datf10(Optmax) = datf10(0)
+        datf10(15) = datf10(0)
         datf10(17) = datf10(3)
 
         'X方向の入力が無いとき
     ElseIf opt(2) = 1 Then
         datf10(1) = datf10(Dn1)
-        datf10(0) = datf10(Optmax)
-        datf10(3) = datf10(MAX_DATF)
+        datf10(0) = datf10(15)
+        datf10(3) = datf10(17)
 
     End If
 
@@ -259,7 +259,7 @@ Function col_150(ByRef datf10() As Single, ByRef datf2(,) As Single, ByRef dati1
 
         ElseIf datf12(9) < UNT1 Or datf12(23) < UNT1 Then
             flg = 4
-        ElseIf datf12(LOAD_IND) < UNT1 Or datf12(24) < UNT1 Then
+        ElseIf datf12(10) < UNT1 Or datf12(24) < UNT1 Then
             flg = 5
         ElseIf opt(9) <= 0 Then
             flg = 6
@@ -510,8 +510,8 @@ Private Function col_152(ByVal datf1() As Single, ByVal dati1() As Integer, ByVa
     cze(1) = 2 * con_use / 3
     stf(1) = bar_ft(kei_mat(bar_use), 1)
 
-    stc(0) = 0.75 * stl_f(opt(LOAD_IND)) / 1.5
-    stc(1) = 0.75 * stl_f(opt(LOAD_IND))
+    stc(0) = 0.75 * stl_f(opt(10)) / 1.5
+    stc(1) = 0.75 * stl_f(opt(10))
 
     ' Total bolt area in cm² from the M size in mm. Bolts are counted round the perimeter with
     ' corners once: 2(nx+ny)−4. M20 with 3 bolts each way gives 3.14×8 ≈ 25.1.
@@ -524,7 +524,7 @@ Private Function col_152(ByVal datf1() As Single, ByVal dati1() As Integer, ByVa
                 resf(k, 7 + j * LOAD_IND) = sgt * stc(j)
                 ' The anchor moment term uses a quarter of that direction's bolt spacing (slot 10
                 ' or 24).
-                resf(k, 12 + j * LOAD_IND) = 0.01 * sgt * stc(j) * datf1(k * Dn1 + LOAD_IND) / 4
+                resf(k, 12 + j * LOAD_IND) = 0.01 * sgt * stc(j) * datf1(k * Dn1 + 10) / 4
             Next
         End If
     Next
@@ -824,9 +824,9 @@ Private Sub col_153(ByVal datf1() As Single, ByVal dati1() As Integer, ByVal opt
                 nd = stress(k, 2)
             End If
             ' The short-term case uses the smaller of NS+ and NS−, floored at 0.
-            nd = nd + resf(k, MAX_DATF) - resf(k, 21)
+            nd = nd + resf(k, 17) - resf(k, 21)
             If nd < 0 Then nd = 0
-            resf(k, 25) = 0.4 * nd + 0.25 * resf(k, MAX_DATF)
+            resf(k, 25) = 0.4 * nd + 0.25 * resf(k, 17)
 
             resf(k, 26) = 0.004 * (wk1(k, 0) - sza) * (wk1(k, 1) - wk1(k, 2)) * 7 / 8 * bct(1)
             If dati1(k * 6 + 2) > 0 Then
@@ -860,7 +860,7 @@ Private Sub bar_dtf(ByVal n1 As Integer, ByVal n2 As Integer, ByRef dt As Single
     cs(7) = 32
     cs(8) = 35
     cs(9) = 38
-    cs(LOAD_IND) = 41
+    cs(10) = 41
 
     bdsa(0) = 11
     bdsa(1) = 14
@@ -872,9 +872,9 @@ Private Sub bar_dtf(ByVal n1 As Integer, ByVal n2 As Integer, ByRef dt As Single
     bdsa(7) = 36
     bdsa(8) = 40
     bdsa(9) = 43
-    bdsa(LOAD_IND) = 47
+    bdsa(10) = 47
 
-    If bar_use_s > LOAD_IND Then
+    If bar_use_s > 10 Then
         dtc = hi_bar_data(0)
     Else
         dtc = bdsa(bar_use_s)
@@ -1175,7 +1175,7 @@ Function col_ref(ByRef datf1() As Single, ByRef datf2(,) As Single, ByRef dati1(
 
 End Function
 ''' <summary>
-''' Slots 0..MAX_RESF of datf1 are cleared, and Fc 21 and cover 40 are set. Counts in slots 0,1,6,7
+''' Slots 0..27 of datf1 are cleared, and Fc 21 and cover 40 are set. Counts in slots 0,1,6,7
 ''' start at 2 to meet the floor in col_150. opt(6) 4 selects D22 in bar_d_c.
 ''' </summary>
 Sub col_init(ByRef datf1() As Single, _
@@ -1190,7 +1190,7 @@ Sub col_init(ByRef datf1() As Single, _
 
     Dim i, j As Integer
 
-    For i = 0 To MAX_RESF
+    For i = 0 To 27
         datf1(i) = 0
     Next
 
@@ -1412,7 +1412,7 @@ Sub col_181(ByVal g As System.Drawing.Graphics, _
     Call pr_print1(g, f1, 20, t, " QS  (検定)")
 
     datf1(Dn1) = datf1(1)
-    datf1(Optmax) = datf1(0)
+    datf1(15) = datf1(0)
 
     t = 18
     k = 1
@@ -1560,7 +1560,7 @@ Sub col_181(ByVal g As System.Drawing.Graphics, _
     k = k + 1
     For i = 0 To 1
         If ud(i) <> -1 Then
-            ss(i) = col_182(-resf(i, MAX_DATF)) & "," & col_182(resf(i, 22))
+            ss(i) = col_182(-resf(i, 17)) & "," & col_182(resf(i, 22))
             Call pr_print1(g, f1, k, t + xp1 * i, ss(i))
         End If
     Next
@@ -1792,7 +1792,7 @@ Public Sub col_191(ByVal datf1() As Single, ByVal datf2(,) As Single, ByVal dati
     ' datf1 is shared with the caller, so these copies into slots 14 and 15 persist after the
     ' call.
     datf1(Dn1) = datf1(1)
-    datf1(Optmax) = datf1(0)
+    datf1(15) = datf1(0)
 
     PutElement("Name", "", title, 1, 0)
 
@@ -1829,7 +1829,7 @@ Public Sub col_191(ByVal datf1() As Single, ByVal datf2(,) As Single, ByVal dati
                     If dati2(i) < 4 Then
                         jk1 = dati2(i)
                     Else
-                        jk1 = Optmax
+                        jk1 = 15
                     End If
                     If dati2(i) <> 3 Then
                         If dati2(i) < 3 Then
@@ -1901,7 +1901,7 @@ Public Sub col_191(ByVal datf1() As Single, ByVal datf2(,) As Single, ByVal dati
 
             PutElement("NS1", "", float_to_int_to_str(resf(i, 1)), 2, 0)
             PutElement("NS2", "", float_to_int_to_str(resf(i, 2)), 2, 0)
-            PutElement("aNt", "", float_to_int_to_str(-resf(i, MAX_DATF)), 2, 0)
+            PutElement("aNt", "", float_to_int_to_str(-resf(i, 17)), 2, 0)
             PutElement("aM0", "", float_to_int_to_str(resf(i, 22)), 2, 0)
             PutElement("bNc", "", float_to_int_to_str(resf(i, 18)), 2, 0)
             PutElement("mNt", "", float_to_int_to_str(-resf(i, 19)), 2, 0)
@@ -1929,13 +1929,13 @@ Public Sub col_191(ByVal datf1() As Single, ByVal datf2(,) As Single, ByVal dati
     PutElement("By", "", float_to_int_to_str((datf1(23))), 1, 0)
 
     PutTagOpen("アンカーボルト", "", 1)
-    PutElement("Ax", "", float_to_int_to_str(datf1(LOAD_IND)), 2, 0)
+    PutElement("Ax", "", float_to_int_to_str(datf1(10)), 2, 0)
     PutElement("Ay", "", float_to_int_to_str((datf1(24))), 2, 0)
     PutElement("径", "", CStr(opt(9)), 2, 0)
     PutElement("本数-X", "", CStr(dati1(1)), 2, 0)
     PutElement("本数-Y", "", CStr(dati1(7)), 2, 0)
-    prs = MakeStrProp("ID", CStr(opt(LOAD_IND)))
-    PutElement("材料", prs, stl_c(opt(LOAD_IND)), 2, 0)
+    prs = MakeStrProp("ID", CStr(opt(10)))
+    PutElement("材料", prs, stl_c(opt(10)), 2, 0)
     PutTagClose("アンカーボルト", 1)
 
     If dati1(2) + dati1(8) > 0 Then
@@ -2068,7 +2068,7 @@ Private Function col_201(ByRef datf1() As Single, ByRef datf2(,) As Single, ByRe
 
                     Case "材料"
                         If alc_flag = 1 Then
-                            opt(LOAD_IND) = GetIntAttr(reader, "ID")
+                            opt(10) = GetIntAttr(reader, "ID")
                         End If
                     Case "フープ筋径"
                         datf1(29) = GetFloatAttr(reader, "かぶり厚")
@@ -2086,7 +2086,7 @@ Private Function col_201(ByRef datf1() As Single, ByRef datf2(,) As Single, ByRe
                     Case "D"
                         If direct <> -1 Then datf1(direct * Dn1 + 1) = str_to_float(txt)
                     Case "主筋"
-                        If direct <> -1 Then Call get_bar_data1(txt, bar_d_c, LOAD_IND, dati1(direct * 6), jk1, opt(6))
+                        If direct <> -1 Then Call get_bar_data1(txt, bar_d_c, 10, dati1(direct * 6), jk1, opt(6))
 
                     Case "鉄骨"
                         If direct <> -1 And txt <> "" Then
@@ -2133,14 +2133,14 @@ Private Function col_201(ByRef datf1() As Single, ByRef datf2(,) As Single, ByRe
                     Case "By"
                         datf1(23) = str_to_float(txt)
                     Case "Ax"
-                        If alc_flag = 1 Then datf1(LOAD_IND) = str_to_float(txt)
+                        If alc_flag = 1 Then datf1(10) = str_to_float(txt)
                     Case "Ay"
                         If alc_flag = 1 Then datf1(24) = str_to_float(txt)
                     Case "径"
                         If alc_flag = 1 Then
                             opt(9) = str_to_int(txt, 0)
                         ElseIf alc_flag = 2 Then
-                            opt(6) = get_list_index(txt, bar_d_c, LOAD_IND)
+                            opt(6) = get_list_index(txt, bar_d_c, 10)
                         End If
                     Case "本数-X"
                         If alc_flag = 1 Then

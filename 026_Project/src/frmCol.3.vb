@@ -476,7 +476,7 @@ Partial Public Class frmCol
 
         Dim i, j As Integer
 
-        job_id = 3
+        job_id = JOB_COL_BASE_A
         mode = 0
         job_name = "非埋込み柱脚の設計"
         pr_caption = job_name
