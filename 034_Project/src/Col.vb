@@ -7,8 +7,7 @@ Public Module Col
     ''' <summary>
     ''' Dn1 is the stride between the X and Y blocks of datf1: X is 0 to 13, Y is 14 to 27, and
     ''' shared values start at 28. Dn1max, Optmax and Rn are the last indices of datf1, opt and
-    ''' resf. Sn1max and Optmax also serve as plain slot numbers (11 and 15) in datf1, dati1 and
-    ''' resf.
+    ''' resf. Sn1max also serves as the plain slot number 11 in datf1.
     ''' </summary>
     Public Const Dn1max As Integer = 37
     Public Const Dn1maxOld As Integer = 27
@@ -231,16 +230,16 @@ Public Module Col
         wd(0) = 0.1 * wd(0)
         wd(1) = 0.1 * wd(1)
         wd(Dn1) = 0.1 * wd(Dn1)
-        wd(Optmax) = 0.1 * wd(Optmax)
+        wd(15) = 0.1 * wd(15)
         wd(29) = 0.1 * wd(29)
         ' For a circle, B is set equal to the diameter in both directions.
         If opt(0) = 1 Then
             wd(0) = wd(1)
-            wd(Dn1) = wd(Optmax)
+            wd(Dn1) = wd(15)
         End If
         ' Moments and shears lose their sign. Axial forces keep theirs, because tension and
         ' compression are checked separately.
-        For i = 8 To Optmax
+        For i = 8 To 15
             w = wd(datf_ind(i))
             wd(datf_ind(i)) = System.Math.Abs(w)
         Next i
@@ -859,7 +858,7 @@ Nextj:
                 ' resf 15 (long-term) and 18 (short-term) are tension capacities, 2·at·ft scaled
                 ' by 0.001. resf 16 and 19 are compression capacities, the smaller of the
                 ' concrete-governed and bar-governed values.
-                resf(j, Optmax + 3 * i) = 0.002 * aa * wk1(j, 3) * ft(i)
+                resf(j, 15 + 3 * i) = 0.002 * aa * wk1(j, 3) * ft(i)
                 fc1 = asg * fc(i) * ati(j)
                 fa1 = asg * ft(i) / n
                 If fa1 < fc1 Then fc1 = fa1
@@ -1144,7 +1143,7 @@ Nextj:
             ati(j) = 1.0 - 4.0 * ati(j)
             asg = aa * (1.0 + 2.0 * n * wk1(j, 3)) - ast
             For i = 0 To 1
-                resf(j, Optmax + 3 * i) = 0.002 * aa * wk1(j, 3) * ft(i)
+                resf(j, 15 + 3 * i) = 0.002 * aa * wk1(j, 3) * ft(i)
                 fc1 = asg * fc(i) * ati(j)
                 fa1 = asg * ft(i) / n
                 If fa1 < fc1 Then fc1 = fa1
@@ -2203,8 +2202,8 @@ End Function
                         dsp_flag(j) = 1
                     End If
                 ElseIf w_i = 10 Then
-                    m_dsp(j) = SRC6Mod.float_to_int_to_str(resf(w_s1, Sn1max))
-                ElseIf w_i = Sn1max Then
+                    m_dsp(j) = SRC6Mod.float_to_int_to_str(resf(w_s1, 11))
+                ElseIf w_i = 11 Then
                     m_dsp(j) = SRC6Mod.float_to_int_to_str(resf(w_s1, 19))
                 ElseIf w_i = 12 Then
                     m_dsp(j) = SRC6Mod.float_to_int_to_str(-resf(w_s1, 18))
@@ -2222,7 +2221,7 @@ End Function
         ' record, otherwise 0. With pr_some_data = 1, only records with onoff = 1 print.
         Dim wf(Dn1max) As Single, opt(Optmax) As Integer
         Dim datf2(1, 7) As Single
-        Dim dati1(11) As Integer, dati2(5) As Integer, w_i, np, nd, nc As Integer
+        Dim dati1(Sn1max) As Integer, dati2(5) As Integer, w_i, np, nd, nc As Integer
         Dim i, w_l, w_d_c As Integer
         Dim ud(1) As Integer, kei_mat(10) As Integer
         Dim resf(1, Rn) As Single
@@ -2496,7 +2495,7 @@ End Function
         w_j = w_j + 1
         For i = 0 To 1
             If ud(i) <> -1 Then
-                lgsnch(i) = col_182(resf(i, Sn1max))
+                lgsnch(i) = col_182(resf(i, 11))
                 Call pr_print1(g, w_font, w_j, w_d_c + (w_dc * i), lgsnch(i))
             End If
         Next i
@@ -2809,7 +2808,7 @@ End Function
                         If dati2(i) < 4 Then
                             w1_i = dati2(i)
                         Else
-                            w1_i = Optmax
+                            w1_i = 15
                         End If
                         If dati2(i) <> 3 Then
                             If dati2(i) < 3 Then
@@ -2878,7 +2877,7 @@ End Function
                     Call XmlMod.PutElement("Lf", "", Format(datf1((i * Dn1 + 13)), "###0.00"), 2, 0)
                 End If
 
-                Call XmlMod.PutElement("sM0-短期", "", SRC6Mod.float_to_int_to_str(resf(i, Sn1max)), 2, 0)
+                Call XmlMod.PutElement("sM0-短期", "", SRC6Mod.float_to_int_to_str(resf(i, 11)), 2, 0)
                 Call XmlMod.PutElement("rNc-短期", "", SRC6Mod.float_to_int_to_str(resf(i, 19)), 2, 0)
                 Call XmlMod.PutElement("rNt-短期", "", SRC6Mod.float_to_int_to_str(-resf(i, 18)), 2, 0)
                 Call XmlMod.PutElement("MS", "", SRC6Mod.float_to_int_to_str(resf(i, 4)), 2, 0)

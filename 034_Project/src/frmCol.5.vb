@@ -659,7 +659,7 @@ Partial Public Class frmCol
         Dim i As Integer
         Dim j As Integer
 
-        job_id = 2
+        job_id = JOB_COL_SR
         mode = 0
 
         job_name = "SRC柱の設計"
