@@ -237,7 +237,7 @@ Public Module Panel
                 err_no = 5
             ElseIf stl_c(10) < UNT1 Then
                 err_no = 6
-            ElseIf opt(0) = 1 And stl_c(Optmax) < UNT1 Then
+            ElseIf opt(0) = 1 And stl_c(11) < UNT1 Then
                 err_no = 7
             ElseIf stl_c(1) - 2.0 * stl_c(2) < UNT1 Then
                 err_no = 8
@@ -360,7 +360,7 @@ Public Module Panel
         End If
 
         '階高
-        hh = 0.5 * (stl_c(10) + stl_c(Optmax))
+        hh = 0.5 * (stl_c(10) + stl_c(11))
 
         If opt(6) = 0 Then '鉄骨
             ' Both branches subtract 0.001 times the raw beam depth, e.g. 3.8 - 0.01 * 80 = 3.0
@@ -714,12 +714,12 @@ Public Module Panel
     Function panel_180(ByVal g As System.Drawing.Graphics) As Integer
 
         Dim n, ns, i As Integer
-        Dim datf1(23) As Single
+        Dim datf1(Dn1max) As Single
         Dim datf2(1, 7) As Single
         Dim dati1(5) As Integer
         Dim dati2(5) As Integer
         Dim opt(Optmax) As Integer
-        Dim resf(9) As Single
+        Dim resf(Rnmax) As Single
         Dim title As String
         Dim kei_mat(10) As Integer
 
@@ -1073,7 +1073,7 @@ Public Module Panel
 
         Call num_out_32(datf1(10), se)
         Call PutElement("階高-上", "", se, 2, 0)
-        Call num_out_32(datf1(Optmax), se)
+        Call num_out_32(datf1(11), se)
         Call PutElement("階高-下", "", se, 2, 0)
 
         se = bar_d_c(opt(4)) + "@" + Format(dati1(0), "####")
@@ -1322,12 +1322,12 @@ Public Module Panel
 
                         Case "階高-下"
                             If i_pos = 1 Then
-                                datf1(Optmax) = str_to_float(s)
+                                datf1(11) = str_to_float(s)
                             End If
 
                         Case "HOOP"
                             If i_pos = 1 Then
-                                Call get_bar_data2(s, bar_d_c, Rnmax + 1, stl_id, opt(4), dati1(0))
+                                Call get_bar_data2(s, bar_d_c, 10, stl_id, opt(4), dati1(0))
                             End If
 
                         Case "ML-左"

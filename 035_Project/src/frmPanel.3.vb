@@ -403,7 +403,7 @@ Partial Public Class frmPanel
     Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
 
-        job_id = 5
+        job_id = JOB_PANEL_SR
         mode = 0
 
         '初期化
