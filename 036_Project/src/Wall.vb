@@ -332,9 +332,9 @@ Public Module Wall
 
         '      sb_in_1
         If user_mat = 1 Or unit_si = 0 Then
-            resf(9) = swall_151(0, datf(6), datf(7), datf(S_IND), datf(22), datf(MAX_RESF), datf(24), datf(37), dati(9), dati(10), resw(1), wft, t16_n)
+            resf(9) = swall_151(0, datf(6), datf(7), datf(S_IND), datf(22), datf(23), datf(24), datf(37), dati(9), dati(10), resw(1), wft, t16_n)
         Else
-            resf(9) = swall_151(0, datf(6), datf(7), datf(S_IND), datf(22), datf(MAX_RESF), datf(24), datf(37), dati(9), dati(10), resw(1), bar_ft(kei_mat(dati(9)), 1), t16_n)
+            resf(9) = swall_151(0, datf(6), datf(7), datf(S_IND), datf(22), datf(23), datf(24), datf(37), dati(9), dati(10), resw(1), bar_ft(kei_mat(dati(9)), 1), t16_n)
         End If
 
         ' sb_in_1 hoop
@@ -473,9 +473,9 @@ Public Module Wall
             omega = bar_ft(kei_mat(dati(3)), 1)
             resf(S_IND) = CSng(resf(20) / omega) '   AT_sbk
             resf(22) = CSng(dati(2) * bar_at(dati(3))) '   atw_sbk
-            resf(MAX_RESF) = CSng(p * datf(4) * datf(2) / (2 * (datf(2) - datf(5)) * datf(1))) '   Tw_sbk
+            resf(23) = CSng(p * datf(4) * datf(2) / (2 * (datf(2) - datf(5)) * datf(1))) '   Tw_sbk
             sigma = bar_ft(kei_mat(dati(5)), 1)
-            resf(24) = CSng(resf(MAX_RESF) / sigma) '   ATw_sbk
+            resf(24) = CSng(resf(23) / sigma) '   ATw_sbk
             resf(25) = CSng(dati(4) * bar_at(dati(5))) '   atw_sbk
         End If
 
@@ -484,7 +484,7 @@ Public Module Wall
             If i = 16 Then
                 resf(i) = kgcm2_to_nmm2(resf(i)) '   bQa
             ElseIf (5 <= i And i <= 7) Or (9 <= i And i <= 18) _
-                    Or i = 20 Or i = MAX_RESF Then
+                    Or i = 20 Or i = 23 Then
                 resf(i) = t_to_kn(0.001 * resf(i))
             End If
         Next i
@@ -746,9 +746,9 @@ Public Module Wall
             m_dsp(15) = Format$(100 * resf(24), "#####0")
             m_dsp(17) = Format$(100 * resf(25), "#####0")
             If resf(25) > resf(24) Then
-                m_dsp(S_IND) = "<"
+                m_dsp(21) = "<"
             Else
-                m_dsp(S_IND) = ">"
+                m_dsp(21) = ">"
                 dsp_flag(17) = 1 '   32
             End If
         End If

@@ -307,7 +307,7 @@ Partial Public Class frmSWall
         Dim i As Integer '汎用
 
         'メインフォームを設定
-        job_id = 6
+        job_id = JOB_WALL_SR
         mode = 0
         job_name = "SRC耐震壁の設計"
         pr_caption = job_name
