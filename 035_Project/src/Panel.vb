@@ -21,10 +21,6 @@ Public Module Panel
     Public Const Sn2max = 5
     Public Const Optmax = 11
     Public Const Rnmax = 9
-    ''' <summary>
-    ''' bar_ft has rows 0 to MAX_RESF, one per grade in bar_m_c, so each kei_mat entry must stay
-    ''' within 0 to MAX_RESF.
-    ''' </summary>
     Public Const MAX_RESF = 3
     Public Const MAX_DATF = 12
 
@@ -49,27 +45,27 @@ Public Module Panel
     Public load_case As Integer
     Public snow_case As Integer
     Public bar_use, bar_use_s As Integer
-    Public bar_ft(MAX_RESF, 2) As Single
+    Public bar_ft(3, 2) As Single
     Public bar_at(11) As Single
     Public kei_ft(9, 2) As Single
     Public kei(9) As String
     Public at_n(11) As String
-    Public bar_m_c(MAX_RESF) As String
+    Public bar_m_c(3) As String
     Public bar_d_c(11) As String
     Public b_act As Integer
     Public dt_s As Single
     Public n_qd As Single
-    Public stl_f(Sn1max) As Single
-    Public stl_40(Sn1max) As Single
-    Public blt_r(Sn2max - 1) As Single
+    Public stl_f(5) As Single
+    Public stl_40(5) As Single
+    Public blt_r(4) As Single
     Public stl_mat As Integer
     Public blt_n As Integer
     Public htb_mat As Integer
     Public blt_d As Integer
     Public blt_p As Integer
     Public blt_h As Single
-    Public stl_c(Sn1max) As String
-    Public blt_c(Sn2max - 1) As String
+    Public stl_c(5) As String
+    Public blt_c(4) As String
     Public htb_c(2) As String
 
     ''' <summary>
