@@ -33,7 +33,7 @@ Partial Public Module Yoh
         d = 0.01 * datf(9)
         c1 = 0.01 * datf(15)
         t1 = 0.01 * datf(10)
-        t2 = 0.01 * datf(PitchErr)
+        t2 = 0.01 * datf(11)
         ' con_g turns every area into a weight and is divided out again for the centroids, so it
         ' must be non-zero; Single division by zero gives NaN or Infinity, not an exception.
         g = con_g
@@ -51,8 +51,8 @@ Partial Public Module Yoh
         If datf(16) > 0.001 Then    '頭切り有り
 
             res1(16) = X0 + (BC + c1) * Math.Tan(GtoR(datf(16)))
-            If opt(12) = 3 And datf(DnOld) > 0.001 Then  '角度指定かつDnに制限ありの時
-                If res1(16) - X0 > datf(DnOld) Then res1(16) = X0 + datf(DnOld)
+            If opt(12) = 3 And datf(27) > 0.001 Then  '角度指定かつDnに制限ありの時
+                If res1(16) - X0 > datf(27) Then res1(16) = X0 + datf(27)
             End If
         Else
             res1(16) = X0
@@ -477,10 +477,10 @@ Partial Public Module Yoh
 
             res1(29) = CP * Math.Tan(PI * datf(23) / 180) + datf(24) * H1
             res1(30) = WW * datf(1)
-            ' Stored into res1(11); a zero res1(7) yields Infinity.
-            res1(PitchErr) = (res1(29) + res1(30) + res1(28)) / res1(7)
+            ' A zero res1(7) yields Infinity.
+            res1(11) = (res1(29) + res1(30) + res1(28)) / res1(7)
         Else
-            res1(PitchErr) = (datf(1) * res1(4) + res1(28)) / res1(7)
+            res1(11) = (datf(1) * res1(4) + res1(28)) / res1(7)
         End If
     End Sub
 

@@ -12,11 +12,11 @@ Partial Public Module Yoh
 
         Dim ac As Integer
 
-        Dim dia(NUM_DETAIL - 1) As Integer
+        Dim dia(18) As Integer
 
         Dim sa(11) As Integer
 
-        Dim ap(PitchErr - 1) As Integer
+        Dim ap(10) As Integer
 
         Const NMAX As Short = 37
         Const MMAX As Short = 5
@@ -69,10 +69,10 @@ Partial Public Module Yoh
     Function yoh_180(ByVal g As System.Drawing.Graphics) As Integer
         Dim pr_shape(30) As Single
         Dim ak, xx As Integer
-        Dim dia(NUM_DETAIL - 1) As Integer
+        Dim dia(18) As Integer
         Dim dd As Integer
         Dim sa(11) As Integer
-        Dim ap(PitchErr - 1) As Integer
+        Dim ap(10) As Integer
         Const NMAX As Short = 37
         Const MMAX As Short = 5
 

@@ -114,7 +114,7 @@ Partial Public Module Yoh
         RC6Mod.pr_print1(g, fnt, pp(ln), 2, s(0) & s(1) & s(2))
         If load_flg = 0 Then
             s(0) = "PH' =" & yoh_183(RC6Mod.t_to_kn(res1(6)), 4)
-            s(1) = ", PV' =" & yoh_183(RC6Mod.t_to_kn(res1(NUM_DETAIL)), 4)
+            s(1) = ", PV' =" & yoh_183(RC6Mod.t_to_kn(res1(19)), 4)
             RC6Mod.pr_print1(g, fnt, pp(ln), 2, s(0) & s(1))
         Else
             s(0) = "PE  =" & yoh_183(RC6Mod.t_to_kn(res1(6)), 4)
@@ -157,7 +157,7 @@ Partial Public Module Yoh
         End If
         RC6Mod.pr_print1(g, fnt, pp(ln), 2, s(0) & s(1) & s(2) & s(3))
         s(0) = "転倒安全率" & yoh_183(res1(10), 1)
-        s(1) = ", 滑動安全率" & yoh_183(res1(PitchErr), 1)
+        s(1) = ", 滑動安全率" & yoh_183(res1(11), 1)
         RC6Mod.pr_print1(g, fnt, pp(ln), 2, s(0) & s(1))
         If opt(14) = 0 Then
             RC6Mod.pr_print1(g, fnt, pp(ln), 14, "M")
@@ -215,7 +215,7 @@ Partial Public Module Yoh
             ' capped at 4.9+2.4=7.3. After ×0.1 this is 0.73 normally, and 7.3×1.5×0.1 ≈ 1.095 in
             ' earthquake.
             If RC6Mod.user_mat = 0 Then
-                con_use = datf(NUM_DETAIL)
+                con_use = datf(19)
                 con_use = 10.0 * con_use
                 wk = con_use / 30.0
                 If wk > 4.9 + con_use / 100.0 Then
@@ -239,7 +239,7 @@ Partial Public Module Yoh
             Else
                 s(3) = "Fc"
             End If
-            s(3) = "( " & s(3) & RC6Mod.float_to_str(datf(NUM_DETAIL), 0) & " )"
+            s(3) = "( " & s(3) & RC6Mod.float_to_str(datf(19), 0) & " )"
             s(4) = yoh_183(RC6Mod.kgcm2_to_nmm2(res2(4, 0)), 0)
             ' The base slab check uses the larger of the toe and heel stresses.
             If res2(4, 2) > res2(4, 3) Then
@@ -265,14 +265,14 @@ Partial Public Module Yoh
             RC6Mod.pr_print1(g, fnt, pp(ln), 1, s(0) & s(4) & s(6))
             RC6Mod.pr_print2(g, fnt, pp(ln), 1, s(1) & s(5) & s(7), 26, s(3))
             ' The grid is drawn at a fixed row 15 whatever ln reached. Verticals fall at columns
-            ' 11, 19 and 27 (PitchErr+8i).
+            ' 11, 19 and 27.
             ln = 15
             RC6Mod.pr_box(g, 0, ln * RC6Mod.line_h, 40 * RC6Mod.chrx, (ln + 12) * RC6Mod.line_h, 1)
             For i = 0 To 4
                 RC6Mod.pr_line(g, 0, (ln + 2 + 2 * i) * RC6Mod.line_h, 40 * RC6Mod.chrx, (ln + 2 + 2 * i) * RC6Mod.line_h, 0, 1)
             Next
             For i = 0 To 2
-                RC6Mod.pr_line(g, (PitchErr + 8 * i) * RC6Mod.chrx, ln * RC6Mod.line_h, (PitchErr + 8 * i) * RC6Mod.chrx, (ln + 10) * RC6Mod.line_h, 0, 1)
+                RC6Mod.pr_line(g, (11 + 8 * i) * RC6Mod.chrx, ln * RC6Mod.line_h, (11 + 8 * i) * RC6Mod.chrx, (ln + 10) * RC6Mod.line_h, 0, 1)
             Next
         End If
         RC6Mod.cur_x = org_x
@@ -408,7 +408,7 @@ Partial Public Module Yoh
                 s(0) = "+" & s(0)
             End If
             s(2) = yoh_183(RC6Mod.t_to_kn(res1(5 + i) * res1(20 + i)), 5)
-            RC6Mod.pr_print3(g, fnt, pp(ln), PitchErr - i, s(0), 18, s(1), 38, s(2))
+            RC6Mod.pr_print3(g, fnt, pp(ln), 11 - i, s(0), 18, s(1), 38, s(2))
         Next
         s(0) = yoh_183(RC6Mod.t_to_kn(res1(8)), 5) & u_knm
         RC6Mod.pr_print1(g, fnt, pp(ln), 38, s(0))
@@ -424,8 +424,8 @@ Partial Public Module Yoh
             If opt(13) = 1 Then
                 s(1) = s(1) & " + "
                 s(2) = Trim(yoh_183(RC6Mod.t_to_kn(res1(26)), 5)) & "×"
-                s(2) = s(2) & Trim(yoh_183(res1(DnOld), 0))
-                s(3) = yoh_183(RC6Mod.t_to_kn(res1(3) * res1(24) + res1(26) * res1(DnOld)), 5)
+                s(2) = s(2) & Trim(yoh_183(res1(27), 0))
+                s(3) = yoh_183(RC6Mod.t_to_kn(res1(3) * res1(24) + res1(26) * res1(27)), 5)
             Else
                 s(2) = ""
                 s(3) = yoh_183(RC6Mod.t_to_kn(res1(3) * res1(24)), 5)
@@ -437,9 +437,9 @@ Partial Public Module Yoh
             s(3) = yoh_183(RC6Mod.t_to_kn(res1(1) * res1(22)), 5)
             RC6Mod.pr_print2(g, fnt, pp(ln), 11, s(0) & s(1), 38, s(3))
         End If
-        s(0) = "+" & yoh_183(RC6Mod.t_to_kn(res1(18) + res1(NUM_DETAIL)), 5) & "×"
+        s(0) = "+" & yoh_183(RC6Mod.t_to_kn(res1(18) + res1(19)), 5) & "×"
         s(1) = Trim(yoh_183(wk, 0))
-        s(2) = yoh_183(RC6Mod.t_to_kn((res1(18) + res1(NUM_DETAIL)) * wk), 5)
+        s(2) = yoh_183(RC6Mod.t_to_kn((res1(18) + res1(19)) * wk), 5)
         RC6Mod.pr_print2(g, fnt, pp(ln), 10, s(0) & s(1), 38, s(2))
         s(3) = yoh_183(RC6Mod.t_to_kn(res1(9)), 5) & u_knm
         RC6Mod.pr_print1(g, fnt, pp(ln), 38, s(3))
@@ -472,7 +472,7 @@ Partial Public Module Yoh
         ' The sliding divisor is PH plus res1(6), which is PH' for normal loading and PE for
         ' earthquake.
         s(1) = Trim(yoh_183(RC6Mod.t_to_kn(res1(5) + res1(6)), 5))
-        s(2) = yoh_183(res1(PitchErr), 1)
+        s(2) = yoh_183(res1(11), 1)
         RC6Mod.pr_print2(g, fnt, pp(ln), 15, s(0) & s(1), 38, s(2))
         s(0) = "( " & Trim(yoh_183(RC6Mod.t_to_kn(res1(9)), 5)) & " - "
         s(1) = Trim(yoh_183(RC6Mod.t_to_kn(res1(8)), 5)) & " ) / "

@@ -31,7 +31,7 @@ Partial Public Module Yoh
         Next
         ' Lengths at 4..13, 15 and 22 are cut to a tenth for drawing. Every printed label
         ' multiplies by 10 again, so the labels show the input values. The angle datf(16),
-        ' datf(NUM_DETAIL) and datf(DnOld) are left as given.
+        ' datf(19) and datf(27) are left as given.
         For i = 4 To 13
             datf(i) = 0.1 * datf(i)
         Next
@@ -231,8 +231,8 @@ Partial Public Module Yoh
             str = float_to_str(datf(16), 0) & "ﾟ"
             Call pr_print0(g, pr_font22, dhyo + 2 * ox, dhou + 4, str)
             ' The raised-fill height is noted only when opt(12) is 3 and the height is positive.
-            If datf(DnOld) > 0.001F And opt(12) = 3 Then
-                Call pr_print0(g, pr_font22, dhyo + 2 * ox, dhou + 4 + 1.2 * oy, "かさ上げ高 " & float_to_str(datf(DnOld), 0) & "m")
+            If datf(27) > 0.001F And opt(12) = 3 Then
+                Call pr_print0(g, pr_font22, dhyo + 2 * ox, dhou + 4 + 1.2 * oy, "かさ上げ高 " & float_to_str(datf(27), 0) & "m")
             End If
             Call pr_line(g, dhyo + 50, dhou - dxr, dhyo, dhou, 0, 1)
             Call pr_line(g, dhyo, dhou, dhyo + 50, dhou, 0, 0)
@@ -342,7 +342,7 @@ Partial Public Module Yoh
 
             dxr = wx(0, 0) - 40
             dyd = wx(0, 1) + yc + hleft + 2 * oy
-            str = "使用材料: Fc" & float_to_str(datf(NUM_DETAIL), 0)
+            str = "使用材料: Fc" & float_to_str(datf(19), 0)
             str = str & " " & bar_m_c(nmat)
             Call pr_print0(g, pr_font11, dxr, dyd, str)
             dyd = dyd + 1.5 * oy

@@ -171,7 +171,7 @@ Partial Public Module Yoh
 
             ' The raise height label is only printed when an angle is drawn, opt(12)=3 and dat(27)
             ' is positive.
-            If dat(DnOld) > 0.001 And opt(12) = 3 Then
+            If dat(27) > 0.001 And opt(12) = 3 Then
                 pr_print0(g, fon, xc + 2 * sc1, yc + 4 + 1.2 * yc1, "かさ上げ高 " + float_to_str(dat(27), 0) + "m")
             End If
 

@@ -30,7 +30,7 @@ Partial Public Module Yoh
         no(8) = 8
         no(9) = 9
         no(10) = 12
-        no(PitchErr) = 13
+        no(11) = 13
         no(12) = 25 'ïΩãœãﬂÇËé˚à⁄é¸ä˙
         no(13) = 0 'display nenndome
         no(14) = 14 'Mo,Ony
@@ -86,9 +86,7 @@ Partial Public Module Yoh
         ' off.
         If datf(18) > 0.001F And val_tmp > (load_flag + 1) * datf(18) Then dsp_flag(14) = 1 'delta dame 0.2
         If res1(10) < 1 Then dsp_flag(15) = 1
-        ' PitchErr indexes res1 directly here, reading res1(11), which feeds slot 16 (no(16) =
-        ' 11); the same constant also picks no(11), so changing it moves both.
-        If res1(PitchErr) < 1 Then dsp_flag(16) = 1
+        If res1(11) < 1 Then dsp_flag(16) = 1
 
         ' With opt(14) = 1, slots 17 to 30 stay blank and unflagged.
         If opt(14) = 1 Then Exit Sub
@@ -133,7 +131,7 @@ Partial Public Module Yoh
         val_tmp = kgcm2_to_nmm2(val_tmp)
         val_tmp1 = kgcm2_to_nmm2(val_tmp1)
         If user_mat = 0 Then
-            con_use = datf(NUM_DETAIL) : con_g = datf(20)
+            con_use = datf(19) : con_g = datf(20)
             ' In SI mode the inputs are rescaled for the formula below, and the result is scaled
             ' back by 0.1 further down; both steps must change together.
             If unit_si = 1 Then con_use = 10.0# * con_use : con_g = kn_to_t(con_g)

@@ -49,7 +49,7 @@ Partial Public Module Yoh
     Public Sub ext_def()
         Dim pich As Single
         ' Sized for 11 entries, but only 0..8 are filled, one per kei entry.
-        Dim pitch_ss(PitchErr - 1) As Single
+        Dim pitch_ss(10) As Single
         Dim i As Integer, j As Integer
         bar_m_c(0) = "SD295"
         bar_m_c(1) = "SD345"
@@ -229,7 +229,7 @@ Partial Public Module Yoh
                 err_200(" 地盤の傾斜角が内部摩擦角よりも大きい ", 0)
                 err = 1
 
-            ElseIf opt(12) = 3 And datf(DnOld) < 0.1 Then
+            ElseIf opt(12) = 3 And datf(27) < 0.1 Then
                 err_200(" 地盤のかさ上げ高(H0)を入力して下さい ", 0)
                 err = 1
             End If
@@ -351,7 +351,7 @@ Partial Public Module Yoh
             Call yoh_ka1(opt(12), datf, sp_ka1, a1, s)
             res1(17) = s
         ElseIf opt(12) = 3 Then
-            If datf(16) < 0.001 Or datf(DnOld) < 0.001 Then
+            If datf(16) < 0.001 Or datf(27) < 0.001 Then
                 Call yoh_ka1(1, datf, sp_ka1, a1, s)
                 res1(17) = s
             Else
@@ -360,7 +360,7 @@ Partial Public Module Yoh
                     ' Compares the horizontal run of the raised ground, 100*H0/tan(slope), with l2
                     ' plus t3. If the slope levels off within that width, the coefficient is taken
                     ' as for flat ground.
-                    If 100 * datf(DnOld) / Tan(GtoR(datf(16))) < datf(7) + datf(15) Then
+                    If 100 * datf(27) / Tan(GtoR(datf(16))) < datf(7) + datf(15) Then
                         u_ka_t2 = datf(16)
                         ' datf(16) is zeroed only for this call and must be put back, since the
                         ' seismic branch and yoh_152 read the slope again.
@@ -388,13 +388,13 @@ Partial Public Module Yoh
                 Call yoh_ka_e(datf, sp_ka1, a1, s)
                 res3(17) = s
             ElseIf opt(12) = 3 Then
-                If datf(16) < 0.001 Or datf(DnOld) < 0.001 Then
+                If datf(16) < 0.001 Or datf(27) < 0.001 Then
                     Call yoh_ka_e(datf, sp_ka1, a1, s)
                     res3(17) = s
                 Else
                     Call yoh_ka2(0, 1, datf, a1, s, ka_t2)
                     If datf(7) > 0.001 Then
-                        If 100 * datf(DnOld) / Tan(GtoR(datf(16))) < datf(7) + datf(15) Then
+                        If 100 * datf(27) / Tan(GtoR(datf(16))) < datf(7) + datf(15) Then
                             u_ka_t2 = datf(16)
                             datf(16) = 0
                             Call yoh_ka_e(datf, sp_ka1, t0, s)
@@ -475,7 +475,7 @@ Partial Public Module Yoh
             Call yoh_ka1(opt(12), datf, sp_ka1, a1, s)
             res1(17) = s
         ElseIf opt(12) = 3 Then
-            If datf(16) < 0.001 Or datf(DnOld) < 0.001 Then
+            If datf(16) < 0.001 Or datf(27) < 0.001 Then
                 Call yoh_ka1(1, datf, sp_ka1, a1, s)
             Else
                 Call yoh_ka2(0, 0, datf, sp_ka1, s, ka_t2)
@@ -491,7 +491,7 @@ Partial Public Module Yoh
             If opt(12) = 1 Or opt(12) = 2 Then
                 Call yoh_ka_e(datf, sp_ka1, a1, s)
             ElseIf opt(12) = 3 Then
-                If datf(16) < 0.001 Or datf(DnOld) < 0.001 Then
+                If datf(16) < 0.001 Or datf(27) < 0.001 Then
                     Call yoh_ka_e(datf, sp_ka1, a1, s)
                 Else
                     Call yoh_ka2(0, 1, datf, sp_ka1, s, ka_t2)
