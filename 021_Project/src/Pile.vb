@@ -252,13 +252,12 @@ Public Module Pile
             End If
             ' Main bars are sized only when the given count is 0 and both diameter and ME are
             ' non-zero. A count that is already given is kept as it is.
-            If dati(Sn * k) > 0 Or datf(k * Dn + 0) < UNT1 Or datf(k * Dn + Sn + 1) < UNT1 Then
+            If dati(Sn * k) > 0 Or datf(k * Dn + 0) < UNT1 Or datf(k * Dn + 4) < UNT1 Then
             Else
                 '主筋本数の計算
                 For i = 0 To 1
                     ' NS+ (i = 0) and NS- (i = 1) are sized separately and the larger pg is used.
-                    ' datf(k * Dn + Sn - 2) is the dt of this end.
-                    npg_f = col_rat_en(datf(k * Dn + 0), datf(k * Dn + Sn - 2), fc, ft, resf(k * Rn + i), datf(k * Dn + Sn + 1), pd)
+                    npg_f = col_rat_en(datf(k * Dn + 0), datf(k * Dn + 1), fc, ft, resf(k * Rn + i), datf(k * Dn + 4), pd)
                     If npg_f = 0 Then
                         ' 999 marks an end for which even pg 0.04 fails. Later steps skip that end
                         ' and leave its results at 0.
@@ -292,7 +291,7 @@ Public Module Pile
         Next
         '軸力に対する耐力
         For k = 0 To 1
-            If datf(k * Dn + 0) < UNT1 Or datf(k * Dn + Sn + 1) < UNT1 Or dati(Sn * k) = 999 Then
+            If datf(k * Dn + 0) < UNT1 Or datf(k * Dn + 4) < UNT1 Or dati(Sn * k) = 999 Then
 
             Else
                 For i = 0 To 1
@@ -307,11 +306,11 @@ Public Module Pile
                         pd = 0
                     End If
                     If pd > UNT1 Then
-                        resf(Rn * k + Sn - 1 + i) = pd
+                        resf(Rn * k + 2 + i) = pd
                         ' The ratio is ME over moment capacity. pile_dsp flags ratios above 1.
-                        resf(Rn * k + Sn + 1 + i) = Math.Abs(datf(Dn * k + Sn + 1) / pd)
+                        resf(Rn * k + 4 + i) = Math.Abs(datf(Dn * k + 4) / pd)
                     Else
-                        resf(Rn * k + Sn + 1 + i) = 99.999
+                        resf(Rn * k + 4 + i) = 99.999
                     End If
                 Next
             End If
@@ -1051,11 +1050,11 @@ Public Module Pile
         Next ipr
         pr_print2(g, pr_font, pp(x), 11, data_str(0), 24, data_str(1))
         For ipr = 0 To 1
-            data_str(ipr) = pile_182(datf(ipr * Dn + Sn + 1), resf(ipr * Rn + 4))
+            data_str(ipr) = pile_182(datf(ipr * Dn + 4), resf(ipr * Rn + 4))
         Next ipr
         pr_print2(g, pr_font, pp(x), 11, data_str(0), 24, data_str(1))
         For ipr = 0 To 1
-            data_str(ipr) = pile_182(datf(ipr * Dn + Sn + 1), resf(ipr * Rn + 5))
+            data_str(ipr) = pile_182(datf(ipr * Dn + 4), resf(ipr * Rn + 5))
         Next ipr
         pr_print2(g, pr_font, pp(x), 11, data_str(0), 24, data_str(1))
 
@@ -1341,19 +1340,19 @@ Quit190:
                         End If
                     ElseIf pos = "NL" Then
                         If place <> -1 Then
-                            datf(place * Dn + Sn - 1) = str_to_float(s)
+                            datf(place * Dn + 2) = str_to_float(s)
                         End If
                     ElseIf pos = "NE" Then
                         If place <> -1 Then
-                            datf(place * Dn + Sn) = str_to_float(s)
+                            datf(place * Dn + 3) = str_to_float(s)
                         End If
                     ElseIf pos = "ME" Then
                         If place <> -1 Then
-                            datf(place * Dn + Sn + 1) = str_to_float(s)
+                            datf(place * Dn + 4) = str_to_float(s)
                         End If
                     ElseIf pos = "Qd" Then
                         If place <> -1 Then
-                            datf(place * Dn + Sn + 2) = str_to_float(s)
+                            datf(place * Dn + 5) = str_to_float(s)
                         End If
                     ElseIf pos = "主筋" Then
                         If place <> -1 Then
@@ -1447,10 +1446,10 @@ Quit190:
                 datf(Dn * 1) = if_data(i, 0)
                 ' Column 7 gives the head ME, column 8 the toe ME, and column 11 the shear at both
                 ' ends.
-                datf(Dn * 0 + Sn + 1) = if_data(i, 1)
-                datf(Dn * 1 + Sn + 1) = if_data(i, 2)
-                datf(Dn * 0 + Sn + 2) = if_data(i, 3)
-                datf(Dn * 1 + Sn + 2) = if_data(i, 3)
+                datf(Dn * 0 + 4) = if_data(i, 1)
+                datf(Dn * 1 + 4) = if_data(i, 2)
+                datf(Dn * 0 + 5) = if_data(i, 3)
+                datf(Dn * 1 + 5) = if_data(i, 3)
                 k = k + 1
                 ' Stored without calculation. Main bar counts stay 0, so the next calculation
                 ' sizes them.
@@ -1662,8 +1661,8 @@ Quit190:
             For k = 0 To 1
                 svf2(i, 2 + k) = resf(i * Rn + k)
             Next
-            svf2(i, 4) = datf0(i * Dn + Sn + 1)
-            svf2(i, 5) = datf0(i * Dn + Sn + 2)
+            svf2(i, 4) = datf0(i * Dn + 4)
+            svf2(i, 5) = datf0(i * Dn + 5)
         Next
 
         For i = 0 To 10
