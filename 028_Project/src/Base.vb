@@ -33,7 +33,7 @@ Public Module Base
     '新たに共通グローバル変数を追加した場合は，HYPR_VAR共通変数リストに追加してください．
     Public Const MAX_RESF As Integer = 53 'エラーメッセージの表示位置
     ''' <summary>
-    ''' Last index of the input array (19 values, 0 to 18); it also addresses resf column 18.
+    ''' Last index of the input array (19 values, 0 to 18).
     ''' </summary>
     Public Const Dn As Integer = 18       'データ個数
     ''' <summary>
@@ -288,15 +288,13 @@ Public Module Base
         For i = 0 To 1
             If ls(i) <> 0 Then
                 resf(i, 0) = resfd(i)       		'          'Ni
-                ' Column 18 is addressed through Dn, so changing Dn also moves the X moment
-                ' column.
-                resf(i, Dn) = resfd(11 + i) 	'          'Mti'
+                resf(i, 18) = resfd(11 + i) 	'          'Mti'
                 resf(i, 22) = resfd(13 + i) 	'          'Mti"
                 ' The short-term case adds in the long-term axial force and moments, so its row
                 ' holds totals.
                 If i = 1 Then    '          'Y方向の場合
                     resf(i, 0) += resfd(0)      '          'NLy=NLy+NL
-                    resf(i, Dn) += resfd(11)    '          'Mlxy=Mlxy+MLx
+                    resf(i, 18) += resfd(11)    '          'Mlxy=Mlxy+MLx
                     resf(i, 22) += resfd(13)    '          'Mlxy"=Mlxy"+MLx"
                 End If
                 ' Columns per case: 0 N, 1 self-weight, 2 total, 4/6 slab moment X/Y, 5/7 steel
@@ -315,7 +313,7 @@ Public Module Base
                 ' X direction: cantilevers x1 and x2 lie either side of a column of width Ax,
                 ' offset ex. A return of 1 means e/l reached 1/2; it is counted in k, which
                 ' outranks every other error code.
-                dat_ok = base_100(lx, ly, 0.01 * resfd(6), x1, x2, 0.01 * resfd(15), resf(i, 0), fy, resf(i, Dn), j, dati2(9), pm_tmp)
+                dat_ok = base_100(lx, ly, 0.01 * resfd(6), x1, x2, 0.01 * resfd(15), resf(i, 0), fy, resf(i, 18), j, dati2(9), pm_tmp)
                 If dat_ok > 0 Then
                     k += 1
                 End If
@@ -1199,11 +1197,9 @@ Public Module Base
                 Next
 
                 For kk = 0 To 1
-                    ' kk + Rn − 13 is column 12 or 13 (shear stress) and kk + Rn − 11 is column 14
-                    ' or 15 (punching); these indexes shift if Rn changes.
-                    Call num_out_32(kgcm2_to_nmm2(resf(i, kk + Rn - 13)), w)
+                    Call num_out_32(kgcm2_to_nmm2(resf(i, kk + 12)), w)
                     m_dsp(8 + 13 * kk + 26 * i) = Trim(w)
-                    If resf(i, kk + Rn - 13) > q(i) Then
+                    If resf(i, kk + 12) > q(i) Then
                         dsp_flag(8 + 13 * kk + 26 * i) = 1
                     End If
                     '                       '                   '最大応力度時の短期
@@ -1216,7 +1212,7 @@ Public Module Base
                             dsp_flag(9 + 13 * kk + 26 * i) = 1
                         End If
                     End If
-                    Call num_out_60(t_to_kn(resf(i, kk + Rn - 11)), w)
+                    Call num_out_60(t_to_kn(resf(i, kk + 14)), w)
                     m_dsp(11 + kk + 26 * i) = Trim(w)
                     '                       '                   '短期Qland
                     If kk = 0 Then
