@@ -24,7 +24,7 @@ Public Module Swall
     ''' <summary>
     ''' These bounds fix the work-file record: 20 Single inputs, 30 Single results, then 15 inputs
     ''' and 11 materials stored as 2-byte Short, which is 252 bytes of numbers per record. Sn is
-    ''' also used as resf(14) and as Kei_nmb(1), and MAX_RESF as resf(12), so changing them moves
+    ''' also used as resf(14), and MAX_RESF as resf(12), so changing them moves
     ''' more than array sizes.
     ''' </summary>
     Public Const Dn = 19, Sn = 14, Rn = 29, MAX_RESF = 12
@@ -229,9 +229,8 @@ Public Module Swall
         Next i
 
         ' Indexed like bar_d_c (0 = D10 … 10 = D41) and feeds round_mat in the cover deduction.
-        ' Kei_nmb(1) takes its 14 from Sn, so it shifts if Sn does.
         Kei_nmb(0) = 11
-        Kei_nmb(1) = Sn
+        Kei_nmb(1) = 14
         Kei_nmb(2) = 18
         Kei_nmb(3) = 21
         Kei_nmb(4) = 25
