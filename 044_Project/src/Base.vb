@@ -34,8 +34,7 @@ Public Module Base
     Public Const Rn As Integer = 21
     ''' <summary>
     ''' Beyond sizing dati2, the value 12 serves as a plain index (datf(12) = dt, resf(, 12) = X
-    ''' shear stress, m_dsp(12)). Loops use Snmax + 1 as 13, and the sketches pass it as a line
-    ''' style, so changing it moves all of these.
+    ''' shear stress), so changing it moves these too.
     ''' </summary>
     Public Const Snmax As Integer = 12
     ''' <summary>
@@ -52,10 +51,6 @@ Public Module Base
     ''' Slots 0 to 35, which max_dsp in base_c_dsp must not exceed.
     ''' </summary>
     Public m_dsp(35) As String
-    ''' <summary>
-    ''' Its value 35 also serves as the D35 diameter in base_c_152 and as a 35-unit spacing in the
-    ''' sketches, so it cannot be changed for one use alone.
-    ''' </summary>
     Public Const MAX_RESF As Integer = 35
     Private Const DATA_BYTE_OLD As Integer = 329
     ''' <summary>
@@ -139,9 +134,9 @@ Public Module Base
         '  長さ単位の変換
         datf(0) = 0.1 * datf(0)
         ' Pile diameter, spacings, edge distances, column sizes, D1, D2, dt and Df (indices 4 to
-        ' 13, with Snmax + 1 = 13) and the eccentricities are scaled by 0.1. The drawing and print
+        ' 13) and the eccentricities are scaled by 0.1. The drawing and print
         ' code multiplies by 10 to show the entered values.
-        For ji = 4 To Snmax + 1
+        For ji = 4 To 13
             datf(ji) = 0.1 * datf(ji)
         Next ji
         For ji = 18 To 19
@@ -714,10 +709,8 @@ Public Module Base
         Dim ji As Integer, nn As Integer, bt(1) As Integer, si(1, 1) As Single, dmax As Integer, dms(10) As Integer, sgl As Single
         Dim ti As Single, tc As Single, al As Single
 
-        ' dms(8) takes MAX_RESF, whose value 35 matches the D35 entry of bar_d_c. A change to
-        ' MAX_RESF changes this diameter.
         dms(0) = 10 : dms(1) = 13 : dms(2) = 16 : dms(3) = 19 : dms(4) = 22 : dms(5) = 25
-        dms(6) = 29 : dms(7) = 32 : dms(8) = MAX_RESF : dms(9) = 38 : dms(10) = 41
+        dms(6) = 29 : dms(7) = 32 : dms(8) = 35 : dms(9) = 38 : dms(10) = 41
         bt(0) = dati2(1) : bt(1) = dati2(2)
         ' 主筋の許容応力度
         For ji = 0 To 1
@@ -996,8 +989,8 @@ Public Module Base
         Dim ji As Integer, nn As Integer, dsp(1) As Single, fa(1) As Single, mr As Single, ltmp As String, scn(7) As Integer
 
         ' scn maps resf 4 to 11 to display slots; 0 skips the bond stresses 9 and 11, which are
-        ' handled below. scn(6) uses Snmax for its value 12.
-        scn(0) = 4 : scn(1) = 5 : scn(2) = 10 : scn(3) = 11 : scn(4) = 6 : scn(5) = 0 : scn(6) = Snmax : scn(7) = 0
+        ' handled below.
+        scn(0) = 4 : scn(1) = 5 : scn(2) = 10 : scn(3) = 11 : scn(4) = 6 : scn(5) = 0 : scn(6) = 12 : scn(7) = 0
         For ji = 0 To max_dsp
             m_dsp(ji) = "" : dsp_flag(ji) = 0
         Next ji
@@ -1106,14 +1099,11 @@ Public Module Base
             Call Nline(g, x0 + 50 - kei, y0 + 41, x0 + 50 - kei, y0 + 60, COL3, 0, 1)
             Call Nline(g, x0 + 50 + kei, y0 + 41, x0 + 50 + kei, y0 + 60, COL3, 0, 1)
             Call Nline(g, x0 + 50 - kei, y0 + 60, x0 + 50 + kei, y0 + 60, COL3, 2, 1)
-            ' Snmax is passed for its value 12 as the style argument of the centre line.
-            Call Nline(g, x0 + 50, y0 + 10, x0 + 50, y0 + 180, Snmax, 2, 1)
+            Call Nline(g, x0 + 50, y0 + 10, x0 + 50, y0 + 180, 12, 2, 1)
             ' スパン
             Call Nline(g, x0 + 15, y0 + 208, x0 + 85, y0 + 208, COL2, 0, 1)
             For ji = 0 To 2
-                ' MAX_RESF is used for its value 35, the tick spacing on the 70-wide single-pile
-                ' cap, giving ticks at 15, 50 and 85.
-                Call Nline(g, x0 + 15 + MAX_RESF * ji, y0 + 200, x0 + 15 + MAX_RESF * ji, y0 + 208, COL2, 0, 1)
+                Call Nline(g, x0 + 15 + 35 * ji, y0 + 200, x0 + 15 + 35 * ji, y0 + 208, COL2, 0, 1)
             Next ji
             Call Nprint(g, x0 + 24, y0 + 210, "Ex", 0)
             Call Nprint(g, x0 + 60, y0 + 210, "Ex", 0)
@@ -1154,7 +1144,7 @@ Public Module Base
                 Call Nline(g, x0 + sn(nn, ie), y0 + 200, x0 + sn(nn, ie), y0 + 208, COL2, 0, 1)
             Next ie
             For ie = 0 To ji - 1
-                Call Nline(g, x0 + sn(nn, ie), y0 + 10, x0 + sn(nn, ie), y0 + 180, Snmax, 2, 1)
+                Call Nline(g, x0 + sn(nn, ie), y0 + 10, x0 + sn(nn, ie), y0 + 180, 12, 2, 1)
             Next ie
             Call Nprint(g, x0 + sn(nn, 0) / 2 - 8, y0 + 210, "Ex", 0)
             Call Nprint(g, x0 + (100 + sn(nn, ji - 1)) / 2 - 8, y0 + 210, "Ex", 0)
@@ -1266,7 +1256,7 @@ Public Module Base
         Call Nbox(g, x0, y0 + 105, x0 + 100, y0 + 170, COL1)
         For ix = 0 To 1
             For iy = 0 To 2
-                Call Ncircle(g, x0 + 15 + MAX_RESF * iy, y0 + 120 + MAX_RESF * ix, kei, COL3)
+                Call Ncircle(g, x0 + 15 + 35 * iy, y0 + 120 + 35 * ix, kei, COL3)
             Next iy
         Next ix
         Call b_shape_18(g, x0, y0, x0 + 37, y0 + 127, x0 + 63, y0 + 147)
@@ -1295,25 +1285,25 @@ Public Module Base
         ElseIf pile = 7 Then
             For ix = 0 To 1
                 For iy = 0 To 1
-                    Call Ncircle(g, x0 + 32 + MAX_RESF * iy, y(1 + ix * 2), kei, COL3)
+                    Call Ncircle(g, x0 + 32 + 35 * iy, y(1 + ix * 2), kei, COL3)
                 Next iy
             Next ix
             For iy = 0 To 2
-                Call Ncircle(g, x0 + 15 + MAX_RESF * iy, y(2), kei, COL3)
+                Call Ncircle(g, x0 + 15 + 35 * iy, y(2), kei, COL3)
             Next iy
         ElseIf pile = 8 Then
             For ix = 0 To 1
                 For iy = 0 To 2
-                    Call Ncircle(g, x0 + 15 + MAX_RESF * iy, y(1 + ix * 2), kei, COL3)
+                    Call Ncircle(g, x0 + 15 + 35 * iy, y(1 + ix * 2), kei, COL3)
                 Next iy
             Next ix
             For iy = 0 To 1
-                Call Ncircle(g, x0 + 32 + MAX_RESF * iy, y(2), kei, COL3)
+                Call Ncircle(g, x0 + 32 + 35 * iy, y(2), kei, COL3)
             Next iy
         Else
             For ix = 0 To 2
                 For iy = 0 To 2
-                    Call Ncircle(g, x0 + 15 + MAX_RESF * iy, y(1 + ix), kei, COL3)
+                    Call Ncircle(g, x0 + 15 + 35 * iy, y(1 + ix), kei, COL3)
                 Next iy
             Next ix
         End If
@@ -1422,7 +1412,7 @@ Public Module Base
             datf(ix) = datf0(ix)
         Next
         datf(0) = 0.1 * datf(0)
-        For ix = 4 To Snmax + 1
+        For ix = 4 To 13
             datf(ix) = 0.1 * datf(ix)
         Next ix
         For ix = 18 To 19
@@ -1705,12 +1695,12 @@ Public Module Base
 
         ' 杭芯線（縦）
         For ix = 1 To xn - 1
-            Call Nline(g, x(ix), y0 + 90 - d, x(ix), y0 + 235, Snmax, 2, 1)
+            Call Nline(g, x(ix), y0 + 90 - d, x(ix), y0 + 235, 12, 2, 1)
         Next ix
 
         ' 杭芯線（横）
         For iy = 1 To yn - 1
-            Call Nline(g, x0 - 10, y(iy), x0 + fh + 10, y(iy), Snmax, 2, 1)
+            Call Nline(g, x0 - 10, y(iy), x0 + fh + 10, y(iy), 12, 2, 1)
         Next iy
 
     End Sub
@@ -2000,7 +1990,7 @@ Public Module Base
             datf(ix) = datf0(ix)
         Next
         datf(0) = 0.1 * datf(0)
-        For ix = 4 To Snmax + 1
+        For ix = 4 To 13
             datf(ix) = 0.1 * datf(ix)
         Next ix
         For ix = 18 To 19
