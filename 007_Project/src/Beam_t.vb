@@ -422,7 +422,7 @@ Public Module Beam_t
             If n >= 6 And n <> 12 And n < MAX_RESF Then
                 fd = CType(2 * fd, Single)  'V9.3
             End If
-            xx = CType(datf(0), Single)
+            xx = datf(0)
             If dati(3) = 2 Then xx = CType(datf(0) / (dati(11) + 1), Single)    'V6.2
             resf(30) = CType(fd * xx * xx / 8, Single)
             xx = 100 * xx
@@ -642,8 +642,8 @@ Public Module Beam_t
             m_dsp(6 + 7 * j) = "(1/" + civ + ")"
         Next j
 
-        m_dsp(14) = Format(resf(21), "##0.00")
-        If resf(21) > 1 Then dsp_flag(14) = 1
+        m_dsp(MAX_RESF) = Format(resf(21), "##0.00")
+        If resf(21) > 1 Then dsp_flag(MAX_RESF) = 1
 
     End Sub
 
@@ -1259,7 +1259,7 @@ Public Module Beam_t
         If jaku > 0 Then
             lxkz = CType(wk(0) / (jaku + 1), Single)
         Else
-            lxkz = CType(wk(0), Single)
+            lxkz = wk(0)
         End If
 
         '梁の本数分の出力(横方向配置のみ)

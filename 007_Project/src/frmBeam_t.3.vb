@@ -331,12 +331,12 @@ Partial Public Class frmBeam_t
     '-----  結果の表示  ---------------------------------------------------
     Private Sub show_res()
 
-        Dim re_flg(14) As Integer
+        Dim re_flg(MAX_RESF) As Integer
 
-        beam_t_dsp(datf1, dati3, resf, re_flg, 14)
+        beam_t_dsp(datf1, dati3, resf, re_flg, MAX_RESF)
 
         ' A nonzero flag from beam_t_dsp shows that entry in red; zero shows it in black.
-        For i As Integer = 0 To 14
+        For i As Integer = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If re_flg(i) = 0 Then
                 lblResf(i).ForeColor = Color.Black

@@ -292,10 +292,10 @@ Partial Public Class frmBeam_t0
         frm_act = 0
     End Sub
     Private Sub show_res()
-        Dim dsp_onbox(14) As Integer
-        beam_t_dsp(datf1, dati3, resf, dsp_onbox, 14)
+        Dim dsp_onbox(MAX_RESF) As Integer
+        beam_t_dsp(datf1, dati3, resf, dsp_onbox, MAX_RESF)
         Dim i As Integer
-        For i = 0 To 14
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             ' A nonzero dsp_onbox flag from beam_t_dsp shows that value in red.
             If dsp_onbox(i) = 0 Then
