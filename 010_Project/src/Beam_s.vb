@@ -50,7 +50,7 @@ Module Beam_s
 		cur_name = ""
 		cur_path = ""
 		pr_xw = 82
-		pr_yw = Rn
+		pr_yw = 16
 		PicScale = 0.686
 
 		MainFormWidth = 712 '標準

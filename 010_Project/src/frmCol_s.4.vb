@@ -24,11 +24,9 @@ Partial Public Class frmCol_s
     '----- データ入出力 -----
     Private Function do_read(ByVal n As Integer) As Integer
         do_read = Beam_s.col_s_ref(datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, title, n)
-        Return do_read
     End Function
     Private Function do_write(ByVal n As Integer) As Integer
         do_write = Beam_s.col_s_170(datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, title, n, 0)
-        Return do_write
     End Function
 
     '----- status set -----
