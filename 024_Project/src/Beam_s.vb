@@ -115,7 +115,7 @@ Module Beam_s
         Dim udef_flg As Integer
         Dim lf, nst, i, j, lcalf As Integer
         Dim bh, tr, fc As Single
-        Dim moment_m, shear_q, delmf As Single
+        Dim r0, r1, delmf As Single
         Dim nk(2) As Integer
         Dim sp(5), cipf(4) As Single
         Dim ai(7) As Single
@@ -234,8 +234,8 @@ Module Beam_s
         Else
             m0_flg = dati3(11)
             sp(0) = datf1(0)
-            moment_m = 0.0#
-            shear_q = 0.0#
+            r0 = 0.0#
+            r1 = 0.0#
 
             For i = 0 To 2
 
@@ -263,8 +263,8 @@ Module Beam_s
                     Else
                         resf(0) = resf(0) + c0(1)
                     End If
-                    moment_m = moment_m + c0(4)
-                    shear_q = shear_q + c0(5)
+                    r0 = r0 + c0(4)
+                    r1 = r1 + c0(5)
 
                     Call delt_100(nst, sp)
                     If dati2(i) = 1 Then delta = 2.0# * delta
@@ -277,15 +277,15 @@ Module Beam_s
 
             ' For a simple beam the larger of the summed c0(4) and c0(5) totals is the shear.
             If dati3(9) = 0 Then
-                If moment_m > shear_q Then
-                    resf(1) = moment_m
+                If r0 > r1 Then
+                    resf(1) = r0
                 Else
-                    resf(1) = shear_q
+                    resf(1) = r1
                 End If
             ElseIf dati3(9) = 1 Then
-                resf(1) = shear_q
+                resf(1) = r1
             Else
-                resf(1) = moment_m
+                resf(1) = r0
             End If
             ' The factor of 1,000,000 is applied once, after all patterns are summed.
             resf(10) = resf(10) * 1000 * 1000
@@ -295,16 +295,16 @@ Module Beam_s
         tr = Math.Abs(datf1(12))
         If dati3(9) = 0 And bh + tr > EPS Then
             If bh > tr Then
-                shear_q = bh
+                r1 = bh
             Else
-                shear_q = tr
+                r1 = tr
             End If
             ' resf(2) is still zero here; self-weight moment comes later in beam_s_cal. The
             ' midspan moment shifts by the mean end moment, and the larger end moment governs if
             ' it is bigger.
             resf(0) = Math.Abs(resf(0) - (datf1(11) + datf1(12)) / 2.0#)
-            If shear_q > Math.Abs(resf(0) + resf(2)) Then
-                resf(0) = shear_q
+            If r1 > Math.Abs(resf(0) + resf(2)) Then
+                resf(0) = r1
                 resf(2) = 0.0#
             End If
             ' Span in cm: L = 6 gives 600, and the deflection drops by 100·(M1+M2)·600²/16.
@@ -366,7 +366,7 @@ Module Beam_s
         Dim ftt_rate, ftb_rate, bpt_rate, n_c As Single
         Dim ae, va, qa, fc_c As Single
         Dim k_rat As Single
-        Dim sinx, cosx, asnp, disn, shear_q, aia, alfa_n, alfa_a As Single
+        Dim sinx, cosx, asnp, disn, wk, aia, alfa_n, alfa_a As Single
         Dim stress_st As Single = 0
         Dim smd(1) As Single
 
@@ -406,22 +406,22 @@ Module Beam_s
         ElseIf dati(0) = 13 Then
             nst = 10
         End If
-        shear_q = Math.Abs(datf(2))
+        wk = Math.Abs(datf(2))
         ' nst 6 measures the tilt from a 45 degree axis. The angle is in degrees, converted to
         ' radians; with no tilt cos stays 1 and sin 0.
         If nst = 6 Then
-            shear_q = shear_q + 45.0#
+            wk = wk + 45.0#
         End If
-        If shear_q > EPS Then
-            shear_q = shear_q * PI / 180
-            cosx = Math.Cos(shear_q)
-            sinx = Math.Sin(shear_q)
+        If wk > EPS Then
+            wk = wk * PI / 180
+            cosx = Math.Cos(wk)
+            sinx = Math.Sin(wk)
         End If
 
         ' Self weight is added only when dati(3) is 0, with wf = 1000*datf(9).
         If dati(3) = 0 Then
-            shear_q = 1000 * datf(9)
-            Call beam_s_wht(nst, sp, dati(4), shear_q, ai(6), stress_st)
+            wk = 1000 * datf(9)
+            Call beam_s_wht(nst, sp, dati(4), wk, ai(6), stress_st)
             aia = datf(0)
             ' Simple and two-span beams use wL²/8 and wL/2; the cantilever uses wL²/2 and wL.
             If dati(9) < 2 Then
@@ -448,34 +448,34 @@ Module Beam_s
         ' resf(17) stays 0.
         If dati(9) < 2 And (dati(0) <= 3 Or dati(0) = 11) And _
             datf(6) > EPS And datf(7) > EPS Then
-            shear_q = datf(14)
-            shear_q = 10 * shear_q
+            wk = datf(14)
+            wk = 10 * wk
             Call beam_s_cpx(0.1 * datf(6), 0.1 * datf(7), 0.1 * datf(8), _
-                sp(0) / 10, ai, shear_q, dati(12), dati(13), kentei)
+                sp(0) / 10, ai, wk, dati(12), dati(13), kentei)
             c_fb1 = stl_f(stl_mat) / 1.5
             lcalf = lcalf + 1
         Else
             ' Cantilever: r = (L - lb)/L and C = 1.75 - 1.05r + 0.3r², clamped to 1.0-2.3. r = 0
             ' gives 1.75.
             If dati(9) = 2 And datf(1) > EPS Then
-                shear_q = (datf(0) - datf(1)) / datf(0)
-                If shear_q < EPS Then shear_q = 0.0#
-                bpt_rate = 1.75 - 1.05 * shear_q + 0.3 * shear_q * shear_q
+                wk = (datf(0) - datf(1)) / datf(0)
+                If wk < EPS Then wk = 0.0#
+                bpt_rate = 1.75 - 1.05 * wk + 0.3 * wk * wk
                 If bpt_rate < 1.0# Then
                     bpt_rate = 1.0!
                 ElseIf bpt_rate > 2.3 Then
                     bpt_rate = 2.3!
                 End If
-                k_rat = shear_q
+                k_rat = wk
             ElseIf dati(9) = 0 And datf(1) > EPS Then
                 If Not dati(7) = 0 Then
-                    shear_q = Math.Abs(resf(0) + resf(2))
-                    If shear_q > EPS Then
+                    wk = Math.Abs(resf(0) + resf(2))
+                    If wk > EPS Then
                         stl_ftt = datf(0) / 2 - datf(1)
                         If stl_ftt < EPS Then stl_ftt = 0.0#
-                        ftt_rate = -4 * shear_q * stl_ftt * stl_ftt / (datf(0) * datf(0))
-                        ftt_rate = ftt_rate + 4 * shear_q * stl_ftt / datf(0)
-                        ftb_rate = ftt_rate / shear_q
+                        ftt_rate = -4 * wk * stl_ftt * stl_ftt / (datf(0) * datf(0))
+                        ftt_rate = ftt_rate + 4 * wk * stl_ftt / datf(0)
+                        ftb_rate = ftt_rate / wk
                         bpt_rate = 1.75 - 1.05 * ftb_rate + 0.3 * ftb_rate * ftb_rate
                         If bpt_rate < 1.0# Then
                             bpt_rate = 1.0!
@@ -525,9 +525,9 @@ Module Beam_s
             ' marks this.
             qa = 0.1 * sp(0) / 1.4142
             va = qa - ai(5) * 1.4142
-            shear_q = Math.Abs(sinx * asnp / (ai(2) / qa))
-            shear_q = shear_q + Math.Abs(cosx * asnp / (ai(3) / va))
-            resf(7) = shear_q / stl_ftt
+            wk = Math.Abs(sinx * asnp / (ai(2) / qa))
+            wk = wk + Math.Abs(cosx * asnp / (ai(3) / va))
+            resf(7) = wk / stl_ftt
             cst_flg = 7
         End If
 
@@ -538,14 +538,14 @@ Module Beam_s
             If Not nst = 6 Then
                 resf(12) = Math.Abs(aia / (ae * ai(1)))
                 If datf(2) > EPS Then
-                    shear_q = cosx * resf(12)
+                    wk = cosx * resf(12)
                     alfa_n = sinx * aia / (ae * ai(2))
-                    resf(12) = Math.Sqrt(shear_q * shear_q + alfa_n * alfa_n)
+                    resf(12) = Math.Sqrt(wk * wk + alfa_n * alfa_n)
                 End If
             Else
-                shear_q = sinx * aia / (ae * ai(2))
+                wk = sinx * aia / (ae * ai(2))
                 alfa_n = cosx * aia / (ae * ai(3))
-                resf(12) = Math.Sqrt(shear_q * shear_q + alfa_n * alfa_n)
+                resf(12) = Math.Sqrt(wk * wk + alfa_n * alfa_n)
             End If
         End If
         ' Bolts are checked only for simple and two-span beams; a cantilever's count is forced to
@@ -554,15 +554,15 @@ Module Beam_s
         If dati(9) < 2 Then
             Call blt_qa(qa)
             If dati(8) = 1 Then qa = 1.5 * qa
-            shear_q = 0.0#
+            wk = 0.0#
             aia = kn_to_t(resf(1) + resf(3))
             alfa_n = kn_to_t(datf(5))
             aia = aia * aia + alfa_n * alfa_n
-            If aia > EPS Then shear_q = Math.Sqrt(aia)
+            If aia > EPS Then wk = Math.Sqrt(aia)
             If dati(2) = 0 Then
-                dati(2) = Int(shear_q / qa) + 1.0!
+                dati(2) = Int(wk / qa) + 1.0!
             End If
-            resf(9) = Math.Abs(shear_q / (qa * dati(2)))
+            resf(9) = Math.Abs(wk / (qa * dati(2)))
         Else
             dati(2) = 0
         End If
@@ -579,18 +579,18 @@ Module Beam_s
             ' Of the two combined checks the larger is kept. cst_flg records which (1, 2 or 5, or
             ' 8 for nst 6), and beam_s_181 prints either a sum or a split term from it.
             If Not nst = 6 Or resf(7) < EPS Then
-                shear_q = n_c / ai(0) / fc_c + resf(7)
+                wk = n_c / ai(0) / fc_c + resf(7)
                 alfa_n = cosx * asnp / ai(3) / stl_ftt + _
                     sinx * asnp / ai(4) / stl_ftt
                 disn = alfa_n - n_c / ai(0) / stl_ftt
                 If resf(7) < EPS Then
                     cst_flg = 5
                     resf(6) = fc_c
-                    resf(8) = shear_q
-                ElseIf shear_q > disn Then
+                    resf(8) = wk
+                ElseIf wk > disn Then
                     cst_flg = 1
                     resf(6) = fc_c
-                    resf(8) = shear_q - resf(7)
+                    resf(8) = wk - resf(7)
                 Else
                     cst_flg = 2
                     resf(7) = alfa_n
@@ -600,10 +600,10 @@ Module Beam_s
                 cst_flg = 8
                 qa = 0.1 * sp(0) / 1.4142
                 va = qa - ai(5) * 1.4142
-                shear_q = Math.Abs(sinx * asnp / (ai(2) / qa))
-                shear_q = shear_q + Math.Abs(cosx * asnp / (ai(3) / va))
+                wk = Math.Abs(sinx * asnp / (ai(2) / qa))
+                wk = wk + Math.Abs(cosx * asnp / (ai(3) / va))
                 resf(6) = fc_c
-                resf(7) = shear_q / stl_ftt
+                resf(7) = wk / stl_ftt
                 resf(8) = n_c / ai(0) / fc_c
             End If
         ElseIf n_c < (-1 * EPS) Then
@@ -613,11 +613,11 @@ Module Beam_s
             disn = blt_r(blt_d) + blt_h
 
             If nst <= 4 Or nst = 6 Or nst = 8 Or nst = 10 Then
-                shear_q = 0.1 * sp(2)
+                wk = 0.1 * sp(2)
             Else
-                shear_q = 0.1 * sp(3)
+                wk = 0.1 * sp(3)
             End If
-            disn = disn * shear_q
+            disn = disn * wk
             If nst >= 8 And nst <= 11 Then disn = 2 * disn
             If disn < ai(0) Then ai(0) = ai(0) - disn
             If resf(7) < EPS Then
@@ -628,9 +628,9 @@ Module Beam_s
                     sinx * asnp / ai(4) / stl_ftt
                 alfa_a = cosx * asnp / ai(3) / c_fb1 + _
                     sinx * asnp / ai(4) / c_fb1
-                shear_q = alfa_n - n_c / ai(0) / stl_ftt
+                wk = alfa_n - n_c / ai(0) / stl_ftt
                 disn = alfa_a + n_c / ai(0) / c_fb1
-                If shear_q > disn Then
+                If wk > disn Then
                     cst_flg = 3
                     resf(7) = alfa_n
                     resf(8) = -1 * n_c / ai(0) / stl_ftt

@@ -26,11 +26,9 @@ Partial Public Class frmBeam_s
     '----- データ入出力 -----
     Private Function do_read(ByVal n As Integer) As Integer
         do_read = Beam_s.beam_s_ref(datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, dat_name, title, n)
-        Return do_read
     End Function
     Private Function do_write(ByVal n As Integer) As Integer
         do_write = Beam_s.beam_s_170(datf1, datf2, datf3, dati1, dati2, dati3, opt, resf, dat_name, title, n, 0)
-        Return do_write
     End Function
 
     '----- status set -----
@@ -682,12 +680,12 @@ Partial Public Class frmBeam_s
     '----- 結果リストの表示 -----
     Private Sub show_res()
 
-        Dim eflag(20) As Integer
+        Dim eflag(MAX_RESF) As Integer
         Dim i As Integer
 
         ' eflag has 21 entries, one per result line. A nonzero flag shows that line in red.
-        Beam_s.beam_s_dsp(datf1, dati3, resf, eflag, 20)
-        For i = 0 To 20
+        Beam_s.beam_s_dsp(datf1, dati3, resf, eflag, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = Beam_s.m_dsp(i)
             If eflag(i) = 0 Then
                 lblResf(i).ForeColor = Color.Black

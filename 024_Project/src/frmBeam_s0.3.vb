@@ -640,10 +640,10 @@ Partial Public Class frmBeam_s0
 
 	Private Sub show_res()
 
-		Dim rflg(20) As Integer
-		Call Beam_s.beam_s_dsp(datf1, dati3, resf, rflg, 20)
+		Dim rflg(MAX_RESF) As Integer
+		Call Beam_s.beam_s_dsp(datf1, dati3, resf, rflg, MAX_RESF)
 		Dim i As Integer
-		For i = 0 To 20
+		For i = 0 To MAX_RESF
 			lblResf(i).Text = Beam_s.m_dsp(i)
 			' A nonzero flag marks a failed check, and the value is shown in red.
 			If rflg(i) = 0 Then
