@@ -1758,21 +1758,21 @@ Public Module Beam_n
         Dim resi(5) As Integer
         Dim title As String
         Dim rec_ct As Integer
-        Dim rec As System.Xml.XmlTextReader
+        Dim reader As System.Xml.XmlTextReader
         '
         rec_ct = 0
-        rec = New System.Xml.XmlTextReader(XmlFileName)
+        reader = New System.Xml.XmlTextReader(XmlFileName)
         ' External resources such as DTDs are not resolved.
-        rec.XmlResolver = Nothing
+        reader.XmlResolver = Nothing
         If System.IO.File.Exists(FilWrk) Then
             Call FileCopy(FilWrk, FilTmp)
             System.IO.File.Delete(FilWrk)
         End If
         Try
-            While rec.Read
-                If rec.NodeType = XmlNodeType.Element AndAlso rec.Name = "Record" Then
+            While reader.Read
+                If reader.NodeType = XmlNodeType.Element AndAlso reader.Name = "Record" Then
                     Call beam_n_init(datf1, datf2, dati, opt, resf, resi, title)
-                    If beam_n_201(datf1, datf2, dati, opt, resf, resi, title, rec) > 0 Then
+                    If beam_n_201(datf1, datf2, dati, opt, resf, resi, title, reader) > 0 Then
                         rec_ct = rec_ct + 1
                         ' Stored with flag 1, so results stay zero until the record is
                         ' recalculated.
@@ -1784,7 +1784,7 @@ Public Module Beam_n
             rec_ct = 0
         End Try
 
-        rec.Close()
+        reader.Close()
         If rec_ct = 0 Then
             Call err_100(80, 0)
             If System.IO.File.Exists(FilTmp) Then

@@ -309,12 +309,12 @@ Partial Public Class frmBeam_n
 
     Private Sub show_res()
         Dim i As Integer
-        Dim flg(27) As Integer
+        Dim flg(MAX_RESF) As Integer
 
         ' beam_n_dsp fills m_dsp with the 28 texts and sets a nonzero flg entry for each value to
         ' show in red.
-        beam_n_dsp(resf, resi, flg, 27)
-        For i = 0 To 27
+        beam_n_dsp(resf, resi, flg, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If flg(i) = 0 Then
                 lblResf(i).ForeColor = System.Drawing.Color.Black

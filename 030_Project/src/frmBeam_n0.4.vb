@@ -420,10 +420,10 @@ Partial Public Class frmBeam_n0
     Private Sub show_res()
 
         Dim i As Integer
-        Dim blNg(27) As Integer
+        Dim blNg(MAX_RESF) As Integer
 
-        Call beam_n_dsp(resf, resi, blNg, 27)
-        For i = 0 To 27
+        Call beam_n_dsp(resf, resi, blNg, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             ' Nonzero flags from beam_n_dsp show the value in red. blNg holds 28 entries, 0 to 27.
             If blNg(i) = 0 Then
