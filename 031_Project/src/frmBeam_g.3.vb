@@ -279,11 +279,11 @@ Partial Public Class frmBeam_g
 	
 	Private Sub show_res()
 		Dim i As Integer
-		Dim n(26) As Integer
+		Dim n(MAX_RESF) As Integer
 		
 		' n receives one flag per label. Any nonzero flag shows that value in red.
-		beam_g_dsp(dati, resf, n, 26)
-		For i = 0 To 26
+		beam_g_dsp(dati, resf, n, MAX_RESF)
+		For i = 0 To MAX_RESF
 			lblResf(i).Text = m_dsp(i)
 			If n(i) = 0 Then
 				lblResf(i).ForeColor = System.Drawing.Color.Black

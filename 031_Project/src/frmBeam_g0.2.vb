@@ -280,11 +280,11 @@ Partial Public Class frmBeam_g0
     Private Sub show_res()
 
         Dim i As Integer, n As Integer()
-        ReDim n(26)
+        ReDim n(MAX_RESF)
         ' beam_g_dsp fills one flag per label, and any non-zero flag turns that result red.
-        beam_g_dsp(dati, resf, n, 26)
+        beam_g_dsp(dati, resf, n, MAX_RESF)
 
-        For i = 0 To 26
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If n(i) = 0 Then
                 lblResf(i).ForeColor = System.Drawing.Color.Black
