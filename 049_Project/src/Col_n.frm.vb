@@ -446,11 +446,11 @@ Partial Public Class frmCol_n0
     Private Sub show_res()
 
         Dim i As Integer
-        Dim dsp_type(22) As Integer
+        Dim dsp_type(MAX_RESF) As Integer
 
-        col_n_dsp(resf, resi, dsp_type, 22)
+        col_n_dsp(resf, resi, dsp_type, MAX_RESF)
 
-        For i = 0 To 22
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             ' A nonzero dsp_type from col_n_dsp shows the value in red.
             If dsp_type(i) = 0 Then

@@ -1131,7 +1131,7 @@ Module Col_n
     ''' </summary>
     Public Function col_n_180(ByVal g As System.Drawing.Graphics) As Integer
         '印刷
-        Dim i, count2, func, last_data, max_data As Integer
+        Dim i, count2, ret, last_data, max_data As Integer
         Dim datf1(Dn) As Single
         Dim datf2(7) As Single
         Dim dati(12) As Integer
@@ -1165,11 +1165,11 @@ Module Col_n
             Next
         End If
         For i = max_data To count2
-            func = 1
+            ret = 1
             If pr_some_data = 1 Then
-                func = onoff(i)
+                ret = onoff(i)
             End If
-            If func <> 0 Then
+            If ret <> 0 Then
                 If col_n_ref(datf1, datf2, dati, opt, resf, resi, title, i) > 0 Then
                     col_n_181(g, datf1, datf2, dati, opt, resf, resi, title)
                     count = count + 1
@@ -1196,7 +1196,7 @@ Module Col_n
             ByVal resi() As Integer, ByVal title As String)
         'データ印刷
         Dim i, j, indx As Integer
-        Dim line As Single
+        Dim k As Single
         Dim ts As String
         Dim snb As Integer
         Dim wf(4) As Single, wf2(7) As Single
@@ -1209,7 +1209,7 @@ Module Col_n
         pr_title_print(g, title, 0)
         pr_box(g, 0, line_h, pr_xw * chrx, (pr_yw - 1) * line_h, 1)
 
-        line = 47
+        k = 47
         indx = 0
         Select Case dati(0)
             Case 0, 1, 2, 3 'H型綱,溝型鋼,I型綱,BH
@@ -1359,7 +1359,7 @@ Module Col_n
             pr_print4(g, prn_font, 13 + j, 14, wt(0), 23, wt(2), 30, wt(1), 39, wt(3))
         Next
         '
-        line = line + 1
+        k = k + 1
         Dim lx As Single
         lx = 1
         wt(0) = "lkx = "
@@ -1368,23 +1368,23 @@ Module Col_n
             wt(i) = wt(i) & Format(datf1(i), "##0.00") & "m"
         Next
         lx = lx + 1
-        pr_print1(g, prn_font, lx, line, wt(0) & wt(1))
+        pr_print1(g, prn_font, lx, k, wt(0) & wt(1))
         wt(0) = "λx = "
         wt(1) = ", λy = "
         For i = 0 To 1
             wt(i) = wt(i) & Format(resf(41 + i), "###0.0")
         Next
         lx = lx + 1
-        pr_print1(g, prn_font, lx, line, wt(0) & wt(1))
+        pr_print1(g, prn_font, lx, k, wt(0) & wt(1))
         If indx <> 1 And indx <> 2 And datf1(2) > EPS Then
             wt(0) = "lb = "
             wt(0) = wt(0) & Format(datf1(2), "##0.00") & "m"
             lx = lx + 1
-            pr_print1(g, prn_font, lx, line, wt(0))
+            pr_print1(g, prn_font, lx, k, wt(0))
         ElseIf dati(2) = 1 And datf1(19) > EPS Then
             wt(0) = "充填コンクリート Fc" & Format(Int(datf1(19) + EPS), "####")
             lx = lx + 1
-            pr_print1(g, prn_font, lx, line, wt(0))
+            pr_print1(g, prn_font, lx, k, wt(0))
         End If
         If indx <> 3 Then
             For i = 0 To 1
@@ -1407,13 +1407,13 @@ Module Col_n
             num_out_41(resf(43), ts)
             wt(0) = wt(0) & ts & wt(1)
             lx = lx + 1
-            pr_print1(g, prn_font, lx, line, wt(0))
+            pr_print1(g, prn_font, lx, k, wt(0))
             If indx = 0 Then
                 wt(0) = "       ウェブ  "
                 num_out_41(resf(44), ts)
                 wt(0) = wt(0) & ts & wt(2)
                 lx = lx + 1
-                pr_print1(g, prn_font, lx, line, wt(0))
+                pr_print1(g, prn_font, lx, k, wt(0))
             End If
         End If
         ' Tube materials 0 and 2 print as STKR or STK names, and col_n_201 maps these names
@@ -1438,10 +1438,10 @@ Module Col_n
 
         If dati(10) = 0 Then
             lx = lx + 1
-            pr_print1(g, prn_font, lx, line, "使用鋼材: " & wt(0))
+            pr_print1(g, prn_font, lx, k, "使用鋼材: " & wt(0))
         Else
             lx = lx + 1
-            pr_print1(g, prn_font, lx, line, "使用鋼材: " & wt(0) & " 短期扱い")
+            pr_print1(g, prn_font, lx, k, "使用鋼材: " & wt(0) & " 短期扱い")
         End If
 
         lx = lx + 1
@@ -1453,11 +1453,11 @@ Module Col_n
                 wt(1) = "無視"
             End If
             lx = lx + 1
-            pr_print1(g, prn_font, lx, line, wt(0) & wt(1))
+            pr_print1(g, prn_font, lx, k, wt(0) & wt(1))
             num_out_22(datf1(21), ts)
             wt(0) = "ウェブの有効率: " & ts
             lx = lx + 1
-            pr_print1(g, prn_font, lx, line, wt(0))
+            pr_print1(g, prn_font, lx, k, wt(0))
         End If
         wt(0) = "長期の二軸曲げ: "
         If dati(8) = 0 Then
@@ -1466,23 +1466,23 @@ Module Col_n
             wt(1) = "無視"
         End If
         lx = lx + 1
-        pr_print1(g, prn_font, lx, line, wt(0) & wt(1))
+        pr_print1(g, prn_font, lx, k, wt(0) & wt(1))
         If dati(0) = 4 And dati(9) = 1 Then
             wt(0) = "冷間成形角形鋼管の"
             lx = lx + 1
-            pr_print1(g, prn_font, lx, line, wt(0))
+            pr_print1(g, prn_font, lx, k, wt(0))
             num_out_22(datf1(22), ts)
             wt(0) = "地震時応力割増し率: " & ts
             lx = lx + 1
-            pr_print1(g, prn_font, lx, line, wt(0))
+            pr_print1(g, prn_font, lx, k, wt(0))
         End If
-        line = line - 1
-        pr_line(g, 0, 3 * line_h, line * chrx, 3 * line_h, 0, 1)
-        pr_line(g, 0, 4 * line_h, line * chrx, 4 * line_h, 0, 1)
-        pr_line(g, 0, 8 * line_h, line * chrx, 8 * line_h, 0, 1)
-        pr_line(g, 0, 13 * line_h, line * chrx, 13 * line_h, 0, 1)
-        pr_line(g, 15 * chrx, 2 * line_h, line * chrx, 2 * line_h, 0, 1)
-        pr_line(g, line * chrx, line_h, line * chrx, (pr_yw - 1) * line_h, 0, 1)
+        k = k - 1
+        pr_line(g, 0, 3 * line_h, k * chrx, 3 * line_h, 0, 1)
+        pr_line(g, 0, 4 * line_h, k * chrx, 4 * line_h, 0, 1)
+        pr_line(g, 0, 8 * line_h, k * chrx, 8 * line_h, 0, 1)
+        pr_line(g, 0, 13 * line_h, k * chrx, 13 * line_h, 0, 1)
+        pr_line(g, 15 * chrx, 2 * line_h, k * chrx, 2 * line_h, 0, 1)
+        pr_line(g, k * chrx, line_h, k * chrx, (pr_yw - 1) * line_h, 0, 1)
         pr_line(g, 15 * chrx, line_h, 15 * chrx, (pr_yw - 1) * line_h, 0, 1)
         pr_line(g, 31 * chrx, 2 * line_h, 31 * chrx, (pr_yw - 1) * line_h, 0, 1)
         prn_font.Dispose()

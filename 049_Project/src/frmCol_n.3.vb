@@ -277,9 +277,9 @@ Partial Public Class frmCol_n
         Dim i As Integer
 
         '出力
-        Dim lst_chk(22) As Integer
-        col_n_dsp(resf, resi, lst_chk, 22)
-        For i = 0 To 22
+        Dim lst_chk(MAX_RESF) As Integer
+        col_n_dsp(resf, resi, lst_chk, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             ' A nonzero flag from col_n_dsp shows that item in red.
             If lst_chk(i) = 0 Then
