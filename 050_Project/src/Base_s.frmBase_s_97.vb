@@ -421,11 +421,11 @@ Partial Public Class frmBase_s0
         Dim datf2tmp() As Single
         Dim resi2tmp() As Integer
 
-        Dim resi(20) As Integer
+        Dim resi(MAX_RESF) As Integer
 
-        Base_s.base_s_dsp(datf, dati, resf, resi, 20)
+        Base_s.base_s_dsp(datf, dati, resf, resi, MAX_RESF)
 
-        For i = 0 To 20
+        For i = 0 To MAX_RESF
             lblResf(i).Text = Base_s.m_dsp(i)
             ' Result flag 0 shows black, -1 shows blue, and any other value shows red.
             If resi(i) = 0 Then
@@ -450,7 +450,7 @@ Partial Public Class frmBase_s0
             Return
         End If
         ReDim datf2tmp(12)
-        ReDim resi2tmp(20)
+        ReDim resi2tmp(MAX_RESF)
 
         For i = 0 To 12
             datf2tmp(i) = datf(i)
@@ -465,7 +465,7 @@ Partial Public Class frmBase_s0
 
         ' Base_s.m_dsp is refilled by this call, so the first column's texts must already have
         ' been copied out above. The second check uses the same dati and writes into resf2.
-        Base_s.base_s_dsp(datf2tmp, dati, resf2, resi2tmp, 20)
+        Base_s.base_s_dsp(datf2tmp, dati, resf2, resi2tmp, MAX_RESF)
 
         For i = 0 To 16
             lblResf_2(i).Text = Base_s.m_dsp(i)

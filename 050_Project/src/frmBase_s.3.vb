@@ -294,13 +294,13 @@ Partial Public Class frmBase_s
     Private Sub show_res()
         Dim i As Integer
         Dim f1(12) As Single
-        Dim i1(20) As Integer
+        Dim i1(MAX_RESF) As Integer
         Dim f0 As Single
-        Dim i0(20) As Integer
+        Dim i0(MAX_RESF) As Integer
 
         ' A status of 0 is shown in black, -1 in blue and any other value in red.
-        base_s_dsp(datf, dati, resf, i1, 20)
-        For i = 0 To 20
+        base_s_dsp(datf, dati, resf, i1, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If i1(i) = 0 Then
                 lblResf(i).ForeColor = System.Drawing.Color.Black
@@ -331,7 +331,7 @@ Partial Public Class frmBase_s
 
             ' This second base_s_dsp call refills m_dsp, so the first column must be written out
             ' before it runs. It is judged with resf2 and the substituted values in f1.
-            base_s_dsp(f1, dati, resf2, i0, 20)
+            base_s_dsp(f1, dati, resf2, i0, MAX_RESF)
             For i = 0 To 16
                 lblResf_2(i).Text = m_dsp(i)
                 If i0(i) = 0 Then
