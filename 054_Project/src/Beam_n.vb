@@ -781,7 +781,7 @@ Public Module Beam_n
         If resf(16) > 0.001 Then
             pt(0) = "累積塑性変形性能 mηu = " & Format(resf(16), "##0.00")
             pt(1) = " ( αf = " & Format(resf(12), "##0.00")
-            pt(1) = pt(1) & ", αw = " & Format(resf(MAX_RESF), "##0.00")
+            pt(1) = pt(1) & ", αw = " & Format(resf(13), "##0.00")
             pt(1) = pt(1) & ", s = " & Format(resf(15), "##0.00") & " )"
             y1 = y1 + 1
             pr_print1(g, fnt, y1, 2, pt(0) & pt(1))
@@ -923,7 +923,7 @@ Public Module Beam_n
             d1 = Format(resf(12), "##0.00")
             Call PutElement("αf", "", d1, 1, 0)
 
-            d1 = Format(resf(MAX_RESF), "##0.00")
+            d1 = Format(resf(13), "##0.00")
             Call PutElement("αw", "", d1, 1, 0)
 
             d1 = Format(resf(15), "##0.00")

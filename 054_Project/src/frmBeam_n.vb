@@ -180,10 +180,10 @@ Public Class frmBeam_n
     '********************************
     Private Sub show_res()
         Dim i As Integer
-        Dim ckflg(13) As Integer
+        Dim ckflg(MAX_RESF) As Integer
         ' A nonzero ckflg entry marks a check that did not pass, and its label is shown in red.
-        Beam_n.beam_n_dsp(dati, resf, resi, ckflg, 13)
-        For i = 0 To 13
+        Beam_n.beam_n_dsp(dati, resf, resi, ckflg, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = Beam_n.m_dsp(i)
             If ckflg(i) = 0 Then
                 lblResf(i).ForeColor = System.Drawing.Color.Black

@@ -249,11 +249,11 @@ Partial Public Class frmBeam_n0
     ''' </summary>
     Private Sub show_res()
 
-        Dim nStat(13) As Integer
+        Dim nStat(MAX_RESF) As Integer
         Dim i As Integer
 
-        Call beam_n_dsp(dati, resf, resi, nStat, 13)
-        For i = 0 To 13
+        Call beam_n_dsp(dati, resf, resi, nStat, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If nStat(i) = 0 Then
                 lblResf(i).ForeColor = Color.Black
