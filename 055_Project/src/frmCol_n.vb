@@ -198,10 +198,10 @@ Public Class frmCol_n
     '********************************
     Private Sub show_res()
         Dim i As Integer
-        Dim ckflg(17) As Integer
+        Dim ckflg(MAX_RESF) As Integer
         ' A nonzero ckflg entry marks a check that did not pass, and its label is shown in red.
-        Col_n.col_n_dsp(dati, resf, resi, ckflg, 17)
-        For i = 0 To 17
+        Col_n.col_n_dsp(dati, resf, resi, ckflg, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = Col_n.m_dsp(i)
             If ckflg(i) = 0 Then
                 lblResf(i).ForeColor = System.Drawing.Color.Black

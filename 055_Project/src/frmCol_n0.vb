@@ -263,11 +263,11 @@ Partial Public Class frmCol_n0
     ''' </summary>
     Private Sub show_res()
 
-        Dim nStat(17) As Integer
+        Dim nStat(MAX_RESF) As Integer
         Dim i As Integer
 
-        Call col_n_dsp(dati, resf, resi, nStat, 17)
-        For i = 0 To 17
+        Call col_n_dsp(dati, resf, resi, nStat, MAX_RESF)
+        For i = 0 To MAX_RESF
             lblResf(i).Text = m_dsp(i)
             If nStat(i) = 0 Then
                 lblResf(i).ForeColor = Color.Black
