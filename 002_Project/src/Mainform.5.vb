@@ -164,9 +164,7 @@ Partial Public Class Mainform
 
             Case ".R12"  '連続フーチングリスト 06/10/06
                 RC_S = 0
-                ' MAX_RP is 12, so job_id equals the extension number here. Changing MAX_RP also
-                ' changes this job_id.
-                job_id = MAX_RP
+                job_id = 12
                 Dim wk_base As New PBase_c
                 wk_base.ext_def()
                 get_file_name()
@@ -231,9 +229,7 @@ Partial Public Class Mainform
 
             Case ".R19"
                 RC_S = 0
-                ' MAX_SC is 19, which matches the .R19 extension number. .S19 uses the same
-                ' constant.
-                job_id = MAX_SC
+                job_id = 19
                 Dim wk_beams As New PBeamF
                 wk_beams.ext_def()
                 get_file_name()
@@ -270,9 +266,7 @@ Partial Public Class Mainform
                 '【SRC】 11/09/09
             Case ".R23"
                 RC_S = 0
-                ' MAX_RC is 23, matching .R23. Changing the constant shifts this job_id as well as
-                ' the caption loop bound.
-                job_id = MAX_RC
+                job_id = 23
                 Dim wk_bwall As New PBwall
                 wk_bwall.ext_def()
                 get_file_name()
@@ -416,8 +410,7 @@ Partial Public Class Mainform
 
             Case ".S12"
                 RC_S = 1
-                ' MAX_RP (12) matches .S12. .P12 also takes its job_id from it.
-                job_id = MAX_RP
+                job_id = 12
                 Dim wk_setu As New PSetu
                 wk_setu.ext_def()
                 get_file_name()
@@ -486,7 +479,7 @@ Partial Public Class Mainform
 
             Case ".S19"
                 RC_S = 1
-                job_id = MAX_SC
+                job_id = 19
                 Dim wk_panel_s As New PPanel_sGen
                 wk_panel_s.ext_def()
                 get_file_name()
@@ -582,7 +575,7 @@ Partial Public Class Mainform
 
             Case ".P12"
                 RC_S = 2
-                job_id = MAX_RP
+                job_id = 12
                 Dim wk_yukosrc As New PYukoSRC
                 wk_yukosrc.ext_def()
                 get_file_name()
