@@ -281,7 +281,7 @@ Public Class PBeam_s
 			s = "合成梁の条件   " & "B = " & float_to_str(datf1(6), 0)
 			s = s & ", t = " & float_to_str(datf1(7), 0)
 			s = s & ", t' = " & float_to_str(datf1(8), 0) & "mm, スタッド本数 "
-			s = s & CStr(dati3(DATI3_OLD))
+			s = s & CStr(dati3(13))
 			s = s & "-" & CStr(dati3(12)) & "φ"
 			pr_print1(g, f, 11, 2, s)
 		End If
@@ -334,10 +334,10 @@ Public Class PBeam_s
 			' keep the field width.
 			num_out_41(10 * resf(12), ss)
 			s = "変位量 δ = " & Trim(ss) & "mm = 1/ "
-			If resf(DATI3_OLD) > 9999 Then
+			If resf(13) > 9999 Then
 				s = s & "9999"
 			Else
-				s = s & Format(Int(resf(DATI3_OLD)), "####")
+				s = s & Format(Int(resf(13)), "####")
 			End If
 			pr_print1(g, f, 14, 2, s)
 		End If
@@ -388,9 +388,9 @@ Public Class PBeam_s
 				 & Format(resf(19), "#####0.0")
 			If dati3(19) = 1 Then
 				s = s & ", e = " & Format(resf(35), "####0") _
-					& ", ⊿M = " & Format(resf(DATI3_NEW), "#####0.0")
+					& ", ⊿M = " & Format(resf(20), "#####0.0")
 			ElseIf dati3(19) = 2 Then
-				s = s & ", ⊿M = " & Format(resf(DATI3_NEW), "#####0.0")
+				s = s & ", ⊿M = " & Format(resf(20), "#####0.0")
 			End If
 			pr_print1(g, f, 17, 2, s)
 
@@ -405,7 +405,7 @@ Public Class PBeam_s
 				 & ", Qn = " & Format(resf(32), "#####0.0") _
 				 & ", Qd = " & Format(resf(33), "#####0.0") & " )"
 			s = s & "( "
-			If dati3(DATI3_NEW) = 0 Then
+			If dati3(20) = 0 Then
 				s = s & "1列・"
 			Else
 				s = s & "2列・"
