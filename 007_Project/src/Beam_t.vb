@@ -223,7 +223,7 @@ Public Module Beam_t
         If dati3(8) = 0 Then
             i0 = 0 : n = 4
         Else
-            i0 = 10 : n = MAX_RESF
+            i0 = 10 : n = 14
         End If
 
         'V9.2 大梁自重（taking into account the beam weight)
@@ -279,7 +279,7 @@ Public Module Beam_t
         '風圧時
         If dati3(8) + dati3(9) > 0 Then
             resf(10) += resf(0)
-            resf(MAX_RESF) += resf(4)       'V9.3
+            resf(14) += resf(4)       'V9.3
         End If
 
         '弱軸方向
@@ -406,7 +406,7 @@ Public Module Beam_t
         ElseIf dati(0) < 8 Then
             n = dati(0) + 2
         ElseIf dati(0) = 8 Then
-            n = MAX_RESF
+            n = 14
         ElseIf dati(0) = 10 Then
             n = 0
         Else
@@ -419,7 +419,7 @@ Public Module Beam_t
             resf(29) = fd
             ' Only types 6 and 7 reach n = 8 or 9. The self weight is doubled for the same paired
             ' sections whose properties are doubled below.
-            If n >= 6 And n <> 12 And n < MAX_RESF Then
+            If n >= 6 And n <> 12 And n < 14 Then
                 fd = CType(2 * fd, Single)  'V9.3
             End If
             xx = datf(0)
@@ -504,7 +504,7 @@ Public Module Beam_t
         '変形によるせん断応力度の計算
         resf(6) = Abs(kn_to_t(resf(4))) / (es * ai(1))        'V3.10.2
         resf(7) = Abs(kn_to_t(resf(5))) / (es * ai(2))        'V3.10.2
-        resf(16) = Abs(kn_to_t(resf(MAX_RESF))) / (es * ai(1))  'V9.3
+        resf(16) = Abs(kn_to_t(resf(14))) / (es * ai(1))  'V9.3
         resf(17) = Abs(kn_to_t(resf(15))) / (es * ai(2))    'V9.3
 
         'V9.2
