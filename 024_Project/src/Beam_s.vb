@@ -1074,9 +1074,9 @@ Module Beam_s
             Else
                 m_dsp(14) = m_dsp(14) + " <"
             End If
-            m_dsp(DATF3_NEW) = Format$(0.001 * resf(30), "###0.00")
+            m_dsp(15) = Format$(0.001 * resf(30), "###0.00")
             m_dsp(16) = Format$(resf(27), "##0.00")
-            m_dsp(DATF1_NEW) = Format$(resf(28), "##0.00")
+            m_dsp(17) = Format$(resf(28), "##0.00")
             If dati(19) = 1 Then
                 m_dsp(18) = Format$(resf(35), "######0")
             End If
