@@ -117,7 +117,7 @@ Public Module Beam_g
         For j = 0 To 17 : sh(j) = datf10(j) : Next
         For j = 6 To 12 : sh(j) = kn_to_t(sh(j)) : Next j
         For j = 9 To 12 : sh(j) = Math.Abs(sh(j)) : Next j
-        sh(DnOld) = 10.0# * sh(DnOld)
+        sh(16) = 10.0# * sh(16)
         For j = 3 To 5 : sh(j) = 0.1 * sh(j) : Next j
         blt_n = opt(1)
         htb_mat = opt(2)
@@ -165,7 +165,7 @@ Public Module Beam_g
                 n = 4 '2005/04/26
             ElseIf sh(3) < EPS Or sh(4) < EPS Then
                 n = 6 '2005/08/01
-            ElseIf sh(DnOld) < EPS Then
+            ElseIf sh(16) < EPS Then
                 n = 7 '2005/04/26
             ElseIf dati(12) = 0 Then
                 n = 8 '2005/11/26
@@ -248,7 +248,7 @@ Public Module Beam_g
             resf(9) = sh(6) + sh(9) '2005/04/26
             resf(12) = sh(8) + sh(10) '2005/04/26
             resf(13) = sh(11) '2005/04/26
-            resf(DnOld) = sh(12) '2005/04/26
+            resf(16) = sh(12) '2005/04/26
             resf(17) = sh(11) + d '2005/04/26
             resf(20) = sh(12) + d '2005/04/26
             If sh(1) > EPS Then
@@ -266,8 +266,8 @@ Public Module Beam_g
                 resf(7) = resf(8) - d * sh(2) '2005/04/26
                 resf(11) = Math.Abs(resf(3)) + resf(7)
                 If resf(3) < 0.0 Then resf(11) = -1.0 * resf(11) '2005/04/26
-                resf(SnOld) = Math.Abs(resf(DnOld) - sh(2) * (sh(11) + sh(12)) / sh(0))
-                resf(19) = resf(SnOld) + d
+                resf(15) = Math.Abs(resf(16) - sh(2) * (sh(11) + sh(12)) / sh(0))
+                resf(19) = resf(15) + d
 
             End If
             For i = 0 To 4
@@ -362,11 +362,11 @@ Public Module Beam_g
                 bd(0) = bd(0) - 0.01 * t1 * sa(3) '2005/11/26
                 bd(1) = bd(1) - 0.0001 * t1 * sa(3) * t * t * 2.0# '2005/11/26
             End If '2005/11/26
-            ' The web efficiency at the joint is sh(SnOld). It is skipped when the web is ignored.
-            If dati(9) = 0 And sh(SnOld) < 1.0# - EPS Then '2006/02/06
+            ' The web efficiency at the joint is sh(15). It is skipped when the web is ignored.
+            If dati(9) = 0 And sh(15) < 1.0# - EPS Then '2006/02/06
                 'ウェッブが無視されていない(下記のAIの出し方違！）
                 t1 = 0.1 * (sa(0) - 2.0# * sa(3))
-                b1 = 0.1 * (1.0# - sh(SnOld)) * sa(2)
+                b1 = 0.1 * (1.0# - sh(15)) * sa(2)
                 bd(0) = bd(0) - t1 * b1
                 bd(1) = bd(1) - b1 * t1 * t1 * t1 / 12.0#
             End If
@@ -375,9 +375,9 @@ Public Module Beam_g
             beam_g_151(sh(3), sh(4), sh(5), 0.1 * sa(0), resf(48), bd(0), bd(1), sm)
             ' This is the centre web area, reduced below by the ignored part of the web.
             tv = gs(2)
-            If sh(SnOld) < 1.0# - EPS Then '2006/02/06
+            If sh(15) < 1.0# - EPS Then '2006/02/06
                 t1 = 0.1 * (sa(0) - 2.0# * sa(3))
-                b1 = 0.1 * (1.0# - sh(SnOld)) * sa(2)
+                b1 = 0.1 * (1.0# - sh(15)) * sa(2)
                 tv = tv - b1 * t1
             End If
             ' When a joint length is zero, its si row and gs stay 0, so that position is skipped
@@ -460,7 +460,7 @@ Public Module Beam_g
                         resf(43 + i7) = si(i7, 3) '2005/10/26
                         resf(50 + i7) = si(i7, 5) '2005/10/26
                     Else
-                        tv = 0.001 * si(i7, 0) * sh(DnOld) / 3.0# '2005/04/26
+                        tv = 0.001 * si(i7, 0) * sh(16) / 3.0# '2005/04/26
                         v(0) = si(i7, 1) * sik_28
                         resf(38 + i7) = si(i7, 0) '2005/10/26
                         resf(43 + i7) = si(i7, 1) '2005/10/26
@@ -488,7 +488,7 @@ Public Module Beam_g
                             tv = si(i7, 2) * sik_28 * 1.5
                             v(0) = si(i7, 3) * si2(1)
                         Else
-                            tv = 0.001 * si(i7, 0) * sh(DnOld) * 2.0# / 3.0# '2005/04/26
+                            tv = 0.001 * si(i7, 0) * sh(16) * 2.0# / 3.0# '2005/04/26
                             v(0) = si(i7, 1) * sik_28 * 1.5
                         End If
                         If tv > v(0) Then
@@ -519,7 +519,7 @@ Public Module Beam_g
                     '2006/02/06
                     t1 = 1.0#
                     ' Only the end sections get the web reduction here. At the joints, gs(1) and
-                    ' gs(3) were already reduced by sh(SnOld), so t1 stays 1 there and the
+                    ' gs(3) were already reduced by sh(15), so t1 stays 1 there and the
                     ' reduction is not applied twice.
                     If (i7 = 0 Or i7 = 4) And m7 = 0 And sh(14) < 1.0# - EPS And sh(14) > EPS Then
                         t1 = sh(14)
@@ -538,17 +538,17 @@ Public Module Beam_g
             If dati(13) > 0 Then
                 ' This is the concrete Young's modulus, using Fc already scaled by 10 above.
                 ' Example: Fc 21 becomes 210, giving about 215,200.
-                t1 = 210000 * Math.Sqrt(sh(DnOld) / 200.0) '2005/12/01
+                t1 = 210000 * Math.Sqrt(sh(16) / 200.0) '2005/12/01
                 ' This is the stud shank area in cm² from the diameter dati(13) in mm. A 16 mm
                 ' stud gives π*0.8² ≈ 2.01.
                 tv = dati(13) / 10.0 / 2.0
                 tv = 3.1415927! * tv * tv
                 ' qs = 0.5 * area * sqrt(Fc * Ec) / 1000. Example: a 16 mm stud with Fc 21 gives
                 ' 0.5*2.01*sqrt(210*215184)/1000 ≈ 6.76.
-                resf(49) = 0.5 * tv * Math.Sqrt(sh(DnOld) * t1) / 1000.0 '2005/12/01
+                resf(49) = 0.5 * tv * Math.Sqrt(sh(16) * t1) / 1000.0 '2005/12/01
                 ' This is the compressive force capacity of the slab, 0.85*Fc*B*t, scaled by
                 ' 1/1000.
-                b1 = 0.00085 * sh(DnOld) * sh(3) * sh(4) '2005/04/26
+                b1 = 0.00085 * sh(16) * sh(3) * sh(4) '2005/04/26
                 ' b2 is the centre steel area. sik_28 still holds its value from the last pass of
                 ' the check loop (i7 = 4, steel opt(0)).
                 v(0) = b2 * sik_28 * 1.5 '2005/04/26
@@ -805,8 +805,7 @@ Public Module Beam_g
         For i = 0 To 17 '2005/04/26
             dati(i) = 0
         Next i
-        ' DnOld is used here as a value: the default stud diameter is 16 mm.
-        dati(13) = DnOld '2005/04/26
+        dati(13) = 16 '2005/04/26
         For i = 0 To 6
             opt(i) = 0
         Next i
