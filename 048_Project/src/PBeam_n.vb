@@ -102,10 +102,10 @@ End Function
         dumi = opt(4)
         FilePut(2, dumi)
 
-        ' Five decimal digits share one Short, in the order opt(6), opt(7), dati(Sn), dati(11),
+        ' Five decimal digits share one Short, in the order opt(6), opt(7), dati(12), dati(11),
         ' opt(3). For example, 1, 2, 3, 4, 5 gives 12345. The lower four must stay 0 to 9 and the
         ' total must fit a Short.
-        dumi = opt(3) + SnOld * dati(11) + 100 * dati(Sn) + 1000 * opt(7) + 10000 * opt(6)
+        dumi = opt(3) + SnOld * dati(11) + 100 * dati(12) + 1000 * opt(7) + 10000 * opt(6)
         FilePut(2, dumi)
 
         For i = Dn To 17 Step -1
