@@ -841,13 +841,13 @@ Module Col_n
         adr(18) = 37
         adr(19) = 38
         adr(20) = 41
-        adr(DnOld) = 42
+        adr(21) = 42
         '
         adrt = adr
         ' Entries 0 to 15 are ratios, flagged when above 1.0. Entries 16 to 19 are allowable
         ' stresses, and 20 and 21 are slenderness. Slot 22 (MAX_RESF) takes the rank text, so
         ' m_dsp needs 23 entries.
-        For i = 0 To DnOld
+        For i = 0 To 21
             If i <= 15 Then
                 m_dsp(i) = Format(resf(adrt(i)), "####0.00")
                 If resf(adrt(i)) > 1.0 Then
