@@ -343,7 +343,7 @@ Public Module Base_s
         AsTk_tmp = 2.0 * Asgm_tmp
         If dati(0) = 4 Then
             AsTk_tmp = AsTk_tmp * 8.0 / 6.0
-        ElseIf dati(0) = 4 Then
+        ElseIf dati(0) = 5 Then
             AsTk_tmp = AsTk_tmp * 12.0 / 8.0
         End If
 
@@ -413,9 +413,9 @@ Public Module Base_s
                 w_tmp = y_tmp
                 x_tmp = v_tmp
             End If
-            ' Beyond a side ratio of 4.0 the panel is taken as a cantilever, M = t·w²/2, instead
+            ' From a side ratio of 4.0 on the panel is taken as a cantilever, M = t·w²/2, instead
             ' of using the table.
-            If x_tmp / w_tmp > 4.0 Then
+            If x_tmp / w_tmp >= 4.0 Then
                 z_tmp = t_tmp * w_tmp * w_tmp / 2.0
             Else
                 Call base_s_151(w_tmp, x_tmp, t_tmp, kbf, z_tmp)
@@ -670,7 +670,7 @@ Public Module Base_s
                     AsTk_tmp = 2.0 * (2 + dati(0) Mod 3) * datf(12)
                     If dati(0) = 4 Then
                         AsTk_tmp = AsTk_tmp * 8.0 / 6.0
-                    ElseIf dati(0) = 4 Then
+                    ElseIf dati(0) = 5 Then
                         AsTk_tmp = AsTk_tmp * 12.0 / 8.0
                     End If
                     resf(27) = AsTk_tmp * w_tmp
@@ -1161,7 +1161,7 @@ Public Module Base_s
                 End If
 
                 m_dsp(11) = float_to_int_to_str(datf(9) * datf(4))
-                If resf(24) > datf(9) * kn_to_t(datf(4)) Then
+                If resf(24) > datf(9) * kn_to_t(Math.Abs(datf(4))) Then
                     m_dsp(19) = " < Mu"
                 Else
                     m_dsp(19) = " > Mu"
@@ -1171,7 +1171,7 @@ Public Module Base_s
 
                 m_dsp(12) = float_to_int_to_str(t_to_kn(resf(25)))
                 m_dsp(13) = float_to_int_to_str(datf(9) * datf(5))
-                If resf(25) > datf(9) * kn_to_t(datf(5)) Then
+                If resf(25) > datf(9) * kn_to_t(Math.Abs(datf(5))) Then
                     m_dsp(20) = " < Qu"
                 Else
                     m_dsp(20) = " > Qu"
@@ -1189,7 +1189,7 @@ Public Module Base_s
                     resw(1) = resf(26) / (0.1 * kn_to_t(datf(0)))
                 End If
                 If resf(27) > 0.001 Then
-                    resw(2) = datf(9) * kn_to_t(datf(5)) / resf(27)
+                    resw(2) = datf(9) * kn_to_t(Math.Abs(datf(5))) / resf(27)
                 Else
                     resw(2) = 99.99
                 End If
@@ -1826,7 +1826,7 @@ Public Module Base_s
             str2(0) = str2(0) & "x" & n
             Call num_out_60(datf(9) * datf(4), n)
             str2(0) = str2(0) & " =" & n
-            If t_to_kn(resf(24)) > datf(9) * datf(4) Then
+            If t_to_kn(resf(24)) > datf(9) * Math.Abs(datf(4)) Then
                 str2(0) = str2(0) & " < Mu"
             Else
                 str2(0) = str2(0) & " > Mu"
@@ -1853,7 +1853,7 @@ Public Module Base_s
             str2(0) = str2(0) & "x" & n
             Call num_out_60(datf(9) * datf(5), n)
             str2(0) = str2(0) & " =" & n
-            If t_to_kn(resf(25)) > datf(9) * datf(5) Then
+            If t_to_kn(resf(25)) > datf(9) * Math.Abs(datf(5)) Then
                 str2(0) = str2(0) & " < Qu"
             Else
                 str2(0) = str2(0) & " > Qu"
@@ -1906,7 +1906,7 @@ Public Module Base_s
 
             ' An R of 0 prints 99.99, as in base_s_150.
             If resf(27) > 0.001 Then
-                Call num_out_22(datf(9) * datf(5) / t_to_kn(resf(27)), n)
+                Call num_out_22(datf(9) * Math.Abs(datf(5)) / t_to_kn(resf(27)), n)
             Else
                 n = CStr(99.99)
             End If
@@ -2301,7 +2301,7 @@ Public Module Base_s
             PutElement("検定比T", "", s1, 2, 0)
             PutElement("R", "", float_to_int_to_str(t_to_kn(resf(27))), 2, 0)
 
-            Call num_out_22(datf(9) * datf(5) / t_to_kn(resf(27)), s1)
+            Call num_out_22(datf(9) * Math.Abs(datf(5)) / t_to_kn(resf(27)), s1)
             PutElement("検定比R", "", s1, 2, 0)
         End If
         PutTagClose("終局耐力", 1)
@@ -2387,6 +2387,7 @@ Public Module Base_s
                             si = 2    ' ベースプレート
                         Case "リブプレート"
                             si = 3    ' リブプレート
+                            dati(9) = 1
                         Case "コンクリート"
                             si = 4    ' コンクリート
                         Case "せん断耐力"

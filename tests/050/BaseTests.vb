@@ -139,6 +139,102 @@ Public Class BaseTests
              End Sub)
     End Sub
 
+    ''' <summary>□ column with four bolts a side (layout 5): 12 bolts, 2·4·4.524·12/8 = 54.29 cm² in all.
+    ''' Q 250 kN against R = 0.75·54.29·1.75 = 71.25 t: 0.35; non-ductile ultimate check with the thread
+    ''' area 3.53: R = 12·3.53·1.75 = 74.13 t against γ·Q = 50 t: 0.67.</summary>
+    <Fact>
+    Public Sub TwelveBoltBoxShearsOnAllItsBolts()
+        OnUi(Sub()
+                 Using frm As New frmBase_s
+                     frm.Show()
+                     Enter(frm, 5, "100", "80")
+                     frm.txtDatf4.Text = "250"
+                     frm.radSvi11.Checked = True
+                     frm.chkBolt.Checked = False
+                     frm.txtSvf15.Text = "3.53"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("0.35", Res(frm, "lblResf4"))
+                     Assert.Equal("0.67", Res(frm, "lblResf16"))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>Ribs on an H plate 400 × 400 (a 40): the two-side panel is v = (40 − 30)/2 = 5 by B/2 = 20,
+    ''' a side ratio of exactly 4.0, taken as a cantilever: σc = 30·1.5/1600 = 0.028125, M = 0.028125·5²/2
+    ''' = 0.352 t·cm/cm = 35 N·m.</summary>
+    <Fact>
+    Public Sub RibPanelWithASideRatioOfFour()
+        OnUi(Sub()
+                 Using frm As New frmBase_s
+                     frm.Show()
+                     Enter(frm, 0, "300", "10")
+                     frm.txtDati4.Text = "400"
+                     frm.txtDati5.Text = "400"
+                     frm.txtDati6.Text = "40"
+                     frm.chkRib.Checked = True
+                     frm.txtDati8.Text = "12"
+                     frm.txtDati9.Text = "150"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("35", Res(frm, "lblResf6"))
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>A case with ribs, exported and imported, keeps its ribs.</summary>
+    <Fact>
+    Public Sub XmlImportKeepsTheRibs()
+        OnUi(Sub()
+                 Dim xml = TempFile("ribs.xml")
+                 Using frm As New frmBase_s
+                     frm.Show()
+                     Active(frm)
+                     Enter(frm, 0, "300", "20", "R1")
+                     frm.chkRib.Checked = True
+                     frm.txtDati8.Text = "12"
+                     frm.txtDati9.Text = "150"
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmExpXml).txtXmlPath.Text = xml
+                                                           CType(f, frmExpXml).BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Assert.True(Update0().chkRib.Checked)
+                     Assert.Equal("150", Update0().txtDati9.Text)
+                 End Using
+             End Sub)
+    End Sub
+
+    ''' <summary>M −100 and Q −150 kN: the check takes their size, γ·M 200 above Mu 154 and γ·Q 300
+    ''' above Qu 256, on screen and in print.</summary>
+    <Fact>
+    Public Sub NegativeLoadsFailTheUltimateCheck()
+        OnUi(Sub()
+                 Dim pdf = TempFile("negative.pdf")
+                 Using frm As New frmBase_s
+                     frm.Show()
+                     Active(frm)
+                     Enter(frm, 0, "300", "-100", "N1")
+                     frm.txtDatf4.Text = "-150"
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("154", Res(frm, "lblResf9"))
+                     Assert.Equal("> Mu", Res(frm, "lblResf19"))
+                     Assert.Equal("> Qu", Res(frm, "lblResf20"))
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(pdf), ModalAnswers.No)
+                         frm.mnuPdf.PerformClick()
+                     End Using
+                     Dim text = PdfText(pdf)
+                     Assert.Contains("> Qu", text)
+                     Assert.DoesNotContain("< Mu", text)
+                     Assert.DoesNotContain("< Qu", text)
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub MissingInputIsNamed()
         OnUi(Sub()
