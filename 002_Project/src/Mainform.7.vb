@@ -163,12 +163,13 @@ Partial Public Class Mainform
         strPath = strPrintData(nIndex, 0)
 
         PathToContents(strPath, nContents, nData)
-        ' Entries whose extension matches no table get no row, although their slot in strPrintData
-        ' stays filled.
-        If nContents = -1 Then Return
 
         'リストビューに表示する
-        If nContents = 0 Then
+        If nContents = -1 Then
+            ' An extension that matches no table still gets its row, without an image, so that
+            ' row i stays slot i + 1.
+            nImageIndex = -1
+        ElseIf nContents = 0 Then
             ' Image indexes are laid out as RC images from 0, SC images after MAX_RC, and RP
             ' images from 42. For example nContents = 1 with nData = 2 gives MAX_RC + 1.
             nImageIndex = nData - 1
@@ -589,11 +590,21 @@ Partial Public Class Mainform
     End Sub
 
     Private Sub mnuNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNew.Click
+        If nModified > 0 Then
+            Dim nQuery As Integer = QuerySave()
+            If nQuery = 1 Then
+                mnuSave_Click(sender, e)
+            ElseIf nQuery = -1 Then
+                Exit Sub
+            End If
+        End If
+
         strCurFilePath = ""
         strCurFileName = "無題"
         Me.Text = "チャート・プリント4.0 - " & strCurFileName
         ListView2.Items.Clear()
         nPrintData = 0
+        nModified = 0
     End Sub
 
     Private Sub mnuName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuName.Click

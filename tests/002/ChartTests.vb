@@ -478,4 +478,63 @@ Public Class ChartTests
                  Assert.Equal(1, text.Split({"1/906"}, StringSplitOptions.None).Length - 1)
              End Sub)
     End Sub
+
+    ' round.R11 (013's save: F1, F2 long-term only, F3 both cases, each side's 必要配筋 D13@180 under the
+    ' long-term load): F3 with no 必要配筋 under the short-term load (its resi(1, 0..1) at byte 858 set
+    ' to 0) prints none there, not the long-term D13@180 again; F1 as a version before the bond
+    ' check saved it (status 112 -> 12 at byte 298, dati2(6) = 0) prints no τa1 values, not its
+    ' τ row's 0.33 < 0.70 again.
+    <Fact>
+    Public Sub AStripFootingPrintsNoValuesOfTheRowOrCaseBefore()
+        OnUi(Sub()
+                 Patched("round.R11", "s.R11", 858, 0, 0)
+                 Assert.Equal(6, PdfOf("s", "連続基礎の設計").Split({"D13@180"}, StringSplitOptions.None).Length - 1)
+                 Gui.ClickLink(frm.LinkClear)
+                 Patched("round.R11", "t.R11", 298, 12)
+                 Assert.Equal(6, PdfOf("t", "連続基礎の設計").Split({"0.33 < 0.70"}, StringSplitOptions.None).Length - 1)
+             End Sub)
+    End Sub
+
+    ' A list naming a file of no kind that Chart Print prints (memo.txt) between two result files:
+    ' it keeps its row, so that the titles saved again stay with their paths.
+    <Fact>
+    Public Sub AListEntryOfNoKnownKindKeepsItsRow()
+        OnUi(Sub()
+                 Dim cpr As String = IO.Path.Combine(RcFamily.Work, "list.CPR")
+                 IO.File.WriteAllText(cpr, "<?xml version=""1.0""?><ChartPrint><Files>" &
+                                      "<Path Title='G'>" & IO.Path.Combine(dir, "round.R02") & "</Path>" &
+                                      "<Path Title='memo'>" & IO.Path.Combine(dir, "memo.txt") & "</Path>" &
+                                      "<Path Title='C'>" & IO.Path.Combine(dir, "round.R03") & "</Path></Files></ChartPrint>")
+                 Using New ModalAnswers(ModalAnswers.FileName(cpr))
+                     frm.mnuOpen.PerformClick()
+                 End Using
+                 frm.mnuSave.PerformClick()
+                 Dim doc As New Xml.XmlDocument
+                 doc.Load(cpr)
+                 Assert.Equal({"G", "memo", "C"}, doc.GetElementsByTagName("Path").Cast(Of Xml.XmlElement).Select(Function(x) x.GetAttribute("Title")).ToArray())
+                 Assert.Equal({"round:G", "memo:memo", "round:C"}, Listed())
+             End Sub)
+    End Sub
+
+    ' The list edited and then 新規作成: asked to save it, as on open and on exit; Cancel keeps the
+    ' list, No empties it, and then there is nothing to save on exit.
+    <Fact>
+    Public Sub NewAsksToSaveAnEditedList()
+        OnUi(Sub()
+                 Add("梁の設計(RC)")
+                 Using answers As New ModalAnswers(ModalAnswers.Cancel)
+                     frm.mnuNew.PerformClick()
+                     Assert.Equal({"確認: データが変更されています。保存しますか？"}, answers.Texts)
+                 End Using
+                 Assert.NotEmpty(Listed())
+                 Using New ModalAnswers(ModalAnswers.No)
+                     frm.mnuNew.PerformClick()
+                 End Using
+                 Assert.Empty(Listed())
+                 Using answers As New ModalAnswers(ModalAnswers.Cancel)
+                     frm.mnuEnd.PerformClick()
+                     Assert.Empty(answers.Texts)
+                 End Using
+             End Sub)
+    End Sub
 End Class
