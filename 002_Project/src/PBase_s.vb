@@ -636,7 +636,7 @@ Public Class PBase_s
             str2(0) = str2(0) & "x" & n
             Call num_out_60(datf(9) * datf(4), n)
             str2(0) = str2(0) & " =" & n
-            If t_to_kn(resf(24)) > datf(9) * datf(4) Then
+            If t_to_kn(resf(24)) > datf(9) * Math.Abs(datf(4)) Then
                 str2(0) = str2(0) & " < Mu"
             Else
                 str2(0) = str2(0) & " > Mu"
@@ -663,7 +663,7 @@ Public Class PBase_s
             str2(0) = str2(0) & "x" & n
             Call num_out_60(datf(9) * datf(5), n)
             str2(0) = str2(0) & " =" & n
-            If t_to_kn(resf(25)) > datf(9) * datf(5) Then
+            If t_to_kn(resf(25)) > datf(9) * Math.Abs(datf(5)) Then
                 str2(0) = str2(0) & " < Qu"
             Else
                 str2(0) = str2(0) & " > Qu"
@@ -716,7 +716,7 @@ Public Class PBase_s
 
             ' An R of 0 prints 99.99, as in base_s_150.
             If resf(27) > 0.001 Then
-                Call num_out_22(datf(9) * datf(5) / t_to_kn(resf(27)), n)
+                Call num_out_22(datf(9) * Math.Abs(datf(5)) / t_to_kn(resf(27)), n)
             Else
                 n = CStr(99.99)
             End If

@@ -537,4 +537,19 @@ Public Class ChartTests
                  End Using
              End Sub)
     End Sub
+
+    ' bases.S08's C1 (050's save: M 20 kN·m, Q 50 kN, γ 2, Mu 154 kN·m) with M entered as −200 (its
+    ' datf(4) at byte 72): γ·|M| = 400 is over Mu, so the print says "> Mu", as 050's own print does.
+    <Fact>
+    Public Sub ANegativeMomentOfAnExposedBaseIsCheckedByItsSize()
+        OnUi(Sub()
+                 Dim bytes = IO.File.ReadAllBytes(IO.Path.Combine(dir, "bases.S08"))
+                 BitConverter.GetBytes(-200.0F).CopyTo(bytes, 72)
+                 IO.File.WriteAllBytes(IO.Path.Combine(dir, "neg.S08"), bytes)
+                 Reenter()
+                 Dim text As String = PdfOf("neg", "露出柱脚の設計")
+                 Assert.Contains("> Mu", text)
+                 Assert.DoesNotContain("< Mu", text)
+             End Sub)
+    End Sub
 End Class
