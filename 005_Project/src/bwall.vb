@@ -1260,6 +1260,7 @@ Module Bwall
             Call PutElement("下の壁長", "", float_to_int_to_str(datf(3)), 1, 0)
         End If
         Call PutElement("t", "", float_to_int_to_str(datf(4)), 1, 0)
+        Call PutElement("かぶり", "", float_to_int_to_str(datf(12)), 1, 0)
         dstr = Format(dati(0), "##")
         If dati(1) > 0 Then
             dstr = dstr + "/" + Format(dati(1), "##")
@@ -1449,6 +1450,8 @@ Module Bwall
                             datf(3) = str_to_float(ss)
                         Case "t"
                             datf(4) = str_to_float(ss)
+                        Case "かぶり"
+                            datf(12) = str_to_float(ss)
                         Case "ML"
                             datf(6) = str_to_float(ss)
                         Case "QL"

@@ -543,6 +543,35 @@ Public Class BwallTests
              End Sub)
     End Sub
 
+    ''' <summary>A bar face distance of 60 goes out and comes back 60, not the default 40.</summary>
+    <Fact>
+    Public Sub XmlKeepsTheBarFaceDistance()
+        OnUi(Sub()
+                 Dim xml = TempFile("cover.xml")
+                 Dim frm = WithCases(0)
+                 Try
+                     Enter(frm, "c60")
+                     frm.txtDatf12.Text = "60"
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmExpXml).txtXmlPath.Text = xml
+                                                           CType(f, frmExpXml).BtnOK.PerformClick()
+                                                       End Sub)
+                         frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes)
+                         frm.mnuNew.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Assert.Equal("60", Update0().txtDatf12.Text)
+                 Finally
+                     Shut(frm)
+                 End Try
+             End Sub)
+    End Sub
+
     ' ---- print -------------------------------------------------------------------------
 
     ''' <summary>
