@@ -712,6 +712,12 @@ Module Beam
             End If
             s = s & "-" & Format(datf(8), "####0")
             XmlMod.PutElement("ワイヤメッシュ筋", "", s, 1, 0)
+            XmlMod.PutElement("ワイヤメッシュ筋-σy", "", Format(datf(9), "####0"), 1, 0)
+        End If
+
+        ' Qd, the directly entered design shear, is written only when Q is not from end yielding.
+        If dati(17) = 0 Then
+            XmlMod.PutElement("Qd", "", Format(datf(11), "######0"), 1, 0)
         End If
 
         XmlMod.PutElement("Q", "", Format(resf(6), "######0"), 1, 0)
@@ -747,8 +753,8 @@ Module Beam
             Do While reader.Read()
                 If reader.NodeType = System.Xml.XmlNodeType.Element AndAlso reader.Name = "Record" Then
                     ' Each record starts from the beam_init defaults, so elements missing from the
-                    ' XML keep those values. beam_191 never writes the mesh yield strength, the
-                    ' directly entered Q or dati(17), so these always come back as 295, 0 and 1.
+                    ' XML keep those values. A file without ワイヤメッシュ筋-σy or Qd gives the mesh
+                    ' yield strength 295 and Q from end yielding (dati(17) = 1).
                     beam_init(datf, dati, resf, title)
                     If beam_201(datf, dati, resf, title, reader) > 0 Then
                         cnt = cnt + 1
@@ -845,6 +851,12 @@ Module Beam
                                 datf(8) = SRC6Mod.str_to_float(str2)
                                 dati(15) = 1
                             End If
+                        Case "ワイヤメッシュ筋-σy"
+                            datf(9) = SRC6Mod.str_to_float(txt)
+                        Case "Qd"
+                            ' beam_191 writes Qd only for a directly entered design shear.
+                            datf(11) = SRC6Mod.str_to_float(txt)
+                            dati(17) = 0
                     End Select
                 ElseIf reader.NodeType = System.Xml.XmlNodeType.EndElement AndAlso reader.Name = "Record" Then
                     ' A record is accepted only when its closing Record tag is reached. If the
