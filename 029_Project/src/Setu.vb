@@ -1736,6 +1736,9 @@ Public Module Setu
         End Select
 
         p_set_str = MakeStrProp("ID", CStr(dati(0)))
+        ' The input end moments go with the hinge position. 左端M and 右端M below are the results.
+        p_set_str = p_set_str & MakeStrProp("左端M", float_to_str(datf1(2), 0))
+        p_set_str = p_set_str & MakeStrProp("右端M", float_to_str(datf1(3), 0))
 
         Call PutElement("塑性ヒンジ位置", p_set_str, txt, 1, 0)
 
@@ -1965,6 +1968,8 @@ Public Module Setu
 
                            Case "塑性ヒンジ位置"
                                 dati(0) = GetIntAttr(reader, "ID")
+                                datf1(2) = GetFloatAttr(reader, "左端M")
+                                datf1(3) = GetFloatAttr(reader, "右端M")
                             Case "塑性化領域"
                                 opt(7) = GetIntAttr(reader, "ID")
                         End Select

@@ -518,6 +518,34 @@ Public Class SetuTests
              End Sub)
     End Sub
 
+    ''' <summary>No hinges, ends 200 / -100: the end moments come back, and so do Md 195 and Qd 65.</summary>
+    <Fact>
+    Public Sub XmlKeepsTheEndMomentsOfAnEndWithoutHinge()
+        OnUi(Sub()
+                 Dim xml = TempFile("ends.xml")
+                 Using frm = WithCases(0)
+                     Enter(frm, "ends")
+                     frm.cboHinge.SelectedIndex = 3
+                     frm.txtDatf12.Text = "200" : frm.txtDatf13.Text = "-100"
+                     frm.mnuWrite.PerformClick()
+                     Using answers As New ModalAnswers(Sub(f)
+                                                           CType(f, frmExpXml).txtXmlPath.Text = xml
+                                                           CType(f, frmExpXml).chkHtm.Checked = False
+                                                           CType(f, frmExpXml).BtnOK.PerformClick()
+                                                       End Sub)
+                         Active(frm) : frm.mnuExpXml.PerformClick()
+                     End Using
+                     Using answers As New ModalAnswers(ModalAnswers.Yes, ModalAnswers.FileName(xml))
+                         frm.mnuImpXml.PerformClick()
+                     End Using
+                     Dim u = Update0()
+                     Assert.Equal({"200", "-100"}, {Box(u, "txtDatf12").Text, Box(u, "txtDatf13").Text})
+                     CType(Box(u, "btnCalc"), Button).PerformClick()
+                     Assert.Equal({"> 195", "> 65"}, {Res(u, 14), Res(u, 16)})
+                 End Using
+             End Sub)
+    End Sub
+
     ''' <summary>
     ''' A stored case whose end member names a user H shape past the registered ones (kind 4, number
     ''' h_pat + 1; dati(1) and dati(14) at bytes 277 and 303 of the record): the check rewrites that
