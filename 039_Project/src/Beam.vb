@@ -1050,8 +1050,8 @@ nextdata:
     Sub beam_191(ByVal datf() As Single, ByVal dati() As Integer, ByVal resf() As Double, ByVal title As String)
         Dim prop, s As String
 
-        ' Element names must match the cases in beam_201. datf(9), datf(11), dati(17), dati(18)
-        ' and dati(21) are not written, so an import takes them from beam_init.
+        ' Element names must match the cases in beam_201. dati(18) and dati(21) are not written,
+        ' so an import takes them from beam_init.
         XmlMod.PutElement("Name", "", title, 1, 0)
 
         Call stl_def()
@@ -1126,6 +1126,12 @@ nextdata:
             s = s & "-" & Format(datf(8), "####0")
 
             XmlMod.PutElement("ワイヤメッシュ筋", "", s, 1, 0)
+            XmlMod.PutElement("ワイヤメッシュ筋-σy", "", Format(datf(9), "####0"), 1, 0)
+        End If
+
+        ' Qd, the directly entered design shear, is written only when Q is not from end yielding.
+        If dati(17) = 0 Then
+            XmlMod.PutElement("Qd", "", Format(datf(11), "######0"), 1, 0)
         End If
 
         XmlMod.PutElement("rQd", "", Format(resf(31), "######0"), 1, 0)
@@ -1268,6 +1274,12 @@ nextdata:
                                 datf(8) = SRC6Mod.str_to_float(s2)
                                 dati(15) = 1
                             End If
+                        Case "ワイヤメッシュ筋-σy"
+                            datf(9) = SRC6Mod.str_to_float(val)
+                        Case "Qd"
+                            ' beam_191 writes Qd only for a directly entered design shear.
+                            datf(11) = SRC6Mod.str_to_float(val)
+                            dati(17) = 0
                         Case "鉄骨形状-端部"
                             ' Drops the text before "-" and reads up to five values separated by
                             ' "x". A missing fifth value keeps 0 from beam_init.

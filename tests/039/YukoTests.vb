@@ -319,6 +319,23 @@ Public Class YukoTests
              End Sub)
     End Sub
 
+    ''' <summary>The typed-in Qd 300 and a mesh σy of 345 come back, with Q still typed in.</summary>
+    <Fact>
+    Public Sub XmlKeepsTheTypedShearAndTheMeshYieldStrength()
+        OnUi(Sub()
+                 Enter("Y1")
+                 frm.chkBar3.Checked = True : frm.txtDatf18.Text = "100" : frm.txtDatf19.Text = "345"
+                 Press(frm.ToolBar2, 0)
+                 Dim xml = Path("qd.xml")
+                 Run(Sub() Click(frm.mnuExpXml), Ok(Sub(f) CType(f, frmExpXml).txtXmlPath.Text = xml))
+                 Run(Sub() Click(frm.mnuNew), ModalAnswers.Yes)
+                 Run(Sub() Click(frm.mnuImpXml), ModalAnswers.FileName(xml))
+                 Dim u = Update0()
+                 Assert.Equal({"300", "345"}, {u.txtDatf30.Text, u.txtDatf19.Text})
+                 Assert.False(u.chkQd.Checked)
+             End Sub)
+    End Sub
+
     ''' <summary>A file that breaks inside its second Record imports nothing: the two beams stay.</summary>
     <Fact>
     Public Sub XmlImportBrokenAfterARecordKeepsTheCases()
