@@ -502,7 +502,7 @@ ExitProc:
 
         Call col_dtf(datf1)
         For i = 0 To 1
-            For j = 0 To 1
+            For j = 0 To 2
                 wk1(i, j) = datf1(14 * i + j)
             Next j
         Next i
@@ -970,7 +970,7 @@ ExitProc:
     End Sub
 
     ''' <summary>
-    ''' Moment capacity at axial force nd. It is 0 above bnc + ant / 2 and at or below -ant. It
+    ''' Moment capacity at axial force nd. It is 0 above bnc and at or below -ant. It
     ''' rises linearly to am0 on the two outer bands. On the middle band it is am0 plus a concrete
     ''' term, and both concrete formulas give b d² fc / 12 at c = 0.5.
     ''' </summary>
@@ -981,10 +981,10 @@ ExitProc:
         Dim c As Single
 
         rm = 0.0!
-        If nd > ant / 2.0 + bnc Then Exit Sub
+        If nd > bnc Then Exit Sub
 
-        If nd > bnc Then
-            rm = am0 * (nd - bnc) / (ant / 2.0)
+        If nd > bnc - ant / 2.0 Then
+            rm = am0 * (bnc - nd) / (ant / 2.0)
         ElseIf nd > -ant / 2.0 Then
             hn = nd + ant / 2.0
             c = hn / bnc

@@ -136,6 +136,40 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ' A thicker hoop sets the main bars further in: the crack moment falls, so more of the moment
+    ' is left to the steel and the long-term hinge ratio rises (embedded 300 mm).
+    <Fact>
+    Public Sub CrackMomentUsesTheBarCentreDistance()
+        OnUi(Sub()
+                 Dim ratio = Function(hoop As Integer) As Single
+                                 Enter("B1")
+                                 frm.txtSvf4.Text = "300"
+                                 frm.cboBar2.SelectedIndex = hoop
+                                 frm.btnCalc.PerformClick()
+                                 Return CSng(frm.lblResf16.Text)
+                             End Function
+                 Dim d10 = ratio(0), d25 = ratio(4)
+                 Assert.True(d25 > d10, d10 & " " & d25)
+             End Sub)
+    End Sub
+
+    ' The long-term hinge capacity falls to 0 as NL less the crack axial force (535 kN) nears the
+    ' plate's bearing, 400 x 400 x 7 N/mm² = 1120 kN, and stays 0 past it: the ratio only rises.
+    <Fact>
+    Public Sub HingeCapacityFallsToZeroAtThePlatesBearing()
+        OnUi(Sub()
+                 Dim ratio = Function(nl As Integer) As String
+                                 Enter("B1")
+                                 frm.txtDatf14.Text = CStr(nl) : frm.txtSvf4.Text = "300"
+                                 frm.btnCalc.PerformClick()
+                                 Return frm.lblResf16.Text
+                             End Function
+                 Dim r = {1560, 1620, 1660, 1700}.Select(ratio).ToArray()
+                 Assert.True(CSng(r(0)) < CSng(r(1)) AndAlso CSng(r(1)) < CSng(r(2)), String.Join(" ", r))
+                 Assert.Equal({"99.99", "99.99"}, r.Skip(2))
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData(0, "両方向とも「計算しない」となっています")>
     <InlineData(1, "H鋼単材の場合の強軸側は「計算する」と指定して下さい")>
