@@ -742,7 +742,7 @@ Public Sub col_base_rm(ByVal xy As Integer, _
         If nd < danj - dan / 2 Then
             '大径部のみを受け持つ
             ca = nd - (danj - dan)
-            rm = col_getx(dq, -dan, dq + ccm, danj - dan, ca)
+            rm = col_getx(0, 0, rma, dan / 2, ca)
             rm = rm + dq + ccm
 
         ElseIf nd < dcn + danj - dan / 2 Then
@@ -763,13 +763,13 @@ Public Sub col_base_rm(ByVal xy As Integer, _
             cb = rma + dq + ccm
             cc = dcn + danj - dan / 2
             ca = nd - cc
-            rm = col_getx(cb, cc, cb - rma, cc + dan / 2, ca)
+            rm = col_getx(rma, 0, 0, dan / 2, ca)
             rm = rm + dq + ccm
 
 
         ElseIf nd < rna + dcn Then
             '純柱部のみ
-            ca = nd - (rna + dcn)
+            ca = nd - dcn
             Call col_rna(b, d, bb, bd, fc, cb, cc)
             Call col_rma(b, d, bb, bd, fc, cb, cc, rna, ca, rm)
             rm = rm + dq
@@ -779,7 +779,7 @@ Public Sub col_base_rm(ByVal xy As Integer, _
             '側柱部
             cb = dcn + rna
             ca = nd - cb
-            rm = col_getx(0, cb + asx, dq, cb, ca)
+            rm = col_getx(dq, 0, 0, asx, ca)
 
         End If
     End If

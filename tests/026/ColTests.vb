@@ -195,6 +195,30 @@ Public Class ColTests
              End Sub)
     End Sub
 
+    ' With MS fixed, the short-term base ratio falls while the capacity rises to its peak and rises
+    ' after it, without a leap in the bolts' band (900 kN), the plate's last band (3250 kN), the
+    ' column part (4000 kN) or the bars' band (5000 kN); there the capacity falls straight from the
+    ' bars' moment at rna + dcn to 0 at rna + dcn + asx.
+    <Fact>
+    Public Sub BaseCapacityFollowsTheAxialForce()
+        OnUi(Sub()
+                 Dim ratio = Function(n As Integer) As Single
+                                 Enter("B1")
+                                 frm.txtDatf14.Text = CStr(n) : frm.txtDatf16.Text = "0"
+                                 frm.btnCalc.PerformClick()
+                                 Return CSng(frm.lblResf8.Text)             ' X: MS / short-term capacity
+                             End Function
+                 Dim up = {840, 900, 970}.Select(ratio).ToArray()
+                 Dim down = {3200, 3250, 4000, 5000}.Select(ratio).ToArray()
+                 Assert.True(up(0) >= up(1) AndAlso up(1) >= up(2), String.Join(" ", up))
+                 Assert.True(down(0) <= down(1) AndAlso down(1) <= down(2) AndAlso down(2) <= down(3) AndAlso down(3) < 99, String.Join(" ", down))
+                 ' 500 / (dq (rna + dcn + asx - N) / asx) with the capacities shown
+                 Dim dq = CSng(frm.lblResf26.Text), asx = -CSng(frm.lblResf20.Text)
+                 Dim top = CSng(frm.lblResf22.Text) + CSng(frm.lblResf18.Text) + asx
+                 Assert.InRange(down(3), 0.98 * 500 / (dq * (top - 5000) / asx), 1.02 * 500 / (dq * (top - 5000) / asx))
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub WriteConfirmsCaseAndClearsInputs()
         OnUi(Sub()
