@@ -213,10 +213,10 @@ R_800:
             End If
         Next
 
-        ' This loop runs last, so chkColMy alone decides the final enabled state of all four
-        ' txtDatf1 boxes.
+        ' This loop runs last: chkColMy decides all four txtDatf1 boxes, and the upper column's
+        ' two (2 and 3) stay off without chkUp.
         For i = 0 To 3
-            txtDatf1(i).Enabled = chkColMy.Checked
+            txtDatf1(i).Enabled = chkColMy.Checked And (i < 2 Or bUp)
         Next
 
     End Sub

@@ -199,10 +199,10 @@ Partial Public Class frmPanel_s0
             If Not txtDatf2(i).Enabled Then txtDatf2(i).Text = ""
         Next
 
-        ' This runs last, so chkColMy alone decides the enabled state of all four boxes, including
-        ' 2 and 3 set from chkUp above.
+        ' This runs last: chkColMy decides all four boxes, and 2 and 3 (the upper column) stay off
+        ' without chkUp.
         For i = 0 To 3
-            txtDatf1(i).Enabled = chkColMy.Checked
+            txtDatf1(i).Enabled = chkColMy.Checked And (i < 2 Or chkUp.Checked)
         Next
 
     End Sub

@@ -171,6 +171,27 @@ Public Class PanelTests
              End Sub)
     End Sub
 
+    ''' <summary>Without an upper column its axial forces (NL/NE) close in both windows, even with 柱のMyを考慮する on.</summary>
+    <Fact>
+    Public Sub UpperColumnsForcesCloseWithoutAnUpperColumn()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Enter(frm, "J2")
+                     frm.chkUp.Checked = False
+                     Assert.True(frm.txtDatf11.Enabled)
+                     Assert.False(frm.txtDatf12.Enabled)
+                     Assert.False(frm.txtDatf13.Enabled)
+                     frm.mnuUpdate.PerformClick()
+                     Dim u = Update0()
+                     Assert.True(u.txtDatf12.Enabled)                   ' J1 has its upper column
+                     u.chkUp.Checked = False
+                     Assert.True(u.txtDatf11.Enabled)
+                     Assert.False(u.txtDatf12.Enabled)
+                     Assert.False(u.txtDatf13.Enabled)
+                 End Using
+             End Sub)
+    End Sub
+
     ' ---- cases -------------------------------------------------------------------------
 
     <Fact>
