@@ -1066,6 +1066,7 @@ Public Module Hogo
 
         ' Even placement draws n+1 equal segments and no moment diagram.
         If dati(0) = 0 Then
+            ReDim lb(n)
             For kl = 0 To n
                 lb(kl) = datf1(0) / (n + 1)
             Next
@@ -1118,7 +1119,7 @@ Public Module Hogo
         Dim s As String
         Dim xsta, y, d, fz, ysta, yty, ytya, xr, xtx As Single
         Dim xlb, yr As Single
-        Dim i As Integer, L1(12) As Single
+        Dim i As Integer, L1(n + 1) As Single
         xsta = 80 : fz = 70
         fnt = New Font(pr_font_name, pr_font_size2)
         yty = chry * pr_font_size2 / pr_font_size1
@@ -1691,6 +1692,7 @@ Public Module Hogo
             End If
 
             If n > 0 Then
+                ReDim svf2(Math.Max(n, Mn))
                 For i = 0 To n
                     svf2(i) = datf1(0) / (n + 1)
                 Next

@@ -10,7 +10,8 @@ Public Class frmHogo2
         ml = Hogo.svf1(1)
         mr = Hogo.svf1(2)
         Dim i As Integer
-        For i = 0 To 11
+        ReDim lb(UBound(Hogo.svf2))
+        For i = 0 To UBound(lb)
             lb(i) = Hogo.svf2(i)
         Next
         Me.Left = cur_left + 30
@@ -25,7 +26,7 @@ Public Class frmHogo2
         Dim kk As Single, xx As Single
         Dim str As String
         Dim dd As Single
-        Dim x(12) As Single, dx As Single
+        Dim x(n + 1) As Single, dx As Single
         Dim xl As Single, xls As Single
         Dim i As Single
         KAC = 120
@@ -50,7 +51,7 @@ Public Class frmHogo2
         dd = 4
         x(0) = xc
         ' The right end is fixed here so the last segment label centres between the last support
-        ' and the end; x and lb sizes allow n up to 11.
+        ' and the end; x and lb are sized for n.
         x(n + 1) = xc + KAC
         For i = 1 To n
             ' Each support sits its segment's share of l along the 120-unit span, e.g. l = 10 and

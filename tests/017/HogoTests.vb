@@ -80,6 +80,33 @@ Public Class HogoTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' 均等配置 over 20 m: λy = 2000 / 4.5685 = 437.8 needs Int(267.8 / 20) + 1 = 14 braces, more
+    ''' than 11: the figure and the print draw all 15 segments.
+    ''' </summary>
+    <Fact>
+    Public Sub EvenBracingOverElevenBracesIsDrawnAndPrinted()
+        OnUi(Sub()
+                 Using frm = WithCases(0)
+                     Enter(frm, "G20", "20")
+                     frm.btnCalc.PerformClick()
+                     Assert.Equal("14", Res(frm, 2))
+                     Using answers As New ModalAnswers(ModalAnswers.Cancel)
+                         Active(frm) : ClickLink(frm.LinkShape)     ' the figure opens
+                         Assert.Single(answers.Texts)
+                     End Using
+                     frm.mnuWrite.PerformClick()
+                     Dim drawn As Integer = 0
+                     AddHandler frm.PrintDocument1.PrintPage, Sub(s, e) drawn += 1
+                     frm.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+                     Using answers As New ModalAnswers(ModalAnswers.Ok)
+                         Active(frm) : frm.mnuPrint.PerformClick()
+                     End Using
+                     Assert.Equal(1, drawn)
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub EndBracingShowsTheFullPlasticMoments()
         OnUi(Sub()
