@@ -805,7 +805,7 @@ Public Module Pile
         Next i
         FileClose(1)
         ' Leaves the globals con_use and con_mat set to this record's values.
-        con_use = datf(12)
+        con_use = 10 * datf(12)
         con_mat = dati(8)
         ' resf(Rnmax) is not stored in the record, so it is rebuilt here.
         pile_fsm(fs)

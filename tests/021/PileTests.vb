@@ -376,6 +376,20 @@ Public Class PileTests
              End Sub)
     End Sub
 
+    ' A stored pile read back rebuilds fs in resf(18) from Fc 21 as con_use 210 kgf/cm², as the
+    ' calculation does: 泥水 (the default) 1.5 min(210 / 45, (4.9 + 2.1) / 1.5) = 7.0.
+    <Fact>
+    Public Sub ReadPileRebuildsTheAllowableShearOfItsConcrete()
+        OnUi(Sub()
+                 Using frm = WithCases(1)
+                     Dim datf(Dnmax) As Single, dati(Snmax) As Integer, resf(Rnmax) As Single, kei_mat(10) As Integer
+                     Assert.Equal(1, pile_ref(datf, dati, resf, "", kei_mat, 1))
+                     Assert.Equal({1, 210}, {dati(8), CInt(con_use)})
+                     Assert.Equal(7.0F, resf(Rnmax), 3)
+                 End Using
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub SeismicStressesOf043Import()
         OnUi(Sub()
