@@ -216,7 +216,7 @@ Public Module Swall
 
         ' bar_310 has already averaged the unscaled values and kei_ft is scaled on its own below.
         ' Moving bar_310 after this loop would scale kei_ft twice.
-        For i = 0 To 2
+        For i = 0 To 3
             For j = 0 To 1
                 bar_ft(i, j) = 0.1 * bar_ft(i, j)
             Next j

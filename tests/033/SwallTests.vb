@@ -92,6 +92,29 @@ Public Class SwallTests
              End Sub)
     End Sub
 
+    ''' <summary>D10 hoops of SD490 (frmMat1): Vtc grows with σy, 130 · 490 / 295 = 216.</summary>
+    <Fact>
+    Public Sub SD490HoopsCarryVtcByTheirStrength()
+        Try
+            OnUi(Sub()
+                     Dim frm = WithCases(0)
+                     Try
+                         Enter(frm, "SD490")
+                         frm.ChkDelta.Checked = True
+                         Using answers As New ModalAnswers(ModalAnswers.Then_Ok(Sub(f) ModalAnswers.AllControls(f).OfType(Of ComboBox)().First().SelectedIndex = 3))
+                             ClickLink(frm.LinkBarMat)
+                         End Using
+                         frm.btnCalc.PerformClick()
+                         Assert.Equal("216", frm.lblResf10.Text)
+                     Finally
+                         Shut(frm)
+                     End Try
+                 End Sub)
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_START, True).DeleteValue(VAL_BAR_MAT, False)
+        End Try
+    End Sub
+
     <Theory>
     <InlineData("")>
     <InlineData("0")>
