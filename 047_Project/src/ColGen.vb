@@ -220,7 +220,7 @@ Public Module ColGen
 
         set_bar_ft1(bar_ft, 0)
 
-        For i = 0 To 2
+        For i = 0 To 3
             For j = 0 To 1
                 bar_ft(i, j) = 0.1 * bar_ft(i, j)
             Next

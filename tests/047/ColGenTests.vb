@@ -89,6 +89,28 @@ Public Class ColGenTests
              End Sub)
     End Sub
 
+    ''' <summary>D25 main bars of SD490 (frmMat1): ⊿σ = 2·1.25·490 = 1225, as SD345 gives 863.</summary>
+    <Fact>
+    Public Sub SD490MainBarsGiveTheirStrength()
+        Try
+            OnUi(Sub()
+                     Dim frm = WithCases(0)
+                     Try
+                         Using answers As New ModalAnswers(ModalAnswers.Then_Ok(Sub(f) ModalAnswers.AllControls(f).OfType(Of ComboBox)().ElementAt(5).SelectedIndex = 3))
+                             ClickLink(frm.LinkBarMat)
+                         End Using
+                         Enter(frm, "SD490")
+                         frm.btnCalc.PerformClick()
+                         Assert.EndsWith(vbLf & "1225", frm.lblResf0.Text)
+                     Finally
+                         Shut(frm)
+                     End Try
+                 End Sub)
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_START, True).DeleteValue(VAL_BAR_MAT, False)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub LambdaTakesTheHoopSpacingAndVcTheAxialStress()
         OnUi(Sub()
