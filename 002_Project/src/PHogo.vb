@@ -377,6 +377,7 @@ Public Class PHogo
         ' Equal spacing splits the span into k+1 segments, so 6 m with k=2 gives three 2 m
         ' segments.
         If (dati(0) = 0) Then
+            ReDim lb(k)
             For i = 0 To k          '  M/l一段
                 lb(i) = datf1(0) / (k + 1)  '  均等配置
             Next i
@@ -442,7 +443,7 @@ Public Class PHogo
         Dim mlb() As Single
         Dim yo As Single = 70
         Dim x, y, lbs As Single
-        ReDim mlb(MAX_RESF * 4)
+        ReDim mlb(n + 1)
         ft = New Font(pr_font_name, pr_font_size2)
 
         ss = chry * pr_font_size2 / pr_font_size1

@@ -386,11 +386,11 @@ Public Class PPile
             dati(i) = tmp
         Next i
         FileSystem.FileClose(1)
-        con_use = datf(Dn * 2)
+        con_use = 10 * datf(Dn * 2)
         con_mat = dati(Sn * 2 + 2)
         Call pile_fsm(mode)
         ' The extra slot resf(Rnmax) holds the allowable stress from pile_fsm, worked out from
-        ' datf(12) as stored, without the tenfold scaling done before printing.
+        ' datf(12) scaled by ten as in the print, so Fc 21 gives fs 7.0 when con_mat is 1.
         resf(Rnmax) = mode
         pile_ref = 1
     End Function

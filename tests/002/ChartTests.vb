@@ -552,4 +552,21 @@ Public Class ChartTests
                  Assert.DoesNotContain("< Mu", text)
              End Sub)
     End Sub
+
+    ' round.S10's B1 (017's save: 均等配置, iy = 4.57, limit 170) over 20 m as 017 stores it (span at
+    ' byte 56, λy = 437.8 at 192, 14 braces in dati(10) at 444): its 15 segments of 1.33 m are printed.
+    <Fact>
+    Public Sub AnEvenPlacementOfMoreThanElevenBracesIsPrinted()
+        OnUi(Sub()
+                 Dim bytes = IO.File.ReadAllBytes(IO.Path.Combine(dir, "round.S10"))
+                 BitConverter.GetBytes(20.0F).CopyTo(bytes, 56)
+                 BitConverter.GetBytes(2000 / 4.5685F).CopyTo(bytes, 192)
+                 BitConverter.GetBytes(14S).CopyTo(bytes, 444)
+                 IO.File.WriteAllBytes(IO.Path.Combine(dir, "even.S10"), bytes)
+                 Reenter()
+                 Dim text As String = PdfOf("even", "保有耐力横補剛")
+                 Assert.Contains("170 + 20n = 450", text)
+                 Assert.Equal(15, text.Split({"1.33"}, StringSplitOptions.None).Length - 1)
+             End Sub)
+    End Sub
 End Class
