@@ -215,9 +215,9 @@ Module BeamGen
             'ふし付き鉄筋の断面積テーブルのセット(上げ底）
             Call set_bar_ft1(bar_ft, 0)
 
-            ' The 0.1 factor is applied on every call to rows 0 to 2 and columns 0 and 1. Keep it
+            ' The 0.1 factor is applied on every call to rows 0 to 3 and columns 0 and 1. Keep it
             ' directly after set_bar_ft1 so it scales only the values that call has just set.
-            For n1 = 0 To 2
+            For n1 = 0 To 3
                 For n2 = 0 To 1
                     bar_ft(n1, n2) = 0.1 * bar_ft(n1, n2)
                 Next n2

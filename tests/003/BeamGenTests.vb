@@ -97,6 +97,28 @@ Public Class BeamGenTests
              End Sub)
     End Sub
 
+    ''' <summary>D22 main bars of SD490 (frmMat1): ⊿σ = 2·1.25·490 = 1225, τf = 22·1225 / (4·2463.5) = 2.735.</summary>
+    <Fact>
+    Public Sub SD490MainBarsGiveTheirStrength()
+        Try
+            OnUi(Sub()
+                     Dim frm = WithCases(0)
+                     Try
+                         Using answers As New ModalAnswers(ModalAnswers.Then_Ok(Sub(f) ModalAnswers.AllControls(f).OfType(Of ComboBox)().ElementAt(4).SelectedIndex = 3))
+                             ClickLink(frm.LinkBarMat)
+                         End Using
+                         Enter(frm, "SD490")
+                         frm.btnCalc.PerformClick()
+                         Assert.Equal("2.735" & vbLf & "1225", frm.lblResf0.Text)
+                     Finally
+                         Shut(frm)
+                     End Try
+                 End Sub)
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_START, True).DeleteValue(VAL_BAR_MAT, False)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Vu = min(baa, bac, bad) with the stirrup's j = 600 - 2·(40 + 11) = 498, kst = pw·b/b',
     ''' L0 = b' (2 legs), λ = 1 - 200/(2j) - L0/(4j), tanθ 0.09, ν·Fc = 7.497:
