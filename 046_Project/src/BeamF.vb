@@ -226,10 +226,10 @@ Public Module BeamF
         ybar(9) = 38
         ybar(10) = 41
 
-        ' set_bar_ft1 fills bar_ft first, then rows 0 to 2 and columns 0 to 1 are scaled by 0.1 in
+        ' set_bar_ft1 fills bar_ft first, then rows 0 to 3 and columns 0 to 1 are scaled by 0.1 in
         ' place. lt reads column 1 of the row that kei_mat(bar_use) selects.
         set_bar_ft1(bar_ft, 0)
-        For j = 0 To 2
+        For j = 0 To 3
             For i = 0 To 1
                 bar_ft(j, i) = 0.1 * bar_ft(j, i)
             Next

@@ -60,6 +60,28 @@ Public Class BeamFTests
              End Sub)
     End Sub
 
+    ''' <summary>D22 bars of SD490 (frmMat1): the continuing bar's σt is 490, as SD345 gives 345.</summary>
+    <Fact>
+    Public Sub SD490BarsGiveTheirStrength()
+        Try
+            OnUi(Sub()
+                     Using frm = Opened()
+                         Using answers As New ModalAnswers(Sub(f As Form)
+                                                               ModalAnswers.AllControls(f).OfType(Of ComboBox)().ElementAt(4).SelectedIndex = 3
+                                                               Click("OK")(f)
+                                                           End Sub)
+                             Gui.ClickLink(frm.LinkBarMat)
+                         End Using
+                         Enter(frm, "")
+                         frm.btnCalc.PerformClick()
+                         Assert.Equal("490", frm.lblResf3.Text)
+                     End Using
+                 End Sub)
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_START, True).DeleteValue(VAL_BAR_MAT, False)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub CheckNeedsAMethodAndTheStirrups()
         OnUi(Sub()
