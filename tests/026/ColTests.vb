@@ -215,7 +215,8 @@ Public Class ColTests
                  ' 500 / (dq (rna + dcn + asx - N) / asx) with the capacities shown
                  Dim dq = CSng(frm.lblResf26.Text), asx = -CSng(frm.lblResf20.Text)
                  Dim top = CSng(frm.lblResf22.Text) + CSng(frm.lblResf18.Text) + asx
-                 Assert.InRange(down(3), 0.98 * 500 / (dq * (top - 5000) / asx), 1.02 * 500 / (dq * (top - 5000) / asx))
+                 Dim expected = 500 / (dq * (top - 5000) / asx)
+                 Assert.InRange(down(3), 0.98 * expected, 1.02 * expected)
              End Sub)
     End Sub
 
